@@ -1,0 +1,54 @@
+Partial Class SankozuSansyo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents GroupBox23 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox22 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox17 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label66 As System.Windows.Forms.Label
+    Friend WithEvents Text調査工事特記 As System.Windows.Forms.TextBox
+    Friend WithEvents Label65 As System.Windows.Forms.Label
+    Friend WithEvents Label64 As System.Windows.Forms.Label
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox21 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio調査工事４２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査工事４１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Text調査工事内容４ As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査工事施工４ As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査工事種別４ As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox20 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio調査工事３２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査工事３１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Text調査工事内容３ As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査工事施工３ As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査工事種別３ As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox19 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio調査工事２２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査工事２１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Text調査工事内容２ As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査工事施工２ As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査工事種別２ As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox18 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio調査工事１２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査工事１１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Text調査工事内容１ As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査工事施工１ As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査工事種別１ As System.Windows.Forms.TextBox
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Text調査短辺スパン As System.Windows.Forms.TextBox
+    Friend WithEvents Radio調査短辺３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査短辺２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査短辺１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Button調査診断面 As System.Windows.Forms.Button
+    Friend WithEvents Button調査小屋面 As System.Windows.Forms.Button
+    Friend WithEvents Radio調査図有無５ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査図有無４ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査図有無３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査図有無２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査図有無１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Check調査図面６ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査図面５ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査図面４ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査図面３ As System.Windows.Forms.CheckBox
+End Class

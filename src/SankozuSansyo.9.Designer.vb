@@ -1,0 +1,54 @@
+Partial Class SankozuSansyo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text調査柱径 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査柱スパン As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text調査竣工築年 As System.Windows.Forms.TextBox
+    Friend WithEvents Label調査竣工西暦年 As System.Windows.Forms.Label
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents Text調査竣工月 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査竣工年 As System.Windows.Forms.TextBox
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Radio調査竣工平成 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査竣工昭和 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査竣工大正 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査竣工明治 As System.Windows.Forms.RadioButton
+    Friend WithEvents Text調査構造特記 As System.Windows.Forms.TextBox
+    Friend WithEvents Check調査外壁材７ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査外壁材６ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査外壁材５ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査外壁材４ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査外壁材３ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査外壁材２ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査外壁材１ As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox16 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text調査１階小屋 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査２階小屋 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査３階小屋 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査延べ床 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査地階床 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査１階床 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査２階床 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査３階床 As System.Windows.Forms.TextBox
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio調査小屋裏２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査小屋裏１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Check調査露出躯３ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査露出躯２ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査露出躯１ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査樋材３ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査樋材２ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査樋材１ As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox25 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox24 As System.Windows.Forms.GroupBox
+End Class

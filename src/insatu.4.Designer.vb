@@ -1,0 +1,4 @@
+Partial Class insatu
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents バックＤＡＴＡ読込ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 読込バックデータ保存ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 新規ＤＸＦ読込ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 保存ＤＡＴＡ読込ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 読込バックデータ破棄ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ＤＸＦ出力ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 壁重複整理ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 部屋整理ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 終了ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 戻るToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 選択解除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 属性編集ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 原点移動ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 移動するToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全ＤＡＴＡToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 表示階ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 前に戻すToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents データ２点移動ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 移動する２ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全ＤＡＴＡ２ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 表示階２ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 前に戻す２ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 補助線全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 四角床全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 三角床全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 小屋裏物置全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 部屋線消去全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 耐力壁全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 斜め壁削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 誤差50mm未満ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 誤差100mm未満ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 単柱全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 通し柱全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 出隅柱全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 梁全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 通り芯全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Ｘ方向Ｙ軸通り芯全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Ｙ方向Ｘ軸通り芯全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 両方向通り芯全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 火打全削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 表示座標範囲外削除ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,49 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Text床倍率5 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床倍率4 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床倍率3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床倍率2 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床倍率仕様5 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床倍率仕様4 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床倍率仕様3 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床倍率仕様2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label310 As System.Windows.Forms.Label
+    Friend WithEvents Label311 As System.Windows.Forms.Label
+    Friend WithEvents Label312 As System.Windows.Forms.Label
+    Friend WithEvents Label313 As System.Windows.Forms.Label
+    Friend WithEvents Label314 As System.Windows.Forms.Label
+    Friend WithEvents Label315 As System.Windows.Forms.Label
+    Friend WithEvents Label316 As System.Windows.Forms.Label
+    Friend WithEvents Label333 As System.Windows.Forms.Label
+    Friend WithEvents Text床倍率1 As System.Windows.Forms.TextBox
+    Friend WithEvents Text床倍率仕様1 As System.Windows.Forms.TextBox
+    Friend WithEvents ToolTip2 As System.Windows.Forms.ToolTip
+    Friend WithEvents Panelドラッグドロップ As System.Windows.Forms.Panel
+    Friend WithEvents Label334 As System.Windows.Forms.Label
+    Friend WithEvents ButtonDragDrop As System.Windows.Forms.Button
+    Friend WithEvents ListBox1 As System.Windows.Forms.ListBox
+    Friend WithEvents Radio壁仕設新４ As System.Windows.Forms.RadioButton
+    Friend WithEvents Label350 As System.Windows.Forms.Label
+    Friend WithEvents 筋かい内法補正ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 面材高補正ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents フォルダクリップToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents 補正壁一覧ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 回避措置ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 原点自動移動ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 原点自動移動するToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 前に戻す３ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label304 As System.Windows.Forms.Label
+    Friend WithEvents Button壁仕設新32 As System.Windows.Forms.Button
+    Friend WithEvents Button壁仕設新12 As System.Windows.Forms.Button
+    Friend WithEvents LabelＹ方向 As System.Windows.Forms.Label
+    Friend WithEvents LabelＸ方向 As System.Windows.Forms.Label
+    Friend WithEvents Labelオフセット As System.Windows.Forms.Label
+    Friend WithEvents Text属性移動座標Ｙ As System.Windows.Forms.TextBox
+    Friend WithEvents Text属性移動座標Ｘ As System.Windows.Forms.TextBox
+    Friend WithEvents Label座標 As System.Windows.Forms.Label
+    Friend WithEvents Button通り芯一括 As System.Windows.Forms.Button
+End Class

@@ -1,0 +1,4 @@
+Partial Class maincad
+    Inherits System.Windows.Forms.Form
+
+End Class
