@@ -1,8 +1,6 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Dim aaaX As Object()
-    Dim aaaY As Object()
 
     ''' <summary>
     ''' Draws each room's name on the current floor (Kaisu) into g. Four-sided rooms are matched by

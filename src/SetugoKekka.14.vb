@@ -21,13 +21,13 @@ Partial Public Class SetugoKekka
         Dim WP_NAME As String = ""
         Dim Char_buff As String
         'ﾊﾟｽﾜｰﾄﾞ分析
-        If Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub
-        If Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
+        If Strings.Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub
+        If Strings.Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
         '共学企業名を除く
         NW_PASS = Mid(PASSWORD1, 6)
-        If Right(NW_PASS, TdgWbb) = abdTaPw Then
-            If Right(NW_PASS, TdgWbb) = abdTaPw Then
-                WW_PASS = Left(NW_PASS, InStr(NW_PASS, abdTaPw) - 1) 'ｶﾝﾏにて区切る
+        If Strings.Right(NW_PASS, TdgWbb) = abdTaPw Then
+            If Strings.Right(NW_PASS, TdgWbb) = abdTaPw Then
+                WW_PASS = Strings.Left(NW_PASS, InStr(NW_PASS, abdTaPw) - 1) 'ｶﾝﾏにて区切る
                 NW_PASS = WW_PASS
                 WW_PASS = ""
             End If
@@ -48,7 +48,7 @@ Partial Public Class SetugoKekka
         WP_NAME = WP_NAME & Mid(NW_PASS, TbgWbb, TegWbb)
         WP_NAME = WP_NAME & Mid(NW_PASS, TdgWbb, TegWbb)
         'ﾊﾟｽﾜｰﾄﾞ2&3について
-        If Right(PASSWORD1, TdgWbb) = abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then
             WW_PASS = Trim(Str(Val(WP_NAME) - TagWbb))
         End If
         'ﾊﾟｽﾜｰﾄﾞ変換
@@ -71,7 +71,7 @@ Partial Public Class SetugoKekka
             Next
         End If
         If (NW_PASS = Time_PASSWORD(0)) And (NW_PASS = Time_PASSWORD(3)) Then
-            If Right(PASSWORD1, 3) = abdTaPw Then  '説明時に作成したパスワード
+            If Strings.Right(PASSWORD1, 3) = abdTaPw Then  '説明時に作成したパスワード
                 PTypeChk = 759746300  '全てに対し行う
             End If
         Else
@@ -84,7 +84,7 @@ Partial Public Class SetugoKekka
         For LI_COUNT = 1 To Len(Time_PASSWORD(0))
             Time_PASSWORD(2) = Time_PASSWORD(2) & Trim(Str(AscW(Mid(Time_PASSWORD(0), LI_COUNT, 1))))
         Next
-        WORK_PA_100(0) = Trim(Str(Val(Left(Time_PASSWORD(2), 8)) * TbgWbb))
+        WORK_PA_100(0) = Trim(Str(Val(Strings.Left(Time_PASSWORD(2), 8)) * TbgWbb))
         WORK_PA_100(1) = Trim(Str(Val(Mid(Time_PASSWORD(2), 9)) * TcgWbb)) 'GS_ID別
         'パスワード作成
         Time_PASSWORD(2) = abgTaPw & WORK_PA_100(0) & abhTaPw & WORK_PA_100(1) & abiTaPw
@@ -93,12 +93,12 @@ Partial Public Class SetugoKekka
                 Exit Sub
             End If
             ''徴収証書発行控えを除いたパスワード与件有りの場合
-            If (Left(PASSWORD3, TcgWbb) = abeTaPw) And (Right(PASSWORD3, TdgWbb) = abfTaPw) Then
+            If (Strings.Left(PASSWORD3, TcgWbb) = abeTaPw) And (Strings.Right(PASSWORD3, TdgWbb) = abfTaPw) Then
                 '前半部分
                 WORK_PA_100(0) = Mid(PASSWORD3, 6)
-                WORK_PA_100(0) = Left(WORK_PA_100(0), Len(WORK_PA_100(0)) - TdgWbb)
+                WORK_PA_100(0) = Strings.Left(WORK_PA_100(0), Len(WORK_PA_100(0)) - TdgWbb)
                 '前半部分のパスワード
-                WORK_PA_100(1) = Trim(Str(Val(Left(WORK_PA_100(0), InStr(WORK_PA_100(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))  'GS_ID別
+                WORK_PA_100(1) = Trim(Str(Val(Strings.Left(WORK_PA_100(0), InStr(WORK_PA_100(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))  'GS_ID別
                 '後半部分のパスワード
                 WORK_PA_100(2) = Trim(Str(Val(Mid(WORK_PA_100(0), InStr(WORK_PA_100(0), abhTaPw) + 1)) / TegWbb * TbgWbb))  'GS_ID別
                 'パスワード与件を作成し照合する

@@ -916,7 +916,7 @@ PrintkakuninChk7Point:
         End If
 
         ' The score table uses a 9-point font (10.5 - 1.5).
-        FontP12 = New Font(InsatuFont, SizeP - 1.5, FontStyle.Regular)
+        FontP12 = New Font(InsatuFont, SizeP - 1.5F, FontStyle.Regular)
 
         blackPen.Width = 0.3
         InjiTop = InjiTop + 3.5

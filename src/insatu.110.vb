@@ -26,11 +26,11 @@ Partial Public Class insatu
         Passcord1 = ""
         ' A bad prefix or suffix jumps past everything, leaving PTypeChk and Time_PASSWORD(2)
         ' unchanged.
-        If Left(PASSWORD1, TcgWbb) <> abcTaPw Then GoTo CHK15EXT
-        If Right(PASSWORD1, TdgWbb) <> abdTaPw Then GoTo CHK15EXT
+        If Strings.Left(PASSWORD1, TcgWbb) <> abcTaPw Then GoTo CHK15EXT
+        If Strings.Right(PASSWORD1, TdgWbb) <> abdTaPw Then GoTo CHK15EXT
         UnLockCode = Mid(PASSWORD1, 6)
-        If Right(UnLockCode, TdgWbb) = abdTaPw AndAlso Right(UnLockCode, TdgWbb) = abdTaPw Then
-            PCODE = Left(UnLockCode, InStr(UnLockCode, abdTaPw) - 1)
+        If Strings.Right(UnLockCode, TdgWbb) = abdTaPw AndAlso Strings.Right(UnLockCode, TdgWbb) = abdTaPw Then
+            PCODE = Strings.Left(UnLockCode, InStr(UnLockCode, abdTaPw) - 1)
             UnLockCode = PCODE
             PCODE = ""
         End If
@@ -50,7 +50,7 @@ Partial Public Class insatu
         Passcord1 += Mid(UnLockCode, TcgWbb, TegWbb)
         Passcord1 += Mid(UnLockCode, TbgWbb, TegWbb)
         Passcord1 += Mid(UnLockCode, TdgWbb, TegWbb)
-        If Right(PASSWORD1, TdgWbb) = abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then
             PCODE = Trim(Str(Val(Passcord1) - TagWbb))
         End If
         ' Padding to 8 digits keeps the fixed Mid offsets aligned.
@@ -71,7 +71,7 @@ Partial Public Class insatu
             Next t
         End If
         If UnLockCode = Time_PASSWORD(0) And UnLockCode = Time_PASSWORD(3) Then
-            If Right(PASSWORD1, 3) = abdTaPw Then PTypeChk = 759746300
+            If Strings.Right(PASSWORD1, 3) = abdTaPw Then PTypeChk = 759746300
         Else
             PTypeChk = 1
         End If
@@ -83,16 +83,16 @@ PASSWORD15:
         For t = 1 To Len(Time_PASSWORD(0))
             Time_PASSWORD(2) &= Trim(Str(AscW(Mid(Time_PASSWORD(0), t, 1))))
         Next t
-        qqq3(0) = Trim(Str(Val(Left(Time_PASSWORD(2), 8)) * TbgWbb))
+        qqq3(0) = Trim(Str(Val(Strings.Left(Time_PASSWORD(2), 8)) * TbgWbb))
         qqq3(1) = Trim(Str(Val(Mid(Time_PASSWORD(2), 9)) * TcgWbb))
         Time_PASSWORD(2) = abgTaPw + qqq3(0) + abhTaPw + qqq3(1) + abiTaPw
         If PTypeChk <> 1 Then
             ' An empty second code keeps the level set by the first.
             If PASSWORD3 = "" Then GoTo PASSWORD15EXT
-            If Left(PASSWORD3, TcgWbb) = abeTaPw And Right(PASSWORD3, TdgWbb) = abfTaPw Then
+            If Strings.Left(PASSWORD3, TcgWbb) = abeTaPw And Strings.Right(PASSWORD3, TdgWbb) = abfTaPw Then
                 qqq3(0) = Mid(PASSWORD3, 6)
-                qqq3(0) = Left(qqq3(0), Len(qqq3(0)) - TdgWbb)
-                qqq3(1) = Trim(Str(Val(Left(qqq3(0), InStr(qqq3(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
+                qqq3(0) = Strings.Left(qqq3(0), Len(qqq3(0)) - TdgWbb)
+                qqq3(1) = Trim(Str(Val(Strings.Left(qqq3(0), InStr(qqq3(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
                 qqq3(2) = Trim(Str(Val(Mid(qqq3(0), InStr(qqq3(0), abhTaPw) + 1)) / TegWbb * TbgWbb))
                 ' The rescaled halves must match in swapped order.
                 If Time_PASSWORD(2) = abgTaPw + qqq3(2) + abhTaPw + qqq3(1) + abiTaPw Then

@@ -14,10 +14,10 @@ Partial Public Class insatu
         Dim Temp_Work As String = ""
         Dim Temp_Work1 As String = ""
         ' A wrong prefix or suffix returns here and leaves PTypeChk unchanged.
-        If Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub
-        If Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
+        If Strings.Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub
+        If Strings.Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
         Temp_Work1 = Mid(PASSWORD1, 6)
-        If Right(Temp_Work1, TdgWbb) = abdTaPw Then If Right(Temp_Work1, TdgWbb) = abdTaPw Then Temp_Work = Left(Temp_Work1, InStr(Temp_Work1, abdTaPw) - 1) : Temp_Work1 = Temp_Work : Temp_Work = ""
+        If Strings.Right(Temp_Work1, TdgWbb) = abdTaPw Then If Strings.Right(Temp_Work1, TdgWbb) = abdTaPw Then Temp_Work = Strings.Left(Temp_Work1, InStr(Temp_Work1, abdTaPw) - 1) : Temp_Work1 = Temp_Work : Temp_Work = ""
         Dim Temp_Char As String
         For i = 1 To Len(Temp_Work1)
             Temp_Char = Mid(Temp_Work1, i, 1)
@@ -35,7 +35,7 @@ Partial Public Class insatu
         Temp_PASSWORD = Temp_PASSWORD & Mid(Temp_Work1, TcgWbb, TegWbb)
         Temp_PASSWORD = Temp_PASSWORD & Mid(Temp_Work1, TbgWbb, TegWbb)
         Temp_PASSWORD = Temp_PASSWORD & Mid(Temp_Work1, TdgWbb, TegWbb)
-        If Right(PASSWORD1, TdgWbb) = abdTaPw Then Temp_Work = Trim(Str(Val(Temp_PASSWORD) - TagWbb))
+        If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then Temp_Work = Trim(Str(Val(Temp_PASSWORD) - TagWbb))
         ' Padding to eight digits keeps the fixed Mid positions below reading the same places for
         ' small values.
         If Len(Temp_Work) < 8 Then
@@ -57,7 +57,7 @@ Partial Public Class insatu
         End If
         If Temp_Work1 = Time_PASSWORD(0) And Temp_Work1 = Time_PASSWORD(3) Then
             '時間,第一セット
-            If Right(PASSWORD1, 3) = abdTaPw Then
+            If Strings.Right(PASSWORD1, 3) = abdTaPw Then
                 PTypeChk = 759746300   'ﾊﾟｽ時のMAX数
             End If
         Else
@@ -69,19 +69,19 @@ Partial Public Class insatu
         For i = 1 To Len(Time_PASSWORD(0))
             Time_PASSWORD(2) = Time_PASSWORD(2) & Trim(Str(AscW(Mid(Time_PASSWORD(0), i, 1))))
         Next
-        Time_PASSWORDS(0) = Trim(Str(Val(Left(Time_PASSWORD(2), 8)) * TbgWbb))
+        Time_PASSWORDS(0) = Trim(Str(Val(Strings.Left(Time_PASSWORD(2), 8)) * TbgWbb))
         Time_PASSWORDS(1) = Trim(Str(Val(Mid(Time_PASSWORD(2), 9)) * TcgWbb))
         Time_PASSWORD(2) = abgTaPw & Time_PASSWORDS(0) & abhTaPw & Time_PASSWORDS(1) & abiTaPw
         '社員番号作成
         If PTypeChk = 1 Then
         ElseIf PASSWORD3 = "" Then
-        ElseIf Left(PASSWORD3, TcgWbb) = abeTaPw And Right(PASSWORD3, TdgWbb) = abfTaPw Then
+        ElseIf Strings.Left(PASSWORD3, TcgWbb) = abeTaPw And Strings.Right(PASSWORD3, TdgWbb) = abfTaPw Then
             Time_PASSWORDS(0) = Mid(PASSWORD3, 6)
-            Time_PASSWORDS(0) = Left(Time_PASSWORDS(0), Len(Time_PASSWORDS(0)) - TdgWbb)
+            Time_PASSWORDS(0) = Strings.Left(Time_PASSWORDS(0), Len(Time_PASSWORDS(0)) - TdgWbb)
 
             ' The separator must be present, because InStr returns 0 and Left with a length of -1
             ' raises an error.
-            Time_PASSWORDS(1) = Trim(Str((Val(Left(Time_PASSWORDS(0), InStr(Time_PASSWORDS(0), abhTaPw) - 1)) / TdgWbb) * TcgWbb))
+            Time_PASSWORDS(1) = Trim(Str((Val(Strings.Left(Time_PASSWORDS(0), InStr(Time_PASSWORDS(0), abhTaPw) - 1)) / TdgWbb) * TcgWbb))
             Time_PASSWORDS(2) = Trim(Str((Val(Mid(Time_PASSWORDS(0), InStr(Time_PASSWORDS(0), abhTaPw) + 1)) / TegWbb) * TbgWbb))
             ' The halves are compared crosswise: the part after the separator must match the first
             ' scaled eight-digit part, and the part before it the second.

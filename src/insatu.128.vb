@@ -264,7 +264,7 @@ Partial Public Class insatu
                         If Check接合.Checked = False Then
                             If Hyo3Kekka1(i + 2, j + 2) = "" Then
                                 W = ""
-                            ElseIf Left(Hyo3Kekka1(i + 2, j + 2), 1) = "*" Then
+                            ElseIf Strings.Left(Hyo3Kekka1(i + 2, j + 2), 1) = "*" Then
                                 W = ""
                             Else
                                 W = Format(SetugoKekka1(i + 2, j + 2), "0.00")
@@ -274,7 +274,7 @@ Partial Public Class insatu
                                 If SetugoSiyo1(i + 2, j + 2) = "1" Then
                                     If Hyo3Kekka1(i + 2, j + 2) = "" Then
                                         W = ""
-                                    ElseIf Left(Hyo3Kekka1(i + 2, j + 2), 1) = "*" Then
+                                    ElseIf Strings.Left(Hyo3Kekka1(i + 2, j + 2), 1) = "*" Then
                                         W = ""
                                     Else
                                         W = Format(SetugoKekka1(i + 2, j + 2), "0.00")
@@ -290,7 +290,7 @@ Partial Public Class insatu
                         If Check接合.Checked = False Then
                             If Hyo3Kekka2(i + 2, j + 2) = "" Then
                                 W = ""
-                            ElseIf Left(Hyo3Kekka2(i + 2, j + 2), 1) = "*" Then
+                            ElseIf Strings.Left(Hyo3Kekka2(i + 2, j + 2), 1) = "*" Then
                                 W = ""
                             Else
                                 W = Format(SetugoKekka2(i + 2, j + 2), "0.00")
@@ -300,7 +300,7 @@ Partial Public Class insatu
                                 If SetugoSiyo2(i + 2, j + 2) = "1" Then
                                     If Hyo3Kekka2(i + 2, j + 2) = "" Then
                                         W = ""
-                                    ElseIf Left(Hyo3Kekka2(i + 2, j + 2), 1) = "*" Then
+                                    ElseIf Strings.Left(Hyo3Kekka2(i + 2, j + 2), 1) = "*" Then
                                         W = ""
                                     Else
                                         W = Format(SetugoKekka2(i + 2, j + 2), "0.00")

@@ -32,11 +32,11 @@ Partial Public Class insatu
         Dim TimeKen1 As String = ""
         Dim TimeKen3 As String = ""
         Dim TimeKen4 As String = ""
-        If Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub '計算式２での暗号チェック文字列
-        If Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub '計算式２での暗号チェック文字列
+        If Strings.Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub '計算式２での暗号チェック文字列
+        If Strings.Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub '計算式２での暗号チェック文字列
         TimeKen3 = Mid(PASSWORD1, 6)               'パスからパスワード番号５ヶタを除く
-        If Right(TimeKen3, TdgWbb) = abdTaPw AndAlso Right(TimeKen3, TdgWbb) = abdTaPw Then
-            TimeKen1 = Left(TimeKen3, InStr(TimeKen3, abdTaPw) - 1)
+        If Strings.Right(TimeKen3, TdgWbb) = abdTaPw AndAlso Strings.Right(TimeKen3, TdgWbb) = abdTaPw Then
+            TimeKen1 = Strings.Left(TimeKen3, InStr(TimeKen3, abdTaPw) - 1)
             TimeKen3 = TimeKen1
             TimeKen1 = ""
         End If
@@ -60,7 +60,7 @@ Partial Public Class insatu
         TimeKen4 = TimeKen4 + Mid(TimeKen3, TdgWbb, TegWbb)
 
         '１０台の数字が０番なら追加０がはいってる
-        If Right(PASSWORD1, TdgWbb) = abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then
             TimeKen1 = Trim(Str(Val(TimeKen4) - TagWbb))
         End If
 
@@ -84,7 +84,7 @@ Partial Public Class insatu
 
         If TimeKen3 = Time_PASSWORD(0) And TimeKen3 = Time_PASSWORD(3) Then
             '１０円チェック
-            If Right(PASSWORD1, 3) = abdTaPw Then
+            If Strings.Right(PASSWORD1, 3) = abdTaPw Then
                 PTypeChk = 759746300
             End If
         Else
@@ -97,7 +97,7 @@ Partial Public Class insatu
         For tyuu1 = 1 To Len(Time_PASSWORD(0))
             Time_PASSWORD(2) = Time_PASSWORD(2) & Trim(Str(AscW(Mid(Time_PASSWORD(0), tyuu1, 1))))
         Next
-        TimeKen2(0) = Trim(Str(Val(Left(Time_PASSWORD(2), 8)) * TbgWbb))
+        TimeKen2(0) = Trim(Str(Val(Strings.Left(Time_PASSWORD(2), 8)) * TbgWbb))
         TimeKen2(1) = Trim(Str(Val(Mid(Time_PASSWORD(2), 9)) * TcgWbb))
 
         Time_PASSWORD(2) = abgTaPw + TimeKen2(0) + abhTaPw + TimeKen2(1) + abiTaPw
@@ -106,10 +106,10 @@ Partial Public Class insatu
             'パスワード3＝'' ならチェックなしで OK
             If PASSWORD3 = "" Then Exit Sub
             '５０円チェックデジタル計算
-            If Left(PASSWORD3, TcgWbb) = abeTaPw And Right(PASSWORD3, TdgWbb) = abfTaPw Then
+            If Strings.Left(PASSWORD3, TcgWbb) = abeTaPw And Strings.Right(PASSWORD3, TdgWbb) = abfTaPw Then
                 TimeKen2(0) = Mid(PASSWORD3, 6) '第二の時刻暗号
-                TimeKen2(0) = Left(TimeKen2(0), Len(TimeKen2(0)) - TdgWbb)
-                TimeKen2(1) = Trim(Str(Val(Left(TimeKen2(0), InStr(TimeKen2(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
+                TimeKen2(0) = Strings.Left(TimeKen2(0), Len(TimeKen2(0)) - TdgWbb)
+                TimeKen2(1) = Trim(Str(Val(Strings.Left(TimeKen2(0), InStr(TimeKen2(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
                 TimeKen2(2) = Trim(Str(Val(Mid(TimeKen2(0), InStr(TimeKen2(0), abhTaPw) + 1)) / TegWbb * TbgWbb))
 
                 If Time_PASSWORD(2) = abgTaPw + TimeKen2(2) + abhTaPw + TimeKen2(1) + abiTaPw Then

@@ -26,17 +26,17 @@ Partial Public Class insatu
         Pasw1 = ""
         Pasw3 = ""
 
-        If Left(PASSWORD1, TcgWbb) <> abcTaPw Then
+        If Strings.Left(PASSWORD1, TcgWbb) <> abcTaPw Then
             Exit Sub
         End If
-        If Right(PASSWORD1, TdgWbb) <> abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) <> abdTaPw Then
             Exit Sub
         End If
         Pasw1 = Mid$(PASSWORD1, 6)
 
-        If Right(Pasw1, TdgWbb) = abdTaPw Then
-            If Right(Pasw1, TdgWbb) = abdTaPw Then
-                Pasw2 = Left(Pasw1, InStr(Pasw1, abdTaPw) - 1)
+        If Strings.Right(Pasw1, TdgWbb) = abdTaPw Then
+            If Strings.Right(Pasw1, TdgWbb) = abdTaPw Then
+                Pasw2 = Strings.Left(Pasw1, InStr(Pasw1, abdTaPw) - 1)
                 Pasw1 = Pasw2
                 Pasw2 = ""
             End If
@@ -62,7 +62,7 @@ Partial Public Class insatu
         Pasw3 = Pasw3 & Mid(Pasw1, TbgWbb, TegWbb)
         Pasw3 = Pasw3 & Mid(Pasw1, TdgWbb, TegWbb)
 
-        If Right(PASSWORD1, TdgWbb) = abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then
             Pasw2 = Trim(Str(Val(Pasw3) - TagWbb))
         End If
 
@@ -89,7 +89,7 @@ Partial Public Class insatu
         ' This sets the level only when both time codes match. Otherwise it becomes 1, and the
         ' second code below is then skipped.
         If Pasw1 = Time_PASSWORD(0) And Pasw1 = Time_PASSWORD(3) Then
-            If Right(PASSWORD1, 3) = abdTaPw Then
+            If Strings.Right(PASSWORD1, 3) = abdTaPw Then
                 PTypeChk = 759746300
             End If
         Else
@@ -103,7 +103,7 @@ Partial Public Class insatu
         For DI = 1 To Len(Time_PASSWORD(0))
             Time_PASSWORD(2) = Time_PASSWORD(2) & Trim(Str(AscW(Mid$(Time_PASSWORD(0), DI, 1))))
         Next
-        PASsetu(0) = Trim(Str(Val(Left$(Time_PASSWORD(2), 8)) * TbgWbb))
+        PASsetu(0) = Trim(Str(Val(Strings.Left$(Time_PASSWORD(2), 8)) * TbgWbb))
         PASsetu(1) = Trim(Str(Val(Mid$(Time_PASSWORD(2), 9)) * TcgWbb))
 
         Time_PASSWORD(2) = abgTaPw & PASsetu(0) & abhTaPw & PASsetu(1) & abiTaPw
@@ -114,13 +114,13 @@ Partial Public Class insatu
                 Exit Sub
             End If
 
-            If Left(PASSWORD3, TcgWbb) = abeTaPw _
-                And Right(PASSWORD3, TdgWbb) = abfTaPw Then
+            If Strings.Left(PASSWORD3, TcgWbb) = abeTaPw _
+                And Strings.Right(PASSWORD3, TdgWbb) = abfTaPw Then
                 PASsetu(0) = Mid$(PASSWORD3, 6)
-                PASsetu(0) = Left(PASsetu(0), Len(PASsetu(0)) - TdgWbb)
+                PASsetu(0) = Strings.Left(PASsetu(0), Len(PASsetu(0)) - TdgWbb)
                 ' If abhTaPw is absent, InStr returns 0 and Left receives a negative length, which
                 ' raises an exception.
-                PASsetu(1) = Trim(Str(Val(Left(PASsetu(0), InStr(PASsetu(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
+                PASsetu(1) = Trim(Str(Val(Strings.Left(PASsetu(0), InStr(PASsetu(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
                 PASsetu(2) = Trim(Str(Val(Mid$(PASsetu(0), InStr(PASsetu(0), abhTaPw) + 1)) / TegWbb * TbgWbb))
 
                 ' The two rebuilt parts are compared in the opposite order to how they were joined
@@ -183,17 +183,17 @@ Partial Public Class insatu
         Pasw1 = ""
         Pasw3 = ""
 
-        If Left(PASSWORD1, TcgWbb) <> abcTaPw Then
+        If Strings.Left(PASSWORD1, TcgWbb) <> abcTaPw Then
             Exit Sub
         End If
-        If Right(PASSWORD1, TdgWbb) <> abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) <> abdTaPw Then
             Exit Sub
         End If
         Pasw1 = Mid$(PASSWORD1, 6)
 
-        If Right(Pasw1, TdgWbb) = abdTaPw Then
-            If Right(Pasw1, TdgWbb) = abdTaPw Then
-                Pasw2 = Left(Pasw1, InStr(Pasw1, abdTaPw) - 1)
+        If Strings.Right(Pasw1, TdgWbb) = abdTaPw Then
+            If Strings.Right(Pasw1, TdgWbb) = abdTaPw Then
+                Pasw2 = Strings.Left(Pasw1, InStr(Pasw1, abdTaPw) - 1)
                 Pasw1 = Pasw2
                 Pasw2 = ""
             End If
@@ -217,7 +217,7 @@ Partial Public Class insatu
         Pasw3 = Pasw3 & Mid(Pasw1, TbgWbb, TegWbb)
         Pasw3 = Pasw3 & Mid(Pasw1, TdgWbb, TegWbb)
 
-        If Right(PASSWORD1, TdgWbb) = abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then
             Pasw2 = Trim(Str(Val(Pasw3) - TagWbb))
         End If
 
@@ -240,7 +240,7 @@ Partial Public Class insatu
         End If
 
         If Pasw1 = Time_PASSWORD(0) And Pasw1 = Time_PASSWORD(3) Then
-            If Right(PASSWORD1, 3) = abdTaPw Then
+            If Strings.Right(PASSWORD1, 3) = abdTaPw Then
                 PTypeChk = 759746300
             End If
         Else
@@ -252,7 +252,7 @@ Partial Public Class insatu
         For DI = 1 To Len(Time_PASSWORD(0))
             Time_PASSWORD(2) = Time_PASSWORD(2) & Trim(Str(AscW(Mid$(Time_PASSWORD(0), DI, 1))))
         Next
-        PASsetu(0) = Trim(Str(Val(Left$(Time_PASSWORD(2), 8)) * TbgWbb))
+        PASsetu(0) = Trim(Str(Val(Strings.Left$(Time_PASSWORD(2), 8)) * TbgWbb))
         PASsetu(1) = Trim(Str(Val(Mid$(Time_PASSWORD(2), 9)) * TcgWbb))
 
         Time_PASSWORD(2) = abgTaPw & PASsetu(0) & abhTaPw & PASsetu(1) & abiTaPw
@@ -263,11 +263,11 @@ Partial Public Class insatu
                 Exit Sub
             End If
 
-            If Left(PASSWORD3, TcgWbb) = abeTaPw _
-                And Right(PASSWORD3, TdgWbb) = abfTaPw Then
+            If Strings.Left(PASSWORD3, TcgWbb) = abeTaPw _
+                And Strings.Right(PASSWORD3, TdgWbb) = abfTaPw Then
                 PASsetu(0) = Mid$(PASSWORD3, 6)
-                PASsetu(0) = Left(PASsetu(0), Len(PASsetu(0)) - TdgWbb)
-                PASsetu(1) = Trim(Str(Val(Left(PASsetu(0), InStr(PASsetu(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
+                PASsetu(0) = Strings.Left(PASsetu(0), Len(PASsetu(0)) - TdgWbb)
+                PASsetu(1) = Trim(Str(Val(Strings.Left(PASsetu(0), InStr(PASsetu(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
                 PASsetu(2) = Trim(Str(Val(Mid$(PASsetu(0), InStr(PASsetu(0), abhTaPw) + 1)) / TegWbb * TbgWbb))
 
                 If Time_PASSWORD(2) = abgTaPw & PASsetu(2) & abhTaPw & PASsetu(1) & abiTaPw Then

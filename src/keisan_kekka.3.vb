@@ -21,14 +21,14 @@ Partial Public Class keisan_kekka
         AftPASSWORD = ""
         ' The whole check runs only when PASSWORD1 starts and ends with the expected markers.
         ' Otherwise PTypeChk keeps whatever value it already had.
-        If Left(PASSWORD1, TcgWbb) = abcTaPw Then
-            If Right(PASSWORD1, TdgWbb) = abdTaPw Then
+        If Strings.Left(PASSWORD1, TcgWbb) = abcTaPw Then
+            If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then
                 COPY_PASSWORD1 = Mid(PASSWORD1, 6)
-                If Right(COPY_PASSWORD1, TdgWbb) = abdTaPw Then
-                    If Right(COPY_PASSWORD1, TdgWbb) = abdTaPw Then
+                If Strings.Right(COPY_PASSWORD1, TdgWbb) = abdTaPw Then
+                    If Strings.Right(COPY_PASSWORD1, TdgWbb) = abdTaPw Then
                         ' This cuts at the first occurrence of the end marker, so only the text
                         ' before it is kept as the body.
-                        BefPASSWORD = Left(COPY_PASSWORD1, InStr(COPY_PASSWORD1, abdTaPw) - 1)
+                        BefPASSWORD = Strings.Left(COPY_PASSWORD1, InStr(COPY_PASSWORD1, abdTaPw) - 1)
                         COPY_PASSWORD1 = BefPASSWORD
                         BefPASSWORD = ""
                     End If
@@ -56,7 +56,7 @@ Partial Public Class keisan_kekka
                 AftPASSWORD = AftPASSWORD & Mid(COPY_PASSWORD1, TbgWbb, TegWbb)
                 AftPASSWORD = AftPASSWORD & Mid(COPY_PASSWORD1, TdgWbb, TegWbb)
 
-                If Right(PASSWORD1, TdgWbb) = abdTaPw Then
+                If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then
                     BefPASSWORD = Trim(Str(Val(AftPASSWORD) - TagWbb))
                 End If
 
@@ -86,7 +86,7 @@ Partial Public Class keisan_kekka
                 ' The decoded value has to equal both stored time passwords. Any mismatch sets
                 ' PTypeChk to 1.
                 If COPY_PASSWORD1 = Time_PASSWORD(0) And COPY_PASSWORD1 = Time_PASSWORD(3) Then
-                    If Right(PASSWORD1, 3) = abdTaPw Then  '数字を３文字チェック処理へ
+                    If Strings.Right(PASSWORD1, 3) = abdTaPw Then  '数字を３文字チェック処理へ
                         PTypeChk = 759746300
                     End If
                 Else
@@ -102,7 +102,7 @@ Partial Public Class keisan_kekka
                 Next
                 ' The first eight digits and the remaining digits are scaled separately and stored
                 ' in the two PWBANGO slots.
-                PWBANGO(0) = Trim(Str(Val(Left(Time_PASSWORD(2), 8)) * TbgWbb))
+                PWBANGO(0) = Trim(Str(Val(Strings.Left(Time_PASSWORD(2), 8)) * TbgWbb))
                 PWBANGO(1) = Trim(Str(Val(Mid(Time_PASSWORD(2), 9)) * TcgWbb))
                 Time_PASSWORD(2) = abgTaPw & PWBANGO(0) & abhTaPw & PWBANGO(1) & abiTaPw
 
@@ -110,14 +110,14 @@ Partial Public Class keisan_kekka
                     ' An empty PASSWORD3 leaves PTypeChk as set above.
                     If PASSWORD3 = "" Then Exit Sub
 
-                    If Left(PASSWORD3, TcgWbb) = abeTaPw And _
-                        Right(PASSWORD3, TdgWbb) = abfTaPw Then
+                    If Strings.Left(PASSWORD3, TcgWbb) = abeTaPw And _
+                        Strings.Right(PASSWORD3, TdgWbb) = abfTaPw Then
 
                         PWBANGO(0) = Mid(PASSWORD3, 6)
-                        PWBANGO(0) = Left(PWBANGO(0), Len(PWBANGO(0)) - TdgWbb)
+                        PWBANGO(0) = Strings.Left(PWBANGO(0), Len(PWBANGO(0)) - TdgWbb)
                         ' The split is at the first abhTaPw. If it is absent, InStr returns 0 and
                         ' Left is given a negative length, which throws.
-                        PWBANGO(1) = Trim(Str(Val(Left(PWBANGO(0), InStr(PWBANGO(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
+                        PWBANGO(1) = Trim(Str(Val(Strings.Left(PWBANGO(0), InStr(PWBANGO(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
                         PWBANGO(2) = Trim(Str(Val(Mid(PWBANGO(0), InStr(PWBANGO(0), abhTaPw) + 1)) / TegWbb * TbgWbb))
                         ' The halves are compared in swapped order, PWBANGO(2) before PWBANGO(1),
                         ' against the rebuilt Time_PASSWORD(2).

@@ -148,15 +148,15 @@ Partial Public Class maincad
         TimeP2 = ""
         TimeP3 = ""
 
-        If Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub        '「**-**-**」
-        If Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
+        If Strings.Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub        '「**-**-**」
+        If Strings.Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
 
         TimeP2 = ""
         TimeP2 = Mid(PASSWORD1, 6)
 
-        If Right(TimeP2, TdgWbb) = abdTaPw Then
-            If Right(TimeP2, TdgWbb) = abdTaPw Then
-                TimeP1 = Left(TimeP2, InStr(TimeP2, abdTaPw) - 1)
+        If Strings.Right(TimeP2, TdgWbb) = abdTaPw Then
+            If Strings.Right(TimeP2, TdgWbb) = abdTaPw Then
+                TimeP1 = Strings.Left(TimeP2, InStr(TimeP2, abdTaPw) - 1)
                 TimeP2 = TimeP1
                 TimeP1 = ""
             End If
@@ -175,7 +175,7 @@ Partial Public Class maincad
         TimeP3 = TimeP3 & Mid(TimeP2, TcgWbb, TegWbb)
         TimeP3 = TimeP3 & Mid(TimeP2, TbgWbb, TegWbb)
         TimeP3 = TimeP3 & Mid(TimeP2, TdgWbb, TegWbb)
-        If Right(PASSWORD1, TdgWbb) = abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then
             TimeP1 = Trim(Str(Val(TimeP3) - TagWbb))
         End If
         ' Left-pad to eight digits so the fixed Mid offsets below still line up, e.g. "12345"
@@ -199,7 +199,7 @@ Partial Public Class maincad
         ' Both the first and fourth stored values must equal the rebuilt string; otherwise
         ' PTypeChk is set to 1.
         If TimeP2 = Time_PASSWORD(0) And TimeP2 = Time_PASSWORD(3) Then
-            If Right(PASSWORD1, 3) = abdTaPw Then PTypeChk = 759746300
+            If Strings.Right(PASSWORD1, 3) = abdTaPw Then PTypeChk = 759746300
         Else
             PTypeChk = 1
         End If
@@ -210,7 +210,7 @@ Partial Public Class maincad
             Time_PASSWORD(2) = Time_PASSWORD(2) & Trim(Str(AscW(Mid(Time_PASSWORD(0), bbssc, 1))))
         Next
 
-        WWWSbb(0) = Trim(Str(Val(Left(Time_PASSWORD(2), 8)) * TbgWbb))
+        WWWSbb(0) = Trim(Str(Val(Strings.Left(Time_PASSWORD(2), 8)) * TbgWbb))
         WWWSbb(1) = Trim(Str(Val(Mid(Time_PASSWORD(2), 9)) * TcgWbb))
         Time_PASSWORD(2) = abgTaPw & WWWSbb(0) & abhTaPw & WWWSbb(1) & abiTaPw
 
@@ -218,10 +218,10 @@ Partial Public Class maincad
         ' set above.
         If PTypeChk = 1 Then Exit Sub
         If PASSWORD3 = "" Then Exit Sub
-        If Left(PASSWORD3, TcgWbb) = abeTaPw And Right(PASSWORD3, TdgWbb) = abfTaPw Then
+        If Strings.Left(PASSWORD3, TcgWbb) = abeTaPw And Strings.Right(PASSWORD3, TdgWbb) = abfTaPw Then
             WWWSbb(0) = Mid(PASSWORD3, 6)
-            WWWSbb(0) = Left(WWWSbb(0), Len(WWWSbb(0)) - TdgWbb)
-            WWWSbb(1) = Trim(Str(Val(Left(WWWSbb(0), InStr(WWWSbb(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
+            WWWSbb(0) = Strings.Left(WWWSbb(0), Len(WWWSbb(0)) - TdgWbb)
+            WWWSbb(1) = Trim(Str(Val(Strings.Left(WWWSbb(0), InStr(WWWSbb(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
             WWWSbb(2) = Trim(Str(Val(Mid(WWWSbb(0), InStr(WWWSbb(0), abhTaPw) + 1)) / TegWbb * TbgWbb))
             If Time_PASSWORD(2) = abgTaPw & WWWSbb(2) & abhTaPw & WWWSbb(1) & abiTaPw Then
                 PTypeChk = 759746315

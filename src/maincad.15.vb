@@ -116,13 +116,13 @@ Partial Public Class maincad
             PTypeChk = 1
             Exit Sub
         End If
-        If Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub
-        If Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
+        If Strings.Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub
+        If Strings.Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
 
         TMPPASSWORD2 = Mid(PASSWORD1, 6)
-        If Right(TMPPASSWORD2, TdgWbb) = abdTaPw Then
-            If Right(TMPPASSWORD2, TdgWbb) = abdTaPw Then
-                w2 = Left(TMPPASSWORD2, InStr(TMPPASSWORD2, abdTaPw) - 1)
+        If Strings.Right(TMPPASSWORD2, TdgWbb) = abdTaPw Then
+            If Strings.Right(TMPPASSWORD2, TdgWbb) = abdTaPw Then
+                w2 = Strings.Left(TMPPASSWORD2, InStr(TMPPASSWORD2, abdTaPw) - 1)
                 TMPPASSWORD2 = w2
                 w2 = ""
             End If
@@ -147,7 +147,7 @@ Partial Public Class maincad
         w3 = w3 & Mid(TMPPASSWORD2, TbgWbb, TegWbb)
         w3 = w3 & Mid(TMPPASSWORD2, TdgWbb, TegWbb)
 
-        If Right(PASSWORD1, TdgWbb) = abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then
             w2 = Trim(Str(Val(w3) - TagWbb))
         End If
         If Len(w2) < 8 Then
@@ -169,7 +169,7 @@ Partial Public Class maincad
         End If
 
         If TMPPASSWORD2 = Time_PASSWORD(0) And TMPPASSWORD2 = Time_PASSWORD(3) Then
-            If Right(PASSWORD1, 3) = abdTaPw Then
+            If Strings.Right(PASSWORD1, 3) = abdTaPw Then
                 PTypeChk = 759746300
             End If
         Else
@@ -181,16 +181,16 @@ Partial Public Class maincad
         For ii = 1 To Len(Time_PASSWORD(0))
             Time_PASSWORD(2) = Time_PASSWORD(2) & Trim(Str(AscW(Mid(Time_PASSWORD(0), ii, 1))))
         Next
-        TMPPASSWORD(0) = Trim(Str(Val(Left(Time_PASSWORD(2), 8)) * TbgWbb))
+        TMPPASSWORD(0) = Trim(Str(Val(Strings.Left(Time_PASSWORD(2), 8)) * TbgWbb))
         TMPPASSWORD(1) = Trim(Str(Val(Mid(Time_PASSWORD(2), 9)) * TcgWbb))
         Time_PASSWORD(2) = abgTaPw & TMPPASSWORD(0) & abhTaPw & TMPPASSWORD(1) & abiTaPw
 
         If PTypeChk <> 1 Then
             If PASSWORD3 = "" Then Exit Sub
-            If Left(PASSWORD3, TcgWbb) = abeTaPw And Right(PASSWORD3, TdgWbb) = abfTaPw Then
+            If Strings.Left(PASSWORD3, TcgWbb) = abeTaPw And Strings.Right(PASSWORD3, TdgWbb) = abfTaPw Then
                 TMPPASSWORD(0) = Mid(PASSWORD3, 6)
-                TMPPASSWORD(0) = Left(TMPPASSWORD(0), Len(TMPPASSWORD(0)) - TdgWbb)
-                TMPPASSWORD(1) = Trim(Str(Val(Left(TMPPASSWORD(0), InStr(TMPPASSWORD(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
+                TMPPASSWORD(0) = Strings.Left(TMPPASSWORD(0), Len(TMPPASSWORD(0)) - TdgWbb)
+                TMPPASSWORD(1) = Trim(Str(Val(Strings.Left(TMPPASSWORD(0), InStr(TMPPASSWORD(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
                 TMPPASSWORD(2) = Trim(Str(Val(Mid(TMPPASSWORD(0), InStr(TMPPASSWORD(0), abhTaPw) + 1)) / TegWbb * TbgWbb))
                 If Time_PASSWORD(2) = abgTaPw & TMPPASSWORD(2) & abhTaPw & TMPPASSWORD(1) & abiTaPw Then
                     PTypeChk = 759746315

@@ -1,7 +1,6 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private ItijiData As Object(,)
 
     Private Sub HariSakujo()
         Dim x1, x2, y1, y2 As Object

@@ -24,19 +24,19 @@ Partial Public Class maincad
 
         ' A wrong prefix or suffix exits without touching PTypeChk, so the previous licence state
         ' stays.
-        If Left(PASSWORD1, TcgWbb) <> abcTaPw Then
+        If Strings.Left(PASSWORD1, TcgWbb) <> abcTaPw Then
             Exit Sub
         End If
 
-        If Right(PASSWORD1, TdgWbb) <> abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) <> abdTaPw Then
             Exit Sub
         End If
 
         PassWordBuff2 = Mid(PASSWORD1, 6)
 
-        If Right(PassWordBuff2, TdgWbb) = abdTaPw Then
-            If Right(PassWordBuff2, TdgWbb) = abdTaPw Then
-                PassWordBuff1 = Left(PassWordBuff2, InStr(PassWordBuff2, abdTaPw) - 1)
+        If Strings.Right(PassWordBuff2, TdgWbb) = abdTaPw Then
+            If Strings.Right(PassWordBuff2, TdgWbb) = abdTaPw Then
+                PassWordBuff1 = Strings.Left(PassWordBuff2, InStr(PassWordBuff2, abdTaPw) - 1)
                 PassWordBuff2 = PassWordBuff1
                 PassWordBuff1 = ""
             End If
@@ -63,7 +63,7 @@ Partial Public Class maincad
         PassWordHen = PassWordHen & Mid(PassWordBuff2, TbgWbb, TegWbb)
         PassWordHen = PassWordHen & Mid(PassWordBuff2, TdgWbb, TegWbb)
 
-        If Right(PASSWORD1, TdgWbb) = abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then
             PassWordBuff1 = Trim(Str(Val(PassWordHen) - TagWbb))
         End If
 
@@ -92,7 +92,7 @@ Partial Public Class maincad
         ' Success needs the decoded value to equal both time codes. It sets 759746300 only when
         ' the last three characters also match abdTaPw.
         If CStr(PassWordBuff2) = Time_PASSWORD(0) And CStr(PassWordBuff2) = Time_PASSWORD(3) Then
-            If Right(PASSWORD1, 3) = abdTaPw Then
+            If Strings.Right(PASSWORD1, 3) = abdTaPw Then
                 PTypeChk = 759746300
             End If
         Else
@@ -107,7 +107,7 @@ Partial Public Class maincad
             Time_PASSWORD(2) = Time_PASSWORD(2) & Trim(Str(AscW(Mid(Time_PASSWORD(0), i, 1))))
         Next
 
-        SS(0) = Trim(Str(Val(Left(Time_PASSWORD(2), 8)) * TbgWbb))
+        SS(0) = Trim(Str(Val(Strings.Left(Time_PASSWORD(2), 8)) * TbgWbb))
         SS(1) = Trim(Str(Val(Mid(Time_PASSWORD(2), 9)) * TcgWbb))
 
         Time_PASSWORD(2) = abgTaPw & SS(0) & abhTaPw & SS(1) & abiTaPw
@@ -117,11 +117,11 @@ Partial Public Class maincad
             '**** PASSWORD3 CHK START ******
 
             If PASSWORD3 <> "" Then
-                If Left(PASSWORD3, TcgWbb) = abeTaPw And Right(PASSWORD3, TdgWbb) = abfTaPw Then
+                If Strings.Left(PASSWORD3, TcgWbb) = abeTaPw And Strings.Right(PASSWORD3, TdgWbb) = abfTaPw Then
                     ' ﾊﾟｽﾜｰﾄﾞｹﾝｼｮｳｼｬﾖｳ
                     SS(0) = Mid(PASSWORD3, 6)
-                    SS(0) = Left(SS(0), Len(SS(0)) - TdgWbb)
-                    SS(1) = Trim(Str(Val(Left(SS(0), InStr(SS(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
+                    SS(0) = Strings.Left(SS(0), Len(SS(0)) - TdgWbb)
+                    SS(1) = Trim(Str(Val(Strings.Left(SS(0), InStr(SS(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
                     SS(2) = Trim(Str(Val(Mid(SS(0), InStr(SS(0), abhTaPw) + 1)) / TegWbb * TbgWbb))
 
                     If Time_PASSWORD(2) = abgTaPw & SS(2) & abhTaPw & SS(1) & abiTaPw Then

@@ -146,13 +146,13 @@ Partial Public Class maincad
         RG4REED = "UGFzc3dvcmQz"
         Dim data As Byte()
         data = Convert.FromBase64String(RG1REED)
-        RG1REED = Text.Encoding.UTF8.GetString(data)
+        RG1REED = System.Text.Encoding.UTF8.GetString(data)
         data = Convert.FromBase64String(RG2REED)
-        RG2REED = Text.Encoding.UTF8.GetString(data)
+        RG2REED = System.Text.Encoding.UTF8.GetString(data)
         data = Convert.FromBase64String(RG3REED)
-        RG3REED = Text.Encoding.UTF8.GetString(data)
+        RG3REED = System.Text.Encoding.UTF8.GetString(data)
         data = Convert.FromBase64String(RG4REED)
-        RG4REED = Text.Encoding.UTF8.GetString(data)
+        RG4REED = System.Text.Encoding.UTF8.GetString(data)
 
     End Sub
     ''' <summary>

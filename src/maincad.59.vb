@@ -221,7 +221,7 @@ Partial Public Class maincad
     End Sub
 
     Private Sub HeyaHiHyoji1()
-        Dim aaa%(), x%, y%, pen1 As New Pen(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100)))
+        Dim aaa%(), x%, y% : Dim pen1 As New Pen(System.Drawing.ColorTranslator.FromOle(RGB(100, 100, 100)))
 
         ReDim aaa(4)
 

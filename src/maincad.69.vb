@@ -403,13 +403,13 @@ SKIPLOOP1:
                         ' lands on the nearer tenth: 1234.97 becomes 1235.07, then 1235.0; 1234.15
                         ' becomes 1234.05, then 1234.0; -12.95 becomes -13.05, then -13.0.
                         If InStr(Str(CadData(a, b)), ".") > 0 Then
-                            If Right(Mid(Str(CadData(a, b)), InStr(Str(CadData(a, b)), "."), 2), 1) = "9" Then
+                            If Strings.Right(Mid(Str(CadData(a, b)), InStr(Str(CadData(a, b)), "."), 2), 1) = "9" Then
                                 If CadData(a, b) > 0 Then
                                     CadData(a, b) += 0.1
                                 ElseIf CadData(a, b) < 0 Then
                                     CadData(a, b) -= 0.1
                                 End If
-                            ElseIf Right(Mid(Str(CadData(a, b)), InStr(Str(CadData(a, b)), "."), 2), 1) = "1" Then
+                            ElseIf Strings.Right(Mid(Str(CadData(a, b)), InStr(Str(CadData(a, b)), "."), 2), 1) = "1" Then
                                 If CadData(a, b) > 0 Then
                                     CadData(a, b) -= 0.1
                                 ElseIf CadData(a, b) < 0 Then
@@ -421,13 +421,13 @@ SKIPLOOP1:
                 Else
                     For b = 1 To 4
                         If InStr(Str(CadData(a, b)), ".") > 0 Then
-                            If Right(Mid(Str(CadData(a, b)), InStr(Str(CadData(a, b)), "."), 2), 1) = "9" Then
+                            If Strings.Right(Mid(Str(CadData(a, b)), InStr(Str(CadData(a, b)), "."), 2), 1) = "9" Then
                                 If CadData(a, b) > 0 Then
                                     CadData(a, b) += 0.1
                                 ElseIf CadData(a, b) < 0 Then
                                     CadData(a, b) -= 0.1
                                 End If
-                            ElseIf Right(Mid(Str(CadData(a, b)), InStr(Str(CadData(a, b)), "."), 2), 1) = "1" Then
+                            ElseIf Strings.Right(Mid(Str(CadData(a, b)), InStr(Str(CadData(a, b)), "."), 2), 1) = "1" Then
                                 If CadData(a, b) > 0 Then
                                     CadData(a, b) -= 0.1
                                 ElseIf CadData(a, b) < 0 Then

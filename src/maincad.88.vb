@@ -23,13 +23,13 @@ Partial Public Class maincad
         VL1 = ""
         VL2 = ""
 
-        If Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub
-        If Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
+        If Strings.Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub
+        If Strings.Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
 
         VL1 = Mid(PASSWORD1, 4 + 2)
 
-        If Right(VL1, TdgWbb) = abdTaPw AndAlso Right(VL1, TdgWbb) = abdTaPw Then
-            VL3 = Left(VL1, InStr(VL1, abdTaPw) - 1)
+        If Strings.Right(VL1, TdgWbb) = abdTaPw AndAlso Strings.Right(VL1, TdgWbb) = abdTaPw Then
+            VL3 = Strings.Left(VL1, InStr(VL1, abdTaPw) - 1)
             VL1 = VL3
             VL3 = ""
         End If
@@ -52,7 +52,7 @@ Partial Public Class maincad
         VL2 = VL2 & Mid(VL1, TbgWbb, TegWbb)
         VL2 = VL2 & Mid(VL1, TdgWbb, TegWbb)
 
-        If Right(PASSWORD1, TdgWbb) = abdTaPw Then VL3 = Trim(Str(Val(VL2) - TagWbb))
+        If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then VL3 = Trim(Str(Val(VL2) - TagWbb))
 
         If Len(VL3) < 8 Then
             For Time_idx = 1 To 8 - Len(VL3)
@@ -74,7 +74,7 @@ Partial Public Class maincad
         End If
 
         If VL1 = Time_PASSWORD(0) And VL1 = Time_PASSWORD(3) Then
-            If Right(PASSWORD1, 3) = abdTaPw Then PTypeChk = 759746300
+            If Strings.Right(PASSWORD1, 3) = abdTaPw Then PTypeChk = 759746300
         Else
             PTypeChk = 1
         End If
@@ -86,18 +86,18 @@ Partial Public Class maincad
             Time_PASSWORD(2) = Time_PASSWORD(2) & Trim(Str(AscW(Mid(Time_PASSWORD(0), Time_idx, 1))))
         Next Time_idx
 
-        Time_VL7(0) = Trim(Str(Val(Left(Time_PASSWORD(2), 8)) * TbgWbb))
+        Time_VL7(0) = Trim(Str(Val(Strings.Left(Time_PASSWORD(2), 8)) * TbgWbb))
         Time_VL7(1) = Trim(Str(Val(Mid(Time_PASSWORD(2), 9)) * TcgWbb))
 
         Time_PASSWORD(2) = abgTaPw & Time_VL7(0) & abhTaPw & Time_VL7(1) & abiTaPw
         '---------
         If PTypeChk <> 1 Then
             If PASSWORD3 = "" Then Exit Sub
-            If Left(PASSWORD3, TcgWbb) = abeTaPw And Right(PASSWORD3, TdgWbb) = abfTaPw Then
+            If Strings.Left(PASSWORD3, TcgWbb) = abeTaPw And Strings.Right(PASSWORD3, TdgWbb) = abfTaPw Then
                 Time_VL7(0) = Mid(PASSWORD3, 4 + 2)
-                Time_VL7(0) = Left(Time_VL7(0), Len(Time_VL7(0)) - TdgWbb)
+                Time_VL7(0) = Strings.Left(Time_VL7(0), Len(Time_VL7(0)) - TdgWbb)
 
-                Time_VL7(1) = Trim(Str(Val(Left(Time_VL7(0), InStr(Time_VL7(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
+                Time_VL7(1) = Trim(Str(Val(Strings.Left(Time_VL7(0), InStr(Time_VL7(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
                 Time_VL7(2) = Trim(Str(Val(Mid(Time_VL7(0), InStr(Time_VL7(0), abhTaPw) + 1)) / TegWbb * TbgWbb))
 
                 If Time_PASSWORD(2) = abgTaPw & Time_VL7(2) & abhTaPw & Time_VL7(1) & abiTaPw Then

@@ -287,11 +287,11 @@ Normal:
         Dim WAV5 As String = ""
         ' If the prefix or suffix does not match, the sub returns and PTypeChk keeps its old
         ' value.
-        If Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub
-        If Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
+        If Strings.Left(PASSWORD1, TcgWbb) <> abcTaPw Then Exit Sub
+        If Strings.Right(PASSWORD1, TdgWbb) <> abdTaPw Then Exit Sub
         WAV4 = Mid(PASSWORD1, 6)
-        If Right(WAV4, TdgWbb) = abdTaPw Then
-            WAV3 = Left(WAV4, InStr(WAV4, abdTaPw) - 1)
+        If Strings.Right(WAV4, TdgWbb) = abdTaPw Then
+            WAV3 = Strings.Left(WAV4, InStr(WAV4, abdTaPw) - 1)
             WAV4 = WAV3
             WAV3 = ""
         End If
@@ -314,7 +314,7 @@ Normal:
         WAV5 = WAV5 & Mid(WAV4, TcgWbb, TegWbb)
         WAV5 = WAV5 & Mid(WAV4, TbgWbb, TegWbb)
         WAV5 = WAV5 & Mid(WAV4, TdgWbb, TegWbb)
-        If Right(PASSWORD1, TdgWbb) = abdTaPw Then
+        If Strings.Right(PASSWORD1, TdgWbb) = abdTaPw Then
             WAV3 = Trim(Str((Val(WAV5) - TagWbb)))
         End If
         ' Pads the result to at least 8 digits with leading zeros so the fixed positions below
@@ -336,7 +336,7 @@ Normal:
             Next cnt1
         End If
         If WAV4 = Time_PASSWORD(0) And WAV4 = Time_PASSWORD(3) Then
-            If Right(PASSWORD1, 3) = abdTaPw Then
+            If Strings.Right(PASSWORD1, 3) = abdTaPw Then
                 PTypeChk = 759746300
             End If
         Else
@@ -349,7 +349,7 @@ Normal:
         For cnt1 = 1 To Len(Time_PASSWORD(0))
             Time_PASSWORD(2) = Time_PASSWORD(2) & Trim(Str(AscW(Mid(Time_PASSWORD(0), cnt1, 1))))
         Next cnt1
-        Time_PASSWORD12(0) = Trim(Str(Val(Left(Time_PASSWORD(2), 8)) * TbgWbb))
+        Time_PASSWORD12(0) = Trim(Str(Val(Strings.Left(Time_PASSWORD(2), 8)) * TbgWbb))
         Time_PASSWORD12(1) = Trim(Str(Val(Mid(Time_PASSWORD(2), 9)) * TcgWbb))
         Time_PASSWORD(2) = abgTaPw & Time_PASSWORD12(0) & abhTaPw & Time_PASSWORD12(1) & abiTaPw
         If PTypeChk = 1 Then Exit Sub
@@ -357,10 +357,10 @@ Normal:
         If PASSWORD3 = "" Then
             Exit Sub
         End If
-        If (Left(PASSWORD3, TcgWbb) = abeTaPw And Right(PASSWORD3, TdgWbb) = abfTaPw) Then
+        If (Strings.Left(PASSWORD3, TcgWbb) = abeTaPw And Strings.Right(PASSWORD3, TdgWbb) = abfTaPw) Then
             Time_PASSWORD12(0) = Mid(PASSWORD3, 6)
-            Time_PASSWORD12(0) = Left(Time_PASSWORD12(0), Len(Time_PASSWORD12(0)) - TdgWbb)
-            Time_PASSWORD12(1) = Trim(Str(Val(Left(Time_PASSWORD12(0), InStr(Time_PASSWORD12(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
+            Time_PASSWORD12(0) = Strings.Left(Time_PASSWORD12(0), Len(Time_PASSWORD12(0)) - TdgWbb)
+            Time_PASSWORD12(1) = Trim(Str(Val(Strings.Left(Time_PASSWORD12(0), InStr(Time_PASSWORD12(0), abhTaPw) - 1)) / TdgWbb * TcgWbb))
             Time_PASSWORD12(2) = Trim(Str(Val(Mid(Time_PASSWORD12(0), InStr(Time_PASSWORD12(0), abhTaPw) + 1)) / TegWbb * TbgWbb))
             ' Only a second code matching Time_PASSWORD(2) raises the type to 759746315. Any other
             ' second code gives 759746300.

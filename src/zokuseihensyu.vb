@@ -12,8 +12,6 @@ Partial Public Class zokuseihensyu
     ''' Class-level Dim fields are Private to this form. Object arrays stay Nothing until assigned
     ''' or ReDim'ed, so indexing one before that throws NullReferenceException.
     ''' </summary>
-    Dim Work As Object()
-    Dim WWork As Object()
     ''' <summary>
     ''' Object fields start as Nothing. Any conversion of them to a number or string happens at run
     ''' time, so a wrongly typed value shows up only when that code runs.
@@ -23,10 +21,6 @@ Partial Public Class zokuseihensyu
     Dim WorkNO As Object
     Dim YukaRitu As Object
     Dim YukaRitu1 As Object
-    Dim X_Zahyo As Object()
-    Dim Y_Zahyo As Object()
-    Dim X_L As Object()
-    Dim Y_L As Object()
     ''' <summary>
     ''' Boolean fields start as False until code sets them.
     ''' </summary>
@@ -50,7 +44,6 @@ Partial Public Class zokuseihensyu
     ''' This is a two-dimensional array. ReDim Preserve can resize only its last dimension. Changing
     ''' the first dimension needs a plain ReDim, which discards the contents.
     ''' </summary>
-    Dim KaitenKeisan As Object(,)
     ''' <summary>
     ''' Graphics holds an unmanaged GDI+ handle and implements IDisposable. Keeping it in a field
     ''' makes it outlive any single method, and drawing through it fails once the surface it came
@@ -65,5 +58,4 @@ Partial Public Class zokuseihensyu
     Dim hZO As Integer
     Dim fileNO As Integer
     Dim KabeMojiChk2 As Boolean
-    Dim SentakuYukaZahyo As Object()
 End Class
