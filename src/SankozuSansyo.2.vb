@@ -7,8 +7,10 @@ Partial Public Class SankozuSansyo
 	Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
 
 	Dim HyojiKaisu      '層表示　繰り返し制御変数
+	Dim SaisyoDEsu As Boolean
+	Dim _tabPageManager As Module1.TabPageManager
 
-	Private Sub SankozuSansyo_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+	Private Sub SankozuSansyo_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
 		Dim kaisu As String = ""
 
@@ -121,7 +123,7 @@ Partial Public Class SankozuSansyo
 		End If
 
 	End Sub
-	Private Sub SankozuSansyo_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub SankozuSansyo_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 		'層図はリサイズなしの大きさ
 		If Sankozu = 100 Then  '層図
 			' The 785 x 290 minimum applies to mode 100 only. The reassignment raises Resize

@@ -41,7 +41,7 @@ Partial Public Class SankozuSansyo
     ''' Choosing 11 opens GroupBox29 with 24 preselected. Choosing 12 or 13 closes it and clears 21
     ''' to 24.
     ''' </summary>
-    Private Sub Radio調査軸接合_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Radio調査軸接合_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio調査軸接合１３.CheckedChanged, Radio調査軸接合１２.CheckedChanged, Radio調査軸接合１１.CheckedChanged
         HozonCHK = True
         ' The branches test each button's Checked state, not the sender. A move between buttons
         ' can therefore run this twice, once for the button turning off and once for the one
@@ -86,7 +86,7 @@ Partial Public Class SankozuSansyo
     ''' Only 1 and 2 are tested. With neither checked, nothing but HozonCHK changes and the size
     ''' boxes keep their current state.
     ''' </summary>
-    Private Sub Radio調査吹抜_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Radio調査吹抜_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio調査吹抜２.CheckedChanged, Radio調査吹抜１.CheckedChanged
         HozonCHK = True
         If Radio調査吹抜１.Checked = True Then
             Text調査吹抜縦.Enabled = True

@@ -50,7 +50,7 @@ Partial Public Class SankozuSansyo
         Next
     End Sub
 
-    Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click
         ' Tabs 3 and 5 have no panel to focus, so those branches do nothing.
         If Me.TabControl1.SelectedIndex = 0 Then
             Me.Panel1.Select()

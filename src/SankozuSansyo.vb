@@ -1,7 +1,7 @@
 Partial Public Class SankozuSansyo
     Inherits System.Windows.Forms.Form
 
-    Private Sub SankozuSansyo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SankozuSansyo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim MojiSuu(1) As Object
         Dim Suuti(1) As Object
         Dim i As Integer = 0
