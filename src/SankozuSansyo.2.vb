@@ -147,6 +147,7 @@ Partial Public Class SankozuSansyo
 	Private Sub JusinGosinList()
 
 		ListView1.Items.Clear()
+		ListView1.Columns.Clear()
 		'       列ヘッダー設定
 		ListView1.Columns.Add("", 1, HorizontalAlignment.Right)
 		ListView1.Columns.Add("位置", 52, HorizontalAlignment.Center)
@@ -241,6 +242,26 @@ Partial Public Class SankozuSansyo
 			Label重剛心差Ｙ方向.Text = Format(Math.Abs(JusinY(HyojiKaisu) - GosinY(HyojiKaisu)), "###,##0")
 		End If
 
+	End Sub
+
+	'階の選択　選択された階の数値を表示する
+	Private Sub Radio階_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Radio１階.CheckedChanged, Radio２階.CheckedChanged, Radio３階.CheckedChanged
+		If sender.Checked = False Then Exit Sub
+		HyojiKaisu = Val(sender.tag)
+		If SetugoKekkaHyoji = 1 Then   '耐力壁配置確認
+			TyokkaRituList()
+		Else
+			JusinGosinList()
+		End If
+	End Sub
+
+	'耐力壁・柱の直下率と隅角部の箇所数　直下率はＮ階の値を(Ｎ－１)番に持つ
+	Private Sub TyokkaRituList()
+		LabelＸ直下率.Text = Format(TyokaKabeRituX(HyojiKaisu - 1), "0.00")
+		LabelＹ直下率.Text = Format(TyokaKabeRituY(HyojiKaisu - 1), "0.00")
+		Label柱直下率.Text = Format(TyokaHasiraRitu(HyojiKaisu - 1), "0.00")
+		Label隅両率.Text = SumiKadoKasyo0(HyojiKaisu)
+		Label隅片率.Text = SumiKadoKasyo1(HyojiKaisu)
 	End Sub
 
 End Class

@@ -611,4 +611,29 @@ Partial Public Class SankozuSansyo
         End If
     End Sub
 
+    '存在部位のチェックを外す（各部位の事象は、部位のCheckedChangedで外れる）
+    Private Sub Button存在部位クリア_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button存在部位クリア.Click
+        Check老朽外存１０.Checked = False
+        Check老朽外存２０.Checked = False
+        Check老朽外存３０.Checked = False
+        Check老朽外存４０.Checked = False
+        Check老朽外存５０.Checked = False
+        Check老朽外存６０.Checked = False
+        Check老朽外存７０.Checked = False
+        Check老朽外存８０.Checked = False
+        Check老朽外存９０.Checked = False
+        Check老朽Ｂ存１０.Checked = False
+        Check老朽Ｂ存２０.Checked = False
+        Check老朽Ｂ存３０.Checked = False
+        Check老朽Ｂ存４０.Checked = False
+        Check老朽Ｂ存５０.Checked = False
+        Check老朽内存１０.Checked = False
+        Check老朽内存２０.Checked = False
+        Check老朽内存３０.Checked = False
+        Check老朽内存４０.Checked = False
+        Check老朽内存５０.Checked = False
+        Check老朽内存６０.Checked = False
+        Check老朽内存７０.Checked = False
+    End Sub
+
 End Class

@@ -204,6 +204,13 @@ Partial Public Class SankozuSansyo
 
     End Sub
 
+    '築年数の計算　調査年（西暦）－竣工年（西暦）
+    Private Sub Button築年数_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button築年数.Click
+        If Val(Label調査西暦年.Text) > 0 And Val(Label調査竣工西暦年.Text) > 0 Then
+            Text調査竣工築年.Text = Val(Label調査西暦年.Text) - Val(Label調査竣工西暦年.Text)
+        End If
+    End Sub
+
     ''' <summary>
     ''' Slots 480 to 493 hold the fourteen assessor fields, 494 holds the architect class (1 to 3),
     ''' and 495 to 498 hold the four era combos. The load handler must use the same slots.

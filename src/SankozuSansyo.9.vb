@@ -800,4 +800,9 @@ Partial Public Class SankozuSansyo
         End If
     End Sub
 
+    '最前面に表示
+    Private Sub Check最前面_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Check最前面.CheckedChanged
+        Me.TopMost = Check最前面.Checked
+    End Sub
+
 End Class
