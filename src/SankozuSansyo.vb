@@ -5,6 +5,8 @@ Partial Public Class SankozuSansyo
         Dim MojiSuu(1) As Object
         Dim Suuti(1) As Object
         Dim i As Integer = 0
+        ' 読込中に再度呼ばれた場合（Monoでは、下のShowInTaskbarの変更でウィンドウが作り直され、Loadが再度呼ばれる）
+        If SaisyoDEsu = True Then Exit Sub
         maincad.Timer2.Enabled = False
         ' Groups and panels in different modes share the same positions. Each mode below makes
         ' only its own set visible.

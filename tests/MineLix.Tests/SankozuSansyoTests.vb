@@ -11,8 +11,15 @@ Public Class SankozuSansyoTests
         KoFormSettei(12, 0) = 0 : KoFormSettei(12, 1) = 0
         Dim f As New SankozuSansyo
         f.Show()
+        Application.DoEvents()
         Return f
     End Function
+
+    ' Closes the sheet and lets its window go before the next sheet is made.
+    Private Shared Sub Shut(f As SankozuSansyo)
+        f.Close()
+        Application.DoEvents()
+    End Sub
 
     ' Clicks a button whose handler shows message boxes, closing each box as it comes up.
     Private Shared Sub ClickClosingBoxes(b As Button)
@@ -36,14 +43,14 @@ Public Class SankozuSansyoTests
         f.Check調査図面１.Checked = True
         f.Radio調査軸接合１１.Checked = True        ' its handler opens GroupBox29 with ２４ chosen
         ClickClosingBoxes(f.Button上書保存)
-        f.Dispose()
+        Shut(f)
 
         Dim g = Open(2)
         Assert.Equal("耐震　太郎", g.Text調査申込氏名.Text)
         Assert.True(g.Check調査図面１.Checked)
         Assert.True(g.Radio調査軸接合２４.Checked)
         Assert.True(g.GroupBox29.Enabled)
-        g.Dispose()
+        Shut(g)
     End Sub
 
     <Fact>
@@ -57,7 +64,7 @@ Public Class SankozuSansyoTests
         f.Radio１階.Checked = True
         Assert.Equal("910", f.ListView1.Items(0).SubItems(2).Text)
         Assert.Equal(6, f.ListView1.Columns.Count)
-        f.Dispose()
+        Shut(f)
     End Sub
 
     <Fact>
@@ -72,7 +79,7 @@ Public Class SankozuSansyoTests
         Assert.Equal("3", f.Label隅両率.Text)
         Assert.Equal("1", f.Label隅片率.Text)
         Assert.Same(f.Panel隅部判定表, f.Label柱直下率.Parent)
-        f.Dispose()
+        Shut(f)
     End Sub
 
     <Fact>
@@ -82,7 +89,7 @@ Public Class SankozuSansyoTests
         Dim f = Open(10)
         Assert.Equal("X2", f.DataGridView任意Ｘ.Rows(0).Cells(0).Value)
         Assert.Equal("い", f.DataGridView任意Ｘ.Rows(0).Cells(1).Value)
-        f.Dispose()
+        Shut(f)
     End Sub
 
     <Fact>
@@ -92,7 +99,7 @@ Public Class SankozuSansyoTests
         Dim f = Open(30)
         Assert.Equal("1", f.Label制震Ｘ１箇所.Text)
         Assert.Equal("0", f.Label制震Ｙ１箇所.Text)
-        f.Dispose()
+        Shut(f)
     End Sub
 
     <Fact>
@@ -103,7 +110,7 @@ Public Class SankozuSansyoTests
         Assert.True(f.TopMost)
         f.Check最前面.Checked = False
         Assert.False(f.TopMost)
-        f.Dispose()
+        Shut(f)
     End Sub
 
     <Fact>
@@ -116,29 +123,30 @@ Public Class SankozuSansyoTests
         f.Button築年数.PerformClick()
         Assert.Equal("48", f.Text調査竣工築年.Text)
 
+        f.TabControl1.SelectedTab = f.TabPage5
         f.Check老朽外存１０.Checked = True : f.Check老朽外存１１.Checked = True
         f.Button存在部位クリア.PerformClick()
         Assert.False(f.Check老朽外存１０.Checked)
         Assert.False(f.Check老朽外存１１.Checked)
-        f.Dispose()
+        Shut(f)
     End Sub
 
     <Fact>
-    Public Sub ClickingAnInputBoxSelectsItsTextOnlyWhenTheSettingIsOn()
+    Public Sub EnteringAnInputBoxSelectsItsTextOnlyWhenTheSettingIsOn()
         HokokusyoBango = 1 : TaiShindanKOHO = 1
         For i = 0 To 500 : EhimeSyosiki(i) = "" : Next
         Dim f = Open(2)
         Dim box = f.Text調査申込氏名
         box.Text = "耐震"
-        Dim mouseDown = GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim onEnter = GetType(Control).GetMethod("OnEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         TextSentakuChk = False
         box.Select(0, 0)
-        mouseDown.Invoke(box, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+        onEnter.Invoke(box, {EventArgs.Empty})
         Assert.Equal(0, box.SelectionLength)
         TextSentakuChk = True
-        mouseDown.Invoke(box, {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+        onEnter.Invoke(box, {EventArgs.Empty})
         Assert.Equal(2, box.SelectionLength)
-        f.Dispose()
+        Shut(f)
     End Sub
 
 End Class
