@@ -9,326 +9,326 @@ Partial Class maincad
         '
         'Label必１階
         '
+        Me.Label必１階.AutoSize = True
         Me.Label必１階.Location = New System.Drawing.Point(147, 19)
         Me.Label必１階.Name = "Label必１階"
-        Me.Label必１階.Size = New System.Drawing.Size(29, 12)
         Me.Label必１階.Text = "１階"
         '
         'Label必２階
         '
+        Me.Label必２階.AutoSize = True
         Me.Label必２階.Location = New System.Drawing.Point(217, 19)
         Me.Label必２階.Name = "Label必２階"
-        Me.Label必２階.Size = New System.Drawing.Size(29, 12)
         Me.Label必２階.Text = "２階"
         '
         'Label必３階
         '
+        Me.Label必３階.AutoSize = True
         Me.Label必３階.Location = New System.Drawing.Point(287, 19)
         Me.Label必３階.Name = "Label必３階"
-        Me.Label必３階.Size = New System.Drawing.Size(29, 12)
         Me.Label必３階.Text = "３階"
         '
         'Label6
         '
+        Me.Label6.AutoSize = True
         Me.Label6.Location = New System.Drawing.Point(11, 37)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(110, 12)
         Me.Label6.Text = "床面積　㎡"
         '
         'Label必１階床面
         '
-        Me.Label必１階床面.Location = New System.Drawing.Point(130, 37)
+        Me.Label必１階床面.Location = New System.Drawing.Point(130, 36)
         Me.Label必１階床面.Name = "Label必１階床面"
-        Me.Label必１階床面.Size = New System.Drawing.Size(53, 12)
+        Me.Label必１階床面.Size = New System.Drawing.Size(53, 15)
         Me.Label必１階床面.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必２階床面
         '
-        Me.Label必２階床面.Location = New System.Drawing.Point(200, 37)
+        Me.Label必２階床面.Location = New System.Drawing.Point(200, 36)
         Me.Label必２階床面.Name = "Label必２階床面"
-        Me.Label必２階床面.Size = New System.Drawing.Size(53, 12)
+        Me.Label必２階床面.Size = New System.Drawing.Size(53, 15)
         Me.Label必２階床面.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必３階床面
         '
-        Me.Label必３階床面.Location = New System.Drawing.Point(270, 37)
+        Me.Label必３階床面.Location = New System.Drawing.Point(270, 36)
         Me.Label必３階床面.Name = "Label必３階床面"
-        Me.Label必３階床面.Size = New System.Drawing.Size(53, 12)
+        Me.Label必３階床面.Size = New System.Drawing.Size(53, 15)
         Me.Label必３階床面.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label7
         '
+        Me.Label7.AutoSize = True
         Me.Label7.Location = New System.Drawing.Point(11, 55)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(110, 12)
         Me.Label7.Text = "必要耐力係数"
         '
         'Label必１階必耐係
         '
-        Me.Label必１階必耐係.Location = New System.Drawing.Point(130, 55)
+        Me.Label必１階必耐係.Location = New System.Drawing.Point(130, 54)
         Me.Label必１階必耐係.Name = "Label必１階必耐係"
-        Me.Label必１階必耐係.Size = New System.Drawing.Size(53, 12)
+        Me.Label必１階必耐係.Size = New System.Drawing.Size(53, 15)
         Me.Label必１階必耐係.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必２階必耐係
         '
-        Me.Label必２階必耐係.Location = New System.Drawing.Point(200, 55)
+        Me.Label必２階必耐係.Location = New System.Drawing.Point(200, 54)
         Me.Label必２階必耐係.Name = "Label必２階必耐係"
-        Me.Label必２階必耐係.Size = New System.Drawing.Size(53, 12)
+        Me.Label必２階必耐係.Size = New System.Drawing.Size(53, 15)
         Me.Label必２階必耐係.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必３階必耐係
         '
-        Me.Label必３階必耐係.Location = New System.Drawing.Point(270, 55)
+        Me.Label必３階必耐係.Location = New System.Drawing.Point(270, 54)
         Me.Label必３階必耐係.Name = "Label必３階必耐係"
-        Me.Label必３階必耐係.Size = New System.Drawing.Size(53, 12)
+        Me.Label必３階必耐係.Size = New System.Drawing.Size(53, 15)
         Me.Label必３階必耐係.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label8
         '
+        Me.Label8.AutoSize = True
         Me.Label8.Location = New System.Drawing.Point(11, 73)
         Me.Label8.Name = "Label8"
-        Me.Label8.Size = New System.Drawing.Size(110, 12)
         Me.Label8.Text = "積雪必要耐力"
         '
         'Label必１階積耐係
         '
-        Me.Label必１階積耐係.Location = New System.Drawing.Point(130, 73)
+        Me.Label必１階積耐係.Location = New System.Drawing.Point(130, 72)
         Me.Label必１階積耐係.Name = "Label必１階積耐係"
-        Me.Label必１階積耐係.Size = New System.Drawing.Size(53, 12)
+        Me.Label必１階積耐係.Size = New System.Drawing.Size(53, 15)
         Me.Label必１階積耐係.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必２階積耐係
         '
-        Me.Label必２階積耐係.Location = New System.Drawing.Point(200, 73)
+        Me.Label必２階積耐係.Location = New System.Drawing.Point(200, 72)
         Me.Label必２階積耐係.Name = "Label必２階積耐係"
-        Me.Label必２階積耐係.Size = New System.Drawing.Size(53, 12)
+        Me.Label必２階積耐係.Size = New System.Drawing.Size(53, 15)
         Me.Label必２階積耐係.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必３階積耐係
         '
-        Me.Label必３階積耐係.Location = New System.Drawing.Point(270, 73)
+        Me.Label必３階積耐係.Location = New System.Drawing.Point(270, 72)
         Me.Label必３階積耐係.Name = "Label必３階積耐係"
-        Me.Label必３階積耐係.Size = New System.Drawing.Size(53, 12)
+        Me.Label必３階積耐係.Size = New System.Drawing.Size(53, 15)
         Me.Label必３階積耐係.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label9
         '
+        Me.Label9.AutoSize = True
         Me.Label9.Location = New System.Drawing.Point(11, 91)
         Me.Label9.Name = "Label9"
-        Me.Label9.Size = New System.Drawing.Size(110, 12)
         Me.Label9.Text = "地域係数 Ｚ"
         '
         'Label10
         '
+        Me.Label10.AutoSize = True
         Me.Label10.Location = New System.Drawing.Point(11, 109)
         Me.Label10.Name = "Label10"
-        Me.Label10.Size = New System.Drawing.Size(110, 12)
         Me.Label10.Text = "軟弱地盤割増"
         '
         'Label11
         '
+        Me.Label11.AutoSize = True
         Me.Label11.Location = New System.Drawing.Point(11, 127)
         Me.Label11.Name = "Label11"
-        Me.Label11.Size = New System.Drawing.Size(110, 12)
         Me.Label11.Text = "１階非木造割増"
         '
         'Label12
         '
+        Me.Label12.AutoSize = True
         Me.Label12.Location = New System.Drawing.Point(11, 145)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(110, 12)
         Me.Label12.Text = "形状割増係数"
         '
         'Label必１階形割
         '
-        Me.Label必１階形割.Location = New System.Drawing.Point(130, 145)
+        Me.Label必１階形割.Location = New System.Drawing.Point(130, 144)
         Me.Label必１階形割.Name = "Label必１階形割"
-        Me.Label必１階形割.Size = New System.Drawing.Size(53, 12)
+        Me.Label必１階形割.Size = New System.Drawing.Size(53, 15)
         Me.Label必１階形割.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必２階形割
         '
-        Me.Label必２階形割.Location = New System.Drawing.Point(200, 145)
+        Me.Label必２階形割.Location = New System.Drawing.Point(200, 144)
         Me.Label必２階形割.Name = "Label必２階形割"
-        Me.Label必２階形割.Size = New System.Drawing.Size(53, 12)
+        Me.Label必２階形割.Size = New System.Drawing.Size(53, 15)
         Me.Label必２階形割.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必３階形割
         '
-        Me.Label必３階形割.Location = New System.Drawing.Point(270, 145)
+        Me.Label必３階形割.Location = New System.Drawing.Point(270, 144)
         Me.Label必３階形割.Name = "Label必３階形割"
-        Me.Label必３階形割.Size = New System.Drawing.Size(53, 12)
+        Me.Label必３階形割.Size = New System.Drawing.Size(53, 15)
         Me.Label必３階形割.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label14
         '
+        Me.Label14.AutoSize = True
         Me.Label14.Location = New System.Drawing.Point(11, 163)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(110, 12)
         Me.Label14.Text = "必要耐力 Ｑr  kN"
         '
         'Label必１階Qr
         '
-        Me.Label必１階Qr.Location = New System.Drawing.Point(130, 163)
+        Me.Label必１階Qr.Location = New System.Drawing.Point(130, 162)
         Me.Label必１階Qr.Name = "Label必１階Qr"
-        Me.Label必１階Qr.Size = New System.Drawing.Size(53, 12)
+        Me.Label必１階Qr.Size = New System.Drawing.Size(53, 15)
         Me.Label必１階Qr.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必２階Qr
         '
-        Me.Label必２階Qr.Location = New System.Drawing.Point(200, 163)
+        Me.Label必２階Qr.Location = New System.Drawing.Point(200, 162)
         Me.Label必２階Qr.Name = "Label必２階Qr"
-        Me.Label必２階Qr.Size = New System.Drawing.Size(53, 12)
+        Me.Label必２階Qr.Size = New System.Drawing.Size(53, 15)
         Me.Label必２階Qr.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必３階Qr
         '
-        Me.Label必３階Qr.Location = New System.Drawing.Point(270, 163)
+        Me.Label必３階Qr.Location = New System.Drawing.Point(270, 162)
         Me.Label必３階Qr.Name = "Label必３階Qr"
-        Me.Label必３階Qr.Size = New System.Drawing.Size(53, 12)
+        Me.Label必３階Qr.Size = New System.Drawing.Size(53, 15)
         Me.Label必３階Qr.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必耐地域
         '
-        Me.Label必耐地域.Location = New System.Drawing.Point(130, 91)
+        Me.Label必耐地域.Location = New System.Drawing.Point(130, 90)
         Me.Label必耐地域.Name = "Label必耐地域"
-        Me.Label必耐地域.Size = New System.Drawing.Size(53, 12)
+        Me.Label必耐地域.Size = New System.Drawing.Size(53, 15)
         Me.Label必耐地域.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必耐軟弱地
         '
-        Me.Label必耐軟弱地.Location = New System.Drawing.Point(130, 109)
+        Me.Label必耐軟弱地.Location = New System.Drawing.Point(130, 108)
         Me.Label必耐軟弱地.Name = "Label必耐軟弱地"
-        Me.Label必耐軟弱地.Size = New System.Drawing.Size(53, 12)
+        Me.Label必耐軟弱地.Size = New System.Drawing.Size(53, 15)
         Me.Label必耐軟弱地.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必耐非木割
         '
-        Me.Label必耐非木割.Location = New System.Drawing.Point(130, 127)
+        Me.Label必耐非木割.Location = New System.Drawing.Point(130, 126)
         Me.Label必耐非木割.Name = "Label必耐非木割"
-        Me.Label必耐非木割.Size = New System.Drawing.Size(53, 12)
+        Me.Label必耐非木割.Size = New System.Drawing.Size(53, 15)
         Me.Label必耐非木割.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必Rf1
         '
+        Me.Label必Rf1.AutoSize = True
         Me.Label必Rf1.Location = New System.Drawing.Point(11, 185)
         Me.Label必Rf1.Name = "Label必Rf1"
-        Me.Label必Rf1.Size = New System.Drawing.Size(29, 12)
         Me.Label必Rf1.Text = "Ｒf1"
         '
         'Label必Rf1数値
         '
-        Me.Label必Rf1数値.Location = New System.Drawing.Point(46, 185)
+        Me.Label必Rf1数値.Location = New System.Drawing.Point(46, 184)
         Me.Label必Rf1数値.Name = "Label必Rf1数値"
-        Me.Label必Rf1数値.Size = New System.Drawing.Size(53, 12)
+        Me.Label必Rf1数値.Size = New System.Drawing.Size(53, 15)
         Me.Label必Rf1数値.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必Rf2
         '
+        Me.Label必Rf2.AutoSize = True
         Me.Label必Rf2.Location = New System.Drawing.Point(121, 185)
         Me.Label必Rf2.Name = "Label必Rf2"
-        Me.Label必Rf2.Size = New System.Drawing.Size(29, 12)
         Me.Label必Rf2.Text = "Ｒf2"
         '
         'Label必Rf2数値
         '
-        Me.Label必Rf2数値.Location = New System.Drawing.Point(156, 185)
+        Me.Label必Rf2数値.Location = New System.Drawing.Point(156, 184)
         Me.Label必Rf2数値.Name = "Label必Rf2数値"
-        Me.Label必Rf2数値.Size = New System.Drawing.Size(53, 12)
+        Me.Label必Rf2数値.Size = New System.Drawing.Size(53, 15)
         Me.Label必Rf2数値.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必K1
         '
+        Me.Label必K1.AutoSize = True
         Me.Label必K1.Location = New System.Drawing.Point(11, 203)
         Me.Label必K1.Name = "Label必K1"
-        Me.Label必K1.Size = New System.Drawing.Size(29, 12)
         Me.Label必K1.Text = "Ｋ1"
         '
         'Label必K1数値
         '
-        Me.Label必K1数値.Location = New System.Drawing.Point(46, 203)
+        Me.Label必K1数値.Location = New System.Drawing.Point(46, 202)
         Me.Label必K1数値.Name = "Label必K1数値"
-        Me.Label必K1数値.Size = New System.Drawing.Size(53, 12)
+        Me.Label必K1数値.Size = New System.Drawing.Size(53, 15)
         Me.Label必K1数値.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必K2
         '
+        Me.Label必K2.AutoSize = True
         Me.Label必K2.Location = New System.Drawing.Point(121, 203)
         Me.Label必K2.Name = "Label必K2"
-        Me.Label必K2.Size = New System.Drawing.Size(29, 12)
         Me.Label必K2.Text = "Ｋ2"
         '
         'Label必K2数値
         '
-        Me.Label必K2数値.Location = New System.Drawing.Point(156, 203)
+        Me.Label必K2数値.Location = New System.Drawing.Point(156, 202)
         Me.Label必K2数値.Name = "Label必K2数値"
-        Me.Label必K2数値.Size = New System.Drawing.Size(53, 12)
+        Me.Label必K2数値.Size = New System.Drawing.Size(53, 15)
         Me.Label必K2数値.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必K3
         '
+        Me.Label必K3.AutoSize = True
         Me.Label必K3.Location = New System.Drawing.Point(231, 203)
         Me.Label必K3.Name = "Label必K3"
-        Me.Label必K3.Size = New System.Drawing.Size(29, 12)
         Me.Label必K3.Text = "Ｋ3"
         '
         'Label必K3数値
         '
-        Me.Label必K3数値.Location = New System.Drawing.Point(266, 203)
+        Me.Label必K3数値.Location = New System.Drawing.Point(266, 202)
         Me.Label必K3数値.Name = "Label必K3数値"
-        Me.Label必K3数値.Size = New System.Drawing.Size(53, 12)
+        Me.Label必K3数値.Size = New System.Drawing.Size(53, 15)
         Me.Label必K3数値.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必K4
         '
+        Me.Label必K4.AutoSize = True
         Me.Label必K4.Location = New System.Drawing.Point(11, 221)
         Me.Label必K4.Name = "Label必K4"
-        Me.Label必K4.Size = New System.Drawing.Size(29, 12)
         Me.Label必K4.Text = "Ｋ4"
         '
         'Label必K4数値
         '
-        Me.Label必K4数値.Location = New System.Drawing.Point(46, 221)
+        Me.Label必K4数値.Location = New System.Drawing.Point(46, 220)
         Me.Label必K4数値.Name = "Label必K4数値"
-        Me.Label必K4数値.Size = New System.Drawing.Size(53, 12)
+        Me.Label必K4数値.Size = New System.Drawing.Size(53, 15)
         Me.Label必K4数値.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必K5
         '
+        Me.Label必K5.AutoSize = True
         Me.Label必K5.Location = New System.Drawing.Point(121, 221)
         Me.Label必K5.Name = "Label必K5"
-        Me.Label必K5.Size = New System.Drawing.Size(29, 12)
         Me.Label必K5.Text = "Ｋ5"
         '
         'Label必K5数値
         '
-        Me.Label必K5数値.Location = New System.Drawing.Point(156, 221)
+        Me.Label必K5数値.Location = New System.Drawing.Point(156, 220)
         Me.Label必K5数値.Name = "Label必K5数値"
-        Me.Label必K5数値.Size = New System.Drawing.Size(53, 12)
+        Me.Label必K5数値.Size = New System.Drawing.Size(53, 15)
         Me.Label必K5数値.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'Label必K6
         '
+        Me.Label必K6.AutoSize = True
         Me.Label必K6.Location = New System.Drawing.Point(231, 221)
         Me.Label必K6.Name = "Label必K6"
-        Me.Label必K6.Size = New System.Drawing.Size(29, 12)
         Me.Label必K6.Text = "Ｋ6"
         '
         'Label必K6数値
         '
-        Me.Label必K6数値.Location = New System.Drawing.Point(266, 221)
+        Me.Label必K6数値.Location = New System.Drawing.Point(266, 220)
         Me.Label必K6数値.Name = "Label必K6数値"
-        Me.Label必K6数値.Size = New System.Drawing.Size(53, 12)
+        Me.Label必K6数値.Size = New System.Drawing.Size(53, 15)
         Me.Label必K6数値.TextAlign = System.Drawing.ContentAlignment.MiddleRight
         '
         'ShapeContainer1
         '
         Me.ShapeContainer1.Location = New System.Drawing.Point(3, 15)
+        Me.ShapeContainer1.Margin = New System.Windows.Forms.Padding(0)
         Me.ShapeContainer1.Name = "ShapeContainer1"
         Me.ShapeContainer1.Shapes.AddRange(New Microsoft.VisualBasic.PowerPacks.Shape() {Me.LineShape30, Me.LineShape31, Me.LineShape32, Me.LineShape33, Me.LineShape34, Me.LineShape35, Me.LineShape36, Me.LineShape37, Me.LineShape38, Me.LineShape39, Me.LineShape40})
         Me.ShapeContainer1.Size = New System.Drawing.Size(336, 244)
-        Me.ShapeContainer1.Margin = New System.Windows.Forms.Padding(0)
         Me.ShapeContainer1.TabStop = False
         '
         'LineShape30
@@ -441,29 +441,29 @@ Partial Class maincad
         'Group最深積雪量
         '
         Me.Group最深積雪量.Controls.Add(Me.Text最深積雪量)
-        Me.Group最深積雪量.Location = New System.Drawing.Point(3, 54)
+        Me.Group最深積雪量.Location = New System.Drawing.Point(3, 48)
         Me.Group最深積雪量.Name = "Group最深積雪量"
-        Me.Group最深積雪量.Size = New System.Drawing.Size(56, 30)
-        Me.Group最深積雪量.Text = "最深 m"
+        Me.Group最深積雪量.Size = New System.Drawing.Size(56, 36)
+        Me.Group最深積雪量.Text = "最深(m)"
         '
         'Text最深積雪量
         '
-        Me.Text最深積雪量.Location = New System.Drawing.Point(6, 10)
+        Me.Text最深積雪量.Location = New System.Drawing.Point(6, 14)
         Me.Text最深積雪量.Name = "Text最深積雪量"
         Me.Text最深積雪量.Size = New System.Drawing.Size(44, 19)
         '
         'Radio積雪多雪
         '
-        Me.Radio積雪多雪.Location = New System.Drawing.Point(6, 34)
+        Me.Radio積雪多雪.Location = New System.Drawing.Point(6, 30)
         Me.Radio積雪多雪.Name = "Radio積雪多雪"
-        Me.Radio積雪多雪.Size = New System.Drawing.Size(50, 20)
+        Me.Radio積雪多雪.Size = New System.Drawing.Size(50, 18)
         Me.Radio積雪多雪.Text = "多雪"
         '
         'Radio積雪一般
         '
-        Me.Radio積雪一般.Location = New System.Drawing.Point(6, 14)
+        Me.Radio積雪一般.Location = New System.Drawing.Point(6, 12)
         Me.Radio積雪一般.Name = "Radio積雪一般"
-        Me.Radio積雪一般.Size = New System.Drawing.Size(50, 20)
+        Me.Radio積雪一般.Size = New System.Drawing.Size(50, 18)
         Me.Radio積雪一般.Text = "一般"
         '
         'GroupBox17
@@ -539,16 +539,16 @@ Partial Class maincad
         '
         'Check形状割増
         '
+        Me.Check形状割増.AutoSize = True
         Me.Check形状割増.Location = New System.Drawing.Point(6, 18)
         Me.Check形状割増.Name = "Check形状割増"
-        Me.Check形状割増.Size = New System.Drawing.Size(55, 16)
         Me.Check形状割増.Text = "任意"
         '
         'Label形状割1
         '
+        Me.Label形状割1.AutoSize = True
         Me.Label形状割1.Location = New System.Drawing.Point(6, 40)
         Me.Label形状割1.Name = "Label形状割1"
-        Me.Label形状割1.Size = New System.Drawing.Size(35, 12)
         Me.Label形状割1.Text = "１階"
         '
         'Text形状割増１階
@@ -559,9 +559,9 @@ Partial Class maincad
         '
         'Label形状割2
         '
+        Me.Label形状割2.AutoSize = True
         Me.Label形状割2.Location = New System.Drawing.Point(46, 40)
         Me.Label形状割2.Name = "Label形状割2"
-        Me.Label形状割2.Size = New System.Drawing.Size(35, 12)
         Me.Label形状割2.Text = "２階"
         '
         'Text形状割増２階
@@ -572,9 +572,9 @@ Partial Class maincad
         '
         'Label形状割3
         '
+        Me.Label形状割3.AutoSize = True
         Me.Label形状割3.Location = New System.Drawing.Point(86, 40)
         Me.Label形状割3.Name = "Label形状割3"
-        Me.Label形状割3.Size = New System.Drawing.Size(35, 12)
         Me.Label形状割3.Text = "３階"
         '
         'Text形状割増３階
@@ -596,10 +596,10 @@ Partial Class maincad
         '
         'Check４ｍ吹抜
         '
+        Me.Check４ｍ吹抜.AutoSize = True
         Me.Check４ｍ吹抜.Location = New System.Drawing.Point(4, 58)
         Me.Check４ｍ吹抜.Name = "Check４ｍ吹抜"
-        Me.Check４ｍ吹抜.Size = New System.Drawing.Size(64, 16)
-        Me.Check４ｍ吹抜.Text = "４ｍ吹抜"
+        Me.Check４ｍ吹抜.Text = "4m吹抜"
         '
         'Group接合部仕様
         '
@@ -637,9 +637,9 @@ Partial Class maincad
         '
         'Label接合精密３階
         '
+        Me.Label接合精密３階.AutoSize = True
         Me.Label接合精密３階.Location = New System.Drawing.Point(3, 6)
         Me.Label接合精密３階.Name = "Label接合精密３階"
-        Me.Label接合精密３階.Size = New System.Drawing.Size(25, 12)
         Me.Label接合精密３階.Text = "３階"
         '
         'Panel接合２階
@@ -655,9 +655,9 @@ Partial Class maincad
         '
         'Label接合精密２階
         '
+        Me.Label接合精密２階.AutoSize = True
         Me.Label接合精密２階.Location = New System.Drawing.Point(3, 6)
         Me.Label接合精密２階.Name = "Label接合精密２階"
-        Me.Label接合精密２階.Size = New System.Drawing.Size(25, 12)
         Me.Label接合精密２階.Text = "２階"
         '
         'Panel接合１階
