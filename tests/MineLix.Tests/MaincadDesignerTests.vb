@@ -7,12 +7,12 @@ Public Class MaincadDesignerTests
     <Fact>
     Public Sub MainWindowHasItsBoardsTimerAndSidePanels()
         Using f As New MineLix.maincad()
-            Dim bord = DirectCast(f.Controls.Find("main_bord", True).Single(), PictureBox)
+            Dim bord = DirectCast(f.Controls.Find("main_bord", True).Single(), System.Windows.Forms.PictureBox)
             Assert.Same(f, bord.Parent)
             Assert.True(bord.Width > 0 AndAlso bord.Height > 0)
             Assert.Same(f, f.Controls.Find("sub_bord", True).Single().Parent)
 
-            Dim t = DirectCast(f.GetType().GetProperty("Timer2", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Timer)
+            Dim t = DirectCast(f.GetType().GetProperty("Timer2", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), System.Windows.Forms.Timer)
             Assert.NotNull(t.Site)
             Assert.Equal(1000, t.Interval)
 
