@@ -472,7 +472,7 @@ JAMP1:
 
     End Sub
 
-    Private Sub Combo壁仕設新_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs)
+    Friend Sub Combo壁仕設新_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs)
         '項目の背景を描画する
         e.DrawBackground()
 

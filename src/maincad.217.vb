@@ -11,7 +11,7 @@ Partial Public Class maincad
     ''' wall ending at them, and columns that lack a matching 74/75 marking. Results are shown as
     ''' message boxes only; no data is changed.
     ''' </summary>
-    Private Sub DokurituHashiraCHK()
+    Friend Sub DokurituHashiraCHK()
         Dim i As Integer
         Dim j As Integer
         Dim j100 As Integer

@@ -1174,7 +1174,7 @@ Partial Public Class zokuseihensyu
 							TextＹ座標オフセット.Text = "0.0"
 							' This must be True before DokurituHashiraCHK runs.
 							DokurituHenkoChk = True
-							DokurituHashiraCHK()
+							maincad.DokurituHashiraCHK()
 
 							Exit Sub
 						End If

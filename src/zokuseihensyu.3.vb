@@ -941,10 +941,10 @@ Partial Public Class zokuseihensyu
             End If
 
             ' The room-name combo is owner-drawn with a fixed 15 px item height, and
-            ' Combo部屋名_DrawItem paints each item.
+            ' maincad's Combo壁仕設新_DrawItem paints each item.
             Combo部屋名.DrawMode = DrawMode.OwnerDrawFixed
             Combo部屋名.ItemHeight = 15
-            AddHandler Combo部屋名.DrawItem, AddressOf Combo部屋名_DrawItem
+            AddHandler Combo部屋名.DrawItem, AddressOf maincad.Combo壁仕設新_DrawItem
             Combo部屋名.Items.Clear()
             ' Dir returns an empty string when the list file is missing. In that case the combo
             ' stays empty, and the room name below is still set as text.
