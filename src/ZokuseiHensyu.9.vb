@@ -150,19 +150,6 @@ Partial Public Class zokuseihensyu
     End Sub
 
     ''' <summary>
-    ''' The attic height (m) is maincad's: maincad reads it from the picked attic and writes it into
-    ''' new attic rows, and this form shows it and changes it.
-    ''' </summary>
-    Private Property KoyaTakasa As Object
-        Get
-            Return maincad.KoyaTakasa
-        End Get
-        Set(value As Object)
-            maincad.KoyaTakasa = value
-        End Set
-    End Property
-
-    ''' <summary>
     ''' 計算: recomputes the size and reference-point boxes of the picked element.
     ''' </summary>
     Private Sub Button計算_Click(sender As Object, e As EventArgs) Handles Button計算.Click
