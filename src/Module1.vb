@@ -324,6 +324,7 @@ Partial Module Module1
     Public WWorkLine As Integer
     Public SinWorkLine As Integer
     Public WWxx1, WWxx2, WWxx3, WWyy1, WWyy2, WWyy3 As Object
+    Public KoyaTakasa As Double
     Public TegWbb As Integer
     Public TegWbc As String = "50"
     Public HiutiSiyoBango(20) As Object

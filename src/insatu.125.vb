@@ -53,17 +53,17 @@ LBL_printfont70:
 
         フォントの設定 = New Font(InsatuFont, フォントサイズ, FontStyle.Regular)
         If SindanNaiyoChk = 0 Then
-            W = "診断申込者：" & SyvovanSyosiki(3) & "様"
+            W = "診断申込者：" & EhimeSyosiki(3) & "様"
         ElseIf SindanNaiyoChk = 1 Then
-            W = "診断申込者：" & SyvovanSyosiki(3) & "様　　改修補強前"
+            W = "診断申込者：" & EhimeSyosiki(3) & "様　　改修補強前"
         ElseIf SindanNaiyoChk = 2 Then
-            W = "診断申込者：" & SyvovanSyosiki(3) & "様　　改修補強後"
+            W = "診断申込者：" & EhimeSyosiki(3) & "様　　改修補強後"
         ElseIf SindanNaiyoChk = 3 Then
-            W = "診断申込者：" & SyvovanSyosiki(3) & "様　　耐震診断時"
+            W = "診断申込者：" & EhimeSyosiki(3) & "様　　耐震診断時"
         ElseIf SindanNaiyoChk = 4 Then
-            W = "診断申込者：" & SyvovanSyosiki(3) & "様　　改修耐震診断時"
+            W = "診断申込者：" & EhimeSyosiki(3) & "様　　改修耐震診断時"
         ElseIf SindanNaiyoChk = 5 Then
-            W = "診断申込者：" & SyvovanSyosiki(3) & "様　　改修工事完了時"
+            W = "診断申込者：" & EhimeSyosiki(3) & "様　　改修工事完了時"
         End If
         g.DrawString(W, フォントの設定, Brushes.Black, PLeft, PTop - 7)
 

@@ -148,7 +148,7 @@ IPA:
 
                 Time_PASSWORD(3) = ""
                 診断 = Microsoft.Win32.Registry.CurrentUser
-                診断 = 診断.OpenSubKey(dorsatoTaPw)
+                診断 = 診断.OpenSubKey(abkTaPw)
                 If 診断 Is Nothing Then
                 Else
                     WORDS = 診断.GetValue("ProNo01")
@@ -262,7 +262,7 @@ IPAB:
 
                     Time_PASSWORD(3) = ""
                     前 = Microsoft.Win32.Registry.CurrentUser
-                    前 = 前.OpenSubKey(dorsatoTaPw)
+                    前 = 前.OpenSubKey(abkTaPw)
                     If 前 Is Nothing Then
                     Else
                         WORDS = 前.GetValue("ProNo01")
@@ -457,7 +457,7 @@ IPAC:
 
                     Time_PASSWORD(3) = ""
                     後 = Microsoft.Win32.Registry.CurrentUser
-                    後 = 後.OpenSubKey(dorsatoTaPw)
+                    後 = 後.OpenSubKey(abkTaPw)
                     If 後 Is Nothing Then
                     Else
 

@@ -37,6 +37,7 @@ Partial Public Class insatu
 
         'テキストサイズを求める
         Dim strSize As SizeF
+        Dim strPrn As String
 
         ' The array has indices 0 to 4, and only 1 to 4 hold line endpoints.
         Dim point(4) As Single
