@@ -1,0 +1,313 @@
+Option Strict Off
+Option Explicit On
+
+Partial Public Class maincad
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' 床面積算定：CadData の床（種別 2 の四角形、5 の三角形）と小屋床（10）を、階・種別・図形番号（列 9）
+    ''' ごとの辺から面積と重心を求め、階別の床リスト YukaSyuturyokuData1～3、合計と両端を出す。
+    ''' SumYukaMenseki は 100 倍の値（HituyoTairyokuCheck が㎡にする）で渡し、必要耐力と重心は
+    ''' YukaMensekiSantei2（一般診断）または SeimituYukaMensekiSantei2（精密診断）が求める。
+    ''' </summary>
+    Private Sub YukaMensekiSantei()
+        Dim i, j, k, Kai, n As Integer
+        Dim Men, Gx, Gy, Cr, Omomi As Double
+        Dim XMin, XMax, YMin, YMax As Double
+        Dim Syumei As String
+        Dim Zokusei As Integer
+        Dim Sumi(3) As Boolean
+        Dim Zumi(LineCount) As Boolean
+        Dim YData(,) As Object
+
+        For i = 0 To 3
+            YukaMaisu(i) = 0
+            SumYukaMenseki(i) = 0 : SumNX(i) = 0 : SumNY(i) = 0
+            SumYukaMensekiSub(i) = 0 : SumNXSub(i) = 0 : SumNYSub(i) = 0
+            SumYukaMensekiDSub(i) = 0 : SumNXDSub(i) = 0 : SumNYDSub(i) = 0
+            SumKoryoMenseki(i) = 0 : SumKoryoHoseiMenseki(i) = 0
+            SumHukiMenseki(i) = 0 : SumBalMenseki(i) = 0 : SumOHMenseki(i) = 0 : SumPochMenseki(i) = 0
+            SumKoyauraMenseki(i) = 0 : SumKoyauraSakujoMenseki(i) = 0
+            KoyauraMenseki(i) = 0 : KoyauraSakujoMenseki(i) = 0 : MaxKoyaTakasa(i) = 0
+            MaxWidthX1(i) = 0 : MaxWidthX2(i) = 0 : MaxWidthY1(i) = 0 : MaxWidthY2(i) = 0
+            For j = 5 To 9
+                SumKakuMenseki(i, j) = 0
+            Next j
+        Next i
+
+        '床の両端（小屋床は含まない）
+        For i = 1 To LineCount
+            If (CadData(i, 0) = 2 Or CadData(i, 0) = 5) And CadData(i, 8) >= 1 And CadData(i, 8) <= 3 Then
+                Kai = CadData(i, 8)
+                If Sumi(Kai) = False Then
+                    MaxWidthX1(Kai) = Math.Min(CadData(i, 1), CadData(i, 3)) : MaxWidthX2(Kai) = Math.Max(CadData(i, 1), CadData(i, 3))
+                    MaxWidthY1(Kai) = Math.Min(CadData(i, 2), CadData(i, 4)) : MaxWidthY2(Kai) = Math.Max(CadData(i, 2), CadData(i, 4))
+                    Sumi(Kai) = True
+                End If
+                MaxWidthX1(Kai) = Math.Min(MaxWidthX1(Kai), Math.Min(CadData(i, 1), CadData(i, 3)))
+                MaxWidthX2(Kai) = Math.Max(MaxWidthX2(Kai), Math.Max(CadData(i, 1), CadData(i, 3)))
+                MaxWidthY1(Kai) = Math.Min(MaxWidthY1(Kai), Math.Min(CadData(i, 2), CadData(i, 4)))
+                MaxWidthY2(Kai) = Math.Max(MaxWidthY2(Kai), Math.Max(CadData(i, 2), CadData(i, 4)))
+            End If
+            If CadData(i, 0) = 10 And CadData(i, 8) >= 1 And CadData(i, 8) <= 3 Then
+                If Val(CadData(i, 5)) > MaxKoyaTakasa(CadData(i, 8)) Then MaxKoyaTakasa(CadData(i, 8)) = Val(CadData(i, 5))
+            End If
+        Next i
+
+        '図形ごと：同じ種別・階・図形番号の辺を集め、面積と重心を出す
+        For i = 1 To LineCount
+            If Zumi(i) = False And (CadData(i, 0) = 2 Or CadData(i, 0) = 5 Or CadData(i, 0) = 10) And CadData(i, 8) >= 1 And CadData(i, 8) <= 3 Then
+                Kai = CadData(i, 8)
+                Men = 0 : Gx = 0 : Gy = 0
+                XMin = CadData(i, 1) : XMax = CadData(i, 1) : YMin = CadData(i, 2) : YMax = CadData(i, 2)
+                For j = i To LineCount
+                    If CadData(j, 0) = CadData(i, 0) And CadData(j, 8) = Kai And CadData(j, 9) = CadData(i, 9) Then
+                        Zumi(j) = True
+                        Cr = CadData(j, 1) * CadData(j, 4) - CadData(j, 3) * CadData(j, 2)
+                        Men = Men + Cr
+                        Gx = Gx + (CadData(j, 1) + CadData(j, 3)) * Cr
+                        Gy = Gy + (CadData(j, 2) + CadData(j, 4)) * Cr
+                        XMin = Math.Min(XMin, Math.Min(CadData(j, 1), CadData(j, 3))) : XMax = Math.Max(XMax, Math.Max(CadData(j, 1), CadData(j, 3)))
+                        YMin = Math.Min(YMin, Math.Min(CadData(j, 2), CadData(j, 4))) : YMax = Math.Max(YMax, Math.Max(CadData(j, 2), CadData(j, 4)))
+                    End If
+                Next j
+                If Men = 0 Then Continue For
+                Gx = Gx / (3 * Men)
+                Gy = Gy / (3 * Men)
+                Men = Math.Abs(Men) / 2 / 1000000      '㎡
+
+                If CadData(i, 0) = 10 Then
+                    '小屋裏物置：面積×高さ／2.1
+                    KoyauraMenseki(Kai) = KoyauraMenseki(Kai) + Men
+                    Omomi = MaxKoyaTakasa(Kai) / 2.1
+                    SumKoyauraMenseki(Kai) = SumKoyauraMenseki(Kai) + Men * Omomi
+                    SumKakuMenseki(Kai, 8) = SumKakuMenseki(Kai, 8) + Men
+                    Syumei = ""
+                    Zokusei = 0
+                Else
+                    Syumei = Trim(CStr(CadData(i, 5)))
+                    Zokusei = Val(CadData(i, 15))
+                    Omomi = 1
+                    If Syumei = "Bal" Then
+                        Omomi = 0.4
+                        SumBalMenseki(Kai) = SumBalMenseki(Kai) + Men * Omomi
+                        SumKakuMenseki(Kai, 7) = SumKakuMenseki(Kai, 7) + Men
+                    ElseIf Syumei = "吹抜" Then
+                        SumHukiMenseki(Kai) = SumHukiMenseki(Kai) + Men
+                        SumKakuMenseki(Kai, 6) = SumKakuMenseki(Kai, 6) + Men
+                    ElseIf Syumei = "OH" Or Syumei = "oh" Or Syumei = "Oh" Or Syumei = "ＯＨ" Or Syumei = "ｏｈ" Or Syumei = "Ｏｈ" Then
+                        SumOHMenseki(Kai) = SumOHMenseki(Kai) + Men
+                        SumKakuMenseki(Kai, 6) = SumKakuMenseki(Kai, 6) + Men
+                    ElseIf Syumei = "ポーチ" Or Syumei = "ﾎﾟｰﾁ" Then
+                        SumPochMenseki(Kai) = SumPochMenseki(Kai) + Men
+                        SumKakuMenseki(Kai, 6) = SumKakuMenseki(Kai, 6) + Men
+                    ElseIf Zokusei <> 2 Then
+                        SumKakuMenseki(Kai, 5) = SumKakuMenseki(Kai, 5) + Men
+                    End If
+                End If
+                Men = Men * Omomi
+
+                '床リスト：0,1 = 四角形の幅・奥行、2,3 = 重心、4 = 面積、5 = 種別、6,7 = A・X、A・Y、8 = 室名、9 = 属性
+                If YukaMaisu(Kai) < 100 Then
+                    YukaMaisu(Kai) = YukaMaisu(Kai) + 1
+                    n = YukaMaisu(Kai)
+                    If Kai = 1 Then
+                        YData = YukaSyuturyokuData1
+                    ElseIf Kai = 2 Then
+                        YData = YukaSyuturyokuData2
+                    Else
+                        YData = YukaSyuturyokuData3
+                    End If
+                    For k = 0 To 9
+                        YData(n, k) = 0
+                    Next k
+                    If CadData(i, 0) = 5 Then
+                        YData(n, 1) = "⊿"
+                    Else
+                        YData(n, 0) = XMax - XMin
+                        YData(n, 1) = YMax - YMin
+                    End If
+                    YData(n, 2) = Fix(Gx)
+                    YData(n, 3) = Fix(Gy)
+                    YData(n, 4) = Fix(Men * 10000) / 10000
+                    YData(n, 5) = CadData(i, 0)
+                    YData(n, 6) = Fix(YData(n, 4) * Gx) / 1000
+                    YData(n, 7) = Fix(YData(n, 4) * Gy) / 1000
+                    YData(n, 8) = Syumei
+                    YData(n, 9) = Zokusei
+                End If
+
+                '属性 2 は考慮しない床（下の階へ置換）、属性 1 は上の階の重さとしては数えない床
+                If Zokusei = 2 Then
+                    SumKoryoMenseki(Kai) = SumKoryoMenseki(Kai) + Men
+                    SumYukaMensekiDSub(Kai) = SumYukaMensekiDSub(Kai) + Men
+                    SumNXDSub(Kai) = SumNXDSub(Kai) + Men * Gx / 1000
+                    SumNYDSub(Kai) = SumNYDSub(Kai) + Men * Gy / 1000
+                Else
+                    SumYukaMenseki(Kai) = SumYukaMenseki(Kai) + Men
+                    SumNX(Kai) = SumNX(Kai) + Men * Gx / 1000
+                    SumNY(Kai) = SumNY(Kai) + Men * Gy / 1000
+                    If Zokusei = 0 Then
+                        SumYukaMensekiSub(Kai) = SumYukaMensekiSub(Kai) + Men
+                        SumNXSub(Kai) = SumNXSub(Kai) + Men * Gx / 1000
+                        SumNYSub(Kai) = SumNYSub(Kai) + Men * Gy / 1000
+                    End If
+                End If
+            End If
+        Next i
+
+        For i = 1 To 3
+            SumNX(i) = Fix(SumNX(i) * 1000) / 1000 : SumNY(i) = Fix(SumNY(i) * 1000) / 1000
+            SumNXSub(i) = Fix(SumNXSub(i) * 1000) / 1000 : SumNYSub(i) = Fix(SumNYSub(i) * 1000) / 1000
+            SumYukaMensekiSub(i) = Fix(SumYukaMensekiSub(i) * 100 + 0.5) / 100
+            '必要耐力の算定は 100 倍の値で受け取る
+            SumYukaMenseki(i) = Fix(SumYukaMenseki(i) * 10000 + 0.5) / 100
+            If YukamensekiKoryoChk And i < 3 Then
+                SumKoryoHoseiMenseki(i) = SumKoryoMenseki(i + 1) * 100
+            End If
+        Next i
+
+        If TaiShindan = 1 Then
+            YukaMensekiSantei2()
+            'HituyoTairyokuCheck が走らない時はここで㎡にする
+            If Not (TairyokuKeisan = 2 Or TairyokuKeisan = 3) Then
+                For i = 1 To 3
+                    SumYukaMensekiB(i) = SumYukaMenseki(i) / 100
+                    SumYukaMenseki(i) = Fix(SumYukaMenseki(i) + 0.9) / 100
+                Next i
+            End If
+        Else
+            For i = 1 To 3
+                SumYukaMensekiB(i) = SumYukaMenseki(i) / 100
+                SumYukaMenseki(i) = Fix(SumYukaMenseki(i) + 0.9) / 100
+            Next i
+            SeimituYukaMensekiSantei2()
+        End If
+        YukaMensekiSanteiCHK = True
+    End Sub
+
+    ''' <summary>
+    ''' 耐力壁量算定：壁量の表と合計を空にして、CadData の壁（種別 4）を一本ずつ KabeTairyokuTeigen で
+    ''' 低減係数を出してから NanameKabeSantei1 で階・方向の表に入れる。続いてダンパー（KabeRyoSantei11、
+    ''' KabeRyoSantei12）と柱（HasiraTairyokuSantei）を加え、剛心からの距離とねじり剛性を求めてから、
+    ''' 偏心率・充足率と評点を maincad.189 と同じ選び方で求める。
+    ''' </summary>
+    Private Sub KabeRyoSantei()
+        Dim i, ii As Integer
+
+        For i = 0 To 3
+            KabeMaisuDataX(i) = 0 : KabeMaisuDataY(i) = 0
+            KabeRyoX(i) = 0 : KabeRyoY(i) = 0 : KabeRyoXK(i) = 0 : KabeRyoYK(i) = 0
+            WGosinX(i) = 0 : WGosinY(i) = 0 : WGosinXK(i) = 0 : WGosinYK(i) = 0
+            GosinX(i) = 0 : GosinY(i) = 0 : GosinXK(i) = 0 : GosinYK(i) = 0
+            SumKabeRyoX(i) = 0 : SumKabeRyoY(i) = 0 : SumKabeRyoXK(i) = 0 : SumKabeRyoYK(i) = 0
+            SumZatuKabeRyoX(i) = 0 : SumZatuKabeRyoY(i) = 0 : SumZatuKabeRyoXK(i) = 0 : SumZatuKabeRyoYK(i) = 0
+            SumHasiraRyoX(i) = 0 : SumHasiraRyoY(i) = 0 : SumHasiraRyoXK(i) = 0 : SumHasiraRyoYK(i) = 0
+            SumKabeNejiriX(i) = 0 : SumKabeNejiriY(i) = 0 : SumKabeNejiriXK(i) = 0 : SumKabeNejiriYK(i) = 0
+            SumKabeKryoriX(i) = 0 : SumKabeKryoriY(i) = 0 : SumKabeKryoriXK(i) = 0 : SumKabeKryoriYK(i) = 0
+        Next i
+        Array.Clear(KabeSyuturyokuData1X, 0, KabeSyuturyokuData1X.Length)
+        Array.Clear(KabeSyuturyokuData1Y, 0, KabeSyuturyokuData1Y.Length)
+        Array.Clear(KabeSyuturyokuData2X, 0, KabeSyuturyokuData2X.Length)
+        Array.Clear(KabeSyuturyokuData2Y, 0, KabeSyuturyokuData2Y.Length)
+        Array.Clear(KabeSyuturyokuData3X, 0, KabeSyuturyokuData3X.Length)
+        Array.Clear(KabeSyuturyokuData3Y, 0, KabeSyuturyokuData3Y.Length)
+        NanameKabeUMU = False
+
+        For ii = 1 To LineCount
+            If CadData(ii, 0) = 4 Then
+                WWKaisu = CadData(ii, 8)
+                WSetugoNo = CadData(ii, 16)
+                WRekaNo = CadData(ii, 18)
+                WKaikoHaba = CadData(ii, 20)
+                WKaikoBetu = CadData(ii, 21)
+                WKabeTiryoku = CadData(ii, 14)
+                If CadData(ii, 1) = CadData(ii, 3) Then
+                    WKabeNagasa = Math.Abs(Val(CadData(ii, 4)) - Val(CadData(ii, 2))) / 1000
+                ElseIf CadData(ii, 2) = CadData(ii, 4) Then
+                    WKabeNagasa = Math.Abs(Val(CadData(ii, 3)) - Val(CadData(ii, 1))) / 1000
+                Else
+                    WKabeNagasa = Fix(Math.Sqrt((Val(CadData(ii, 3)) - Val(CadData(ii, 1))) ^ 2 + (Val(CadData(ii, 4)) - Val(CadData(ii, 2))) ^ 2)) / 1000
+                    NanameKabeUMU = True
+                End If
+                If WKabeNagasa > 3 Then WKabeNagasa = 3
+                If Val(CadData(ii, 23)) = 0 Then
+                    WKisoBunRui = KisoBunRui
+                Else
+                    WKisoBunRui = CadData(ii, 23)
+                End If
+                If JokaiChk1 = True Then
+                    KabeNumber = ii
+                    JokaiChk2 = True
+                    If Kaidate = 1 And CadData(ii, 8) = 1 Then JokaiEriaSerch()
+                    If Kaidate = 2 And CadData(ii, 8) <= 2 Then JokaiEriaSerch()
+                Else
+                    JokaiChk2 = False
+                End If
+                KabeTairyokuTeigen()
+                CadNoChk = ii
+                NanameKabeSantei1()
+            End If
+        Next ii
+
+        KabeRyoSantei11()       'ダンパー
+        KabeRyoSantei12()       '２次壁
+        HasiraTairyokuSantei()  '柱
+
+        '剛心からの距離（列 24、27）とねじり剛性（列 25、28）
+        KabeNejiriSantei(KabeSyuturyokuData1X, KabeMaisuDataX(1), GosinYK(1), GosinY(1), SumKabeKryoriXK, SumKabeNejiriXK, SumKabeKryoriX, SumKabeNejiriX, 1)
+        KabeNejiriSantei(KabeSyuturyokuData1Y, KabeMaisuDataY(1), GosinXK(1), GosinX(1), SumKabeKryoriYK, SumKabeNejiriYK, SumKabeKryoriY, SumKabeNejiriY, 1)
+        KabeNejiriSantei(KabeSyuturyokuData2X, KabeMaisuDataX(2), GosinYK(2), GosinY(2), SumKabeKryoriXK, SumKabeNejiriXK, SumKabeKryoriX, SumKabeNejiriX, 2)
+        KabeNejiriSantei(KabeSyuturyokuData2Y, KabeMaisuDataY(2), GosinXK(2), GosinX(2), SumKabeKryoriYK, SumKabeNejiriYK, SumKabeKryoriY, SumKabeNejiriY, 2)
+        KabeNejiriSantei(KabeSyuturyokuData3X, KabeMaisuDataX(3), GosinYK(3), GosinY(3), SumKabeKryoriXK, SumKabeNejiriXK, SumKabeKryoriX, SumKabeNejiriX, 3)
+        KabeNejiriSantei(KabeSyuturyokuData3Y, KabeMaisuDataY(3), GosinXK(3), GosinX(3), SumKabeKryoriYK, SumKabeNejiriYK, SumKabeKryoriY, SumKabeNejiriY, 3)
+
+        If TaiShindan = 1 Then
+            If TairyokuKeisan = 2 Then
+                HensinrituSantei()
+            ElseIf TairyokuKeisan = 3 Then
+                JusokuRituSantei()
+            End If
+        Else
+            SeimituHensinrituSantei()
+        End If
+        KabeRyoSanteiCHK = True
+    End Sub
+
+    ''' <summary>
+    ''' 一つの階・方向の壁表について、列 0 の位置と剛心の差（m）を列 24（列 20 の耐力用）、27（列 21 用）に、
+    ''' 耐力×距離² を列 25、28 に入れ、モーメント（列 23、26）とねじり剛性を合計する。
+    ''' </summary>
+    Private Sub KabeNejiriSantei(ByVal KData(,) As Object, ByVal Maisu As Object, ByVal GosinK As Object, ByVal Gosin As Object, _
+                                 ByVal KryoriK() As Object, ByVal NejiriK() As Object, ByVal Kryori() As Object, ByVal Nejiri() As Object, ByVal Kai As Integer)
+        Dim k As Integer
+        For k = 1 To Val(Maisu)
+            KData(k, 24) = Fix(Math.Abs(KData(k, 0) - GosinK)) / 1000
+            KData(k, 25) = Fix(Val(KData(k, 20)) * KData(k, 24) ^ 2 * 1000) / 1000
+            KData(k, 27) = Fix(Math.Abs(KData(k, 0) - Gosin)) / 1000
+            KData(k, 28) = Fix(Val(KData(k, 21)) * KData(k, 27) ^ 2 * 1000) / 1000
+            KryoriK(Kai) = KryoriK(Kai) + Val(KData(k, 23))
+            NejiriK(Kai) = NejiriK(Kai) + KData(k, 25)
+            Kryori(Kai) = Kryori(Kai) + Val(KData(k, 26))
+            Nejiri(Kai) = Nejiri(Kai) + KData(k, 28)
+        Next k
+    End Sub
+
+    ''' <summary>
+    ''' 開口付き筋かい壁の検索：開口幅（列 20）を持つ壁で、壁仕様（KabeYoso 行 = 列 9 - 1）が筋かいを含む
+    ''' ものが一つでも有れば KabeSujiHoseiChk を立てる（補正壁一覧と印刷の補正壁リストが使う）。
+    ''' </summary>
+    Private Sub 有開口壁筋かいChk()
+        Dim i As Integer
+        KabeSujiHoseiChk = False
+        For i = 1 To LineCount
+            If CadData(i, 0) = 4 And Val(CadData(i, 20)) > 0 And Val(CadData(i, 9)) >= 1 And Val(CadData(i, 9)) <= 40 Then
+                If InStr(KabeYoso(Val(CadData(i, 9)) - 1, 1), "筋かい") > 0 Then
+                    KabeSujiHoseiChk = True
+                    Exit For
+                End If
+            End If
+        Next i
+    End Sub
+
+End Class
