@@ -310,4 +310,118 @@ Partial Public Class maincad
         Next i
     End Sub
 
+    ''' <summary>
+    ''' 回転した小屋床（種別 10、列 11 が 0 でないもの）の、各階の側端部分（床の両端から 1/4 の帯：列 0 = Ｘの小さい側、
+    ''' 1 = 大きい側、2 = Ｙの小さい側、3 = 大きい側）に入る面積×（MaxKoyaTakasa／2.1）を JusikuKoyaMenseki に加える。
+    ''' </summary>
+    Private Sub JusokuKaitenKoyauraMenseki()
+        Dim g, i As Integer
+        Dim Px(), Py() As Double
+        For g = 1 To 3
+            For i = 1 To Math.Max(Kaku4Count, Kaku3Count)
+                If JusokuZukei(10, g, i, True, Px, Py) Then
+                    JusokuObiKasan(Px, Py, g, MaxKoyaTakasa(g) / 2.1, JusikuKoyaMenseki, g)
+                End If
+            Next i
+        Next g
+    End Sub
+
+    ''' <summary>
+    ''' 階別の面積：下の階の側端部分に入る上の階の床面積（㎡）。JusikuKaiMenseki1 の行 0 は１階の帯に入る２階、
+    ''' 行 1 は１階の帯に入る３階、JusikuKaiMenseki2 の行 0 は２階の帯に入る３階の床。列は帯（0～3）。
+    ''' </summary>
+    Private Sub JusokuKAIBETUMenseki()
+        Dim i, j, Syu As Integer
+        Dim Px(), Py() As Double
+        Dim WMen(3, 3) As Object
+        For i = 0 To 1
+            For j = 0 To 3
+                JusikuKaiMenseki1(i, j) = 0
+                JusikuKaiMenseki2(i, j) = 0
+            Next j
+        Next i
+        For Each Syu In New Integer() {2, 5}
+            For i = 1 To Math.Max(Kaku4Count, Kaku3Count)
+                If JusokuZukei(Syu, 2, i, False, Px, Py) Then
+                    JusokuObiKasan(Px, Py, 1, 1, JusikuKaiMenseki1, 0)
+                End If
+                If JusokuZukei(Syu, 3, i, False, Px, Py) Then
+                    JusokuObiKasan(Px, Py, 1, 1, JusikuKaiMenseki1, 1)
+                    JusokuObiKasan(Px, Py, 2, 1, JusikuKaiMenseki2, 0)
+                End If
+            Next i
+        Next Syu
+        For i = 0 To 1
+            For j = 0 To 3
+                JusikuKaiMenseki1(i, j) = Fix(JusikuKaiMenseki1(i, j) * 100) / 100
+                JusikuKaiMenseki2(i, j) = Fix(JusikuKaiMenseki2(i, j) * 100) / 100
+            Next j
+        Next i
+    End Sub
+
+    ''' <summary>
+    ''' 種別 Syu・階 Kai・図形番号 No の辺の始点を順に頂点とする。Kaiten が True なら列 11 が 0 でない辺だけ。
+    ''' </summary>
+    Private Function JusokuZukei(ByVal Syu As Integer, ByVal Kai As Integer, ByVal No As Integer, ByVal Kaiten As Boolean, ByRef Px() As Double, ByRef Py() As Double) As Boolean
+        Dim j, n As Integer
+        ReDim Px(LineCount), Py(LineCount)
+        n = 0
+        For j = 1 To LineCount
+            If CadData(j, 0) = Syu And CadData(j, 8) = Kai And CadData(j, 9) = No And (Not Kaiten Or Val(CadData(j, 11)) <> 0) Then
+                Px(n) = CadData(j, 1)
+                Py(n) = CadData(j, 2)
+                n = n + 1
+            End If
+        Next j
+        If n < 3 Then Return False
+        ReDim Preserve Px(n - 1), Py(n - 1)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' 階 Obi の床の両端から 1/4 の線で多角形を切り、帯ごとの面積（㎡）×Omomi を Men(Gyo, 帯) に加える。
+    ''' </summary>
+    Private Sub JusokuObiKasan(ByVal Px() As Double, ByVal Py() As Double, ByVal Obi As Integer, ByVal Omomi As Double, ByVal Men(,) As Object, ByVal Gyo As Integer)
+        Dim Sen1, Sen2 As Double
+        If MaxWidthX1(Obi) <> MaxWidthX2(Obi) Then
+            Sen1 = Math.Min(MaxWidthX1(Obi), MaxWidthX2(Obi)) + Math.Abs(MaxWidthX2(Obi) - MaxWidthX1(Obi)) / 4
+            Sen2 = Math.Max(MaxWidthX1(Obi), MaxWidthX2(Obi)) - Math.Abs(MaxWidthX2(Obi) - MaxWidthX1(Obi)) / 4
+            Men(Gyo, 0) = Men(Gyo, 0) + Fix(JusokuKiriMenseki(Px, Py, True, Sen1, False) * Omomi / 100) / 10000
+            Men(Gyo, 1) = Men(Gyo, 1) + Fix(JusokuKiriMenseki(Px, Py, True, Sen2, True) * Omomi / 100) / 10000
+        End If
+        If MaxWidthY1(Obi) <> MaxWidthY2(Obi) Then
+            Sen1 = Math.Min(MaxWidthY1(Obi), MaxWidthY2(Obi)) + Math.Abs(MaxWidthY2(Obi) - MaxWidthY1(Obi)) / 4
+            Sen2 = Math.Max(MaxWidthY1(Obi), MaxWidthY2(Obi)) - Math.Abs(MaxWidthY2(Obi) - MaxWidthY1(Obi)) / 4
+            Men(Gyo, 2) = Men(Gyo, 2) + Fix(JusokuKiriMenseki(Px, Py, False, Sen1, False) * Omomi / 100) / 10000
+            Men(Gyo, 3) = Men(Gyo, 3) + Fix(JusokuKiriMenseki(Px, Py, False, Sen2, True) * Omomi / 100) / 10000
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 多角形のうち、Ｘ（XJiku が False ならＹ）が Sen 以下（Ue が True なら以上）の部分の面積（mm²）。
+    ''' </summary>
+    Private Function JusokuKiriMenseki(ByVal Px() As Double, ByVal Py() As Double, ByVal XJiku As Boolean, ByVal Sen As Double, ByVal Ue As Boolean) As Double
+        Dim Qx As New List(Of Double)
+        Dim Qy As New List(Of Double)
+        Dim i, j As Integer
+        Dim a, b, t, Men As Double
+        For i = 0 To Px.Length - 1
+            j = (i + 1) Mod Px.Length
+            If XJiku Then a = Px(i) - Sen : b = Px(j) - Sen Else a = Py(i) - Sen : b = Py(j) - Sen
+            If Ue Then a = -a : b = -b
+            If a <= 0 Then Qx.Add(Px(i)) : Qy.Add(Py(i))
+            If (a < 0 And b > 0) Or (a > 0 And b < 0) Then
+                t = a / (a - b)
+                Qx.Add(Px(i) + (Px(j) - Px(i)) * t)
+                Qy.Add(Py(i) + (Py(j) - Py(i)) * t)
+            End If
+        Next i
+        Men = 0
+        For i = 0 To Qx.Count - 1
+            j = (i + 1) Mod Qx.Count
+            Men = Men + Qx(i) * Qy(j) - Qx(j) * Qy(i)
+        Next i
+        Return Math.Abs(Men) / 2
+    End Function
+
 End Class
