@@ -266,7 +266,7 @@ Partial Public Class SetugoKekka
             Panel1.HorizontalScroll.Value = 0
             Panel1.VerticalScroll.Value = 0
             Pcount = 1
-            Call KabeSujiHoseiTyusyutu()
+            Call insatu.KabeSujiHoseiTyusyutu() : ListBox4.Items.Clear() : ListBox4.Items.AddRange(insatu.ListBox4.Items.Cast(Of Object).ToArray())
             If ListBox4.Items.Count <= 20 Then
                 Button前頁.Enabled = False
                 Button次頁.Enabled = False

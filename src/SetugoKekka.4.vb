@@ -87,7 +87,7 @@ Partial Public Class SetugoKekka
 
             ' Show the corrected walls again from page 1.
             Pcount = 1
-            Call KabeSujiHoseiTyusyutu()
+            Call insatu.KabeSujiHoseiTyusyutu() : ListBox4.Items.Clear() : ListBox4.Items.AddRange(insatu.ListBox4.Items.Cast(Of Object).ToArray())
 
             ' The page buttons are needed only when there are more than 20 entries, for example
             ' 21.

@@ -9,7 +9,7 @@ Partial Public Class insatu
     ''' direction letter and the two position fields. A change to the line layout has to be made in
     ''' all six, or the printed columns stop lining up between floors and directions.
     ''' </summary>
-    Private Sub KabeSujiHoseiTyusyutu()
+    Friend Sub KabeSujiHoseiTyusyutu()
         ' Clearing first means a repeated call replaces the list instead of adding a second copy
         ' of every wall.
         ListBox4.Items.Clear()

@@ -1,7 +1,7 @@
 Partial Public Class maincad
     Inherits System.Windows.Forms.Form
 
-    Private Sub PasswordCHK17()
+    Friend Sub PasswordCHK17()
         If Time_PASSWORD(0) <> Time_PASSWORD(3) Then
             PTypeChk = 1
             Exit Sub
