@@ -19,6 +19,7 @@ Partial Public Class maincad
         Dim Sumi(3) As Boolean
         Dim Zumi(LineCount) As Boolean
         Dim YData(,) As Object
+        Dim Px(), Py() As Double
 
         For i = 0 To 3
             YukaMaisu(i) = 0
@@ -58,18 +59,20 @@ Partial Public Class maincad
         For i = 1 To LineCount
             If Zumi(i) = False And (CadData(i, 0) = 2 Or CadData(i, 0) = 5 Or CadData(i, 0) = 10) And CadData(i, 8) >= 1 And CadData(i, 8) <= 3 Then
                 Kai = CadData(i, 8)
-                Men = 0 : Gx = 0 : Gy = 0
-                XMin = CadData(i, 1) : XMax = CadData(i, 1) : YMin = CadData(i, 2) : YMax = CadData(i, 2)
                 For j = i To LineCount
-                    If CadData(j, 0) = CadData(i, 0) And CadData(j, 8) = Kai And CadData(j, 9) = CadData(i, 9) Then
-                        Zumi(j) = True
-                        Cr = CadData(j, 1) * CadData(j, 4) - CadData(j, 3) * CadData(j, 2)
-                        Men = Men + Cr
-                        Gx = Gx + (CadData(j, 1) + CadData(j, 3)) * Cr
-                        Gy = Gy + (CadData(j, 2) + CadData(j, 4)) * Cr
-                        XMin = Math.Min(XMin, Math.Min(CadData(j, 1), CadData(j, 3))) : XMax = Math.Max(XMax, Math.Max(CadData(j, 1), CadData(j, 3)))
-                        YMin = Math.Min(YMin, Math.Min(CadData(j, 2), CadData(j, 4))) : YMax = Math.Max(YMax, Math.Max(CadData(j, 2), CadData(j, 4)))
-                    End If
+                    If CadData(j, 0) = CadData(i, 0) And CadData(j, 8) = Kai And CadData(j, 9) = CadData(i, 9) Then Zumi(j) = True
+                Next j
+                If Not JusokuZukei(CadData(i, 0), Kai, CadData(i, 9), False, Px, Py) Then Continue For
+                Men = 0 : Gx = 0 : Gy = 0
+                XMin = Px(0) : XMax = Px(0) : YMin = Py(0) : YMax = Py(0)
+                For j = 0 To Px.Length - 1
+                    k = (j + 1) Mod Px.Length
+                    Cr = Px(j) * Py(k) - Px(k) * Py(j)
+                    Men = Men + Cr
+                    Gx = Gx + (Px(j) + Px(k)) * Cr
+                    Gy = Gy + (Py(j) + Py(k)) * Cr
+                    XMin = Math.Min(XMin, Px(j)) : XMax = Math.Max(XMax, Px(j))
+                    YMin = Math.Min(YMin, Py(j)) : YMax = Math.Max(YMax, Py(j))
                 Next j
                 If Men = 0 Then Continue For
                 Gx = Gx / (3 * Men)
@@ -360,21 +363,41 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' 種別 Syu・階 Kai・図形番号 No の辺の始点を順に頂点とする。Kaiten が True なら列 11 が 0 でない辺だけ。
+    ''' 種別 Syu・階 Kai・図形番号 No の辺をつないで頂点の順に並べる（四角形の辺は左右下上の順に入っていて
+    ''' 向きも揃わないので、端点の一致でたどる）。Kaiten が True なら列 11 が 0 でない辺だけ。
     ''' </summary>
     Private Function JusokuZukei(ByVal Syu As Integer, ByVal Kai As Integer, ByVal No As Integer, ByVal Kaiten As Boolean, ByRef Px() As Double, ByRef Py() As Double) As Boolean
-        Dim j, n As Integer
-        ReDim Px(LineCount), Py(LineCount)
-        n = 0
+        Dim j, k, n As Integer
+        Dim Hen As New List(Of Integer)
+        Dim Tugi As Boolean
         For j = 1 To LineCount
             If CadData(j, 0) = Syu And CadData(j, 8) = Kai And CadData(j, 9) = No And (Not Kaiten Or Val(CadData(j, 11)) <> 0) Then
-                Px(n) = CadData(j, 1)
-                Py(n) = CadData(j, 2)
-                n = n + 1
+                Hen.Add(j)
             End If
         Next j
-        If n < 3 Then Return False
-        ReDim Preserve Px(n - 1), Py(n - 1)
+        If Hen.Count < 3 Then Return False
+        ReDim Px(Hen.Count - 1), Py(Hen.Count - 1)
+        Px(0) = CadData(Hen(0), 1) : Py(0) = CadData(Hen(0), 2)
+        Px(1) = CadData(Hen(0), 3) : Py(1) = CadData(Hen(0), 4)
+        Hen.RemoveAt(0)
+        n = 1
+        Do While Hen.Count > 1
+            Tugi = False
+            For k = 0 To Hen.Count - 1
+                j = Hen(k)
+                If Math.Abs(CadData(j, 1) - Px(n)) < 1 And Math.Abs(CadData(j, 2) - Py(n)) < 1 Then
+                    Px(n + 1) = CadData(j, 3) : Py(n + 1) = CadData(j, 4) : Tugi = True
+                ElseIf Math.Abs(CadData(j, 3) - Px(n)) < 1 And Math.Abs(CadData(j, 4) - Py(n)) < 1 Then
+                    Px(n + 1) = CadData(j, 1) : Py(n + 1) = CadData(j, 2) : Tugi = True
+                End If
+                If Tugi Then
+                    Hen.RemoveAt(k)
+                    n = n + 1
+                    Exit For
+                End If
+            Next k
+            If Not Tugi Then Return False
+        Loop
         Return True
     End Function
 

@@ -1,0 +1,89 @@
+Imports System.Reflection
+Imports Xunit
+Imports MineLix
+Imports MineLix.Module1
+
+Public Class CalcTests
+
+    ' 床：四角形の辺を作図と同じ左・右・下・上の順に入れる
+    Private Shared Sub Yuka(ByRef n As Integer, no As Integer, kai As Integer, x2 As Double, y2 As Double)
+        Dim h(,) As Double = {{0, 0, 0, y2}, {x2, 0, x2, y2}, {0, 0, x2, 0}, {0, y2, x2, y2}}
+        For e = 0 To 3
+            n += 1
+            CadData(n, 0) = 2 : CadData(n, 5) = "室" : CadData(n, 8) = kai : CadData(n, 9) = no : CadData(n, 15) = 0
+            For c = 0 To 3 : CadData(n, c + 1) = h(e, c) : Next
+        Next
+    End Sub
+
+    ' 壁：倍率 2.0、接合仕様 1
+    Private Shared Sub Kabe(ByRef n As Integer, kai As Integer, x1 As Double, y1 As Double, x2 As Double, y2 As Double)
+        n += 1
+        CadData(n, 0) = 4 : CadData(n, 1) = x1 : CadData(n, 2) = y1 : CadData(n, 3) = x2 : CadData(n, 4) = y2
+        CadData(n, 8) = kai : CadData(n, 9) = 1 : CadData(n, 14) = 2.0 : CadData(n, 15) = 2.0
+        CadData(n, 16) = 1 : CadData(n, 18) = 1 : CadData(n, 20) = 0 : CadData(n, 21) = 0 : CadData(n, 23) = 0
+    End Sub
+
+    <Fact>
+    Public Sub 二階建ての床面積_必要耐力_壁量_偏心率()
+        Array.Clear(CadData, 0, CadData.Length)
+        Dim n = 0
+        Yuka(n, 1, 1, 7280, 5460)            ' 39.7488 ㎡
+        Yuka(n, 2, 2, 3640, 5460)            ' 19.8744 ㎡
+        Kabe(n, 1, 0, 0, 1820, 0) : Kabe(n, 1, 0, 5460, 1820, 5460)
+        Kabe(n, 1, 0, 0, 0, 1820) : Kabe(n, 1, 7280, 0, 7280, 1820)
+        LineCount = n
+        TaiShindan = 1 : TairyokuKeisan = 2 : TaiShindanKOHO = 2 : Kaidate = 1 : YaneSyurui = 0 : TasetuTiku = 1
+        KonKozoWarimasi = 1 : JisinTiikiKeisu = 1 : Kouzoutai = 1 : JibanBairitu = 1 : SekisetuHukasa = 0
+        For i = 0 To 3 : DfTanpenWarimasi(i) = 0 : Next
+        HituyouTairyokuChk = False : YukamensekiKoryoChk = False : TyokuYukaMensekiChk = False
+        YaneJuryo = 1 : YukaJuryo = 1 : KisoBunRui = 1 : KaikoKijunTairyokuChk = 0 : JokaiChk1 = False
+        DanperUMUchk = False : Danper2UMUchk = False : WWWRekaTeigen = 1 : RekkaHokyoChk = False
+        WYukaSiyo = 1 : WYukaSiyoHukinuke = False : KyoyoHensinRitu = 0.15
+
+        Dim f As New maincad()
+        For Each m In {"YukaMensekiSantei", "KabeRyoSantei"}
+            GetType(maincad).GetMethod(m, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        Next
+
+        ' 100 倍の 3974.88、1987.44 を 0.9 切上げ：39.75、19.88
+        Assert.Equal(39.75, CDbl(SumYukaMenseki(1)), 2)
+        Assert.Equal(19.88, CDbl(SumYukaMenseki(2)), 2)
+        ' Rf1 = 0.5：２階 0.28×1.44→0.40×19.88＝7.95、１階 0.72×0.70→0.50×短辺割増 1.3×39.75＝25.84
+        Assert.Equal(7.95, CDbl(HituyoTairyoku(2)), 2)
+        Assert.Equal(25.84, CDbl(HituyoTairyoku(1)), 2)
+        ' 壁 1.82m×2.0 が各方向２枚
+        Assert.Equal(7.28, CDbl(SumKabeRyoXK(1)), 2)
+        Assert.Equal(7.28, CDbl(SumKabeRyoYK(1)), 2)
+        ' 剛心 X = Fix(Fix(3.64×7280)/7.28) = 3639、重心 X = Fix((144.685+36.171)×1000/59.62) = 3033
+        Assert.Equal(3639, CInt(GosinXK(1)))
+        Assert.Equal(3033, CInt(JusinX(1)))
+        ' ねじり剛性 (3.64×(2.729²+2.731²) + 3.64×(3.639²+3.641²)) の弾力半径 4.549、Ey = 606/4.549 → 0.133
+        Assert.Equal(0.133, CDbl(HensinRituYK(1)), 3)
+        Assert.Equal(0.28, Fix(HanteiKabeRyoXK(1) * 100 / HituyoTairyoku(1) + 0.01) / 100, 2)
+    End Sub
+
+    <Fact>
+    Public Sub 接合部のＮ値()
+        Array.Clear(KenkokuSetugo1, 0, KenkokuSetugo1.Length)
+        Array.Clear(KenkokuSetugo2, 0, KenkokuSetugo2.Length)
+        JikuHyoji = 1 : SumiKakuChk = False : TasetuTiku = 1 : SakuzuGosa = 1 : KenkokuSetugoCount = 2
+        XWidth1(0) = 0 : XWidth1(1) = 3640 : XWidth2(0) = 0 : XWidth2(1) = 3640
+        For i = 0 To 10 : KanaITIRAN(0, i) = CStr(i) : Next
+        For Each t In {KenkokuSetugo1, KenkokuSetugo2}
+            ' 行 1：x=0 の出隅、右に倍率 2.5 の壁。行 2：x=1820、左に倍率 2.5 の壁（筋かい無し = 30）
+            t(1, 1) = 0 : t(1, 4) = 2.5 : t(1, 5) = 30 : t(1, 15) = "有"
+            t(2, 1) = 1820 : t(2, 2) = 2.5 : t(2, 3) = 30 : t(2, 15) = "有"
+        Next
+
+        SetugoKeisanAll()
+
+        ' 出隅：２階 2.5×0.8−0.4＝1.6、１階 2.5×0.8＋2.5×0.8−1.0＝3.0（ち）
+        Assert.Equal(1.6, CDbl(KenkokuSetugo2(1, 22)), 2)
+        Assert.Equal(3.0, CDbl(KenkokuSetugo1(1, 22)), 2)
+        Assert.Equal("7", KenkokuSetugo1(1, 13))
+        ' その他：２階 2.5×0.5−0.6＝0.65、１階 1.25＋1.25−1.6＝0.9（は）
+        Assert.Equal(0.65, CDbl(KenkokuSetugo2(2, 22)), 2)
+        Assert.Equal(0.9, CDbl(KenkokuSetugo1(2, 22)), 2)
+        Assert.Equal("2", KenkokuSetugo1(2, 13))
+    End Sub
+End Class
