@@ -7,7 +7,7 @@ Partial Public Class kankyo
     ''' Two modes share this form. With KankyoChk True it loads the saved preferences into the
     ''' settings tabs. Otherwise it shows only the read-only hardware quantity table.
     ''' </summary>
-    Private Sub kankyo_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub kankyo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim cmdLine As String, cmdLine2 As String
 
         Dim TESUto As String = ""
@@ -170,6 +170,7 @@ Partial Public Class kankyo
             Text表示座標.Text = HyojiZahyo
 
             Check床重複.Checked = JuhukuUMUChk
+            Checkプリンター設定.Checked = PrinetSetteiChk
             CheckＢａｌ印刷方法.Checked = BalPriChk
             Check壁厚太く.Checked = KabeHotomeChk
             Check壁色黒.Checked = KabeIroChk

@@ -1,7 +1,7 @@
 Partial Public Class kankyo
     Inherits System.Windows.Forms.Form
 
-    Private Sub kankyo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub kankyo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim AA1 As String = ""
         ' ### 2012.02.14 ###
         maincad.ファイルToolStripMenuItem.Enabled = True

@@ -297,7 +297,7 @@ Partial Public Class kankyo
         Else
             FozonHenkoChk2 = False
         End If
-        KankyoSettei(91) = FozonHenkoChk '20120709
+        KankyoSettei(91) = FozonHenkoChk2 '20120709
 
         If CheckFile保存方法.Checked Then
             FileHozonChk = True
