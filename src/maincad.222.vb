@@ -21,6 +21,8 @@ Partial Public Class maincad
         VERSION = "Ver.2.41"
 
         'ＰＣ台数ファイル（起動台数、起動台数累計）　終了時に１台減らす
+        ' This copy keeps its own numbers: only the first copy autosaves, and its undo file is
+        ' numbered by the running total.
         KidoPCdai = 0
         KidoPCdaiTotalNo = 0
         If Dir(TempPath & "Ta5KidoPCdai.DAT", FileAttribute.Normal) <> "" Then
@@ -30,10 +32,12 @@ Partial Public Class maincad
             KidoPCdaiTotalNo = CInt(LineInput(fileNO))
             FileClose(fileNO)
         End If
+        KidoPCdai = KidoPCdai + 1
+        KidoPCdaiTotalNo = KidoPCdaiTotalNo + 1
         fileNO = FreeFile()
         FileOpen(fileNO, TempPath & "Ta5KidoPCdai.DAT", OpenMode.Output)
-        PrintLine(fileNO, KidoPCdai + 1)
-        PrintLine(fileNO, KidoPCdaiTotalNo + 1)
+        PrintLine(fileNO, KidoPCdai)
+        PrintLine(fileNO, KidoPCdaiTotalNo)
         FileClose(fileNO)
 
         '環境設定の読込　ファイルが無い時は、デフォルトの環境設定
