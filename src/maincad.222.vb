@@ -8,6 +8,7 @@ Partial Public Class maincad
     '　==============================　
     Private Sub maincad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        _tabPageManager = New Module1.TabPageManager(TabControl1)
         '基本フォルダ：ライブラリ＞ドキュメント＞耐震Check5
         KihonFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\耐震Check5"
         If Directory.Exists(KihonFolder) = False Then

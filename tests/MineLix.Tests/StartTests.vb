@@ -1,8 +1,10 @@
 Public Class StartTests
 
     ' The program's start: My.Application's OnCreateMainForm takes My.Forms.maincad, and Run shows it.
+    ' Its Load may warn (no サンプル.dat beside the program): Dialogs answers such boxes.
     <Fact>
     Public Sub MainFormStartsWithItsMenu()
+        Dialogs.Answering()
         Dim f As maincad = My.Forms.maincad
         f.Show()
         Application.DoEvents()
