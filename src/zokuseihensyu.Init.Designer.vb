@@ -377,75 +377,93 @@ Partial Public Class zokuseihensyu
         '
         'Radio基準ＬＵ
         '
+        Me.Radio基準ＬＵ.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio基準ＬＵ.Location = New System.Drawing.Point(4, 16)
         Me.Radio基準ＬＵ.Name = "Radio基準ＬＵ"
         Me.Radio基準ＬＵ.Size = New System.Drawing.Size(38, 18)
         Me.Radio基準ＬＵ.Tag = "8"
         Me.Radio基準ＬＵ.Text = "ＬＵ"
+        Me.Radio基準ＬＵ.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio基準ＣＵ
         '
+        Me.Radio基準ＣＵ.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio基準ＣＵ.Location = New System.Drawing.Point(44, 16)
         Me.Radio基準ＣＵ.Name = "Radio基準ＣＵ"
         Me.Radio基準ＣＵ.Size = New System.Drawing.Size(38, 18)
         Me.Radio基準ＣＵ.Tag = "1"
         Me.Radio基準ＣＵ.Text = "ＣＵ"
+        Me.Radio基準ＣＵ.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio基準ＲＵ
         '
+        Me.Radio基準ＲＵ.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio基準ＲＵ.Location = New System.Drawing.Point(84, 16)
         Me.Radio基準ＲＵ.Name = "Radio基準ＲＵ"
         Me.Radio基準ＲＵ.Size = New System.Drawing.Size(38, 18)
         Me.Radio基準ＲＵ.Tag = "5"
         Me.Radio基準ＲＵ.Text = "ＲＵ"
+        Me.Radio基準ＲＵ.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio基準ＬＭ
         '
+        Me.Radio基準ＬＭ.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio基準ＬＭ.Location = New System.Drawing.Point(4, 34)
         Me.Radio基準ＬＭ.Name = "Radio基準ＬＭ"
         Me.Radio基準ＬＭ.Size = New System.Drawing.Size(38, 18)
         Me.Radio基準ＬＭ.Tag = "3"
         Me.Radio基準ＬＭ.Text = "ＬＭ"
+        Me.Radio基準ＬＭ.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio基準ＣＭ
         '
+        Me.Radio基準ＣＭ.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio基準ＣＭ.Location = New System.Drawing.Point(44, 34)
         Me.Radio基準ＣＭ.Name = "Radio基準ＣＭ"
         Me.Radio基準ＣＭ.Size = New System.Drawing.Size(38, 18)
         Me.Radio基準ＣＭ.Tag = "0"
         Me.Radio基準ＣＭ.Text = "ＣＭ"
+        Me.Radio基準ＣＭ.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio基準ＲＭ
         '
+        Me.Radio基準ＲＭ.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio基準ＲＭ.Location = New System.Drawing.Point(84, 34)
         Me.Radio基準ＲＭ.Name = "Radio基準ＲＭ"
         Me.Radio基準ＲＭ.Size = New System.Drawing.Size(38, 18)
         Me.Radio基準ＲＭ.Tag = "4"
         Me.Radio基準ＲＭ.Text = "ＲＭ"
+        Me.Radio基準ＲＭ.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio基準ＬＤ
         '
+        Me.Radio基準ＬＤ.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio基準ＬＤ.Location = New System.Drawing.Point(4, 52)
         Me.Radio基準ＬＤ.Name = "Radio基準ＬＤ"
         Me.Radio基準ＬＤ.Size = New System.Drawing.Size(38, 18)
         Me.Radio基準ＬＤ.Tag = "7"
         Me.Radio基準ＬＤ.Text = "ＬＤ"
+        Me.Radio基準ＬＤ.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio基準ＣＤ
         '
+        Me.Radio基準ＣＤ.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio基準ＣＤ.Location = New System.Drawing.Point(44, 52)
         Me.Radio基準ＣＤ.Name = "Radio基準ＣＤ"
         Me.Radio基準ＣＤ.Size = New System.Drawing.Size(38, 18)
         Me.Radio基準ＣＤ.Tag = "2"
         Me.Radio基準ＣＤ.Text = "ＣＤ"
+        Me.Radio基準ＣＤ.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio基準ＲＤ
         '
+        Me.Radio基準ＲＤ.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio基準ＲＤ.Location = New System.Drawing.Point(84, 52)
         Me.Radio基準ＲＤ.Name = "Radio基準ＲＤ"
         Me.Radio基準ＲＤ.Size = New System.Drawing.Size(38, 18)
         Me.Radio基準ＲＤ.Tag = "6"
         Me.Radio基準ＲＤ.Text = "ＲＤ"
+        Me.Radio基準ＲＤ.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Panel1
         '
@@ -460,7 +478,7 @@ Partial Public Class zokuseihensyu
         '
         Me.RadioButtonＸ方向.Location = New System.Drawing.Point(0, 0)
         Me.RadioButtonＸ方向.Name = "RadioButtonＸ方向"
-        Me.RadioButtonＸ方向.Size = New System.Drawing.Size(56, 18)
+        Me.RadioButtonＸ方向.Size = New System.Drawing.Size(58, 18)
         Me.RadioButtonＸ方向.Tag = "0"
         Me.RadioButtonＸ方向.Text = "Ｘ方向"
         '
@@ -468,7 +486,7 @@ Partial Public Class zokuseihensyu
         '
         Me.RadioButtonＹ方向.Location = New System.Drawing.Point(58, 0)
         Me.RadioButtonＹ方向.Name = "RadioButtonＹ方向"
-        Me.RadioButtonＹ方向.Size = New System.Drawing.Size(56, 18)
+        Me.RadioButtonＹ方向.Size = New System.Drawing.Size(58, 18)
         Me.RadioButtonＹ方向.Tag = "1"
         Me.RadioButtonＹ方向.Text = "Ｙ方向"
         '
@@ -725,323 +743,403 @@ Partial Public Class zokuseihensyu
         '
         'Radio壁複仕様01
         '
+        Me.Radio壁複仕様01.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様01.Location = New System.Drawing.Point(4, 16)
         Me.Radio壁複仕様01.Name = "Radio壁複仕様01"
         Me.Radio壁複仕様01.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様01.Tag = "0"
         Me.Radio壁複仕様01.Text = "01"
+        Me.Radio壁複仕様01.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様02
         '
+        Me.Radio壁複仕様02.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様02.Location = New System.Drawing.Point(4, 34)
         Me.Radio壁複仕様02.Name = "Radio壁複仕様02"
         Me.Radio壁複仕様02.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様02.Tag = "1"
         Me.Radio壁複仕様02.Text = "02"
+        Me.Radio壁複仕様02.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様03
         '
+        Me.Radio壁複仕様03.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様03.Location = New System.Drawing.Point(4, 52)
         Me.Radio壁複仕様03.Name = "Radio壁複仕様03"
         Me.Radio壁複仕様03.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様03.Tag = "2"
         Me.Radio壁複仕様03.Text = "03"
+        Me.Radio壁複仕様03.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様04
         '
+        Me.Radio壁複仕様04.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様04.Location = New System.Drawing.Point(4, 70)
         Me.Radio壁複仕様04.Name = "Radio壁複仕様04"
         Me.Radio壁複仕様04.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様04.Tag = "3"
         Me.Radio壁複仕様04.Text = "04"
+        Me.Radio壁複仕様04.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様05
         '
+        Me.Radio壁複仕様05.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様05.Location = New System.Drawing.Point(4, 88)
         Me.Radio壁複仕様05.Name = "Radio壁複仕様05"
         Me.Radio壁複仕様05.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様05.Tag = "4"
         Me.Radio壁複仕様05.Text = "05"
+        Me.Radio壁複仕様05.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様06
         '
+        Me.Radio壁複仕様06.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様06.Location = New System.Drawing.Point(4, 106)
         Me.Radio壁複仕様06.Name = "Radio壁複仕様06"
         Me.Radio壁複仕様06.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様06.Tag = "5"
         Me.Radio壁複仕様06.Text = "06"
+        Me.Radio壁複仕様06.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様07
         '
+        Me.Radio壁複仕様07.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様07.Location = New System.Drawing.Point(4, 124)
         Me.Radio壁複仕様07.Name = "Radio壁複仕様07"
         Me.Radio壁複仕様07.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様07.Tag = "6"
         Me.Radio壁複仕様07.Text = "07"
+        Me.Radio壁複仕様07.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様08
         '
+        Me.Radio壁複仕様08.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様08.Location = New System.Drawing.Point(4, 142)
         Me.Radio壁複仕様08.Name = "Radio壁複仕様08"
         Me.Radio壁複仕様08.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様08.Tag = "7"
         Me.Radio壁複仕様08.Text = "08"
+        Me.Radio壁複仕様08.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様09
         '
+        Me.Radio壁複仕様09.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様09.Location = New System.Drawing.Point(4, 160)
         Me.Radio壁複仕様09.Name = "Radio壁複仕様09"
         Me.Radio壁複仕様09.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様09.Tag = "8"
         Me.Radio壁複仕様09.Text = "09"
+        Me.Radio壁複仕様09.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様10
         '
+        Me.Radio壁複仕様10.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様10.Location = New System.Drawing.Point(4, 178)
         Me.Radio壁複仕様10.Name = "Radio壁複仕様10"
         Me.Radio壁複仕様10.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様10.Tag = "9"
         Me.Radio壁複仕様10.Text = "10"
+        Me.Radio壁複仕様10.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様11
         '
+        Me.Radio壁複仕様11.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様11.Location = New System.Drawing.Point(33, 16)
         Me.Radio壁複仕様11.Name = "Radio壁複仕様11"
         Me.Radio壁複仕様11.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様11.Tag = "10"
         Me.Radio壁複仕様11.Text = "11"
+        Me.Radio壁複仕様11.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様12
         '
+        Me.Radio壁複仕様12.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様12.Location = New System.Drawing.Point(33, 34)
         Me.Radio壁複仕様12.Name = "Radio壁複仕様12"
         Me.Radio壁複仕様12.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様12.Tag = "11"
         Me.Radio壁複仕様12.Text = "12"
+        Me.Radio壁複仕様12.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様13
         '
+        Me.Radio壁複仕様13.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様13.Location = New System.Drawing.Point(33, 52)
         Me.Radio壁複仕様13.Name = "Radio壁複仕様13"
         Me.Radio壁複仕様13.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様13.Tag = "12"
         Me.Radio壁複仕様13.Text = "13"
+        Me.Radio壁複仕様13.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様14
         '
+        Me.Radio壁複仕様14.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様14.Location = New System.Drawing.Point(33, 70)
         Me.Radio壁複仕様14.Name = "Radio壁複仕様14"
         Me.Radio壁複仕様14.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様14.Tag = "13"
         Me.Radio壁複仕様14.Text = "14"
+        Me.Radio壁複仕様14.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様15
         '
+        Me.Radio壁複仕様15.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様15.Location = New System.Drawing.Point(33, 88)
         Me.Radio壁複仕様15.Name = "Radio壁複仕様15"
         Me.Radio壁複仕様15.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様15.Tag = "14"
         Me.Radio壁複仕様15.Text = "15"
+        Me.Radio壁複仕様15.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様16
         '
+        Me.Radio壁複仕様16.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様16.Location = New System.Drawing.Point(33, 106)
         Me.Radio壁複仕様16.Name = "Radio壁複仕様16"
         Me.Radio壁複仕様16.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様16.Tag = "15"
         Me.Radio壁複仕様16.Text = "16"
+        Me.Radio壁複仕様16.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様17
         '
+        Me.Radio壁複仕様17.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様17.Location = New System.Drawing.Point(33, 124)
         Me.Radio壁複仕様17.Name = "Radio壁複仕様17"
         Me.Radio壁複仕様17.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様17.Tag = "16"
         Me.Radio壁複仕様17.Text = "17"
+        Me.Radio壁複仕様17.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様18
         '
+        Me.Radio壁複仕様18.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様18.Location = New System.Drawing.Point(33, 142)
         Me.Radio壁複仕様18.Name = "Radio壁複仕様18"
         Me.Radio壁複仕様18.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様18.Tag = "17"
         Me.Radio壁複仕様18.Text = "18"
+        Me.Radio壁複仕様18.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様19
         '
+        Me.Radio壁複仕様19.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様19.Location = New System.Drawing.Point(33, 160)
         Me.Radio壁複仕様19.Name = "Radio壁複仕様19"
         Me.Radio壁複仕様19.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様19.Tag = "18"
         Me.Radio壁複仕様19.Text = "19"
+        Me.Radio壁複仕様19.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様20
         '
+        Me.Radio壁複仕様20.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様20.Location = New System.Drawing.Point(33, 178)
         Me.Radio壁複仕様20.Name = "Radio壁複仕様20"
         Me.Radio壁複仕様20.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様20.Tag = "19"
         Me.Radio壁複仕様20.Text = "20"
+        Me.Radio壁複仕様20.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様A
         '
+        Me.Radio壁複仕様A.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様A.Location = New System.Drawing.Point(62, 16)
         Me.Radio壁複仕様A.Name = "Radio壁複仕様A"
         Me.Radio壁複仕様A.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様A.Tag = "20"
         Me.Radio壁複仕様A.Text = "A"
+        Me.Radio壁複仕様A.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様B
         '
+        Me.Radio壁複仕様B.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様B.Location = New System.Drawing.Point(62, 34)
         Me.Radio壁複仕様B.Name = "Radio壁複仕様B"
         Me.Radio壁複仕様B.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様B.Tag = "21"
         Me.Radio壁複仕様B.Text = "B"
+        Me.Radio壁複仕様B.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様C
         '
+        Me.Radio壁複仕様C.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様C.Location = New System.Drawing.Point(62, 52)
         Me.Radio壁複仕様C.Name = "Radio壁複仕様C"
         Me.Radio壁複仕様C.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様C.Tag = "22"
         Me.Radio壁複仕様C.Text = "C"
+        Me.Radio壁複仕様C.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様D
         '
+        Me.Radio壁複仕様D.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様D.Location = New System.Drawing.Point(62, 70)
         Me.Radio壁複仕様D.Name = "Radio壁複仕様D"
         Me.Radio壁複仕様D.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様D.Tag = "23"
         Me.Radio壁複仕様D.Text = "D"
+        Me.Radio壁複仕様D.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様E
         '
+        Me.Radio壁複仕様E.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様E.Location = New System.Drawing.Point(62, 88)
         Me.Radio壁複仕様E.Name = "Radio壁複仕様E"
         Me.Radio壁複仕様E.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様E.Tag = "24"
         Me.Radio壁複仕様E.Text = "E"
+        Me.Radio壁複仕様E.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様F
         '
+        Me.Radio壁複仕様F.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様F.Location = New System.Drawing.Point(62, 106)
         Me.Radio壁複仕様F.Name = "Radio壁複仕様F"
         Me.Radio壁複仕様F.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様F.Tag = "25"
         Me.Radio壁複仕様F.Text = "F"
+        Me.Radio壁複仕様F.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様G
         '
+        Me.Radio壁複仕様G.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様G.Location = New System.Drawing.Point(62, 124)
         Me.Radio壁複仕様G.Name = "Radio壁複仕様G"
         Me.Radio壁複仕様G.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様G.Tag = "26"
         Me.Radio壁複仕様G.Text = "G"
+        Me.Radio壁複仕様G.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様H
         '
+        Me.Radio壁複仕様H.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様H.Location = New System.Drawing.Point(62, 142)
         Me.Radio壁複仕様H.Name = "Radio壁複仕様H"
         Me.Radio壁複仕様H.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様H.Tag = "27"
         Me.Radio壁複仕様H.Text = "H"
+        Me.Radio壁複仕様H.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様I
         '
+        Me.Radio壁複仕様I.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様I.Location = New System.Drawing.Point(62, 160)
         Me.Radio壁複仕様I.Name = "Radio壁複仕様I"
         Me.Radio壁複仕様I.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様I.Tag = "28"
         Me.Radio壁複仕様I.Text = "I"
+        Me.Radio壁複仕様I.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様J
         '
+        Me.Radio壁複仕様J.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様J.Location = New System.Drawing.Point(62, 178)
         Me.Radio壁複仕様J.Name = "Radio壁複仕様J"
         Me.Radio壁複仕様J.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様J.Tag = "29"
         Me.Radio壁複仕様J.Text = "J"
+        Me.Radio壁複仕様J.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様K
         '
+        Me.Radio壁複仕様K.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様K.Location = New System.Drawing.Point(91, 16)
         Me.Radio壁複仕様K.Name = "Radio壁複仕様K"
         Me.Radio壁複仕様K.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様K.Tag = "30"
         Me.Radio壁複仕様K.Text = "K"
+        Me.Radio壁複仕様K.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様L
         '
+        Me.Radio壁複仕様L.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様L.Location = New System.Drawing.Point(91, 34)
         Me.Radio壁複仕様L.Name = "Radio壁複仕様L"
         Me.Radio壁複仕様L.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様L.Tag = "31"
         Me.Radio壁複仕様L.Text = "L"
+        Me.Radio壁複仕様L.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様M
         '
+        Me.Radio壁複仕様M.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様M.Location = New System.Drawing.Point(91, 52)
         Me.Radio壁複仕様M.Name = "Radio壁複仕様M"
         Me.Radio壁複仕様M.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様M.Tag = "32"
         Me.Radio壁複仕様M.Text = "M"
+        Me.Radio壁複仕様M.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様N
         '
+        Me.Radio壁複仕様N.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様N.Location = New System.Drawing.Point(91, 70)
         Me.Radio壁複仕様N.Name = "Radio壁複仕様N"
         Me.Radio壁複仕様N.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様N.Tag = "33"
         Me.Radio壁複仕様N.Text = "N"
+        Me.Radio壁複仕様N.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様O
         '
+        Me.Radio壁複仕様O.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様O.Location = New System.Drawing.Point(91, 88)
         Me.Radio壁複仕様O.Name = "Radio壁複仕様O"
         Me.Radio壁複仕様O.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様O.Tag = "34"
         Me.Radio壁複仕様O.Text = "O"
+        Me.Radio壁複仕様O.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様P
         '
+        Me.Radio壁複仕様P.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様P.Location = New System.Drawing.Point(91, 106)
         Me.Radio壁複仕様P.Name = "Radio壁複仕様P"
         Me.Radio壁複仕様P.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様P.Tag = "35"
         Me.Radio壁複仕様P.Text = "P"
+        Me.Radio壁複仕様P.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様Q
         '
+        Me.Radio壁複仕様Q.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様Q.Location = New System.Drawing.Point(91, 124)
         Me.Radio壁複仕様Q.Name = "Radio壁複仕様Q"
         Me.Radio壁複仕様Q.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様Q.Tag = "36"
         Me.Radio壁複仕様Q.Text = "Q"
+        Me.Radio壁複仕様Q.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様R
         '
+        Me.Radio壁複仕様R.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様R.Location = New System.Drawing.Point(91, 142)
         Me.Radio壁複仕様R.Name = "Radio壁複仕様R"
         Me.Radio壁複仕様R.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様R.Tag = "37"
         Me.Radio壁複仕様R.Text = "R"
+        Me.Radio壁複仕様R.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様S
         '
+        Me.Radio壁複仕様S.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様S.Location = New System.Drawing.Point(91, 160)
         Me.Radio壁複仕様S.Name = "Radio壁複仕様S"
         Me.Radio壁複仕様S.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様S.Tag = "38"
         Me.Radio壁複仕様S.Text = "S"
+        Me.Radio壁複仕様S.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Radio壁複仕様T
         '
+        Me.Radio壁複仕様T.Appearance = System.Windows.Forms.Appearance.Button
         Me.Radio壁複仕様T.Location = New System.Drawing.Point(91, 178)
         Me.Radio壁複仕様T.Name = "Radio壁複仕様T"
         Me.Radio壁複仕様T.Size = New System.Drawing.Size(29, 18)
         Me.Radio壁複仕様T.Tag = "39"
         Me.Radio壁複仕様T.Text = "T"
+        Me.Radio壁複仕様T.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'Group接合部仕様
         '
@@ -1652,7 +1750,7 @@ Partial Public Class zokuseihensyu
         Me.Group部屋種類.Controls.Add(Me.RadioButton13)
         Me.Group部屋種類.Location = New System.Drawing.Point(255, 184)
         Me.Group部屋種類.Name = "Group部屋種類"
-        Me.Group部屋種類.Size = New System.Drawing.Size(140, 110)
+        Me.Group部屋種類.Size = New System.Drawing.Size(94, 110)
         Me.Group部屋種類.Text = "部屋種類"
         Me.Group部屋種類.Visible = False
         '
@@ -1660,7 +1758,7 @@ Partial Public Class zokuseihensyu
         '
         Me.RadioButton9.Location = New System.Drawing.Point(6, 16)
         Me.RadioButton9.Name = "RadioButton9"
-        Me.RadioButton9.Size = New System.Drawing.Size(128, 18)
+        Me.RadioButton9.Size = New System.Drawing.Size(82, 18)
         Me.RadioButton9.Tag = "3"
         Me.RadioButton9.Text = "矩形"
         '
@@ -1668,7 +1766,7 @@ Partial Public Class zokuseihensyu
         '
         Me.RadioButton10.Location = New System.Drawing.Point(6, 34)
         Me.RadioButton10.Name = "RadioButton10"
-        Me.RadioButton10.Size = New System.Drawing.Size(128, 18)
+        Me.RadioButton10.Size = New System.Drawing.Size(82, 18)
         Me.RadioButton10.Tag = "4"
         Me.RadioButton10.Text = "三角1"
         '
@@ -1676,7 +1774,7 @@ Partial Public Class zokuseihensyu
         '
         Me.RadioButton11.Location = New System.Drawing.Point(6, 52)
         Me.RadioButton11.Name = "RadioButton11"
-        Me.RadioButton11.Size = New System.Drawing.Size(128, 18)
+        Me.RadioButton11.Size = New System.Drawing.Size(82, 18)
         Me.RadioButton11.Tag = "5"
         Me.RadioButton11.Text = "三角2"
         '
@@ -1684,7 +1782,7 @@ Partial Public Class zokuseihensyu
         '
         Me.RadioButton12.Location = New System.Drawing.Point(6, 70)
         Me.RadioButton12.Name = "RadioButton12"
-        Me.RadioButton12.Size = New System.Drawing.Size(128, 18)
+        Me.RadioButton12.Size = New System.Drawing.Size(82, 18)
         Me.RadioButton12.Tag = "6"
         Me.RadioButton12.Text = "三角3"
         '
@@ -1692,7 +1790,7 @@ Partial Public Class zokuseihensyu
         '
         Me.RadioButton13.Location = New System.Drawing.Point(6, 88)
         Me.RadioButton13.Name = "RadioButton13"
-        Me.RadioButton13.Size = New System.Drawing.Size(128, 18)
+        Me.RadioButton13.Size = New System.Drawing.Size(82, 18)
         Me.RadioButton13.Tag = "7"
         Me.RadioButton13.Text = "三角4"
         '
