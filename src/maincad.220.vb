@@ -332,19 +332,30 @@ Partial Public Class maincad
     ''' <summary>
     ''' 階別の面積：下の階の側端部分に入る上の階の床面積（㎡）。JusikuKaiMenseki1 の行 0 は１階の帯に入る２階、
     ''' 行 1 は１階の帯に入る３階、JusikuKaiMenseki2 の行 0 は２階の帯に入る３階の床。列は帯（0～3）。
+    ''' あわせて各階の帯に入るその階の床（バルコニーと属性 2 を除く）を TakakuMenseki、JusokuTakakuMenseki に、
+    ''' 小屋裏とバルコニーを加えた帯の床面積（直接入力の時は MaxKaberituMenseki）を MaxTakakuMenseki に出す。
     ''' </summary>
     Private Sub JusokuKAIBETUMenseki()
-        Dim i, j, Syu As Integer
+        Dim i, j, g, Syu As Integer
         Dim Px(), Py() As Double
-        Dim WMen(3, 3) As Object
         For i = 0 To 1
             For j = 0 To 3
                 JusikuKaiMenseki1(i, j) = 0
                 JusikuKaiMenseki2(i, j) = 0
             Next j
         Next i
+        For i = 0 To 3
+            For j = 0 To 3
+                TakakuMenseki(i, j) = 0
+            Next j
+        Next i
         For Each Syu In New Integer() {2, 5}
             For i = 1 To Math.Max(Kaku4Count, Kaku3Count)
+                For g = 1 To 3
+                    If JusokuJiKaiYuka(Syu, g, i) AndAlso JusokuZukei(Syu, g, i, False, Px, Py) Then
+                        JusokuObiKasan(Px, Py, g, 1, TakakuMenseki, g)
+                    End If
+                Next g
                 If JusokuZukei(Syu, 2, i, False, Px, Py) Then
                     JusokuObiKasan(Px, Py, 1, 1, JusikuKaiMenseki1, 0)
                 End If
@@ -360,7 +371,46 @@ Partial Public Class maincad
                 JusikuKaiMenseki2(i, j) = Fix(JusikuKaiMenseki2(i, j) * 100) / 100
             Next j
         Next i
+
+        '帯の床面積：ＤＦ壁率比面積表示と同じく、１階は上の階の小屋裏（TA1）、２階は３階の小屋裏（TA2）も加える
+        For i = 0 To 3
+            For j = 0 To 3
+                TakakuMenseki(i, j) = Fix(TakakuMenseki(i, j) * 100) / 100
+                JusokuTakakuMenseki(i, j) = TakakuMenseki(i, j)
+                If TyokuKaberituMensekiChk = True Then
+                    MaxTakakuMenseki(i, j) = MaxKaberituMenseki(i, j)
+                ElseIf i = 0 Then
+                    MaxTakakuMenseki(i, j) = 0
+                Else
+                    If JusokuChk Then
+                        MaxTakakuMenseki(i, j) = TakakuMenseki(i, j) + JusikuKoyaMenseki(i, j) + JusikuBalMenseki(i, j)
+                    Else
+                        MaxTakakuMenseki(i, j) = JusokuTakakuMenseki(i, j) + JusikuKoyaMenseki(i, j) + JusikuBalMenseki(i, j)
+                    End If
+                    If i = 1 Then
+                        MaxTakakuMenseki(i, j) = MaxTakakuMenseki(i, j) + Fix(JusikuKoyaMensekiTA1(2, j) * 100) / 100 + Fix(JusikuKoyaMensekiTA1(3, j) * 100) / 100
+                    ElseIf i = 2 Then
+                        MaxTakakuMenseki(i, j) = MaxTakakuMenseki(i, j) + Fix(JusikuKoyaMensekiTA2(3, j) * 100) / 100
+                    End If
+                    MaxTakakuMenseki(i, j) = Fix(MaxTakakuMenseki(i, j) * 100 + 0.5) / 100
+                End If
+            Next j
+        Next i
     End Sub
+
+    ''' <summary>
+    ''' 種別 Syu・階 Kai・図形番号 No の床が、その階の帯の床面積に入るか：バルコニー（"Bal"、JusikuBalMenseki が
+    ''' 0.4 倍で数える）と属性 2（考慮しない床）は入らない。
+    ''' </summary>
+    Private Function JusokuJiKaiYuka(ByVal Syu As Integer, ByVal Kai As Integer, ByVal No As Integer) As Boolean
+        Dim j As Integer
+        For j = 1 To LineCount
+            If CadData(j, 0) = Syu And CadData(j, 8) = Kai And CadData(j, 9) = No Then
+                Return Trim(CStr(CadData(j, 5))) <> "Bal" And Val(CadData(j, 15)) <> 2
+            End If
+        Next j
+        Return False
+    End Function
 
     ''' <summary>
     ''' 種別 Syu・階 Kai・図形番号 No の辺をつないで頂点の順に並べる（四角形の辺は左右下上の順に入っていて

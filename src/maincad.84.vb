@@ -17,6 +17,7 @@ Partial Public Class maincad
         JusokuBalconyMenseki()
         JusokuKoyauraMenseki()
         JusokuKAIBETUMenseki() '// 2016/4/11 構造体対応
+        JusokuKabeRyoSantei()
 
         ' Floor 1 is not computed when KonKozoWarimasi is 1.2. The floor-count exits sit inside
         ' the Else, so they only run for a floor that was computed.
