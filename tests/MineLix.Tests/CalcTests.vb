@@ -23,27 +23,35 @@ Public Class CalcTests
         CadData(n, 16) = 1 : CadData(n, 18) = 1 : CadData(n, 20) = 0 : CadData(n, 21) = 0 : CadData(n, 23) = 0
     End Sub
 
-    <Fact>
-    Public Sub 二階建ての床面積_必要耐力_壁量_偏心率()
+    ' 二階建て：１階 7280×5460、２階 3640×5460（x 0～3640）。１階の壁は倍率 2.0、長さ 1820 が各方向２枚
+    Private Shared Function Plan(keisan As Integer) As maincad
         Array.Clear(CadData, 0, CadData.Length)
         Dim n = 0
         Yuka(n, 1, 1, 7280, 5460)            ' 39.7488 ㎡
         Yuka(n, 2, 2, 3640, 5460)            ' 19.8744 ㎡
         Kabe(n, 1, 0, 0, 1820, 0) : Kabe(n, 1, 0, 5460, 1820, 5460)
         Kabe(n, 1, 0, 0, 0, 1820) : Kabe(n, 1, 7280, 0, 7280, 1820)
-        LineCount = n
-        TaiShindan = 1 : TairyokuKeisan = 2 : TaiShindanKOHO = 2 : Kaidate = 1 : YaneSyurui = 0 : TasetuTiku = 1
+        LineCount = n : Kaku4Count = 2 : Kaku3Count = 0
+        TaiShindan = 1 : TairyokuKeisan = keisan : TaiShindanKOHO = 2 : Kaidate = 1 : YaneSyurui = 0 : TasetuTiku = 1
         KonKozoWarimasi = 1 : JisinTiikiKeisu = 1 : Kouzoutai = 1 : JibanBairitu = 1 : SekisetuHukasa = 0
         For i = 0 To 3 : DfTanpenWarimasi(i) = 0 : Next
         HituyouTairyokuChk = False : YukamensekiKoryoChk = False : TyokuYukaMensekiChk = False
         YaneJuryo = 1 : YukaJuryo = 1 : KisoBunRui = 1 : KaikoKijunTairyokuChk = 0 : JokaiChk1 = False
         DanperUMUchk = False : Danper2UMUchk = False : WWWRekaTeigen = 1 : RekkaHokyoChk = False
         WYukaSiyo = 1 : WYukaSiyoHukinuke = False : KyoyoHensinRitu = 0.15
+        RyakuHituyoTairyoku = False : Jusoku31Chk = False : TyokuKaberituMensekiChk = False : SonotaTrykChk = False
+        Return New maincad()
+    End Function
 
-        Dim f As New maincad()
+    Private Shared Sub Santei(f As maincad)
         For Each m In {"YukaMensekiSantei", "KabeRyoSantei"}
             GetType(maincad).GetMethod(m, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
         Next
+    End Sub
+
+    <Fact>
+    Public Sub 二階建ての床面積_必要耐力_壁量_偏心率()
+        Santei(Plan(2))
 
         ' 100 倍の 3974.88、1987.44 を 0.9 切上げ：39.75、19.88
         Assert.Equal(39.75, CDbl(SumYukaMenseki(1)), 2)
@@ -60,6 +68,28 @@ Public Class CalcTests
         ' ねじり剛性 (3.64×(2.729²+2.731²) + 3.64×(3.639²+3.641²)) の弾力半径 4.549、Ey = 606/4.549 → 0.133
         Assert.Equal(0.133, CDbl(HensinRituYK(1)), 3)
         Assert.Equal(0.28, Fix(HanteiKabeRyoXK(1) * 100 / HituyoTairyoku(1) + 0.01) / 100, 2)
+    End Sub
+
+    <Fact>
+    Public Sub 四分割法の充足率と配置低減()
+        Dim f = Plan(3)
+        Dim n As Integer = LineCount
+        Kabe(n, 1, 7280, 1820, 7280, 3640) : LineCount = n
+        Santei(f)
+
+        ' １階の帯：Ｘ 0～1820・5460～7280、Ｙ 0～1365・4095～5460、各 9.9372 ㎡→9.93
+        Assert.Equal(9.93, CDbl(MaxTakakuMenseki(1, 0)), 2)
+        ' 左の帯には２階が載る：0.50×1.3＝0.65×9.93＝6.454、右は平家 0.28×1.3＝0.364×9.93＝3.614
+        Assert.Equal(6.454, CDbl(HituyoKabe1P4Y(1, 0)), 3)
+        Assert.Equal(3.614, CDbl(HituyoKabe1P4Y(1, 1)), 3)
+        ' 左 3.64/6.454→0.56、右 7.28/3.614→2.01
+        Assert.Equal(0.56, CDbl(JusokuRituY(1, 0)), 2)
+        Assert.Equal(2.01, CDbl(JusokuRituY(1, 1)), 2)
+        ' 0.56/2.01 < 0.5：(0.56＋2.01)/(2×2.01)＝0.639。Ｘは上下とも 0.56 で低減なし
+        Assert.Equal(0.639, CDbl(HaitiTeigenY(1)), 3)
+        Assert.Equal(1.0, CDbl(HaitiTeigenX(1)), 3)
+        ' 評点Ｙ：10.92×0.639＝6.97、6.97/25.84→0.26
+        Assert.Equal("0.26", f.Label評1階Y点.Text)
     End Sub
 
     <Fact>
