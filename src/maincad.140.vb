@@ -23,7 +23,7 @@ Partial Public Class maincad
             GoTo ENDTEXT
         End If
 
-        If WorkStyle = 0 Or WorkStyle = 3 Or WorkStyle = 5 Or WorkStyle = 6 Or WorkStyle = 7 Then
+        If WorkStyle = 0 Or WorkStyle = 3 Or WorkStyle = 5 Or WorkStyle = 6 Or WorkStyle = 7 Or WorkStyle = 35 Then
             If CopyMoveChk = 1 Then
                 ' CadData rows use columns 0 to 38. Row WorkLine is restored from row 1 of
                 ' ItijiData.
@@ -124,11 +124,11 @@ Partial Public Class maincad
             End If
 SEIRI:
             DataSeiri()
-        ElseIf WorkStyle >= 8 And WorkStyle <= 17 Or WorkStyle >= 38 And WorkStyle <= 47 Or WorkStyle >= 49 And WorkStyle <= 68 Then
+        ElseIf WorkStyle >= 8 And WorkStyle <= 17 Or WorkStyle >= 38 And WorkStyle <= 48 Or WorkStyle >= 49 And WorkStyle <= 68 Then
 
 
-            ' In these styles only a single type 4 or 41 row is undone.
-            If CadData(LineCount, 0) = 4 Or CadData(LineCount, 0) = 41 Then
+            ' In these styles only a single type 4, 41 or 201 row is undone.
+            If CadData(LineCount, 0) = 4 Or CadData(LineCount, 0) = 41 Or CadData(LineCount, 0) = 201 Then
                 For j = 0 To 38
                     CadData(LineCount, j) = 0
                 Next

@@ -207,6 +207,7 @@ Partial Public Class maincad
                 ItijiData(1, I) = CadData(WorkLine, I)
                 CadData(WorkLine, I) = 0
             Next I
+            ItijiDataCount = 1
         ElseIf WorkSentakuSyile = 11 Then
 
             If CadData(WorkLine, 0) = 1 Then
@@ -282,6 +283,7 @@ Partial Public Class maincad
                 ItijiData(1, I) = CadData(WorkLine, I)
                 CadData(WorkLine, I) = 0
             Next I
+            ItijiDataCount = 1
             GoTo TansenSakujoEnd
         ElseIf WorkSentakuSyile = 0 Then
             If CadData(WorkLine, 0) = 1 Then
