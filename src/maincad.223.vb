@@ -248,7 +248,7 @@ Partial Public Class maincad
                             LineCount = LineCount + WorkCount
                             WorkKabeLineCount = WorkCount
                             '続けて複写する場合は、今の位置から
-                            PX1 = WX : PY1 = WY
+                            Call SitenSettei(oX, oY)
                             ToolStripStatusLabel1.Text = "　複写先を左クリック　終了は、右クリック"
                             Call GamenSaihyoji()
                         End If
