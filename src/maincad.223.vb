@@ -343,14 +343,17 @@ Partial Public Class maincad
                     If Not LineCountKakunin(1) Then Exit Sub
                     LineCount = LineCount + 1
                     If WorkStyle = 32 Then
-                        '角点から、X方向とY方向へオフセットした２点を結ぶ
+                        '角点から、X方向とY方向へ火打の長さだけ離れた２点を結ぶ（HiutiNO 1:右上 2:左上 3:左下 4:右下）
+                        d = OsetHiuti(0)
+                        t = OsetHiuti(1)
+                        If HiutiNO = 2 Or HiutiNO = 3 Then d = -d
+                        If HiutiNO = 3 Or HiutiNO = 4 Then t = -t
                         CadData(LineCount, 0) = 12
-                        CadData(LineCount, 1) = Int((WX + OsetHiuti(0)) * 10 + 0.1) / 10
+                        CadData(LineCount, 1) = Int((WX + d) * 10 + 0.1) / 10
                         CadData(LineCount, 2) = Int(WY * 10 + 0.1) / 10
                         CadData(LineCount, 3) = Int(WX * 10 + 0.1) / 10
-                        CadData(LineCount, 4) = Int((WY + OsetHiuti(1)) * 10 + 0.1) / 10
+                        CadData(LineCount, 4) = Int((WY + t) * 10 + 0.1) / 10
                         CadData(LineCount, 7) = 25
-                        CadData(LineCount, 9) = HiutiSyurui
                     Else
                         CadData(LineCount, 0) = 200
                         CadData(LineCount, 1) = Int(WX * 10 + 0.1) / 10
@@ -360,12 +363,12 @@ Partial Public Class maincad
                         CadData(LineCount, 10) = DanperNo
                     End If
                     CadData(LineCount, 8) = Kaisu
-                    drawFlag = False
                     HozonCHK = True
                     CopyMoveChk = 0
+                    ToolStrip戻る.Enabled = True
+                    戻るToolStripMenuItem.Enabled = True
+                    'OffsetBordを閉じるまで、同じ火打・金具を続けて置く
                     Call GamenSaihyoji()
-                    '次の火打・金具を選ぶ
-                    If WorkStyle = 32 Then Call OffSetBordHyoji() Else Call SeisinKanamonoInput()
 
                 ElseIf WorkStyle = 35 Then
                     '*****数値入力
@@ -776,9 +779,8 @@ Partial Public Class maincad
                         '指した線の解除
                         drawFlag = False
                     Else
-                        '*****平行複写・火打・制震金具の終了
+                        '*****平行複写・火打・制震金具の終了（OffsetBordを閉じて選択へ）
                         drawFlag = False
-                        HeikoHukusyaChk = True
                         If WorkStyle = 36 Then Call SeisinKanamonoInput() Else Call OffSetBordHyoji()
                     End If
 
