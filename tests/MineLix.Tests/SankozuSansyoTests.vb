@@ -1,6 +1,3 @@
-Imports System.Windows.Forms
-Imports Xunit
-
 ' SankozuSansyo as maincad opens it: Sankozu and the figures are set the way the calling routine
 ' leaves them, then the sheet is created and shown so that its own Load fills it.
 Public Class SankozuSansyoTests
@@ -21,19 +18,6 @@ Public Class SankozuSansyoTests
         Application.DoEvents()
     End Sub
 
-    ' Clicks a button whose handler shows message boxes, closing each box as it comes up.
-    Private Shared Sub ClickClosingBoxes(b As Button)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each box In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                                   box.Close()
-                               Next
-                           End Sub
-        t.Start()
-        b.PerformClick()
-        t.Dispose()
-    End Sub
-
     <Fact>
     Public Sub Mode2_設定StoresTheFieldsAndTheyComeBackOnReopening()
         HokokusyoBango = 1 : TaiShindanKOHO = 1
@@ -42,8 +26,9 @@ Public Class SankozuSansyoTests
         f.Text調査申込氏名.Text = "耐震　太郎"
         f.Check調査図面１.Checked = True
         f.Radio調査軸接合１１.Checked = True        ' its handler opens GroupBox29 with ２４ chosen
-        ClickClosingBoxes(f.Button上書保存)
-        Shut(f)
+        Dialogs.Answering()
+        f.Button上書保存.PerformClick()            ' 設定, then Yes to 終了 closes the sheet
+        Application.DoEvents()
 
         Dim g = Open(2)
         Assert.Equal("耐震　太郎", g.Text調査申込氏名.Text)
