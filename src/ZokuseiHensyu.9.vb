@@ -157,10 +157,12 @@ Partial Public Class zokuseihensyu
     End Sub
 
     ''' <summary>
-    ''' Keeps the position in this mode's KoFormSettei row while the form is moved, in the rows
-    ''' FormClosing uses.
+    ''' Keeps the position in this mode's KoFormSettei row, the rows FormClosing uses, when the user
+    ''' moves the open form. Load places the form from those rows one coordinate at a time, before
+    ''' the form is active, so its moves are not kept.
     ''' </summary>
     Private Sub zokuseihensyu_Move(sender As Object, e As EventArgs) Handles Me.Move
+        If Form.ActiveForm IsNot Me Then Exit Sub
         If WorkSentakuSyile = 1 Then
             KoFormSettei(1, 0) = Me.Left
             KoFormSettei(1, 1) = Me.Top
