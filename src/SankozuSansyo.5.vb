@@ -41,7 +41,7 @@ Partial Public Class SankozuSansyo
     ''' Choosing 11 opens GroupBox29 with 24 preselected. Choosing 12 or 13 closes it and clears 21
     ''' to 24.
     ''' </summary>
-    Private Sub Radio調査軸接合_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Radio調査軸接合_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio調査軸接合１３.CheckedChanged, Radio調査軸接合１２.CheckedChanged, Radio調査軸接合１１.CheckedChanged
         HozonCHK = True
         ' The branches test each button's Checked state, not the sender. A move between buttons
         ' can therefore run this twice, once for the button turning off and once for the one
@@ -86,7 +86,7 @@ Partial Public Class SankozuSansyo
     ''' Only 1 and 2 are tested. With neither checked, nothing but HozonCHK changes and the size
     ''' boxes keep their current state.
     ''' </summary>
-    Private Sub Radio調査吹抜_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Radio調査吹抜_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Radio調査吹抜２.CheckedChanged, Radio調査吹抜１.CheckedChanged
         HozonCHK = True
         If Radio調査吹抜１.Checked = True Then
             Text調査吹抜縦.Enabled = True
@@ -609,6 +609,31 @@ Partial Public Class SankozuSansyo
             Check老朽内存７２.Enabled = False
             Check老朽内存７３.Enabled = False
         End If
+    End Sub
+
+    '存在部位のチェックを外す（各部位の事象は、部位のCheckedChangedで外れる）
+    Private Sub Button存在部位クリア_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button存在部位クリア.Click
+        Check老朽外存１０.Checked = False
+        Check老朽外存２０.Checked = False
+        Check老朽外存３０.Checked = False
+        Check老朽外存４０.Checked = False
+        Check老朽外存５０.Checked = False
+        Check老朽外存６０.Checked = False
+        Check老朽外存７０.Checked = False
+        Check老朽外存８０.Checked = False
+        Check老朽外存９０.Checked = False
+        Check老朽Ｂ存１０.Checked = False
+        Check老朽Ｂ存２０.Checked = False
+        Check老朽Ｂ存３０.Checked = False
+        Check老朽Ｂ存４０.Checked = False
+        Check老朽Ｂ存５０.Checked = False
+        Check老朽内存１０.Checked = False
+        Check老朽内存２０.Checked = False
+        Check老朽内存３０.Checked = False
+        Check老朽内存４０.Checked = False
+        Check老朽内存５０.Checked = False
+        Check老朽内存６０.Checked = False
+        Check老朽内存７０.Checked = False
     End Sub
 
 End Class
