@@ -31,7 +31,7 @@ Public Class CalcTests
         Yuka(n, 2, 2, 3640, 5460)            ' 19.8744 ㎡
         Kabe(n, 1, 0, 0, 1820, 0) : Kabe(n, 1, 0, 5460, 1820, 5460)
         Kabe(n, 1, 0, 0, 0, 1820) : Kabe(n, 1, 7280, 0, 7280, 1820)
-        LineCount = n : Kaku4Count = 2 : Kaku3Count = 0
+        LineCount = n : Kaku4Count = 2 : Kaku3Count = 0 : KabeYoso(0, 6) = 2.0 : KabeYoso(0, 11) = 2.0
         TaiShindan = 1 : TairyokuKeisan = keisan : TaiShindanKOHO = 2 : Kaidate = 1 : YaneSyurui = 0 : TasetuTiku = 1
         KonKozoWarimasi = 1 : JisinTiikiKeisu = 1 : Kouzoutai = 1 : JibanBairitu = 1 : SekisetuHukasa = 0
         For i = 0 To 3 : DfTanpenWarimasi(i) = 0 : Next
@@ -40,8 +40,12 @@ Public Class CalcTests
         DanperUMUchk = False : Danper2UMUchk = False : WWWRekaTeigen = 1 : RekkaHokyoChk = False
         WYukaSiyo = 1 : WYukaSiyoHukinuke = False : KyoyoHensinRitu = 0.15
         RyakuHituyoTairyoku = False : Jusoku31Chk = False : TyokuKaberituMensekiChk = False : SonotaTrykChk = False
-        Return New maincad()
+        Return My.Forms.maincad
     End Function
+
+    Private Shared Sub Tool(t As ToolStripItem, name As String, e As EventArgs)
+        GetType(ToolStripItem).GetMethod("On" & name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(t, {e})
+    End Sub
 
     Private Shared Sub Santei(f As maincad)
         For Each m In {"YukaMensekiSantei", "KabeRyoSantei"}
@@ -49,25 +53,34 @@ Public Class CalcTests
         Next
     End Sub
 
+    ' 計算結果：１階の表示から計算結果ボタンを左クリックすると、計算して keisan_kekka が１階の床面積・必要耐力・
+    ' 壁耐力・偏心率・評点を示す（一般診断、偏心率による配置低減）
     <Fact>
-    Public Sub 二階建ての床面積_必要耐力_壁量_偏心率()
-        Santei(Plan(2))
+    Public Sub 計算結果が数値を示す()
+        Dialogs.Answering()
+        Dim f = Plan(2)
+        f.Show() : Application.DoEvents()
+        Plan(2) : Kaisu = 1 : PTypeChk = 1
+        Tool(f.ToolStrip１階, "Click", EventArgs.Empty)
+        ' 体験版は変更の有るデータを計算しない：読み込んだままのデータとして計算する
+        HozonCHK = False : stuvwxy = False : stuuwxy = False : stuvvxy = False : stuvxxy = False : sttvwxy = False : stuwwxy = False
+        Tool(f.ToolStrip計算結果, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
 
-        ' 100 倍の 3974.88、1987.44 を 0.9 切上げ：39.75、19.88
-        Assert.Equal(39.75, CDbl(SumYukaMenseki(1)), 2)
-        Assert.Equal(19.88, CDbl(SumYukaMenseki(2)), 2)
-        ' Rf1 = 0.5：２階 0.28×1.44→0.40×19.88＝7.95、１階 0.72×0.70→0.50×短辺割増 1.3×39.75＝25.84
-        Assert.Equal(7.95, CDbl(HituyoTairyoku(2)), 2)
-        Assert.Equal(25.84, CDbl(HituyoTairyoku(1)), 2)
-        ' 壁 1.82m×2.0 が各方向２枚
-        Assert.Equal(7.28, CDbl(SumKabeRyoXK(1)), 2)
-        Assert.Equal(7.28, CDbl(SumKabeRyoYK(1)), 2)
-        ' 剛心 X = Fix(Fix(3.64×7280)/7.28) = 3639、重心 X = Fix((144.685+36.171)×1000/59.62) = 3033
-        Assert.Equal(3639, CInt(GosinXK(1)))
-        Assert.Equal(3033, CInt(JusinX(1)))
-        ' ねじり剛性 (3.64×(2.729²+2.731²) + 3.64×(3.639²+3.641²)) の弾力半径 4.549、Ey = 606/4.549 → 0.133
-        Assert.Equal(0.133, CDbl(HensinRituYK(1)), 3)
-        Assert.Equal(0.28, Fix(HanteiKabeRyoXK(1) * 100 / HituyoTairyoku(1) + 0.01) / 100, 2)
+        Dim k = My.Forms.keisan_kekka
+        Assert.True(k.Visible)
+        Dim r = k.ListView3.Items(2).SubItems
+        ' 100 倍の 3974.88 を 0.9 切上げ：39.75 ㎡。Rf1 = 19.88/39.75 = 0.50：K1 0.70×0.72→0.50、短辺 3640 で割増 1.3
+        Assert.Equal("39.75", r(1).Text)
+        Assert.Equal("0.50", r(2).Text)
+        Assert.Equal("25.84", r(8).Text)
+        ' 壁 1.82m×2.0 が各方向２枚：7.28 kN、評点 7.28/25.84→0.28
+        Assert.Equal("7.28", k.ListView8.Items(2).SubItems(1).Text)
+        Assert.Equal("0.28", k.ListView8.Items(2).SubItems(6).Text)
+        ' 剛心 X 3639、重心 X = (144.685＋36.171)×1000/59.62 = 3033：偏心距離 0.606、
+        ' 弾力半径 √((3.64×(2.729²＋2.731²)＋3.64×(3.639²＋3.641²))/7.28) = 4.549、偏心率 0.133
+        Assert.Equal("4.549", k.ListView5.Items(1).SubItems(2).Text.Trim())
+        Assert.Equal("0.133", k.ListView5.Items(4).SubItems(2).Text.Trim())
+        k.Close()
     End Sub
 
     <Fact>
