@@ -8,6 +8,9 @@ Partial Public Class maincad
     '　==============================　
     Private Sub maincad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        'タブページの表示・非表示用　インスタンス作成
+        _tabPageManager = New TabPageManager(Me.TabControl1)
+
         '基本フォルダ：ライブラリ＞ドキュメント＞耐震Check5
         KihonFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\耐震Check5"
         If Directory.Exists(KihonFolder) = False Then

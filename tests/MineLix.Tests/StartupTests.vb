@@ -11,6 +11,7 @@ Public Class StartupTests
         If File.Exists(folder & "\耐震環境設定.dat") Then File.Delete(folder & "\耐震環境設定.dat")
         File.Delete(Path.GetTempPath() & "Ta5KidoPCdai.DAT")
         If GetSetting("MineLix", "Settei", "Ktsc01") <> "" Then DeleteSetting("MineLix", "Settei")
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(abkTaPw, False)
         Dialogs.Answering()
 
         Dim f As maincad = Start()
