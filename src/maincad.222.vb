@@ -96,8 +96,9 @@ Partial Public Class maincad
         If LCase(Strings.Right(KanrenFileName, 4)) = "ta5n" And Dir(KanrenFileName) <> "" Then
             YomikomiFileName = Strings.Left(KanrenFileName, Len(KanrenFileName) - 4) & "$a5n"
             If Dir(YomikomiFileName, vbHidden) = "" Then
-                KIdoDate = Now.ToLongDateString
-                KidoTime = Now.ToLongTimeString
+                Dim KidoDT As DateTime = DateTime.Now
+                KIdoDate = KidoDT.ToLongDateString
+                KidoTime = KidoDT.ToLongTimeString
                 FileOpen(1, YomikomiFileName, OpenMode.Output)
                 PrintLine(1, Hostname)
                 PrintLine(1, KIdoDate)
