@@ -7,12 +7,13 @@ Public Class StartupTests
     ' back after a restart, and the second start (request key now stored) is still the trial.
     <Fact>
     Public Sub StartSettingsAndTrialSurviveRestart()
+        Dialogs.Answering()
+        My.Forms.maincad = Nothing
         Dim folder = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\耐震Check5"
         If File.Exists(folder & "\耐震環境設定.dat") Then File.Delete(folder & "\耐震環境設定.dat")
         File.Delete(Path.GetTempPath() & "Ta5KidoPCdai.DAT")
         If GetSetting("MineLix", "Settei", "Ktsc01") <> "" Then DeleteSetting("MineLix", "Settei")
         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(abkTaPw, False)
-        Dialogs.Answering()
 
         Dim f As maincad = Start()
         Assert.True(Directory.Exists(folder))
