@@ -163,12 +163,11 @@ Partial Class maincad
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.main_bord.BackColor = System.Drawing.Color.White
         Me.main_bord.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.main_bord.Location = New System.Drawing.Point(758, 82)
+        Me.main_bord.Location = New System.Drawing.Point(75, 82)
         Me.main_bord.Name = "main_bord"
-        Me.main_bord.Size = New System.Drawing.Size(903, 896)
+        Me.main_bord.Size = New System.Drawing.Size(903, 643)
         Me.main_bord.TabIndex = 31
         Me.main_bord.TabStop = False
-        Me.main_bord.Visible = False
         '
         'sub_bord
         '
@@ -176,12 +175,11 @@ Partial Class maincad
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.sub_bord.BackColor = System.Drawing.Color.White
         Me.sub_bord.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.sub_bord.Location = New System.Drawing.Point(-28, 600)
+        Me.sub_bord.Location = New System.Drawing.Point(75, 55)
         Me.sub_bord.Name = "sub_bord"
-        Me.sub_bord.Size = New System.Drawing.Size(263, 261)
+        Me.sub_bord.Size = New System.Drawing.Size(903, 330)
         Me.sub_bord.TabIndex = 32
         Me.sub_bord.TabStop = False
-        Me.sub_bord.Visible = False
         '
         'OpenFileDialog1
         '

@@ -148,7 +148,7 @@ Partial Class maincad
         Me.GroupBox2.Controls.Add(Me.RadioButtonエリア削除)
         Me.GroupBox2.Controls.Add(Me.RadioButton単線削除)
         Me.GroupBox2.Controls.Add(Me.RadioButton補助線)
-        Me.GroupBox2.Location = New System.Drawing.Point(180, 80)
+        Me.GroupBox2.Location = New System.Drawing.Point(7, 205)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(100, 477)
         Me.GroupBox2.TabIndex = 5

@@ -104,11 +104,10 @@ Partial Class maincad
         Me.ShigutiMainBord.BackColor = System.Drawing.Color.White
         Me.ShigutiMainBord.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
         Me.ShigutiMainBord.Controls.Add(Me.ShigutiSubBord)
-        Me.ShigutiMainBord.Location = New System.Drawing.Point(43, 903)
+        Me.ShigutiMainBord.Location = New System.Drawing.Point(75, 395)
         Me.ShigutiMainBord.Name = "ShigutiMainBord"
-        Me.ShigutiMainBord.Size = New System.Drawing.Size(351, 100)
+        Me.ShigutiMainBord.Size = New System.Drawing.Size(903, 330)
         Me.ShigutiMainBord.TabIndex = 10
-        Me.ShigutiMainBord.Visible = False
         '
         'ShigutiSubBord
         '
@@ -169,12 +168,11 @@ Partial Class maincad
         Me.TabControl1.Controls.Add(Me.TabPage9)
         Me.TabControl1.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.TabControl1.ItemSize = New System.Drawing.Size(117, 17)
-        Me.TabControl1.Location = New System.Drawing.Point(310, 87)
+        Me.TabControl1.Location = New System.Drawing.Point(76, 87)
         Me.TabControl1.Name = "TabControl1"
         Me.TabControl1.SelectedIndex = 0
         Me.TabControl1.Size = New System.Drawing.Size(832, 600)
         Me.TabControl1.TabIndex = 15
-        Me.TabControl1.Visible = False
         '
         'TabPage1
         '
