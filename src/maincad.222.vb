@@ -78,6 +78,7 @@ Partial Public Class maincad
         読込記録読込()
         履歴リスト読込()
 
+        _tabPageManager = New Module1.TabPageManager(TabControl1)   'インスタンス作成
         '新規
         新規作成操作()
 

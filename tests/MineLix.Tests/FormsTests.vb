@@ -21,12 +21,12 @@ Public Class FormsTests
         KihonFolder = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())
         IO.Directory.CreateDirectory(KihonFolder)
         m.Text設計事名１.Text = "黒田設計" : m.Text設計氏名.Text = "黒田　一" : m.Text設計住所２.Text = "二丁目"
-        m.Button設計者選択.PerformClick()
+        Events.Raise(m.Button設計者選択, "Click", EventArgs.Empty)
         My.Forms.sekeisya.Button登録.PerformClick()
         My.Forms.sekeisya.Button閉じる.PerformClick()
         m.Text設計事名１.Text = "" : m.Text設計氏名.Text = "" : m.Text設計住所２.Text = ""
 
-        m.Button設計者選択.PerformClick()
+        Events.Raise(m.Button設計者選択, "Click", EventArgs.Empty)
         Assert.False(m.TabControl1.Enabled)
         My.Forms.sekeisya.List設計者.SelectedIndex = 0
         My.Forms.sekeisya.Button選択.PerformClick()
