@@ -56,4 +56,63 @@ Public Class FormsTests
         Assert.True(m.main_bord.Enabled)
     End Sub
 
+    ' 火打: the corner and the two lengths entered in OffsetBord give the 火打 placed at the clicked
+    ' corner, until キャンセル closes the entry and gives the tools back.
+    <Fact>
+    Public Sub OffsetEntryPlacesAHiuchi()
+        Dim m = Tool(Function(c) c.RadioButton火打)
+        Dim o As OffsetBord = My.Forms.OffsetBord
+        o.Radio火打左上.Checked = True : o.Text火打Ｘ.Text = "910" : o.Text火打Ｙ.Text = "455"
+        o.ButtonＯＫ.PerformClick()
+        Board.Click(m, 1820, 1820)
+        Assert.Equal(New Double() {12, 910, 1820, 1820, 2275, 1}, Board.Row(LineCount, 0, 1, 2, 3, 4, 8))
+        o.Buttonキャンセル.PerformClick()
+        Assert.False(HeikoHukusyaChk)
+        Assert.True(m.RadioButton選択.Checked)
+        Assert.True(m.GroupBox1.Enabled)
+    End Sub
+
+    ' 制震金具: the direction and the count chosen in OffsetBord go with the 金具 placed at the column.
+    <Fact>
+    Public Sub OffsetEntryPlacesADamper()
+        Dim m = Tool(Function(c) c.RadioButton制震金具)
+        Dim o As OffsetBord = My.Forms.OffsetBord
+        o.Radio金具右.Checked = True : o.Check金具２本.Checked = True
+        o.ButtonＯＫ.PerformClick()
+        Board.Click(m, 910, 0)
+        Assert.Equal(New Double() {200, 910, 0, 5, 1}, Board.Row(LineCount, 0, 1, 2, 10, 8))
+        o.Buttonキャンセル.PerformClick()
+    End Sub
+
+    ' 平行複写: the line picked and then the side clicked give a copy at the distance entered.
+    <Fact>
+    Public Sub OffsetEntryCopiesALineInParallel()
+        Dim m = Tool(Function(c) c.RadioButton床入力)
+        LineCount = 1
+        Dim row = {1, 0, 0, 1820, 0, 0, 1, 6, 1}
+        For c = 0 To 8 : CadData(1, c) = row(c) : Next
+        m.RadioButton平行複写.Checked = True
+        Dim o As OffsetBord = My.Forms.OffsetBord
+        o.Text距離.Text = "910" : o.Radio複写.Checked = True
+        o.ButtonＯＫ.PerformClick()
+        Board.Click(m, 910, 0)
+        Board.Click(m, 910, 300)
+        Assert.Equal(New Double() {1, 0, 910, 1820, 910, 1}, Board.Row(2, 0, 1, 2, 3, 4, 8))
+        Assert.Equal(0.0, CDbl(CadData(1, 2)))
+        o.Buttonキャンセル.PerformClick()
+    End Sub
+
+    ' A fresh floor-1 plan, grid 455, with the given tool chosen.
+    Private Shared Function Tool(radio As Func(Of maincad, RadioButton)) As maincad
+        Dim m As maincad = My.Forms.maincad
+        m.Show()
+        Dialogs.Answering()
+        FileNew()
+        m.ToolStrip１階.PerformClick()
+        GRID = 455
+        radio(m).Checked = True
+        Application.DoEvents()
+        Return m
+    End Function
+
 End Class
