@@ -37,21 +37,22 @@ Public Class FormsTests
         Assert.False(SekeiFormChk)
     End Sub
 
-    ' 原点移動 (全階): the entered point becomes the origin of every floor's data.
+    ' 原点移動 (全階): the point picked on the board becomes the origin of every floor's data.
     <Fact>
     Public Sub OriginMoveShiftsThePlan()
-        Dim m As maincad = My.Forms.maincad
-        m.Show()
-        LineCount = 2 : Kaisu = 1
+        Dim m = Tool(Function(c) c.RadioButton床入力)
+        LineCount = 2
         For i = 1 To 2
             CadData(i, 0) = 1 : CadData(i, 1) = 1000 : CadData(i, 2) = 2000 : CadData(i, 3) = 3000 : CadData(i, 4) = 2000 : CadData(i, 8) = i
         Next
         m.全ＤＡＴＡToolStripMenuItem.PerformClick()
         Dim z As zokuseihensyu1 = My.Forms.zokuseihensyu1
-        z.Text原点Ｘ.Text = "1000" : z.Text原点Ｙ.Text = "500"
+        z.Button画面指定.PerformClick()
+        Dim p = Board.Px(m, 1820, 455)
+        Events.Raise(m.main_bord, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+        Assert.Equal("1820", z.Text原点Ｘ.Text)
         z.ButtonＯＫ.PerformClick()
-        Assert.Equal(0.0, CDbl(CadData(2, 1)))
-        Assert.Equal(1500.0, CDbl(CadData(2, 4)))
+        Assert.Equal(New Double() {-820, 1545}, Board.Row(2, 1, 4))
         Assert.True(m.前に戻すToolStripMenuItem.Enabled)
         Assert.True(m.main_bord.Enabled)
     End Sub
