@@ -8,6 +8,7 @@ Partial Public Class maincad
     '　==============================　
     Private Sub maincad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        _tabPageManager = New Module1.TabPageManager(TabControl1)
         '基本フォルダ：ライブラリ＞ドキュメント＞耐震Check5
         KihonFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\耐震Check5"
         If Directory.Exists(KihonFolder) = False Then
@@ -77,6 +78,7 @@ Partial Public Class maincad
         読込記録読込()
         履歴リスト読込()
 
+        _tabPageManager = New Module1.TabPageManager(TabControl1)   'インスタンス作成
         '新規
         新規作成操作()
 
@@ -95,8 +97,9 @@ Partial Public Class maincad
         If LCase(Strings.Right(KanrenFileName, 4)) = "ta5n" And Dir(KanrenFileName) <> "" Then
             YomikomiFileName = Strings.Left(KanrenFileName, Len(KanrenFileName) - 4) & "$a5n"
             If Dir(YomikomiFileName, vbHidden) = "" Then
-                KIdoDate = Now.ToLongDateString
-                KidoTime = Now.ToLongTimeString
+                Dim KidoDT As DateTime = DateTime.Now
+                KIdoDate = KidoDT.ToLongDateString
+                KidoTime = KidoDT.ToLongTimeString
                 FileOpen(1, YomikomiFileName, OpenMode.Output)
                 PrintLine(1, Hostname)
                 PrintLine(1, KIdoDate)
