@@ -6,6 +6,8 @@ Public Class MaincadDesignerTests
         Dim f As maincad = My.Forms.maincad
         Assert.Same(f, f.main_bord.Parent)
         Assert.True(f.main_bord.Width > 0 AndAlso f.main_bord.Height > 0)
+        Assert.Equal(f.Panel座標面積.Left, f.main_bord.Left)
+        Assert.True(f.main_bord.Right <= f.ClientSize.Width)
         Assert.Same(f, f.sub_bord.Parent)
         Assert.NotNull(f.Timer2.Site)
         Assert.Equal(1000, f.Timer2.Interval)
