@@ -105,6 +105,51 @@ Public Class CalcTests
         Assert.Equal("0.26", f.Label評1階Y点.Text)
     End Sub
 
+    ' 接合金物一覧：通り芯と柱の有る二階建てで接合金物一覧ボタンを押すと、SetugoKekka が各柱のＮ値を示す
+    <Fact>
+    Public Sub 接合金物一覧がＮ値を示す()
+        Dialogs.Answering()
+        Dim f = Plan(2)
+        f.Show() : Application.DoEvents()
+        Plan(2) : Kaisu = 1 : PTypeChk = 1
+        f.Radio接合金物計算有.Checked = True
+        Dim n As Integer = LineCount
+        Kabe(n, 2, 0, 0, 1820, 0) : Kabe(n, 2, 0, 5460, 1820, 5460)
+        Kabe(n, 2, 0, 0, 0, 1820) : Kabe(n, 2, 3640, 0, 3640, 1820)
+        For Each p In {({1, 0, 0}), ({1, 1820, 0}), ({1, 0, 1820}), ({1, 0, 5460}), ({1, 1820, 5460}), ({1, 7280, 0}), ({1, 7280, 1820}),
+                       ({2, 0, 0}), ({2, 1820, 0}), ({2, 0, 1820}), ({2, 0, 5460}), ({2, 1820, 5460}), ({2, 3640, 0}), ({2, 3640, 1820})}
+            n += 1
+            CadData(n, 0) = 6 : CadData(n, 1) = p(1) : CadData(n, 2) = p(2) : CadData(n, 3) = p(1) : CadData(n, 4) = p(2)
+            CadData(n, 7) = 26 : CadData(n, 8) = p(0) : CadData(n, 9) = 3 : CadData(n, 10) = 2 : CadData(n, 11) = 1 : CadData(n, 29) = 1
+        Next
+        LineCount = n
+        SinCount = 0 : XSinCount = 0 : YSinCount = 0
+        For Each x In {0, 1820, 3640, 7280}
+            SinCount += 1 : XSinCount += 1
+            SinData(SinCount, 0) = 1 : SinData(SinCount, 1) = x : SinData(SinCount, 3) = x : SinData(SinCount, 2) = -100000 : SinData(SinCount, 4) = 100000
+            SinData(SinCount, 7) = 2 : SinData(SinCount, 9) = XSinCount
+        Next
+        For Each y In {0, 1820, 5460}
+            SinCount += 1 : YSinCount += 1
+            SinData(SinCount, 0) = 2 : SinData(SinCount, 2) = y : SinData(SinCount, 4) = y : SinData(SinCount, 1) = -100000 : SinData(SinCount, 3) = 100000
+            SinData(SinCount, 7) = 2 : SinData(SinCount, 9) = YSinCount
+        Next
+        Tool(f.ToolStrip１階, "Click", EventArgs.Empty)
+        ' 壁の倍率（列 10）2.5
+        For i = 1 To LineCount
+            If CadData(i, 0) = 4 Then CadData(i, 10) = 2.5
+        Next
+        HozonCHK = False
+        f.Button接合金物一覧.PerformClick()
+        Dim s = My.Forms.SetugoKekka
+        Assert.True(s.Visible)
+        ' 通り X1（x = 0）の柱：Y1 は倍率 2.5 の壁の片側の出隅：２階 2.5×0.8−0.4＝1.6、１階 2.5×0.8×2−1.0＝3.0。
+        ' Y2 は壁端のその他の柱：２階 2.5×0.5−0.6＝0.65、１階 1.25×2−1.6＝0.9。Y3 は壁の無い出隅：−0.4、−1.0
+        Assert.Equal({"3", "0.9", "-1"}, {SetugoKekka1(2, 4), SetugoKekka1(2, 3), SetugoKekka1(2, 2)}.Select(Function(v) CStr(v)))
+        Assert.Equal({"1.6", "0.65", "-0.4"}, {SetugoKekka2(2, 4), SetugoKekka2(2, 3), SetugoKekka2(2, 2)}.Select(Function(v) CStr(v)))
+        s.Close()
+    End Sub
+
     <Fact>
     Public Sub 接合部のＮ値()
         Array.Clear(KenkokuSetugo1, 0, KenkokuSetugo1.Length)
