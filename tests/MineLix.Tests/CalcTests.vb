@@ -105,9 +105,9 @@ Public Class CalcTests
         Assert.Equal("0.26", f.Label評1階Y点.Text)
     End Sub
 
-    ' 接合金物一覧：通り芯と柱の有る二階建てで接合金物一覧ボタンを押すと、SetugoKekka が各柱のＮ値を示す
-    <Fact>
-    Public Sub 接合金物一覧がＮ値を示す()
+    ' 接合金物計算有りの二階建て：２階にも壁、壁の端と角に柱、通り芯 X1～X4（x 0、1820、3640、7280）、
+    ' Y1～Y3（y 0、1820、5460）と斜めの通り１本。１階の表示にして、読み込んだままのデータとする
+    Private Shared Function Jiku() As maincad
         Dialogs.Answering()
         Dim f = Plan(2)
         f.Show() : Application.DoEvents()
@@ -134,13 +134,20 @@ Public Class CalcTests
             SinData(SinCount, 0) = 2 : SinData(SinCount, 2) = y : SinData(SinCount, 4) = y : SinData(SinCount, 1) = -100000 : SinData(SinCount, 3) = 100000
             SinData(SinCount, 7) = 2 : SinData(SinCount, 9) = YSinCount
         Next
+        NanameSinCount = 1 : NanameSinData(1, 0) = 3 : NanameSinData(1, 1) = 0 : NanameSinData(1, 2) = 0 : NanameSinData(1, 3) = 7280 : NanameSinData(1, 4) = 5460
         Tool(f.ToolStrip１階, "Click", EventArgs.Empty)
         ' 壁の倍率（列 10）2.5
         For i = 1 To LineCount
             If CadData(i, 0) = 4 Then CadData(i, 10) = 2.5
         Next
         HozonCHK = False
-        f.Button接合金物一覧.PerformClick()
+        Return f
+    End Function
+
+    ' 接合金物一覧：接合金物一覧ボタンで SetugoKekka が開き、各柱のＮ値を示す
+    <Fact>
+    Public Sub 接合金物一覧がＮ値を示す()
+        Jiku().Button接合金物一覧.PerformClick()
         Dim s = My.Forms.SetugoKekka
         Assert.True(s.Visible)
         ' 通り X1（x = 0）の柱：Y1 は倍率 2.5 の壁の片側の出隅：２階 2.5×0.8−0.4＝1.6、１階 2.5×0.8×2−1.0＝3.0。
@@ -150,28 +157,21 @@ Public Class CalcTests
         s.Close()
     End Sub
 
+    ' 入力内容一覧と軸組：表示メニューの入力内容一覧が SetugoKekka に一覧を描き、Ｘ・Ｙ・斜めの軸組ボタンが軸組図を描く
     <Fact>
-    Public Sub 接合部のＮ値()
-        Array.Clear(KenkokuSetugo1, 0, KenkokuSetugo1.Length)
-        Array.Clear(KenkokuSetugo2, 0, KenkokuSetugo2.Length)
-        JikuHyoji = 1 : SumiKakuChk = False : TasetuTiku = 1 : SakuzuGosa = 1 : KenkokuSetugoCount = 2
-        XWidth1(0) = 0 : XWidth1(1) = 3640 : XWidth2(0) = 0 : XWidth2(1) = 3640
-        For i = 0 To 10 : KanaITIRAN(0, i) = CStr(i) : Next
-        For Each t In {KenkokuSetugo1, KenkokuSetugo2}
-            ' 行 1：x=0 の出隅、右に倍率 2.5 の壁。行 2：x=1820、左に倍率 2.5 の壁（筋かい無し = 30）
-            t(1, 1) = 0 : t(1, 4) = 2.5 : t(1, 5) = 30 : t(1, 15) = "有"
-            t(2, 1) = 1820 : t(2, 2) = 2.5 : t(2, 3) = 30 : t(2, 15) = "有"
+    Public Sub 入力内容一覧と軸組図()
+        Dim f = Jiku()
+        f.入力内容一覧ToolStripMenuItem.PerformClick()
+        Dim s = My.Forms.SetugoKekka
+        Assert.Equal("入力内容一覧", s.Text)
+        Assert.NotNull(s.PictureBox1.Image)
+        s.Close()
+        For Each t In {f.ToolStripＸ方向軸組, f.ToolStripＹ方向軸組, f.ToolStrip斜め軸組}
+            f.sub_bord.Image = Nothing
+            Tool(t, "Click", EventArgs.Empty)
+            Assert.True(t.Checked)
+            Assert.NotNull(f.sub_bord.Image)
         Next
-
-        SetugoKeisanAll()
-
-        ' 出隅：２階 2.5×0.8−0.4＝1.6、１階 2.5×0.8＋2.5×0.8−1.0＝3.0（ち）
-        Assert.Equal(1.6, CDbl(KenkokuSetugo2(1, 22)), 2)
-        Assert.Equal(3.0, CDbl(KenkokuSetugo1(1, 22)), 2)
-        Assert.Equal("7", KenkokuSetugo1(1, 13))
-        ' その他：２階 2.5×0.5−0.6＝0.65、１階 1.25＋1.25−1.6＝0.9（は）
-        Assert.Equal(0.65, CDbl(KenkokuSetugo2(2, 22)), 2)
-        Assert.Equal(0.9, CDbl(KenkokuSetugo1(2, 22)), 2)
-        Assert.Equal("2", KenkokuSetugo1(2, 13))
+        Assert.Equal(3, JikuHyoji)
     End Sub
 End Class
