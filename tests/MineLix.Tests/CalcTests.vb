@@ -105,6 +105,19 @@ Public Class CalcTests
         Assert.Equal("0.26", f.Label評1階Y点.Text)
     End Sub
 
+    ' 精密診断：剛性（列 21、壁 2.0×1.82→3）で剛心と弾力半径を求める
+    <Fact>
+    Public Sub 精密診断の剛心と弾力半径()
+        Dim f = Plan(2)
+        TaiShindan = 2
+        Santei(f)
+        ' Ｙ方向の壁 3 が x = 0 と 7280：剛心 X 3640。Ｘ方向の壁は y = 0 と 5460：剛心 Y 2730
+        Assert.Equal(6, CDbl(SumKabeRyoY(1)))
+        Assert.Equal(3640, CInt(GosinX(1)))
+        ' ねじり剛性（壁ごとに小数 3 桁切捨て）22.358×2＋39.748×2 = 124.212、√(124.212/6) = 4.54995 → 4.549
+        Assert.Equal(4.549, CDbl(DanryokuHankeiY(1)), 3)
+    End Sub
+
     ' 接合金物計算有りの二階建て：２階にも壁、壁の端と角に柱、通り芯 X1～X4（x 0、1820、3640、7280）、
     ' Y1～Y3（y 0、1820、5460）と斜めの通り１本。１階の表示にして、読み込んだままのデータとする
     Private Shared Function Jiku() As maincad
