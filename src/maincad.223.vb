@@ -241,11 +241,14 @@ Partial Public Class maincad
                         Next i
                         If WorkStyle = 4 Then
                             Call ToriyameIdoCopy2()
+                            '保持した時に空けた行を詰める（移動した行は最後のまま）
+                            Call DataSeiri()
                             '前に戻るで、最後の行から移動量だけ戻す
                             ItijiDataCount = WorkCount
                             Panel属性移動.Visible = False
                         Else
                             LineCount = LineCount + WorkCount
+                            Call DataSeiri()
                             WorkKabeLineCount = WorkCount
                             '続けて複写する場合は、今の位置から
                             Call SitenSettei(oX, oY)

@@ -1,26 +1,254 @@
+' Drawing on main_bord as a user does: the input kind's radio, then presses and releases of the
+' mouse at plan points (the grid snap puts them on multiples of 455 mm).
 Public Class BoardInputTests
 
-    ' 壁入力: a 壁01 drawn with two clicks on floor 1 is one wall row (kind 4, wall ①), shows in the
-    ' wall list and 戻る takes it back.
+    ' 壁入力: a 壁01 from two clicks on floor 1 is one wall row; a 補助線 on floor 2 is one line row;
+    ' 戻る takes back the line and leaves the wall.
     <Fact>
-    Public Sub WallIsStoredAndUndone()
+    Public Sub WallAndLineOnTwoFloorsAndUndo()
         Dim m = Plan(1, "RadioButton壁入力")
-        Board.Click(m, 0, 0)
-        Board.Click(m, 1820, 0)
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        Assert.Equal(New Double() {4, 0, 0, 1820, 0, 10, 1, 1, 1, 1}, Board.Row(1, 0, 1, 2, 3, 4, 7, 8, 9, 11, 12))
+        m.ToolStrip２階.PerformClick()
+        m.RadioButton補助線.Checked = True
+        Board.Click(m, 0, 910) : Board.Click(m, 1820, 910)
+        Assert.Equal(New Double() {1, 0, 910, 1820, 910, 2}, Board.Row(2, 0, 1, 2, 3, 4, 8))
+        m.ToolStrip戻る.PerformClick()
         Assert.Equal(1, LineCount)
-        Assert.Equal(New Double() {4, 0, 0, 1820, 0, 10, 1, 1, 1}, Board.Row(1, 0, 1, 2, 3, 4, 7, 8, 9, 12))
+    End Sub
+
+    ' 床入力: 四角床 is four edges of one square, 三角床 three edges of one triangle; 戻る takes back
+    ' the triangle. 小屋裏物置's 四角 on floor 2 is an attic outline (kind 10).
+    <Fact>
+    Public Sub FloorsAndAtticAreClosedOutlines()
+        Dim m = Plan(1, "RadioButton床入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 3640, 2730)
+        Assert.Equal(4, LineCount)
+        Assert.True(Enumerable.Range(1, 4).All(Function(i) CadData(i, 0) = 2 And CadData(i, 9) = 1))
+        Assert.True(SumYukaMenseki(1) > 0)
+        m.RadioButton三角床.Checked = True
+        Board.Click(m, 0, 2730) : Board.Click(m, 3640, 2730) : Board.Click(m, 0, 4550)
+        Assert.Equal(New Double() {5, 0, 2730, 3640, 2730}, Board.Row(5, 0, 1, 2, 3, 4))
+        Assert.Equal(New Double() {0, 4550, 0, 2730}, Board.Row(7, 1, 2, 3, 4))
+        m.ToolStrip戻る.PerformClick()
+        Assert.Equal(4, LineCount)
+
+        m.ToolStrip２階.PerformClick()
+        m.RadioButton小屋裏物置.Checked = True
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 1820)
+        Assert.Equal(New Double() {10, 2, 2}, Board.Row(8, 0, 8, 9))
+    End Sub
+
+    ' 柱入力: 単柱 stores a column where clicked; 通し柱 only goes where a column stands.
+    <Fact>
+    Public Sub ThroughColumnOnlyOnAColumn()
+        Dim m = Plan(1, "RadioButton柱入力")
+        Board.Click(m, 910, 910)
+        Assert.Equal(New Double() {6, 910, 910, 26, 1}, Board.Row(1, 0, 1, 2, 7, 8))
+        m.RadioButton通し柱.Checked = True
+        Board.Click(m, 2730, 2730)
+        Assert.Equal(1, LineCount)
+        Board.Click(m, 910, 910)
+        Assert.Equal(New Double() {8, 910, 910}, Board.Row(2, 0, 1, 2))
+        m.ToolStrip戻る.PerformClick()
+        Assert.Equal(1, LineCount)
+    End Sub
+
+    ' 通り芯入力: Ｘ方向 makes a Y axis through the point, Ｙ方向 an X axis; 戻る drops the last one.
+    <Fact>
+    Public Sub GridAxesAreAddedAndUndone()
+        Dim m = Plan(1, "RadioButton通り芯入力")
+        m.RadioButtonグリッド.Checked = True
+        Board.Click(m, 0, 1820)
+        m.RadioButtonＹ方向.Checked = True
+        Board.Click(m, 3640, 0)
+        Assert.Equal(2, SinCount)
+        Assert.Equal(New Double() {2, 1820, 1, 3640}, New Double() {SinData(1, 0), SinData(1, 2), SinData(2, 0), SinData(2, 1)})
+        m.ToolStrip戻る.PerformClick()
+        Assert.Equal(1, SinCount)
+    End Sub
+
+    ' 床剛性: 多角入力 takes points with the left button and the last with the right one, which
+    ' closes the outline (kind 13, one group); 戻る takes the whole outline back.
+    <Fact>
+    Public Sub RigidityOutlineClosesOnRightClick()
+        Dim m = Plan(1, "RadioButton床剛性")
+        Board.Click(m, 0, 0) : Board.Click(m, 3640, 0) : Board.Click(m, 3640, 2730)
+        Board.Click(m, 0, 2730, MouseButtons.Right)
+        Assert.Equal(4, LineCount)
+        Assert.Equal(New Double() {13, 0, 2730, 0, 0, 1}, Board.Row(4, 0, 1, 2, 3, 4, 9))
         m.ToolStrip戻る.PerformClick()
         Assert.Equal(0, LineCount)
     End Sub
 
-    ' Opens the plan of a floor in a fresh drawing with the grid snap at 455 and the given input kind.
+    ' 単線削除 removes the clicked line and the right button brings it back; エリア削除 removes the
+    ' walls inside the dragged area and the right button brings them back.
+    <Fact>
+    Public Sub DeletionsComeBackOnRightClick()
+        Dim m = Plan(1, "RadioButton壁入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        m.RadioButton補助線.Checked = True
+        Board.Click(m, 0, 1820) : Board.Click(m, 1820, 1820)
+        m.RadioButton単線削除.Checked = True
+        Board.Click(m, 910, 1820)
+        Assert.Equal(1, LineCount)
+        Board.Click(m, 910, 1820, MouseButtons.Right)
+        Assert.Equal(1, CadData(2, 0))
+        m.RadioButtonエリア削除.Checked = True
+        Board.Drag(m, -455, 455, 2275, -455)
+        Assert.Equal(New Double() {1}, Board.Row(1, 0))
+        Board.Click(m, 0, 0, MouseButtons.Right)
+        Assert.Equal(New Double() {4, 0, 1820}, Board.Row(2, 0, 1, 3))
+    End Sub
+
+    ' 移動: the walls in the dragged area follow from the base point to the clicked point; 戻る
+    ' puts them back.
+    <Fact>
+    Public Sub WallMoveIsUndone()
+        Dim m = Plan(1, "RadioButton壁入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        m.RadioButton移動.Checked = True
+        Board.Drag(m, -455, 455, 2275, -455)
+        Board.Click(m, 0, 0) : Board.Click(m, 0, 910)
+        Assert.Equal(New Double() {4, 0, 910, 1820, 910}, Board.Row(1, 0, 1, 2, 3, 4))
+        m.ToolStrip戻る.PerformClick()
+        Assert.Equal(New Double() {0, 0}, Board.Row(1, 2, 4))
+    End Sub
+
+    ' 複写 of a floor: the clicked floor comes back in place and a copy, a new square, goes to the
+    ' clicked point; the right button ends; 戻る takes the copy back.
+    <Fact>
+    Public Sub FloorCopyIsUndone()
+        Dim m = Plan(1, "RadioButton床入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 1820)
+        m.RadioButton複写.Checked = True
+        Board.Click(m, 910, 910) : Board.Click(m, 3640, 910)
+        Board.Click(m, 3640, 910, MouseButtons.Right)
+        Assert.Equal(8, LineCount)
+        Assert.Equal(New Double() {2, 2730, 2}, Board.Row(5, 0, 1, 9))
+        m.ToolStrip戻る.PerformClick()
+        Assert.Equal(4, LineCount)
+    End Sub
+
+    ' 平行複写: OffsetBord takes the distance, then a line and a side give the copy there; the
+    ' right button closes OffsetBord (選択), where 戻る takes the copy back.
+    <Fact>
+    Public Sub ParallelCopyAtTheEnteredDistance()
+        Dim m = Plan(1, "RadioButton壁入力")
+        m.RadioButton補助線.Checked = True
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        m.RadioButton平行複写.Checked = True
+        My.Forms.OffsetBord.Text距離.Text = "910"
+        My.Forms.OffsetBord.ButtonＯＫ.PerformClick()
+        Board.Click(m, 910, 0) : Board.Click(m, 910, 455)
+        Assert.Equal(New Double() {1, 0, 910, 1820, 910}, Board.Row(2, 0, 1, 2, 3, 4))
+        Board.Click(m, 910, 455, MouseButtons.Right)
+        Assert.Equal(6, WorkStyle)
+        m.ToolStrip戻る.PerformClick()
+        Assert.Equal(1, LineCount)
+    End Sub
+
+    ' 火打: OffsetBord's length and corner give a brace from the clicked corner; the right button
+    ' ends and 戻る takes it back.
+    <Fact>
+    Public Sub BraceFromTheClickedCorner()
+        Dim m = Plan(1, "RadioButton床剛性")
+        m.RadioButton火打.Checked = True
+        My.Forms.OffsetBord.Text火打Ｘ.Text = "455" : My.Forms.OffsetBord.Text火打Ｙ.Text = "910"
+        My.Forms.OffsetBord.Radio火打左下.Checked = True
+        My.Forms.OffsetBord.ButtonＯＫ.PerformClick()
+        Board.Click(m, 1820, 1820)
+        Assert.Equal(New Double() {12, 1365, 1820, 1820, 910, 1}, Board.Row(1, 0, 1, 2, 3, 4, 8))
+        Board.Click(m, 1820, 1820, MouseButtons.Right)
+        m.ToolStrip戻る.PerformClick()
+        Assert.Equal(0, LineCount)
+    End Sub
+
+    ' 制震壁: the damper goes on the clicked wall and keeps the wall's number.
+    <Fact>
+    Public Sub WallDamperOnTheClickedWall()
+        Dim m = Plan(1, "RadioButton壁入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        m.RadioButton制震壁.Checked = True
+        Board.Click(m, 910, 0)
+        Assert.Equal(New Double() {201, 910, 0, 1, 1, 0, 1820}, Board.Row(2, 0, 1, 2, 12, 25, 26, 28))
+        m.ToolStrip戻る.PerformClick()
+        Assert.Equal(1, LineCount)
+    End Sub
+
+    ' 計測 shows the distance of two points; 境界線 keeps the dragged rectangle as the display range.
+    <Fact>
+    Public Sub MeasureAndDisplayRange()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton計測.Checked = True
+        Board.Click(m, 0, 0) : Board.Click(m, 2730, 3640)
+        Assert.Equal("4550.0", m.Label計測表示.Text)
+        m.RadioButton境界線.Checked = True
+        Board.Click(m, -910, -910) : Board.Click(m, 9100, 9100)
+        Assert.Equal(New Double() {1000, -910, 9100}, New Double() {KyokaiData(1, 0), KyokaiData(1, 1), KyokaiData(2, 1)})
+    End Sub
+
+    ' 三角編集: the end points in the dragged area move from the base point to the clicked point;
+    ' 戻る restores the drawing kept before the edit.
+    <Fact>
+    Public Sub PointEditIsUndone()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton補助線.Checked = True
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        m.RadioButton三角編集.Checked = True
+        Board.Drag(m, 1365, 455, 2275, -455)
+        Board.Click(m, 1820, 0) : Board.Click(m, 2730, 910)
+        Assert.Equal(New Double() {0, 0, 2730, 910}, Board.Row(1, 1, 2, 3, 4))
+        m.ToolStrip戻る.PerformClick()
+        Assert.Equal(New Double() {1820, 0}, Board.Row(1, 3, 4))
+    End Sub
+
+    ' 補助線延長 moves the picked end to the clicked place along the line, 補助線連結 makes two lines
+    ' meet; the right button ends the editing.
+    <Fact>
+    Public Sub AuxiliaryLineExtendAndJoin()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton補助線.Checked = True
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        Board.Click(m, 2730, 910) : Board.Click(m, 2730, 2730)
+        m.補助線延長ToolStripMenuItem.PerformClick()
+        Board.Click(m, 1365, 0) : Board.Click(m, 2275, 455)
+        Assert.Equal(New Double() {2275, 0}, Board.Row(1, 3, 4))
+        Board.Click(m, 0, 0, MouseButtons.Right)
+        m.補助線連結ToolStripMenuItem.PerformClick()
+        Board.Click(m, 910, 0) : Board.Click(m, 2730, 1820)
+        Board.Click(m, 0, 0, MouseButtons.Right)
+        Assert.Equal(New Double() {2730, 0, 2730, 0}, New Double() {CadData(1, 3), CadData(1, 4), CadData(2, 1), CadData(2, 2)})
+    End Sub
+
+    ' データ２点移動 shifts the drawing by the two clicked points; the right button ends it and
+    ' 前に戻す takes the shift back.
+    <Fact>
+    Public Sub TwoPointMoveOfTheDrawing()
+        Dim m = Plan(1, "RadioButton床入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 1820)
+        m.全ＤＡＴＡ２ToolStripMenuItem.PerformClick()
+        Board.Click(m, 0, 0) : Board.Click(m, 910, 455)
+        Board.Click(m, 0, 0, MouseButtons.Right)
+        Assert.False(DXF_IdoChk)
+        Assert.Equal(New Double() {910, 455}, Board.Row(1, 1, 2))
+        m.前に戻す２ToolStripMenuItem.PerformClick()
+        Assert.Equal(New Double() {0, 0}, Board.Row(1, 1, 2))
+    End Sub
+
+    ' Opens a fresh drawing's plan of a floor (two storeys, wall ① defined) with the grid snap at
+    ' 455 mm and the given input kind.
     Private Shared Function Plan(kai As Integer, radio As String) As maincad
         Dim m As maincad = My.Forms.maincad
         m.Show()
         Dialogs.Answering()
         FileNew()
+        Kaidate = 1
+        KabeYoso(0, 6) = 1.96
+        m.GetType().GetField("KidoPCdaiTotalNo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(m, 1)
         If kai = 1 Then m.ToolStrip１階.PerformClick() Else m.ToolStrip２階.PerformClick()
         GRID = 455
+        m.RadioButtonグリッド.Checked = True
         DirectCast(m.Controls.Find(radio, True)(0), RadioButton).Checked = True
         Application.DoEvents()
         Return m
@@ -28,7 +256,7 @@ Public Class BoardInputTests
 
 End Class
 
-' Mouse actions on the drawing board, at drawing coordinates (mm).
+' Mouse actions on the drawing board at plan points (mm).
 Friend Module Board
     Friend Function Px(m As maincad, x As Double, y As Double) As Point
         Dim w = Int(m.main_bord.Width / scaleFactor), h = Int(m.main_bord.Height / scaleFactor)
