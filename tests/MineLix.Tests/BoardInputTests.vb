@@ -39,6 +39,22 @@ Public Class BoardInputTests
         Assert.Equal(New Double() {10, 2, 2}, Board.Row(8, 0, 8, 9))
     End Sub
 
+    ' 数値入力: the floor size entered in the editor is placed centred on the clicked point; 戻る takes
+    ' it back.
+    <Fact>
+    Public Sub NumericFloorIsPlacedAndUndone()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton数値入力.Checked = True
+        Dim z As zokuseihensyu = My.Forms.zokuseihensyu
+        z.TextＸ方向長.Text = "3640" : z.TextＹ方向長.Text = "2730"
+        z.Button設定.PerformClick()
+        Board.Click(m, 910, 910)
+        Assert.Equal(4, LineCount)
+        Assert.Equal(New Double() {2, -910, -455, 2730, -455}, Board.Row(3, 0, 1, 2, 3, 4))
+        m.ToolStrip戻る.PerformClick()
+        Assert.Equal(0, LineCount)
+    End Sub
+
     ' 柱入力: 単柱 stores a column where clicked; 通し柱 only goes where a column stands.
     <Fact>
     Public Sub ThroughColumnOnlyOnAColumn()
