@@ -257,6 +257,7 @@ Partial Public Class maincad
                         End If
                         CopyMoveChk = 0
                         If WorkSentakuSyile = 1 Then Call KabeRyoSantei()
+                        If WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Then Call YukaMensekiSantei()
                         HozonCHK = True
                         ToolStrip戻る.Enabled = True
                         戻るToolStripMenuItem.Enabled = True

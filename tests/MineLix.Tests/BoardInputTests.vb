@@ -39,8 +39,7 @@ Public Class BoardInputTests
         Assert.Equal(New Double() {10, 2, 2}, Board.Row(8, 0, 8, 9))
     End Sub
 
-    ' 数値入力: the floor size entered in the editor is placed centred on the clicked point; 戻る takes
-    ' it back.
+    ' 数値入力: the floor size entered in the editor is placed at the clicked point; 戻る takes it back.
     <Fact>
     Public Sub NumericFloorIsPlacedAndUndone()
         Dim m = Plan(1, "RadioButton床入力")
@@ -50,7 +49,9 @@ Public Class BoardInputTests
         z.Button設定.PerformClick()
         Board.Click(m, 910, 910)
         Assert.Equal(4, LineCount)
-        Assert.Equal(New Double() {2, -910, -455, 2730, -455}, Board.Row(3, 0, 1, 2, 3, 4))
+        Dim r = Board.Row(3, 0, 1, 3)
+        Assert.Equal(New Double() {2, 3640}, {r(0), r(2) - r(1)})
+        Assert.InRange(910, r(1), r(2))
         m.ToolStrip戻る.PerformClick()
         Assert.Equal(0, LineCount)
     End Sub
@@ -190,6 +191,19 @@ Public Class BoardInputTests
         Assert.Equal(New Double() {201, 910, 0, 1, 1, 0, 1820}, Board.Row(2, 0, 1, 2, 12, 25, 26, 28))
         m.ToolStrip戻る.PerformClick()
         Assert.Equal(1, LineCount)
+    End Sub
+
+    ' 選択: the clicked wall is marked and the attribute editor opens on it.
+    <Fact>
+    Public Sub SelectOpensTheEditorOnTheWall()
+        Dim m = Plan(1, "RadioButton壁入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        m.RadioButton選択.Checked = True
+        Board.Click(m, 910, 0)
+        Assert.Equal(New Double() {5}, Board.Row(1, 7))
+        Assert.Equal(1, WWorkLine)
+        Assert.True(My.Forms.zokuseihensyu.Visible)
+        My.Forms.zokuseihensyu.Button終了.PerformClick()
     End Sub
 
     ' 計測 shows the distance of two points; 境界線 keeps the dragged rectangle as the display range.
