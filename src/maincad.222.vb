@@ -9,8 +9,8 @@ Partial Public Class maincad
     Private Sub maincad_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         _tabPageManager = New Module1.TabPageManager(TabControl1)
-        '基本フォルダ：ライブラリ＞ドキュメント＞耐震Check5
-        KihonFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\耐震Check5"
+        '基本フォルダ：ライブラリ＞ドキュメント＞製品名
+        KihonFolder = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\" & Application.ProductName
         If Directory.Exists(KihonFolder) = False Then
             Directory.CreateDirectory(KihonFolder)
         End If

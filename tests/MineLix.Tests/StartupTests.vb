@@ -9,7 +9,7 @@ Public Class StartupTests
     Public Sub StartSettingsAndTrialSurviveRestart()
         Dialogs.Answering()
         My.Forms.maincad = Nothing
-        Dim folder = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\耐震Check5"
+        Dim folder = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\MineLix"
         If File.Exists(folder & "\耐震環境設定.dat") Then File.Delete(folder & "\耐震環境設定.dat")
         File.Delete(Path.GetTempPath() & "Ta5KidoPCdai.DAT")
         If GetSetting("MineLix", "Settei", "Ktsc01") <> "" Then DeleteSetting("MineLix", "Settei")
