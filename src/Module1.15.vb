@@ -45,7 +45,7 @@ Partial Module Module1
                 If Desumi2 Then KenkokuSetugo2(i, 8) = 0.8 Else KenkokuSetugo2(i, 8) = 0.5
                 If Desumi2 Then KenkokuSetugo2(i, 9) = 0.4 Else KenkokuSetugo2(i, 9) = 0.6
                 '上に柱が有れば、１階の L は２階の L との差（出隅 1.0 - 0.4、その他 1.6 - 0.6）
-                If KenkokuSetugo2(i, 15) = "有" Then
+                If CStr(KenkokuSetugo2(i, 15)) = "有" Then
                     If Desumi1 Then KenkokuSetugo1(i, 9) = 0.6 Else KenkokuSetugo1(i, 9) = 1
                 Else
                     If Desumi1 Then KenkokuSetugo1(i, 9) = 0.4 Else KenkokuSetugo1(i, 9) = 0.6
@@ -62,12 +62,12 @@ Partial Module Module1
             KenkokuSetugo1(i, 10) = Math.Round((KenkokuSetugo1(i, 6) + KenkokuSetugo1(i, 7)) * KenkokuSetugo1(i, 8) - KenkokuSetugo1(i, 9), 2)
             KenkokuSetugo2(i, 10) = Math.Round((KenkokuSetugo2(i, 6) + KenkokuSetugo2(i, 7)) * KenkokuSetugo2(i, 8) - KenkokuSetugo2(i, 9), 2)
 
-            If KenkokuSetugo2(i, 15) = "有" Then
+            If CStr(KenkokuSetugo2(i, 15)) = "有" Then
                 N1N2Keisan()
             Else
                 KenkokuSetugo1(i, 11) = KenkokuSetugo1(i, 10)
             End If
-            If TasetuTiku = 2 And KenkokuSetugo2(i, 15) = "有" Then
+            If TasetuTiku = 2 And CStr(KenkokuSetugo2(i, 15)) = "有" Then
                 N1N2KeisanSekisetu()
             Else
                 KenkokuSetugo1(i, 22) = Math.Round(KenkokuSetugo1(i, 11) - Val(KenkokuSetugo1(i, 21)), 2)

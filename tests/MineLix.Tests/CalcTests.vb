@@ -163,10 +163,11 @@ Public Class CalcTests
         Jiku().Button接合金物一覧.PerformClick()
         Dim s = My.Forms.SetugoKekka
         Assert.True(s.Visible)
-        ' 通り X1（x = 0）の柱：Y1 は倍率 2.5 の壁の片側の出隅：２階 2.5×0.8−0.4＝1.6、１階 2.5×0.8×2−1.0＝3.0。
-        ' Y2 は壁端のその他の柱：２階 2.5×0.5−0.6＝0.65、１階 1.25×2−1.6＝0.9。Y3 は壁の無い出隅：−0.4、−1.0
-        Assert.Equal({"3", "0.9", "-1"}, {SetugoKekka1(2, 4), SetugoKekka1(2, 3), SetugoKekka1(2, 2)}.Select(Function(v) CStr(v)))
-        Assert.Equal({"1.6", "0.65", "-0.4"}, {SetugoKekka2(2, 4), SetugoKekka2(2, 3), SetugoKekka2(2, 2)}.Select(Function(v) CStr(v)))
+        ' 行 X1～X4、列 Y3・Y2・Y1。倍率 2.5 の壁の片側の出隅：２階 2.5×0.8−0.4＝1.6、１階 2.5×0.8×2−1.0＝3.0、
+        ' 上に柱の無い１階は 1.6。壁端のその他の柱：２階 2.5×0.5−0.6＝0.65、１階 1.25×2−1.6＝0.9、上に柱が無ければ 0.65
+        Dim N = Function(t(,) As Object, r As Integer) CStr(t(r, 2)) & " " & CStr(t(r, 3)) & " " & CStr(t(r, 4))
+        Assert.Equal({"3 0.9 3", "0.9 0 0.9", "0 0 0", "0 0.65 1.6"}, {N(SetugoKekka1, 2), N(SetugoKekka1, 3), N(SetugoKekka1, 4), N(SetugoKekka1, 5)})
+        Assert.Equal({"1.6 0.65 1.6", "0.65 0 0.65", "0 0.65 1.6", "0 0 0"}, {N(SetugoKekka2, 2), N(SetugoKekka2, 3), N(SetugoKekka2, 4), N(SetugoKekka2, 5)})
         s.Close()
     End Sub
 
