@@ -165,6 +165,7 @@ Partial Public Class maincad
             SumYukaMensekiSub(i) = Fix(SumYukaMensekiSub(i) * 100 + 0.5) / 100
             '必要耐力の算定は 100 倍の値で受け取る
             SumYukaMenseki(i) = Fix(SumYukaMenseki(i) * 10000 + 0.5) / 100
+            If SumYukaMenseki(i) > 0 Then JusinX(i) = Fix(SumNX(i) * 100000 / SumYukaMenseki(i)) : JusinY(i) = Fix(SumNY(i) * 100000 / SumYukaMenseki(i))
             If YukamensekiKoryoChk And i < 3 Then
                 SumKoryoHoseiMenseki(i) = SumKoryoMenseki(i + 1) * 100
             End If

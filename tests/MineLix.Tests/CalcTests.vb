@@ -120,7 +120,7 @@ Public Class CalcTests
 
     ' 接合金物計算有りの二階建て：２階にも壁、壁の端と角に柱、通り芯 X1～X4（x 0、1820、3640、7280）、
     ' Y1～Y3（y 0、1820、5460）と斜めの通り１本。１階の表示にして、読み込んだままのデータとする
-    Private Shared Function Jiku() As maincad
+    Friend Shared Function Jiku() As maincad
         Dialogs.Answering()
         Dim f = Plan(2)
         f.Show() : Application.DoEvents()
