@@ -3,40 +3,99 @@ Imports System.Drawing.Printing
 
 Public Class PrintTests
 
+    ' 印刷 in the trial: from the main window the print form opens with its print button off, and the
+    ' preview of each report kind (and of the A3 plan sheets) draws its pages without a failure, every
+    ' page but the cover under the trial's watermark.
     <Fact>
-    Public Sub Explore()
+    Public Sub PreviewOfEachReportKindCarriesTheTrialWatermark()
+        Dim p = Open(1)
+        Assert.Contains("体験版の制限", Dialogs.Captions)
+        Assert.False(p.Button印刷.Enabled)
+        Dim kinds = {p.Check表紙, p.Check総合評価, p.Check建物概要調査, p.Check聞取調査, p.Check伝統老朽度, p.Check平面図, p.Check水平構面,
+                     p.Check建物概要, p.Check壁仕様一覧, p.Check床面積, p.Check耐力要素, p.Check劣化度低減, p.Check必要保有耐力, p.Check注意事項,
+                     p.Check軸組Ｘ方向, p.Check軸組Ｙ方向, p.Check軸組斜め方向, p.CheckＮ値一覧, p.Check補足説明}
+        For Each k In kinds.Where(Function(c) c.Enabled)
+            For Each c In kinds : c.Checked = c Is k : Next
+            Dim pages = Preview.Pages(p.Buttonプレビュー)
+            Assert.True(pages.Length > 0, k.Name)
+            Assert.All(pages, Sub(g) Assert.True(Watermarked(g) = (k IsNot p.Check表紙), k.Name))
+        Next
+        p.Check平面図.Checked = True : p.Check平面図Ａ３.Checked = True
+        Assert.All(Preview.Pages(p.ButtonプレビューＡ３), Sub(g) Assert.True(Watermarked(g)))
+        p.Close()
+    End Sub
+
+    ' 印刷 stays behind the licence check. In the trial the print button's click sends nothing to the
+    ' printer. An edition the test sets without a key is checked again on the click: it goes back to
+    ' the trial, the form closes, and what reaches the printer carries the watermark.
+    <Fact>
+    Public Sub PrintingStaysBehindTheLicenceCheck()
+        Dim p = Open(1)
+        p.Check表紙.Checked = False
+        Dim pages = 0
+        AddHandler p.PrintDocument1.PrintPage, Sub() pages += 1
+        Events.Raise(p.Button印刷, "Click", EventArgs.Empty)
+        Assert.Equal(0, pages)
+        Assert.True(p.Visible)
+
+        Dim preview As New PreviewPrintController
+        p.PrintDocument1.PrintController = preview
+        PTypeChk = 859746225
+        Events.Raise(p.Button印刷, "Click", EventArgs.Empty)
+        Assert.Equal(1, PTypeChk)
+        Assert.True(p.IsDisposed)
+        Assert.All(preview.GetPreviewPageInfo(), Sub(i) Assert.True(Watermarked(i.Image)))
+    End Sub
+
+    ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
+    ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
+    Private Shared Function Open(edition As Integer) As insatu
         Dim f = CalcTests.Jiku()
         f.ToolStrip概要.PerformClick()
+        PTypeChk = edition
+        Dialogs.Captions.Clear()
         f.印刷ToolStripMenuItem.PerformClick()
         Dim p As insatu = My.Forms.insatu
-        IO.File.WriteAllText("/tmp/prt/pages/state.txt", "visible " & p.Visible & " printer " & p.Comboプリンター.Text & " items " & p.Comboプリンター.Items.Count & " caps " & String.Join("|", Dialogs.Captions))
-        Preview.Start()
-        AddHandler AppDomain.CurrentDomain.FirstChanceException, Sub(o, ex) IO.File.AppendAllText("/tmp/prt/pages/ex.txt", ex.Exception.ToString() & vbLf & "----" & vbLf)
-        p.Buttonプレビュー.PerformClick()
-        Dim i = 0
-        For Each im In Preview.Pages
-            i += 1 : im.Save("/tmp/prt/pages/p" & i & ".png")
+        Assert.True(p.Visible)
+        p.Checkズレ修正.Checked = True
+        p.Check目次印刷.Checked = False
+        Return p
+    End Function
+
+    ' The watermark is drawn in silver.
+    Private Shared Function Watermarked(page As Image) As Boolean
+        Dim b = CType(page, Bitmap), n = 0
+        For y = 0 To b.Height - 1 Step 2
+            For x = 0 To b.Width - 1 Step 2
+                If b.GetPixel(x, y).ToArgb() = Color.Silver.ToArgb() Then n += 1
+            Next
         Next
-        IO.File.AppendAllText("/tmp/prt/pages/state.txt", vbLf & "pages " & i & " caps " & String.Join("|", Dialogs.Captions))
-    End Sub
+        Return n > 500
+    End Function
 End Class
 
+' Presses a preview button and takes the pages its PrintPreviewDialog draws, then closes the dialog;
+' no message may come up on the way (a failing page shows one).
 Friend Module Preview
-    Friend Pages As New List(Of Image)
-    Private WithEvents Ticker As New Timer With {.Interval = 5}
-    Friend Sub Start()
-        Pages.Clear() : Ticker.Start()
-    End Sub
+    Private Drawn As Image()
+    Private WithEvents Ticker As New Timer With {.Interval = 50}
+
+    Friend Function Pages(button As Button) As Image()
+        Drawn = Nothing
+        Dialogs.Answering()
+        Dialogs.Captions.Clear()
+        Ticker.Start()
+        button.PerformClick()
+        Ticker.Stop()
+        Assert.Empty(Dialogs.Captions)
+        Return Drawn
+    End Function
+
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
-        For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If m.GetType().Name = "MessageBoxForm" AndAlso m.Visible Then
-                IO.File.AppendAllText("/tmp/prt/pages/msg.txt", m.Text & ": " & CStr(m.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(m)) & vbLf)
-            End If
-        Next
         For Each d In Application.OpenForms.OfType(Of PrintPreviewDialog)().Where(Function(x) x.Visible).ToList()
-            Dim infos = TryCast(GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d.PrintPreviewControl), PreviewPageInfo())
+            Dim infos = CType(GetType(PrintPreviewControl).GetField("page_infos", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(d.PrintPreviewControl), PreviewPageInfo())
             If infos IsNot Nothing Then
-                Pages.AddRange(infos.Select(Function(x) CType(x.Image.Clone(), Image)))
+                Drawn = infos.Select(Function(i) CType(i.Image.Clone(), Image)).ToArray()
                 d.Close()
             End If
         Next

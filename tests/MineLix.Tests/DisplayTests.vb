@@ -1,0 +1,76 @@
+Public Class DisplayTests
+
+    ' 拡大１ and 左移動 change the scale and the offset, and the board is drawn again with them: the
+    ' 1st floor's wall at x 7280 lies where the new scale and offset put it. 標準 goes back.
+    <Fact>
+    Public Sub ZoomAndPanRedrawTheBoard()
+        Dim f = CalcTests.Jiku()
+        IdoKakuninCHK = True
+        f.ToolStrip標準.PerformClick()
+        Dim s = scaleFactor
+        Assert.True(IsWall(f, 7280, 900))
+        f.ToolStrip拡大１.PerformClick()
+        Assert.Equal(s + 0.005, scaleFactor, 4)
+        Assert.True(IsWall(f, 7280, 900))
+        f.ToolStrip左移動.PerformClick()
+        Assert.Equal(0.1, CDbl(GentenX), 4)
+        Assert.True(IsWall(f, 7280, 900))
+        f.ToolStrip標準.PerformClick()
+        Assert.Equal(s, scaleFactor, 4)
+        Assert.Equal(0.0, CDbl(GentenX))
+    End Sub
+
+    ' The floor buttons show each floor's own plan: the wall at x 3640 is on the 2nd floor only.
+    <Fact>
+    Public Sub FloorButtonsShowEachFloor()
+        Dim f = CalcTests.Jiku()
+        Assert.False(IsWall(f, 3640, 900))
+        f.ToolStrip２階.PerformClick()
+        Assert.Equal(2, Kaisu)
+        Assert.True(IsWall(f, 3640, 900))
+        f.ToolStrip１階.PerformClick()
+        Assert.Equal(1, Kaisu)
+        Assert.False(IsWall(f, 3640, 900))
+    End Sub
+
+    ' Each view of 表示 and 表示２ in 壁入力 draws the board anew with what it shows, and the view it
+    ' was switched from (or the same item again) gives the first board back.
+    <Fact>
+    Public Sub EachViewChangesWhatIsDrawn()
+        Dim f = CalcTests.Jiku()
+        f.Button接合金物一覧.PerformClick()
+        My.Forms.SetugoKekka.Close()
+        f.RadioButton壁入力.Checked = True
+        Dim board = Drawn(f)
+        For Each v In {({f.部屋名表示ToolStripMenuItem, f.部屋名表示ToolStripMenuItem}), ({f.グリッド表示ToolStripMenuItem, f.グリッド表示ToolStripMenuItem}),
+                       ({f.一般バックデータ表示ToolStripMenuItem, f.一般表示ToolStripMenuItem}), ({f.バックデータ表示ToolStripMenuItem, f.一般表示ToolStripMenuItem}),
+                       ({f.改修壁表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}), ({f.接合部表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}),
+                       ({f.基礎表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}), ({f.劣化表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}),
+                       ({f.斜め壁表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}), ({f.筋かい内法補正ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}),
+                       ({f.壁基準ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem}), ({f.壁算定ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem}),
+                       ({f.壁倍率ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem}), ({f.許容偏心距離表示ToolStripMenuItem, f.許容偏心距離表示ToolStripMenuItem}),
+                       ({f.分割ライン表示ToolStripMenuItem, f.分割ライン表示ToolStripMenuItem}), ({f.金物平面表示ToolStripMenuItem, f.金物平面表示ToolStripMenuItem})}
+            v(0).PerformClick()
+            Assert.True(Drawn(f) <> board, v(0).Name)
+            v(1).PerformClick()
+            Assert.True(Drawn(f) = board, v(1).Name)
+        Next
+    End Sub
+
+    ' Whether the board shows a wall at the point: the colour of a wall that both floors have.
+    Private Shared Function IsWall(f As maincad, x As Double, y As Double) As Boolean
+        Return Pixel(f, x, y) = Pixel(f, 900, 5460)
+    End Function
+
+    Private Shared Function Pixel(f As maincad, x As Double, y As Double) As Color
+        Dim p = Board.Px(f, x, y)
+        Return CType(f.main_bord.Image, Bitmap).GetPixel(p.X, p.Y)
+    End Function
+
+    Private Shared Function Drawn(f As maincad) As String
+        Using ms As New IO.MemoryStream
+            f.main_bord.Image.Save(ms, Imaging.ImageFormat.Bmp)
+            Return Convert.ToBase64String(ms.ToArray())
+        End Using
+    End Function
+End Class
