@@ -33,23 +33,31 @@ Public Class DisplayTests
         Assert.False(IsWall(f, 3640, 900))
     End Sub
 
-    ' Each view of 表示 and 表示２ in 壁入力 draws the board anew with what it shows, and the view it
-    ' was switched from (or the same item again) gives the first board back.
+    ' Each view of 表示 and 表示２ (in 床入力, then in 壁入力) draws the board anew with what it shows,
+    ' and the view it was switched from (or the same item again) gives the first board back.
     <Fact>
     Public Sub EachViewChangesWhatIsDrawn()
         Dim f = CalcTests.Jiku()
+        LineCount += 1
+        For c = 0 To 8 : CadData(LineCount, c) = {1, 0, 3640, 7280, 3640, 0, 0, 6, 1}(c) : Next
         f.Button接合金物一覧.PerformClick()
         My.Forms.SetugoKekka.Close()
+        Toggle(f, {f.床入力時塗床表示ToolStripMenuItem, f.床入力時塗床表示ToolStripMenuItem}, {f.床小屋裏床剛性入力時柱壁表示ToolStripMenuItem, f.床小屋裏床剛性入力時柱壁表示ToolStripMenuItem})
         f.RadioButton壁入力.Checked = True
+        Toggle(f, {f.部屋名表示ToolStripMenuItem, f.部屋名表示ToolStripMenuItem}, {f.グリッド表示ToolStripMenuItem, f.グリッド表示ToolStripMenuItem},
+               {f.補助線表示ToolStripMenuItem, f.補助線表示ToolStripMenuItem},
+               {f.一般バックデータ表示ToolStripMenuItem, f.一般表示ToolStripMenuItem}, {f.バックデータ表示ToolStripMenuItem, f.一般表示ToolStripMenuItem},
+               {f.改修壁表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}, {f.接合部表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem},
+               {f.基礎表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}, {f.劣化表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem},
+               {f.斜め壁表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}, {f.筋かい内法補正ToolStripMenuItem, f.標準壁表示ToolStripMenuItem},
+               {f.壁基準ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem}, {f.壁算定ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem},
+               {f.壁倍率ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem}, {f.許容偏心距離表示ToolStripMenuItem, f.許容偏心距離表示ToolStripMenuItem},
+               {f.分割ライン表示ToolStripMenuItem, f.分割ライン表示ToolStripMenuItem}, {f.金物平面表示ToolStripMenuItem, f.金物平面表示ToolStripMenuItem})
+    End Sub
+
+    Private Shared Sub Toggle(f As maincad, ParamArray views()() As ToolStripMenuItem)
         Dim board = Drawn(f)
-        For Each v In {({f.部屋名表示ToolStripMenuItem, f.部屋名表示ToolStripMenuItem}), ({f.グリッド表示ToolStripMenuItem, f.グリッド表示ToolStripMenuItem}),
-                       ({f.一般バックデータ表示ToolStripMenuItem, f.一般表示ToolStripMenuItem}), ({f.バックデータ表示ToolStripMenuItem, f.一般表示ToolStripMenuItem}),
-                       ({f.改修壁表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}), ({f.接合部表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}),
-                       ({f.基礎表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}), ({f.劣化表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}),
-                       ({f.斜め壁表示ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}), ({f.筋かい内法補正ToolStripMenuItem, f.標準壁表示ToolStripMenuItem}),
-                       ({f.壁基準ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem}), ({f.壁算定ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem}),
-                       ({f.壁倍率ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem}), ({f.許容偏心距離表示ToolStripMenuItem, f.許容偏心距離表示ToolStripMenuItem}),
-                       ({f.分割ライン表示ToolStripMenuItem, f.分割ライン表示ToolStripMenuItem}), ({f.金物平面表示ToolStripMenuItem, f.金物平面表示ToolStripMenuItem})}
+        For Each v In views
             v(0).PerformClick()
             Assert.True(Drawn(f) <> board, v(0).Name)
             v(1).PerformClick()
