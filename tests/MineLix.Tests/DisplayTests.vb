@@ -4,9 +4,8 @@ Public Class DisplayTests
     ' 1st floor's wall at x 7280 lies where the new scale and offset put it. 標準 goes back.
     <Fact>
     Public Sub ZoomAndPanRedrawTheBoard()
-        Dim f = CalcTests.Jiku()
+        Dim f = Plan()
         IdoKakuninCHK = True
-        f.ToolStrip標準.PerformClick()
         Dim s = scaleFactor
         Assert.True(IsWall(f, 7280, 900))
         f.ToolStrip拡大１.PerformClick()
@@ -23,7 +22,7 @@ Public Class DisplayTests
     ' The floor buttons show each floor's own plan: the wall at x 3640 is on the 2nd floor only.
     <Fact>
     Public Sub FloorButtonsShowEachFloor()
-        Dim f = CalcTests.Jiku()
+        Dim f = Plan()
         Assert.False(IsWall(f, 3640, 900))
         f.ToolStrip２階.PerformClick()
         Assert.Equal(2, Kaisu)
@@ -37,13 +36,16 @@ Public Class DisplayTests
     ' and the view it was switched from (or the same item again) gives the first board back.
     <Fact>
     Public Sub EachViewChangesWhatIsDrawn()
-        Dim f = CalcTests.Jiku()
+        Dim f = Plan()
         LineCount += 1
         For c = 0 To 8 : CadData(LineCount, c) = {1, 0, 3640, 7280, 3640, 0, 0, 6, 1}(c) : Next
         f.Button接合金物一覧.PerformClick()
         My.Forms.SetugoKekka.Close()
+        f.RadioButton床入力.Checked = True
         Toggle(f, {f.床入力時塗床表示ToolStripMenuItem, f.床入力時塗床表示ToolStripMenuItem}, {f.床小屋裏床剛性入力時柱壁表示ToolStripMenuItem, f.床小屋裏床剛性入力時柱壁表示ToolStripMenuItem})
         f.RadioButton壁入力.Checked = True
+        f.標準壁表示ToolStripMenuItem.PerformClick()
+        f.壁仕様接合ToolStripMenuItem.PerformClick()
         Toggle(f, {f.部屋名表示ToolStripMenuItem, f.部屋名表示ToolStripMenuItem}, {f.グリッド表示ToolStripMenuItem, f.グリッド表示ToolStripMenuItem},
                {f.補助線表示ToolStripMenuItem, f.補助線表示ToolStripMenuItem},
                {f.一般バックデータ表示ToolStripMenuItem, f.一般表示ToolStripMenuItem}, {f.バックデータ表示ToolStripMenuItem, f.一般表示ToolStripMenuItem},
@@ -53,6 +55,7 @@ Public Class DisplayTests
                {f.壁基準ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem}, {f.壁算定ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem},
                {f.壁倍率ToolStripMenuItem, f.壁仕様接合ToolStripMenuItem}, {f.許容偏心距離表示ToolStripMenuItem, f.許容偏心距離表示ToolStripMenuItem},
                {f.分割ライン表示ToolStripMenuItem, f.分割ライン表示ToolStripMenuItem}, {f.金物平面表示ToolStripMenuItem, f.金物平面表示ToolStripMenuItem})
+        f.RadioButton床入力.Checked = True
     End Sub
 
     Private Shared Sub Toggle(f As maincad, ParamArray views()() As ToolStripMenuItem)
@@ -64,6 +67,14 @@ Public Class DisplayTests
             Assert.True(Drawn(f) = board, v(1).Name)
         Next
     End Sub
+
+    ' The plan of CalcTests on the 1st floor in the standard view.
+    Private Shared Function Plan() As maincad
+        Dim f = CalcTests.Jiku()
+        f.ToolStrip標準.PerformClick()
+        f.一般表示ToolStripMenuItem.PerformClick()
+        Return f
+    End Function
 
     ' Whether the board shows a wall at the point: the colour of a wall that both floors have.
     Private Shared Function IsWall(f As maincad, x As Double, y As Double) As Boolean
