@@ -95,6 +95,7 @@ Partial Public Class maincad
         ' Cancel restores the controls and returns without touching the loaded data.
         Dim myResult As DialogResult = OpenFileDialog1.ShowDialog
         If myResult = Windows.Forms.DialogResult.OK Then
+            OpenFileDialog1.FileName = Replace(OpenFileDialog1.FileName, "/", "\")
             WW2 = ""
             WW = OpenFileDialog1.FileName  '指定されたﾌｧｲﾙ名の読込(ファイル名.拡張子)
             ii = 1

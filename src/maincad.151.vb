@@ -52,6 +52,7 @@ Partial Public Class maincad
         OpenFileDialog1.FileName = ""                  '表示ファイル名
         MSG7 = OpenFileDialog1.ShowDialog() 'ダイアログ表示
         If MSG7 = DialogResult.OK Then
+            OpenFileDialog1.FileName = Replace(OpenFileDialog1.FileName, "/", "\")
             WRK2 = OpenFileDialog1.FileName '選択ファイル名
             Avj1 = 1
 Foldertype:

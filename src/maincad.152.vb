@@ -688,7 +688,7 @@ CONTINEX:
         Loop
         FileClose(fileNO)
         ' The count for the active table is set only here, after reading ends. The filter below
-        ' replaces it with the number of text rows kept.
+        ' replaces it with the number of rows kept.
         If JikuHyoji = 1 Then
             DxfDataXcount = JJ
             ' 原点を補正する
@@ -992,8 +992,8 @@ CONTINEX:
             DxfWidthY(1) = XX1 - WW
             DxfHeightY(0) = y - HH
             DxfHeightY(1) = x - HH
-            ' The shift runs after the extent is taken over every kind. Lines and circles
-            ' therefore help fix the origin even though the filter below drops them.
+            ' The shift runs after the extent is taken over every kind. Long texts therefore
+            ' help fix the origin even though the filter below drops them.
             For ii = 1 To JJ
                 If DxfData1(ii, 0) = 1 Then
                     DxfData1(ii, 2) = DxfData1(ii, 2) - HH
@@ -1233,8 +1233,8 @@ CONTINEX:
         Next jjx
         JJ = 0
 
-        ' Only text rows (kind 3) whose string in column 6 has at least DxfMojiSu characters are
-        ' kept. Lines and circles are dropped here after they have set the extent and origin. Kept
+        ' Text rows (kind 3) whose string in column 6 has DxfMojiSu characters or more are not
+        ' read (環境設定: 文字以上は読み込まない); lines, circles and shorter texts are kept. Kept
         ' rows are packed from row 1 in file order, and the count becomes the number kept. Rows
         ' beyond the new count are not cleared and still hold earlier data, so readers must stop
         ' at the count.
@@ -1242,8 +1242,8 @@ CONTINEX:
             ' With no rows there is nothing to filter, and the count stays 0.
             If DxfDataXcount = 0 Then GoTo OWARI
             For BG = 1 To DxfDataXcount
-                If DxfDataX(BG, 0) = 3 And _
-                    Len(DxfDataX(BG, 6)) >= DxfMojiSu Then
+                If DxfDataX(BG, 0) <> 3 Or _
+                    Len(DxfDataX(BG, 6)) < DxfMojiSu Then
                     JJ = JJ + 1
                     For BF = 0 To 9
                         DxfDataWork(JJ, BF) = DxfDataX(BG, BF)
@@ -1259,8 +1259,8 @@ CONTINEX:
         ElseIf JikuHyoji = 2 Then    'Y軸側
             If DxfDataYcount = 0 Then GoTo OWARI
             For BG = 1 To DxfDataYcount
-                If DxfDataY(BG, 0) = 3 And _
-                    Len(DxfDataY(BG, 6)) >= DxfMojiSu Then
+                If DxfDataY(BG, 0) <> 3 Or _
+                    Len(DxfDataY(BG, 6)) < DxfMojiSu Then
                     JJ = JJ + 1
                     For BF = 0 To 9
                         DxfDataWork(JJ, BF) = DxfDataY(BG, BF)
@@ -1277,8 +1277,8 @@ CONTINEX:
             ' The first version table is filtered the same way as the X table.
             If DxfData1count = 0 Then GoTo OWARI
             For BG = 1 To DxfData1count
-                If DxfData1(BG, 0) = 3 And _
-                    Len(DxfData1(BG, 6)) >= DxfMojiSu Then
+                If DxfData1(BG, 0) <> 3 Or _
+                    Len(DxfData1(BG, 6)) < DxfMojiSu Then
                     JJ = JJ + 1
                     For BF = 0 To 9
                         DxfDataWork(JJ, BF) = DxfData1(BG, BF)
@@ -1294,8 +1294,8 @@ CONTINEX:
         ElseIf JikuHyoji = 0 And Kaisu = 2 Then    '第二版側
             If DxfData2count = 0 Then GoTo OWARI
             For BG = 1 To DxfData2count
-                If DxfData2(BG, 0) = 3 And _
-                    Len(DxfData2(BG, 6)) >= DxfMojiSu Then
+                If DxfData2(BG, 0) <> 3 Or _
+                    Len(DxfData2(BG, 6)) < DxfMojiSu Then
                     JJ = JJ + 1
                     For BF = 0 To 9
                         DxfDataWork(JJ, BF) = DxfData2(BG, BF)
@@ -1311,8 +1311,8 @@ CONTINEX:
         ElseIf JikuHyoji = 0 And Kaisu = 3 Then    '第三版側
             If DxfData3count = 0 Then GoTo OWARI
             For BG = 1 To DxfData3count
-                If DxfData3(BG, 0) = 3 And _
-                    Len(DxfData3(BG, 6)) >= DxfMojiSu Then
+                If DxfData3(BG, 0) <> 3 Or _
+                    Len(DxfData3(BG, 6)) < DxfMojiSu Then
                     JJ = JJ + 1
                     For BF = 0 To 9
                         DxfDataWork(JJ, BF) = DxfData3(BG, BF)

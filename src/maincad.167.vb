@@ -281,6 +281,7 @@ Yuyy1:
         ResultYes = SaveFileDialog1.ShowDialog()
 
         If ResultYes = DialogResult.OK Then
+            SaveFileDialog1.FileName = Replace(SaveFileDialog1.FileName, "/", "\")
 
             FileName5 = SaveFileDialog1.FileName
             ' Each pass strips one leading folder, for up to 11 passes. A name is accepted only if

@@ -34,6 +34,7 @@ Partial Public Class maincad
 
         '変換処理
 
+        For j = 0 To UBound(Filenames) : Filenames(j) = Replace(Filenames(j), "/", "\") : Next
         ListBox1.Items.AddRange(Filenames)
 
         ' Only item 0 is read later, so a drop of several files is refused rather than silently

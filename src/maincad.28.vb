@@ -276,6 +276,7 @@ Partial Public Class maincad
 
 2:      MyButton = SaveFileDialog1.ShowDialog()
         If MyButton = Windows.Forms.DialogResult.OK Then
+            SaveFileDialog1.FileName = Replace(SaveFileDialog1.FileName, "/", "\")
             Wfile2 = SaveFileDialog1.FileName
             Wsyu = 1
             ' Wsyu starts at 1 and each backslash stripped adds one, so a name with up to 10

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 
 Public Class StartupTests
 
@@ -61,10 +62,15 @@ Public Class StartupTests
 
 End Class
 
-' Answers every message box that opens with Yes (an OK box closes the same way) and keeps their
-' captions, so the program's own confirmations can be passed in tests.
+' Answers every message box that opens with Yes (an OK box closes the same way), or with No when its
+' text holds Refusing, and keeps their captions and texts, so the program's own confirmations can be
+' passed in tests. A file dialog gets the next of Files typed into its name box and its Open/Save
+' button pressed.
 Friend Module Dialogs
     Friend Captions As New List(Of String)
+    Friend Messages As New List(Of String)
+    Friend Refusing As String
+    Friend Files As New Queue(Of String)
     Private WithEvents Ticker As New Timer With {.Interval = 50}
 
     Friend Sub Answering()
@@ -73,9 +79,16 @@ Friend Module Dialogs
 
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            Dim f = BindingFlags.NonPublic Or BindingFlags.Instance
             If m.GetType().Name = "MessageBoxForm" AndAlso m.Visible Then
+                Dim text As String = m.GetType().GetField("msgbox_text", f).GetValue(m)
                 Captions.Add(m.Text)
-                m.DialogResult = DialogResult.Yes
+                Messages.Add(text)
+                m.DialogResult = If(Refusing <> "" AndAlso text.Contains(Refusing), DialogResult.No, DialogResult.Yes)
+            ElseIf m.GetType().Name = "DialogForm" AndAlso m.Visible AndAlso Files.Count > 0 Then
+                Dim d = m.GetType().GetField("owner", f).GetValue(m)
+                DirectCast(GetType(FileDialog).GetField("fileNameComboBox", f).GetValue(d), Control).Text = Files.Dequeue()
+                m.BeginInvoke(New MethodInvoker(AddressOf DirectCast(GetType(FileDialog).GetField("openSaveButton", f).GetValue(d), Button).PerformClick))
             End If
         Next
     End Sub
