@@ -241,10 +241,12 @@ Partial Public Class maincad
 
         ElseIf LCase$(Microsoft.VisualBasic.Right(WORK1, 3)) = "tv5" Then
 
+            SubFileChk = 5
             Call data_read3()
 
         ElseIf LCase$(Microsoft.VisualBasic.Right(WORK1, 3)) = "tv3" Then
 
+            SubFileChk = 3
             Call data_read3()
 
         ElseIf LCase$(Microsoft.VisualBasic.Right(WORK1, 4)) = "kkbn" Then

@@ -314,8 +314,10 @@ Partial Public Class maincad
                 ElseIf LCase(Strings.Right(FD, 3)) = "taw" Then
                     data_read2()
                 ElseIf LCase(Strings.Right(FD, 3)) = "tv5" Then
+                    SubFileChk = 5
                     data_read3()
                 ElseIf LCase(Strings.Right(FD, 3)) = "tv3" Then
+                    SubFileChk = 3
                     data_read3()
                 ElseIf LCase(Strings.Right(FD, 4)) = "kkbn" Then
                     data_read4()

@@ -33,6 +33,24 @@ Public Class FilesTests
         AssertPlan()
     End Sub
 
+    ' A Converter file keeps the client's name of a .tv3 and takes it from the title's place in a
+    ' .tv5, however it is opened: by 開く, dropped on the help panel or from 読込履歴.
+    <Fact>
+    Public Sub ConverterFilesKeepTheClientOpenedAnyWay()
+        Dim m = Main()
+        File.Copy(Sample("plan.ta5n"), Work & "plan.tv3", True)
+        File.Copy(Work & "plan.ta5n", Work & "plan.tv5", True)
+        Open(m, Work & "plan.tv5")
+        Assert.Equal("Note", EhimeSyosiki(3))
+        m.ToolStripヘルプ.PerformClick()
+        Events.Raise(m.Panelドラッグドロップ, "DragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {Work & "plan.tv3"}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Assert.Equal("Client", EhimeSyosiki(3))
+        Open(m, Work & "plan.tv5")
+        Item(m.読込履歴02ToolStripMenuItem, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.Equal("Client", EhimeSyosiki(3))
+        AssertPlan()
+    End Sub
+
     ' A file that is not a plan: 開く says its format is wrong and leaves a new plan.
     <Fact>
     Public Sub OpenRefusesABrokenFile()
@@ -183,7 +201,8 @@ Public Class FilesTests
         Assert.Equal({1.0, 100, 50, 100, 2780}, {CDbl(DxfData1(1, 0)), CDbl(DxfData1(1, 1)), CDbl(DxfData1(1, 2)), CDbl(DxfData1(1, 3)), CDbl(DxfData1(1, 4))})
     End Sub
 
-    ' A one-storey plan: a 3640 x 2730 room (four floor edges) and two walls of 1820 from (0, 0).
+    ' A one-storey plan: a 3640 x 2730 room (four floor edges) and two walls of 1820 from (0, 0),
+    ' with a client's name and a title (EhimeSyosiki 3 and 8).
     Private Shared Sub Plan()
         FileNew()
         Dim rows = {{2, 0, 0, 0, 2730}, {2, 3640, 0, 3640, 2730}, {2, 0, 0, 3640, 0}, {2, 0, 2730, 3640, 2730}, {4, 0, 0, 1820, 0}, {4, 0, 0, 0, 1820}}
@@ -193,6 +212,7 @@ Public Class FilesTests
         Next
         CadData(5, 14) = 2.0 : CadData(6, 14) = 2.0
         LineCount = 6 : Kaidate = 0 : TaiShindan = 1
+        EhimeSyosiki(3) = "Client" : EhimeSyosiki(8) = "Note"
     End Sub
 
     Private Shared Sub AssertPlan()
