@@ -181,8 +181,8 @@ Public Class FilesTests
     End Sub
 
     ' Behind the check 平面図ＤＸＦ出力 writes the shown floor, and 全階 one file per floor; 新規ＤＸＦ読込
-    ' reads the 1st floor back: the room's 4 lines, the walls' 16 and their 2 labels, the room's
-    ' first edge 2000 in from the drawing's lower left (the labels reach 100 and 50 further out).
+    ' reads the 1st floor back: the room's 4 lines, the walls' 16 and their 2 labels. Its first line,
+    ' the room's left edge, comes 100 and 50 in from the lower left that a label and a wall reach.
     <Fact>
     Public Sub DxfOutputIsReadBack()
         Dim m = Floor1()
@@ -242,8 +242,9 @@ Public Class FilesTests
     End Function
 
     ' Runs a job as a registered edition: the test holds the edition variable at a registered value
-    ' (the checks' own close is answered No and puts it back) and blanks the stored request numbers,
-    ' as the program's own reset does, since cutting them takes TegWbb, which stays 0 here.
+    ' (where a check finds no key and closes the main window, the test answers No and puts the value
+    ' back) and blanks the stored request numbers, as the program's own reset does, since the checks
+    ' cut them with TegWbb, which stays 0 here.
     Private Shared Sub Registered(job As Action)
         Dim m = My.Forms.maincad
         For k = 1 To 4
