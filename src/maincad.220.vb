@@ -193,10 +193,12 @@ Partial Public Class maincad
     ''' 耐力壁量算定：壁量の表と合計を空にして、CadData の壁（種別 4）を一本ずつ KabeTairyokuTeigen で
     ''' 低減係数を出してから NanameKabeSantei1 で階・方向の表に入れる。続いてダンパー（KabeRyoSantei11、
     ''' KabeRyoSantei12）と柱（HasiraTairyokuSantei）を加え、剛心からの距離とねじり剛性を求めてから、
-    ''' 偏心率・充足率と評点を maincad.189 と同じ選び方で求める。
+    ''' 偏心率・充足率と評点を maincad.189 と同じ選び方で求める。壁は KabeHoseiSantei の補正後の基準耐力・剛性で
+    ''' 計算し、補正の値を壁表の列 9、31～43 に入れる（補正壁一覧が読む）。
     ''' </summary>
     Private Sub KabeRyoSantei()
-        Dim i, ii As Integer
+        Dim i, ii, Kai, MaeX, MaeY As Integer
+        Dim Hosei() As Object, W14, W15 As Object
 
         For i = 0 To 3
             KabeMaisuDataX(i) = 0 : KabeMaisuDataY(i) = 0
@@ -219,6 +221,10 @@ Partial Public Class maincad
 
         For ii = 1 To LineCount
             If CadData(ii, 0) = 4 Then
+                Hosei = KabeHoseiSantei(ii)
+                W14 = CadData(ii, 14) : W15 = CadData(ii, 15)
+                CadData(ii, 14) = Hosei(10) : CadData(ii, 15) = Hosei(11)
+                Kai = Val(CadData(ii, 8))
                 WWKaisu = CadData(ii, 8)
                 WSetugoNo = CadData(ii, 16)
                 WRekaNo = CadData(ii, 18)
@@ -249,7 +255,11 @@ Partial Public Class maincad
                 End If
                 KabeTairyokuTeigen()
                 CadNoChk = ii
+                MaeX = KabeMaisuDataX(Kai) : MaeY = KabeMaisuDataY(Kai)
                 NanameKabeSantei1()
+                If KabeMaisuDataX(Kai) > MaeX Then KabeHoseiKakunou(Choose(Kai, KabeSyuturyokuData1X, KabeSyuturyokuData2X, KabeSyuturyokuData3X), KabeMaisuDataX(Kai), Hosei)
+                If KabeMaisuDataY(Kai) > MaeY Then KabeHoseiKakunou(Choose(Kai, KabeSyuturyokuData1Y, KabeSyuturyokuData2Y, KabeSyuturyokuData3Y), KabeMaisuDataY(Kai), Hosei)
+                CadData(ii, 14) = W14 : CadData(ii, 15) = W15
             End If
         Next ii
 
@@ -297,20 +307,86 @@ Partial Public Class maincad
     End Sub
 
     ''' <summary>
-    ''' 開口付き筋かい壁の検索：開口幅（列 20）を持つ壁で、壁仕様（KabeYoso 行 = 列 9 - 1）が筋かいを含む
-    ''' ものが一つでも有れば KabeSujiHoseiChk を立てる（補正壁一覧と印刷の補正壁リストが使う）。
+    ''' 補正壁一覧：開口の無い壁 i の、外・内面材高（列 35、36）が壁内法高（列 32、m）の 7 割を超え内法高未満の時の
+    ''' 面材の低減（面材高／内法高×0.9 を乗じる：GaiyoSettei2 と同じ式で、CadData 列 14、15 には入っている）と、
+    ''' 精密診断で内法高／壁長が 3.5 を超える時の筋かいの低減（3.5×壁長／内法高を乗じる）を求め、壁表の列
+    ''' 9（筋かいの低減率）、31～43（内法高、外・内面材高、仕様番号、外面材の低減率と補正後の耐力・剛性、筋かい、
+    ''' 内面材）に入る値を返す。列 2 は壁長（mm）、列 10、11 は筋かいの低減を加えた壁の基準耐力・剛性。
+    ''' </summary>
+    Private Function KabeHoseiSantei(ByVal i As Integer) As Object()
+        Dim H(43) As Object, S As Integer, KT, KG As Double
+        For S = 0 To 43
+            H(S) = 0
+        Next S
+        H(10) = CadData(i, 14) : H(11) = CadData(i, 15)
+        If CadData(i, 1) = CadData(i, 3) Then
+            H(2) = Math.Abs(Val(CadData(i, 4)) - Val(CadData(i, 2)))
+        ElseIf CadData(i, 2) = CadData(i, 4) Then
+            H(2) = Math.Abs(Val(CadData(i, 3)) - Val(CadData(i, 1)))
+        Else
+            H(2) = Fix(Math.Sqrt((Val(CadData(i, 3)) - Val(CadData(i, 1))) ^ 2 + (Val(CadData(i, 4)) - Val(CadData(i, 2))) ^ 2))
+        End If
+        S = Val(CadData(i, 9)) - 1
+        If S < 0 Or S > 39 Or Val(CadData(i, 20)) > 0 Then Return H
+
+        H(31) = Val(CadData(i, 32)) : H(34) = S + 1
+        H(36) = Val(KabeYoso(S, 3)) : H(37) = Val(KabeYoso(S, 8))
+        KT = Val(KabeYoso(S, 6)) - Val(KabeYoso(S, 3)) - Val(KabeYoso(S, 5)) : H(39) = KT
+        KG = Val(KabeYoso(S, 11)) - Val(KabeYoso(S, 8)) - Val(KabeYoso(S, 10)) : H(40) = KG
+        H(42) = Val(KabeYoso(S, 5)) : H(43) = Val(KabeYoso(S, 10))
+        If H(31) >= 1 Then
+            If Val(CadData(i, 35)) > 0 AndAlso Val(CadData(i, 35)) < H(31) AndAlso Val(CadData(i, 35)) / H(31) > 0.7 Then
+                H(32) = Val(CadData(i, 35))
+                H(35) = Fix((H(32) / H(31) * 0.9) * 1000) / 1000
+                H(36) = H(36) - Fix(H(36) * (1 - H(35)) * 100 + 0.01) / 100
+                H(37) = H(37) - Fix(H(37) * (1 - H(35)) + 0.01)
+            End If
+            If Val(CadData(i, 36)) > 0 AndAlso Val(CadData(i, 36)) < H(31) AndAlso Val(CadData(i, 36)) / H(31) > 0.7 Then
+                H(33) = Val(CadData(i, 36))
+                H(41) = Fix((H(33) / H(31) * 0.9) * 1000) / 1000
+                H(42) = H(42) - Fix(H(42) * (1 - H(41)) * 100 + 0.01) / 100
+                H(43) = H(43) - Fix(H(43) * (1 - H(41)) + 0.01)
+            End If
+        End If
+        If TaiShindan = 2 And Val(KabeYoso(S, 4)) > 0 And H(31) * 1000 / H(2) > 3.5 Then
+            H(9) = Fix(3.5 * H(2) / H(31)) / 1000
+            H(39) = KT - Fix(KT * (1 - H(9)) * 100 + 0.01) / 100
+            H(40) = KG - Fix(KG * (1 - H(9)) + 0.01)
+            H(10) = Val(H(10)) - (KT - H(39))
+            H(11) = Val(H(11)) - (KG - H(40))
+        End If
+        Return H
+    End Function
+
+    ''' <summary>
+    ''' 壁表 KData の行 Gyo に KabeHoseiSantei の列 9 と 31～43 を入れる。
+    ''' </summary>
+    Private Sub KabeHoseiKakunou(ByVal KData(,) As Object, ByVal Gyo As Object, ByVal H() As Object)
+        Dim c As Integer
+        KData(Gyo, 9) = H(9)
+        For c = 31 To 43
+            KData(Gyo, c) = H(c)
+        Next c
+    End Sub
+
+    ''' <summary>
+    ''' 補正壁の検索：開口の無い壁で、内法高／壁長が 3.5 を超えるもの又は面材高の補正が有るもの（補正壁一覧に
+    ''' 載る壁）が一つでも有れば KabeSujiHoseiChk を立て（補正壁一覧と印刷の補正壁リストが使う）、補正壁一覧の
+    ''' メニューをそれに合わせて使えるようにする。
     ''' </summary>
     Private Sub 有開口壁筋かいChk()
-        Dim i As Integer
+        Dim i As Integer, H() As Object
         KabeSujiHoseiChk = False
         For i = 1 To LineCount
-            If CadData(i, 0) = 4 And Val(CadData(i, 20)) > 0 And Val(CadData(i, 9)) >= 1 And Val(CadData(i, 9)) <= 40 Then
-                If InStr(KabeYoso(Val(CadData(i, 9)) - 1, 1), "筋かい") > 0 Then
+            If CadData(i, 0) = 4 Then
+                H = KabeHoseiSantei(i)
+                If H(31) * 1000 / H(2) > 3.5 Or H(32) > 0 Or H(33) > 0 Then
                     KabeSujiHoseiChk = True
                     Exit For
                 End If
             End If
         Next i
+        補正壁一覧ToolStripMenuItem.Enabled = KabeSujiHoseiChk
     End Sub
 
     ''' <summary>

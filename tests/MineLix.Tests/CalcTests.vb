@@ -118,6 +118,35 @@ Public Class CalcTests
         Assert.Equal(4.549, CDbl(DanryokuHankeiY(1)), 3)
     End Sub
 
+    ' 補正壁一覧：精密診断で、外面材 2.0・筋かい 1.6（剛性 400・300）の壁①を長さ 455、内法高 2.73、外面材高 2.2 で
+    ' 入れる。計算結果が補正壁を見つけると補正壁一覧メニューが使え、SetugoKekka がその壁を補正値と共に示す
+    <Fact>
+    Public Sub 補正壁一覧が補正した壁を示す()
+        Dialogs.Answering()
+        Dim f = Plan(2)
+        f.Show() : Application.DoEvents()
+        f.Radio精密診断.Checked = True
+        Plan(2) : TaiShindan = 2 : Kaisu = 1 : PTypeChk = 1
+        KabeYoso(0, 1) = "筋かい＋構造用合板" : KabeYoso(0, 3) = 2.0 : KabeYoso(0, 4) = 1.6 : KabeYoso(0, 6) = 3.6
+        KabeYoso(0, 8) = 400 : KabeYoso(0, 11) = 700
+        Dim n As Integer = LineCount
+        Kabe(n, 1, 7280, 5005, 7280, 5460)
+        ' GaiyoSettei2 が入れた面材の低減：2.2/2.73×0.9→0.725、2.0×0.275→0.55（剛性は DataSeiri が仕様の 700 に戻す）
+        CadData(n, 32) = 2.73 : CadData(n, 35) = 2.2 : CadData(n, 14) = 3.05 : LineCount = n
+        HozonCHK = False : stuvwxy = False : stuuwxy = False : stuvvxy = False : stuvxxy = False : sttvwxy = False : stuwwxy = False
+        Tool(f.ToolStrip計算結果, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        My.Forms.keisan_kekka.Close()
+
+        f.補正壁一覧ToolStripMenuItem.PerformClick()
+        Dim s = My.Forms.SetugoKekka
+        Assert.Equal(1, s.ListBox4.Items.Count)
+        Dim v = s.ListBox4.Items(0).ToString().Split("★"c).Select(Function(x) Format(Val(x), "0.###"))
+        ' 外面材高・内法高・低減率 0.725→2.0−0.55＝1.45、400−110＝290。筋かい 2.73/0.455＝6＞3.5：3.5×455/2.73→0.583、
+        ' 1.6×0.417→0.66：0.94、300×0.417→125：175。壁の基準耐力・剛性 3.05−0.66＝2.39、700−125＝575
+        Assert.Equal("2.2 2.73 0.725 0.583 1.45 290 0.94 175 2.39 575", String.Join(" ", {6, 7, 10, 11, 13, 14, 15, 16, 19, 20}.Select(Function(c) v(c))))
+        s.Close()
+    End Sub
+
     ' 接合金物計算有りの二階建て：２階にも壁、壁の端と角に柱、通り芯 X1～X4（x 0、1820、3640、7280）、
     ' Y1～Y3（y 0、1820、5460）と斜めの通り１本。１階の表示にして、読み込んだままのデータとする
     Private Shared Function Jiku() As maincad
