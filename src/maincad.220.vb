@@ -314,7 +314,7 @@ Partial Public Class maincad
     ''' 内面材）に入る値を返す。列 2 は壁長（mm）、列 10、11 は筋かいの低減を加えた壁の基準耐力・剛性。
     ''' </summary>
     Private Function KabeHoseiSantei(ByVal i As Integer) As Object()
-        Dim H(43) As Object, S As Integer, KT, KG As Double
+        Dim H(43) As Object, S, m, c As Integer, KT, KG As Double
         For S = 0 To 43
             H(S) = 0
         Next S
@@ -334,20 +334,16 @@ Partial Public Class maincad
         KT = Val(KabeYoso(S, 6)) - Val(KabeYoso(S, 3)) - Val(KabeYoso(S, 5)) : H(39) = KT
         KG = Val(KabeYoso(S, 11)) - Val(KabeYoso(S, 8)) - Val(KabeYoso(S, 10)) : H(40) = KG
         H(42) = Val(KabeYoso(S, 5)) : H(43) = Val(KabeYoso(S, 10))
-        If H(31) >= 1 Then
-            If Val(CadData(i, 35)) > 0 AndAlso Val(CadData(i, 35)) < H(31) AndAlso Val(CadData(i, 35)) / H(31) > 0.7 Then
-                H(32) = Val(CadData(i, 35))
-                H(35) = Fix((H(32) / H(31) * 0.9) * 1000) / 1000
-                H(36) = H(36) - Fix(H(36) * (1 - H(35)) * 100 + 0.01) / 100
-                H(37) = H(37) - Fix(H(37) * (1 - H(35)) + 0.01)
+        '外面材（m = 0：高さ列 35→32、低減率 35、耐力 36、剛性 37）と内面材（m = 1：列 36→33、41、42、43）
+        For m = 0 To 1
+            c = 35 + 6 * m
+            If H(31) >= 1 AndAlso Val(CadData(i, 35 + m)) > 0 AndAlso Val(CadData(i, 35 + m)) < H(31) AndAlso Val(CadData(i, 35 + m)) / H(31) > 0.7 Then
+                H(32 + m) = Val(CadData(i, 35 + m))
+                H(c) = Fix((H(32 + m) / H(31) * 0.9) * 1000) / 1000
+                H(c + 1) = H(c + 1) - Fix(H(c + 1) * (1 - H(c)) * 100 + 0.01) / 100
+                H(c + 2) = H(c + 2) - Fix(H(c + 2) * (1 - H(c)) + 0.01)
             End If
-            If Val(CadData(i, 36)) > 0 AndAlso Val(CadData(i, 36)) < H(31) AndAlso Val(CadData(i, 36)) / H(31) > 0.7 Then
-                H(33) = Val(CadData(i, 36))
-                H(41) = Fix((H(33) / H(31) * 0.9) * 1000) / 1000
-                H(42) = H(42) - Fix(H(42) * (1 - H(41)) * 100 + 0.01) / 100
-                H(43) = H(43) - Fix(H(43) * (1 - H(41)) + 0.01)
-            End If
-        End If
+        Next m
         If TaiShindan = 2 And Val(KabeYoso(S, 4)) > 0 And H(31) * 1000 / H(2) > 3.5 Then
             H(9) = Fix(3.5 * H(2) / H(31)) / 1000
             H(39) = KT - Fix(KT * (1 - H(9)) * 100 + 0.01) / 100
