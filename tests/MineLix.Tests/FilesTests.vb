@@ -210,7 +210,10 @@ Public Class FilesTests
             For c = 0 To 4 : CadData(i, c) = rows(i - 1, c) : Next
             CadData(i, 8) = 1 : CadData(i, 9) = 1
         Next
-        CadData(5, 14) = 2.0 : CadData(6, 14) = 2.0
+        For i = 5 To 6
+            CadData(i, 7) = 10 : CadData(i, 12) = i - 4 : CadData(i, 14) = 2.0 : CadData(i, 15) = 2.0
+            CadData(i, 16) = 1 : CadData(i, 18) = 1 : CadData(i, 20) = 0 : CadData(i, 21) = 0 : CadData(i, 23) = 1
+        Next
         LineCount = 6 : Kaidate = 0 : TaiShindan = 1
         EhimeSyosiki(3) = "Client" : EhimeSyosiki(8) = "Note"
     End Sub
