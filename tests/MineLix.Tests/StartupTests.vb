@@ -61,8 +61,9 @@ Public Class StartupTests
 
 End Class
 
-' Answers every message box that opens with Yes (an OK box closes the same way) and keeps their
-' captions, so the program's own confirmations can be passed in tests.
+' Answers every message box that opens with Yes (an OK box closes the same way), closes a file
+' dialog the same way (its caller sees no OK) and keeps their captions, so the program's own
+' confirmations can be passed in tests.
 Friend Module Dialogs
     Friend Captions As New List(Of String)
     Private WithEvents Ticker As New Timer With {.Interval = 50}
@@ -73,7 +74,7 @@ Friend Module Dialogs
 
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
         For Each m As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If m.GetType().Name = "MessageBoxForm" AndAlso m.Visible Then
+            If (m.GetType().Name = "MessageBoxForm" OrElse m.GetType().Name = "DialogForm") AndAlso m.Visible Then
                 Captions.Add(m.Text)
                 m.DialogResult = DialogResult.Yes
             End If
