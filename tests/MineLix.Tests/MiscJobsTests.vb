@@ -33,6 +33,22 @@ Public Class MiscJobsTests
         Assert.False(KankyoFormChk)
     End Sub
 
+    ' 関連付 (not offered in the trial; the test sets the edition itself): 設定 makes the program the opener
+    ' of .ta5n files, 解除 takes that back.
+    <Fact>
+    Public Sub FileAssociationIsSetAndRemoved()
+        Dim m = Shown()
+        PTypeChk = 759746300
+        m.環境設定ToolStripMenuItem.PerformClick()
+        Dim k As kankyo = My.Forms.kankyo
+        Events.Raise(k.Button関連付設定, "Click", EventArgs.Empty)
+        Assert.Contains(Application.ExecutablePath, kankyo.FindAssociatedCommand("a.ta5n"))
+        Events.Raise(k.Button関連付解除, "Click", EventArgs.Empty)
+        Assert.Equal("", kankyo.FindAssociatedCommand("a.ta5n"))
+        k.Close()
+        PTypeChk = 1
+    End Sub
+
     ' 金物数量一覧: after the joint calculation (its window closed leaves the item enabled) the item opens
     ' kankyo as the table of each sign, its hardware and its count per floor ("*" counts as the plain sign).
     <Fact>
