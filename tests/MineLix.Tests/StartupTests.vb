@@ -66,7 +66,9 @@ End Class
 ' Answers every message box that opens with Yes (an OK box closes the same way), or with No when its
 ' text holds Refusing, and keeps their captions and texts, so the program's own confirmations can be
 ' passed in tests. A file dialog gets the next of Files typed into its name box and its Open/Save
-' button pressed.
+' button pressed, or is closed (its caller sees no OK) when Files is empty. A stray message that
+' Mono delivers to a form already disposed is let go; any other error in the message loop is kept in
+' Errors and printed.
 Friend Module Dialogs
     Friend Captions As New List(Of String)
     Friend Messages As New List(Of String)
@@ -74,8 +76,18 @@ Friend Module Dialogs
     Friend Files As New Queue(Of String)
     Private WithEvents Ticker As New Timer With {.Interval = 50}
 
+    Friend Errors As New List(Of Exception)
+    Private Guarded As Boolean
+
     Friend Sub Answering()
+        If Not Guarded Then AddHandler Application.ThreadException, AddressOf LoopError : Guarded = True
         Ticker.Start()
+    End Sub
+
+    Private Sub LoopError(sender As Object, e as Threading.ThreadExceptionEventArgs)
+        If TypeOf e.Exception Is ObjectDisposedException Then Exit Sub
+        Errors.Add(e.Exception)
+        Console.WriteLine(e.Exception)
     End Sub
 
     Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
@@ -90,6 +102,9 @@ Friend Module Dialogs
                 Dim d = m.GetType().GetField("owner", f).GetValue(m)
                 DirectCast(GetType(FileDialog).GetField("fileNameComboBox", f).GetValue(d), Control).Text = Files.Dequeue()
                 m.BeginInvoke(New MethodInvoker(AddressOf DirectCast(GetType(FileDialog).GetField("openSaveButton", f).GetValue(d), Button).PerformClick))
+            ElseIf m.GetType().Name = "DialogForm" AndAlso m.Visible Then
+                Captions.Add(m.Text)
+                m.DialogResult = DialogResult.Cancel
             End If
         Next
     End Sub
