@@ -339,7 +339,7 @@ Partial Public Class maincad
                     DelCount2 = 0
                     ' A line is removed if any endpoint coordinate falls outside the box. Points
                     ' exactly on the edge are kept because the comparisons are strict.
-                    For ix = 0 To LineCount
+                    For ix = 1 To LineCount
                         If Val(CadData(ix, 1)) > XtoKaisuu Or _
                            Val(CadData(ix, 1)) < XtoKaisuu2 Then
                             GoTo 次へ

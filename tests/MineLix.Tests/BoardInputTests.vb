@@ -268,7 +268,7 @@ Public Class BoardInputTests
 
     ' Opens a fresh drawing's plan of a floor (two storeys, wall ① defined) with the grid snap at
     ' 455 mm and the given input kind.
-    Private Shared Function Plan(kai As Integer, radio As String) As maincad
+    Friend Shared Function Plan(kai As Integer, radio As String) As maincad
         Dim m As maincad = My.Forms.maincad
         m.Show()
         Dialogs.Answering()

@@ -43,7 +43,7 @@ Public Class CalcTests
         Return My.Forms.maincad
     End Function
 
-    Private Shared Sub Tool(t As ToolStripItem, name As String, e As EventArgs)
+    Friend Shared Sub Tool(t As ToolStripItem, name As String, e As EventArgs)
         GetType(ToolStripItem).GetMethod("On" & name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(t, {e})
     End Sub
 
