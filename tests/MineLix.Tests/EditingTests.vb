@@ -44,8 +44,8 @@ Public Class EditingTests
         Assert.Equal(New Double() {2730, 455, 1820, 0}, Board.Row(1, 1, 2).Concat(Board.Row(5, 1, 2)))
     End Sub
 
-    ' 原点自動移動: floor 1's centre (2730, 910) goes to the nearest multiple of GRID*2 about the
-    ' origin, every floor with it; 前に戻す moves the plan back.
+    ' 原点自動移動: every floor moves by whole steps of GRID*2 that bring floor 1's centre (2730, 910)
+    ' nearest the origin; 前に戻す moves the plan back.
     <Fact>
     Public Sub AutoOriginMoveAndBack()
         Dim m = TwoFloors()
