@@ -3,6 +3,7 @@
 Public Class SankozuSansyoTests
 
     Private Shared Function Open(mode As Integer) As SankozuSansyo
+        Dialogs.Answering()
         Sankozu = mode
         SankozuGamen(0) = 0 : SankozuGamen(1) = 0 : SankozuGamen2(2) = 0
         KoFormSettei(12, 0) = 0 : KoFormSettei(12, 1) = 0
