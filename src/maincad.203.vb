@@ -34,6 +34,7 @@ Partial Public Class maincad
 
         '変換処理
 
+        For j = 0 To UBound(Filenames) : Filenames(j) = Replace(Filenames(j), "/", "\") : Next
         ListBox1.Items.AddRange(Filenames)
 
         ' Only item 0 is read later, so a drop of several files is refused rather than silently
@@ -240,10 +241,12 @@ Partial Public Class maincad
 
         ElseIf LCase$(Microsoft.VisualBasic.Right(WORK1, 3)) = "tv5" Then
 
+            SubFileChk = 5
             Call data_read3()
 
         ElseIf LCase$(Microsoft.VisualBasic.Right(WORK1, 3)) = "tv3" Then
 
+            SubFileChk = 3
             Call data_read3()
 
         ElseIf LCase$(Microsoft.VisualBasic.Right(WORK1, 4)) = "kkbn" Then
