@@ -37,6 +37,7 @@ Public Class DisplayTests
     <Fact>
     Public Sub EachViewChangesWhatIsDrawn()
         Dim f = Plan()
+        ' A guide line (補助線) across the 1st floor, and the N values worked out for the 金物 view.
         LineCount += 1
         For c = 0 To 8 : CadData(LineCount, c) = {1, 0, 3640, 7280, 3640, 0, 0, 6, 1}(c) : Next
         f.Button接合金物一覧.PerformClick()
