@@ -266,6 +266,25 @@ Public Class BoardInputTests
         Assert.Equal(New Double() {0, 0}, Board.Row(1, 1, 2))
     End Sub
 
+    ' 壁仕様設定 on a fresh KihonFolder: the 壁仕様 tab copies the element lists from beside the
+    ' program; ① set from the 軸組 list takes its name and strength, and a wall is drawn with it.
+    <Fact>
+    Public Sub WallSpecFromTheElementListThenAWall()
+        Dim m = Plan(1, "RadioButton壁入力")
+        KihonFolder = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())
+        IO.Directory.CreateDirectory(KihonFolder)
+        TaiShindan = 1 : TaiShindanKOHO = 1
+        m.TabControl1.SelectedIndex = 1
+        Events.Raise(m.TabControl1, "Click", EventArgs.Empty)
+        Events.Raise(m.Button壁仕様Ａ, "Click", EventArgs.Empty)
+        m.Combo壁仕設新２.SelectedIndex = 0
+        Events.Raise(m.Button壁仕設新設定, "Click", EventArgs.Empty)
+        Assert.Equal({"筋かい 45*90", "3.92"}, {KabeYoso(0, 1), CStr(KabeYoso(0, 6))})
+        m.TabControl1.SelectedIndex = 0
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        Assert.Equal(New Double() {4, 1820}, Board.Row(1, 0, 3))
+    End Sub
+
     ' Opens a fresh drawing's plan of a floor (two storeys, wall ① defined) with the grid snap at
     ' 455 mm and the given input kind.
     Friend Shared Function Plan(kai As Integer, radio As String) As maincad
