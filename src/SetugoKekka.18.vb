@@ -24,15 +24,7 @@ Partial Public Class SetugoKekka
 
     '２階からの補正（＊付の符号）の説明
     Private Sub Button２階からの補正_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button２階からの補正.Click
-        MessageBox.Show("「２階建ての１階部分の柱については、" & Chr(13) & _
-           "その直上にある２階部分の柱の引張力を" & Chr(13) & _
-           "土台又は基礎へと伝達する必要があるため、" & Chr(13) & _
-           "２階部分の柱の仕口の仕様と同等以上の" & Chr(13) & _
-           "仕様とする必要がある。」" & Chr(13) & Chr(13) & _
-           "２０１５年版「建築物の構造関係技術基準解説書」" & Chr(13) & _
-           "１２７頁１０行あたり参照" & Chr(13) & Chr(13) & _
-           "よって、２階が不利な場合は、＊付の符号で表示し、" & Chr(13) & _
-           "１階のＮ値は表示しません。", "１階柱金物補正", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        maincad.柱金物補正１階ToolStripMenuItem_Click(sender, e)
         PictureBox1.Select()
     End Sub
 

@@ -424,7 +424,7 @@ Partial Public Class maincad
            "法令の解釈については、関係検査機関等に確認すること。", "小屋裏物置の関係法令", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
-    Private Sub 柱金物補正１階ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 柱金物補正１階ToolStripMenuItem.Click
+    Friend Sub 柱金物補正１階ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 柱金物補正１階ToolStripMenuItem.Click
         MessageBox.Show("「２階建ての１階部分の柱については、" & Chr(13) & _
            "その直上にある２階部分の柱の引張力を" & Chr(13) & _
            "土台又は基礎へと伝達する必要があるため、" & Chr(13) & _
