@@ -134,11 +134,11 @@ Partial Public Class maincad
             'ﾌｧｲﾙ名を表示する
             Dim Dankai As String = Choose(Val(SindanNaiyoChk) + 1, "", "補強前", "補強後", "診断時", "改修診断時", "改修完了時")
             If FormNameChk = True Then
-                Me.Text = "耐震Check5　　　" & FileName & IIf(Dankai <> "", "　" & Dankai, "")
+                Me.Text = Me.Text & "　　　" & FileName & IIf(Dankai <> "", "　" & Dankai, "")
             ElseIf EhimeSyosiki(3) <> "" Then
-                Me.Text = "耐震Check5　　　" & EhimeSyosiki(3) & "　様" & IIf(Dankai <> "", "　　" & Dankai, "")
+                Me.Text = Me.Text & "　　　" & EhimeSyosiki(3) & "　様" & IIf(Dankai <> "", "　　" & Dankai, "")
             Else
-                Me.Text = "耐震Check5　　　" & Dankai
+                Me.Text = Me.Text & "　　　" & Dankai
             End If
             読込リスト作成()
             履歴リスト読込()

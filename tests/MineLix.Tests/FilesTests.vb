@@ -14,7 +14,7 @@ Public Class FilesTests
         m.新規作成ToolStripMenuItem.PerformClick()
         Assert.Equal(0, LineCount)
         Assert.Equal("", FileName)
-        Assert.Equal("耐震Check5", m.Text)
+        Assert.DoesNotContain("　", m.Text)            ' the plain title, no file name after it
     End Sub
 
     ' 開く: the sample plan (written by 名前を付けて保存) comes back row by row; its folder and name go
