@@ -792,6 +792,7 @@ Partial Public Class maincad
                     '*****数値入力の解除
                     If drawFlag = True And ptEnd.X <> -500000 Then DrawRubberLine(ptStart, ptEnd)
                     drawFlag = False
+                    Call 属性編集2()
 
                 ElseIf WorkStyle = 110 Then
                     If IdoHukusyaChk = True Then

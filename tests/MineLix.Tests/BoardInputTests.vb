@@ -56,6 +56,21 @@ Public Class BoardInputTests
         Assert.Equal(0, LineCount)
     End Sub
 
+    ' 数値入力: after a floor is placed, the right button gives the editor back for the next size,
+    ' and its 終了 ends the numeric input with the menus and the input panels enabled again.
+    <Fact>
+    Public Sub NumericInputEndsWithTheMenusBack()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton数値入力.Checked = True
+        My.Forms.zokuseihensyu.TextＸ方向長.Text = "3640" : My.Forms.zokuseihensyu.TextＹ方向長.Text = "1820"
+        My.Forms.zokuseihensyu.Button設定.PerformClick()
+        Board.Click(m, 910, 910)
+        Board.Click(m, 910, 910, MouseButtons.Right)
+        Assert.True(My.Forms.zokuseihensyu.Visible)
+        My.Forms.zokuseihensyu.Button終了.PerformClick()
+        Assert.True(m.編集ToolStripMenuItem.Enabled And m.GroupBox1.Enabled And m.ToolStrip1.Enabled)
+    End Sub
+
     ' 柱入力: 単柱 stores a column where clicked; 通し柱 only goes where a column stands.
     <Fact>
     Public Sub ThroughColumnOnlyOnAColumn()
