@@ -48,6 +48,8 @@ Partial Public Class maincad
             GoTo SENGen
         ElseIf HojoHensyu > 0 Then
             GoTo SENGen
+        ElseIf ToolStrip拡大２.Checked = True Then
+            GoTo Hukusu_R
         ElseIf WorkStyle = 0 Or WorkStyle = 6 Or (WorkStyle >= 8 And WorkStyle < 18) Or (WorkStyle > 37 And WorkStyle < 48) Or WorkStyle = 20 Or (WorkStyle > 24 And WorkStyle < 31) Or WorkStyle = 34 Or (WorkStyle > 48 And WorkStyle < 69) Or WorkStyle = 37 Or WorkStyle = 69 Or WorkStyle = 111 Then
             ControlPaint.DrawReversibleLine(pt1, pt2, Color.Aqua) '直線
         ElseIf WorkStyle = 7 Then

@@ -79,7 +79,7 @@ Partial Public Class maincad
 
             Exit Sub
 
-        ElseIf HojoHensyu > 0 Then
+        ElseIf HojoHensyu > 0 Or ToolStrip拡大２.Checked = True Then
             If drawFlag = False Then Exit Sub
 
             If ptEnd.X <> -500000 Then
@@ -385,6 +385,8 @@ Partial Public Class maincad
                 ' MouseMove draws a rubber line in that state.
                 If HojoHensyu > 0 Then
                     Exit Sub
+                ElseIf ToolStrip拡大２.Checked = True Then
+                    Call SitenSettei(oX, oY)
 
                 ElseIf WorkSentakuSyile = 1 Or WorkSentakuSyile = 2 Or WorkSentakuSyile = 3 Or WorkSentakuSyile = 4 Or WorkSentakuSyile = 6 Or WorkSentakuSyile = 7 Or WorkSentakuSyile = 11 Then
 

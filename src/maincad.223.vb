@@ -124,6 +124,23 @@ Partial Public Class maincad
                         Call HojoHensyuEnd()
                     End If
 
+                ElseIf ToolStrip拡大２.Checked = True Then
+                    '*****拡大２（囲んだ範囲を表示する）
+                    If ptEnd.X <> -500000 Then DrawRubberLine(ptStart, ptEnd)
+                    scaleFactor = Math.Min(main_bord.Width / Math.Abs(WX - PX1), main_bord.Height / Math.Abs(WY - PY1))
+                    If scaleFactor > 0.08 Then scaleFactor = 0.08
+                    GentenX = -(WX + PX1) / 2 * scaleFactor / main_bord.Width
+                    GentenY = (WY + PY1) / 2 * scaleFactor / main_bord.Height
+                    drawFlag = False
+                    ptEnd.X = -500000
+                    ptEnd.Y = -500000
+                    ToolStrip拡大２.Checked = False
+                    GroupBox1.Enabled = True
+                    GroupBox2.Enabled = True
+                    List室名一覧.Enabled = True
+                    ToolStrip1.Enabled = True
+                    Call GamenSaihyoji()
+
                 ElseIf WorkStyle = 2 Or WorkStyle = 112 Or (WorkStyle = 110 And IdoHukusyaChk = False) Or _
                        ((WorkStyle = 4 Or WorkStyle = 5) And IdoHukusyaChk = False And WorkSentakuSyile <> 0 And WorkSentakuSyile <> 6) Then
                     '*****エリア指定（エリア削除・選択２・三角編集・移動・複写）

@@ -19,6 +19,20 @@ Public Class DisplayTests
         Assert.Equal(0.0, CDbl(GentenX))
     End Sub
 
+    ' 拡大２ and a drag around the 1st floor's wall at x 7280 (y 0 to 1820) show that area: the wall
+    ' reaches over more of the board, is drawn there, and the toolbar is given back.
+    <Fact>
+    Public Sub ZoomToADraggedArea()
+        Dim f = Plan()
+        Dim a = Board.Px(f, 7280, 0).Y - Board.Px(f, 7280, 1820).Y, c = Pixel(f, 7280, 900)
+        f.ToolStrip拡大２.PerformClick()
+        Board.Drag(f, 6800, -200, 7800, 2000)
+        Assert.True(Board.Px(f, 7280, 0).Y - Board.Px(f, 7280, 1820).Y > 2 * a)
+        Assert.Equal(c, Pixel(f, 7280, 900))
+        Assert.True(f.ToolStrip1.Enabled And Not f.ToolStrip拡大２.Checked)
+        f.ToolStrip標準.PerformClick()
+    End Sub
+
     ' The floor buttons show each floor's own plan: the wall at x 3640 is on the 2nd floor only.
     <Fact>
     Public Sub FloorButtonsShowEachFloor()
