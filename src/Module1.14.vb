@@ -169,7 +169,9 @@ Golbl:
             _tabPageInfos(index).Visible = v
 
             _tabControl.SuspendLayout()
-            ' Rebuilding from the saved list keeps shown pages in their original order.
+            ' Rebuilding from the saved list keeps shown pages in their original order. The focus leaves
+            ' the pages first: Mono's Clear throws while a control inside a page has it.
+            If _tabControl.ContainsFocus Then _tabControl.Focus()
             _tabControl.TabPages.Clear()
 
             For i As Integer = 0 To _tabPageInfos.Length - 1
