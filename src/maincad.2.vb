@@ -298,6 +298,9 @@ L0:
         ' Width is always Me.Width - 30, so Left is always Int(30 / 2) - 8 = 7.
         Panelドラッグドロップ.Left = Int((Me.Width - Panelドラッグドロップ.Width) / 2) - 8
         Panelドラッグドロップ.Top = 55
+        ' Mono moves no hidden anchored control when the window is resized, so the button is kept
+        ' 18 px above the bottom edge (as the designer places it) here, shown or hidden.
+        Button接合金物一覧.Top = Me.ClientSize.Height - Button接合金物一覧.Height - 18
 
         Ｗサブボードサイズ = (main_bord.Top + main_bord.Height) - Panel座標面積.Top
         ' Integer assignment rounds half to even. A share of 611 gives 601 / 2 = 300.5, so 300.

@@ -361,11 +361,11 @@ Partial Class maincad
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(984, 750)
-        Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Panel壁仕様変更表)
         Me.Controls.Add(Me.Panel壁仕様設定新)
         Me.Controls.Add(Me.GroupBox2)
         Me.Controls.Add(Me.Panel壁仕様複写)
+        Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Panel積雪割増)
         Me.Controls.Add(Me.Panel精密荷重設定)
         Me.Controls.Add(Me.ListBox8)
