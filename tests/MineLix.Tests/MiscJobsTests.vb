@@ -66,6 +66,24 @@ Public Class MiscJobsTests
         Assert.True(m.main_bord.Enabled)
     End Sub
 
+    ' 金物数量一覧 of a plan with columns (CalcTests.Jiku): its cells, each one line of the font high, draw
+    ' their text under Mono (dark pixels in the label's own drawing).
+    <Fact>
+    Public Sub HardwareCountCellsDrawTheirText()
+        CalcTests.Jiku().Button接合金物一覧.PerformClick()
+        My.Forms.SetugoKekka.Close()
+        My.Forms.maincad.金物数量一覧ToolStripMenuItem.PerformClick()
+        Dim k As kankyo = My.Forms.kankyo
+        Dim inked = Function(l As Label)
+                        Dim b As New Bitmap(l.Width, l.Height)
+                        l.DrawToBitmap(b, l.ClientRectangle)
+                        Return Enumerable.Range(0, b.Width * b.Height).Any(Function(i) b.GetPixel(i Mod b.Width, i \ b.Width).GetBrightness() < 0.5)
+                    End Function
+        Dim blank = {k.Label符号1, k.Label金物1, k.Label１階1, k.Label２階1}.Where(Function(l) Not inked(l)).Select(Function(l) l.Name & " " & l.Text).ToArray()
+        k.Close()
+        Assert.Empty(blank)
+    End Sub
+
     ' バージョン情報: opened from the menu over a locked main window it shows the trial edition; the mail
     ' template goes to the clipboard as the list shows it; closing gives the window back.
     <Fact>
