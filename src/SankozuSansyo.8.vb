@@ -26,7 +26,7 @@ Partial Public Class SankozuSansyo
                     ' Rows come out in the order of the scratch list's items. Each item adds every
                     ' X line whose coordinate equals the decoded value.
                     If (SinData(ZU, 0) = 1) And (SinData(ZU, 1) = (Val(maincad.ListBox2.Items.Item(GYOU).ToString) - 500000) / 10) Then
-                        Me.DataGridView任意Ｘ.Rows.Add("X" & SinData(ZU, 9), SinData(ZU, 18))
+                        Me.DataGridView任意Ｘ.Rows.Add("X" & SinData(ZU, 9), CStr(SinData(ZU, 18)))
                     End If
                 Next
             Next
@@ -44,7 +44,7 @@ Partial Public Class SankozuSansyo
         For GYOU As Integer = 0 To maincad.ListBox2.Items.Count - 1
             For ZU = 1 To SinCount
                 If (SinData(ZU, 0) = 2) And (SinData(ZU, 2) = (Val(maincad.ListBox2.Items.Item(GYOU).ToString) - 500000) / 10) Then
-                    Me.DataGridView任意Ｙ.Rows.Add("Y" & SinData(ZU, 9), SinData(ZU, 18))
+                    Me.DataGridView任意Ｙ.Rows.Add("Y" & SinData(ZU, 9), CStr(SinData(ZU, 18)))
                 End If
             Next
         Next

@@ -5,8 +5,6 @@ Partial Public Class SankozuSansyo
         Dim MojiSuu(1) As Object
         Dim Suuti(1) As Object
         Dim i As Integer = 0
-        ' 読込中に再度呼ばれた場合（Monoでは、下のShowInTaskbarの変更でウィンドウが作り直され、Loadが再度呼ばれる）
-        If SaisyoDEsu = True Then Exit Sub
         maincad.Timer2.Enabled = False
         ' Groups and panels in different modes share the same positions. Each mode below makes
         ' only its own set visible.
@@ -313,7 +311,6 @@ Partial Public Class SankozuSansyo
         ElseIf Sankozu = 100 Then
             Me.Text = "水平構面床倍率一覧"
             Panel7.Visible = False
-            ShowInTaskbar = True
             ShowIcon = True
             FormBorderStyle = Windows.Forms.FormBorderStyle.Sizable
             Group水平構面仕様.Visible = True

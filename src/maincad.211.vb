@@ -11,6 +11,7 @@ Partial Public Class maincad
     Private Sub 床剛性一覧表ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 床剛性一覧表ToolStripMenuItem.Click
         If SankoFormChk = False Then
             Sankozu = 100
+            SankozuSansyo.ShowInTaskbar = True
             SankozuSansyo.Show()
         End If
     End Sub

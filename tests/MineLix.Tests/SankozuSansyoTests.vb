@@ -78,6 +78,25 @@ Public Class SankozuSansyoTests
         Shut(f)
     End Sub
 
+    ' Names typed into the grid over the axes' number 0 (as the program makes them), moving to the
+    ' next row with the mouse, reach the axes on 設定.
+    <Fact>
+    Public Sub Mode10_TypedNamesReachTheAxesOn設定()
+        SinCount = 2
+        For i = 1 To 2 : SinData(i, 0) = 1 : SinData(i, 1) = i * 910 : SinData(i, 9) = i : SinData(i, 18) = 0 : Next
+        Dim f = Open(10), g = f.DataGridView任意Ｘ
+        For r = 0 To 1
+            Dim c = g.GetCellDisplayRectangle(1, r, False)
+            Events.Raise(g, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
+            Events.Raise(g, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, c.X + 5, c.Y + 5, 0))
+            g.EditingControl.Text = "いろ".Substring(r, 1)
+        Next
+        f.Button設定.Select()
+        f.Button設定.PerformClick()
+        Application.DoEvents()
+        Assert.Equal({"い", "ろ"}, {SinData(1, 18), SinData(2, 18)})
+    End Sub
+
     <Fact>
     Public Sub Mode30_制震金具CountsTheFloorsFittings()
         Kaisu = 1 : LineCount = 1
@@ -97,6 +116,26 @@ Public Class SankozuSansyoTests
         f.Check最前面.Checked = False
         Assert.False(f.TopMost)
         Shut(f)
+    End Sub
+
+    ' 水平構面床倍率一覧 from the 表示 menu of the 床剛性 board opens one window; a clicked row sets the
+    ' spec, and the window's close leaves nothing of it behind.
+    <Fact>
+    Public Sub Mode100_床倍率OpensOnceAndClosesAlone()
+        Dim m = BoardInputTests.Plan(1, "RadioButton床剛性")
+        Dim f = My.Forms.SankozuSansyo, made = 0, errs As New List(Of Exception)
+        Dim h As Threading.ThreadExceptionEventHandler = Sub(s, e) errs.Add(e.Exception)
+        AddHandler f.HandleCreated, Sub() made += 1
+        AddHandler Application.ThreadException, h
+        m.床剛性一覧表ToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        f.ListView3.Items(3).Selected = True
+        Assert.Equal(4, SuiheiyukaNo)
+        Shut(f)
+        Application.DoEvents()
+        RemoveHandler Application.ThreadException, h
+        Assert.Equal(1, made)
+        Assert.Empty(errs)
     End Sub
 
     <Fact>
