@@ -1103,6 +1103,8 @@ Partial Public Class maincad
     Private Sub TakakuKakutei()
         Dim d As Integer
         Dim n As Integer
+        Dim SiyoNo As Integer
+        Dim Ritu As Object
 
         n = TakakuCount - 1
         If n < 3 Then
@@ -1112,6 +1114,9 @@ Partial Public Class maincad
         If Not LineCountKakunin(n) Then Exit Sub
         If ptEnd.X <> -500000 Then DrawRubberLine(ptStart, ptEnd)
         YukaGoseiCount = YukaGoseiCount + 1
+        '水平構面仕様：一覧で選ばれた番号（未選択は①）と、属性編集と同じその床倍率
+        SiyoNo = Math.Max(SuiheiyukaNo, 1)
+        If SiyoNo >= 18 Then Ritu = TokuYukaSiyo(SiyoNo - 18, 1) Else Ritu = Choose(SiyoNo, 2, 1.6, 1, 1.4, 1.12, 0.7, 3, 1.2, 0.39, 0.3, 0.26, 0.24, 0.7, 0.5, 0.2, 0.1)
         For d = 1 To n
             LineCount = LineCount + 1
             CadData(LineCount, 0) = 13
@@ -1124,6 +1129,8 @@ Partial Public Class maincad
             CadData(LineCount, 9) = YukaGoseiCount
             '火打無
             CadData(LineCount, 12) = 26
+            CadData(LineCount, 10) = SiyoNo
+            CadData(LineCount, 6) = Ritu
         Next d
         TakakuCount = 0
         TakakuNyurokuChk = False

@@ -113,6 +113,21 @@ Public Class BoardInputTests
         Assert.Equal(0, LineCount)
     End Sub
 
+    ' 床剛性 under 精密診断法１: an outline closed with ④ chosen in 水平構面床倍率一覧 takes ④ and its
+    ' 床倍率 1.4, so 一般診断法 then recalculates over it without an exception.
+    <Fact>
+    Public Sub RigidityOutlineTakesTheListsSpec()
+        Dim m = Plan(1, "RadioButton床剛性")
+        m.Radio精密診断.Checked = True
+        m.床剛性一覧表ToolStripMenuItem.PerformClick()
+        My.Forms.SankozuSansyo.ListView3.Items(3).Selected = True
+        Board.Click(m, 0, 0) : Board.Click(m, 3640, 0) : Board.Click(m, 3640, 2730)
+        Board.Click(m, 0, 2730, MouseButtons.Right)
+        My.Forms.SankozuSansyo.Close()
+        m.Radio一般診断.Checked = True
+        Assert.Equal(New Double() {4, 1.4, 4, 1.4}, Board.Row(1, 10, 6).Concat(Board.Row(4, 10, 6)))
+    End Sub
+
     ' 単線削除 removes the clicked line and the right button brings it back; エリア削除 removes the
     ' walls inside the dragged area and the right button brings them back.
     <Fact>
