@@ -47,7 +47,7 @@ Partial Public Class insatu
         g.DrawString("必 要 耐 力 ・ 保 有 耐 力", Font2, Brushes.Black, PLeft + (180 - Titlesize.Width) / 2, InjiTop + 5 - Titlesize.Height / 2)
         InjiTop += 10
 
-        If PTypeChk <> 859746225 And PTypeChk <> 759746315 And PTypeChk <> 859746220 And PTypeChk <> 759746300 Then Exit Sub
+        If PTypeChk <> 859746225 And PTypeChk <> 759746315 And PTypeChk <> 859746220 And PTypeChk <> 759746300 And (Siyoban5 = "" Or PrintkakuninChk3 <> 47) Then Exit Sub
 
         Font2 = New Font(InsatuFont, 9, FontStyle.Regular)
         InjiTop += 5

@@ -11,9 +11,7 @@ Public Class PrintTests
         Dim p = Open(1)
         Assert.Contains("体験版の制限", Dialogs.Captions)
         Assert.False(p.Button印刷.Enabled)
-        Dim kinds = {p.Check表紙, p.Check総合評価, p.Check建物概要調査, p.Check聞取調査, p.Check伝統老朽度, p.Check平面図, p.Check水平構面,
-                     p.Check建物概要, p.Check壁仕様一覧, p.Check床面積, p.Check耐力要素, p.Check劣化度低減, p.Check必要保有耐力, p.Check注意事項,
-                     p.Check軸組Ｘ方向, p.Check軸組Ｙ方向, p.Check軸組斜め方向, p.CheckＮ値一覧, p.Check補足説明}
+        Dim kinds = ReportKinds(p)
         For Each k In kinds.Where(Function(c) c.Enabled)
             For Each c In kinds : c.Checked = c Is k : Next
             Dim pages = Preview.Pages(p.Buttonプレビュー)
@@ -22,6 +20,21 @@ Public Class PrintTests
         Next
         p.Check平面図.Checked = True : p.Check平面図Ａ３.Checked = True
         Assert.All(Preview.Pages(p.ButtonプレビューＡ３), Sub(g) Assert.True(Watermarked(g)))
+        p.Close()
+    End Sub
+
+    ' 必要保有耐力 (一般診断) in the trial: its preview page draws under the watermark the floor table below
+    ' its title band. Across the page: the band's two lines, the heading's two and two a floor (Ｘ and Ｙ).
+    <Fact>
+    Public Sub TrialPreviewOf必要保有耐力DrawsTheFloorTable()
+        Dim p = Open(1)
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check必要保有耐力 : Next
+        Dim page = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap), lines = 0
+        For y = 1 To page.Height - 1
+            If page.GetPixel(page.Width \ 2, y).R < 128 And page.GetPixel(page.Width \ 2, y - 1).R >= 128 Then lines += 1
+        Next
+        Assert.True(Watermarked(page))
+        Assert.Equal(2 + 2 + 2 * (Kaidate + 1), lines)
         p.Close()
     End Sub
 
@@ -60,6 +73,13 @@ Public Class PrintTests
         p.Checkズレ修正.Checked = True
         p.Check目次印刷.Checked = False
         Return p
+    End Function
+
+    ' The report kinds' check boxes.
+    Private Shared Function ReportKinds(p As insatu) As CheckBox()
+        Return {p.Check表紙, p.Check総合評価, p.Check建物概要調査, p.Check聞取調査, p.Check伝統老朽度, p.Check平面図, p.Check水平構面,
+                p.Check建物概要, p.Check壁仕様一覧, p.Check床面積, p.Check耐力要素, p.Check劣化度低減, p.Check必要保有耐力, p.Check注意事項,
+                p.Check軸組Ｘ方向, p.Check軸組Ｙ方向, p.Check軸組斜め方向, p.CheckＮ値一覧, p.Check補足説明}
     End Function
 
     ' The watermark is drawn in silver.
