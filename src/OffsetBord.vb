@@ -121,6 +121,12 @@ Public Class OffsetBord
             .GroupBox1.Enabled = True
             .GroupBox2.Enabled = True
             .ToolStrip1.Enabled = True
+            ' 火打は ToolStrip1 でなくボタンを一つずつ使用不可にする（戻るは入力のまま、２階・３階は階数による）
+            For Each b As ToolStripItem In New ToolStripItem() {.ToolStrip新規作成, .ToolStrip開く, .ToolStrip保存, .ToolStrip再表示, .ToolStrip標準, .ToolStrip拡大１, .ToolStrip縮小, .ToolStrip拡大２, .ToolStrip上移動, .ToolStrip下移動, .ToolStrip左移動, .ToolStrip右移動, .ToolStrip概要, .ToolStrip１階, .ToolStrip計算結果, .ToolStripヘルプ}
+                b.Enabled = True
+            Next
+            .ToolStrip２階.Enabled = Kaidate >= 1
+            .ToolStrip３階.Enabled = Kaidate = 2
             .main_bord.Enabled = True
             .RadioButton選択.Checked = True
         End With

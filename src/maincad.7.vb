@@ -683,8 +683,8 @@ Partial Public Class maincad
                 印刷ToolStripMenuItem.Enabled = False
                 環境設定ToolStripMenuItem.Enabled = False
                 ヘルプToolStripMenuItem.Enabled = False
-                ' This handler never sets these items back to enabled, apart from ToolStrip再表示 in
-                ' the shared reset. ToolStrip1.Enabled at the top does not restore them.
+                ' OffsetBord's FormClosing gives back the toolbar items disabled here; 戻る stays as the
+                ' input leaves it.
                 GroupBox1.Enabled = False
                 GroupBox2.Enabled = False
                 ToolStrip新規作成.Enabled = False

@@ -196,6 +196,22 @@ Public Class BoardInputTests
         Assert.Equal(0, LineCount)
     End Sub
 
+    ' 火打 twice, then the right button: OffsetBord closes and the toolbar is as it was before (戻る
+    ' as the input left it).
+    <Fact>
+    Public Sub BracesGiveTheToolbarBack()
+        Dim m = Plan(1, "RadioButton床剛性")
+        m.Radio２階建.Checked = True
+        Dim bar = Function() m.ToolStrip1.Items.Cast(Of ToolStripItem)().Where(Function(b) b IsNot m.ToolStrip戻る).Select(Function(b) b.Enabled).ToArray()
+        Dim before = bar()
+        m.RadioButton火打.Checked = True
+        My.Forms.OffsetBord.Text火打Ｘ.Text = "455" : My.Forms.OffsetBord.Text火打Ｙ.Text = "910"
+        My.Forms.OffsetBord.ButtonＯＫ.PerformClick()
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        Board.Click(m, 1820, 0, MouseButtons.Right)
+        Assert.Equal(before, bar())
+    End Sub
+
     ' 制震壁: the damper goes on the clicked wall and keeps the wall's number.
     <Fact>
     Public Sub WallDamperOnTheClickedWall()
