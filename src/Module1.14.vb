@@ -169,9 +169,11 @@ Golbl:
             _tabPageInfos(index).Visible = v
 
             _tabControl.SuspendLayout()
-            ' Rebuilding from the saved list keeps shown pages in their original order. The focus leaves
-            ' the pages first: Mono's Clear throws while a control inside a page has it.
-            If _tabControl.ContainsFocus Then _tabControl.Focus()
+            ' Rebuilding from the saved list keeps shown pages in their original order. The form's active
+            ' control leaves the pages first, whether or not the window has the focus: Mono's Clear throws
+            ' while a control inside a page is the form's active control.
+            Dim f As Form = _tabControl.FindForm()
+            If _tabControl.Contains(f.ActiveControl) Then f.ActiveControl = _tabControl
             _tabControl.TabPages.Clear()
 
             For i As Integer = 0 To _tabPageInfos.Length - 1

@@ -16,14 +16,17 @@ Public Class MaincadDesignerTests
         Assert.Equal(11, f.ShapeContainer1.Shapes.Count)
     End Sub
 
-    ' 建物概要: clicking 精密診断法１ (it takes the focus, as the mouse gives it) and then 一般診断法 shows each method's tabs in order.
+    ' 建物概要: clicking 精密診断法１ and then 一般診断法 shows each method's tabs in order, also while the window has no
+    ' focus (a window shown and gone over it, as 新規作成's message box under xvfb-run with no window manager) and the
+    ' clicked radio is only the form's active control, as the mouse leaves it.
     <Fact>
     Public Sub MethodButtonsShowTheirTabsInOrder()
         Dim f As maincad = My.Forms.maincad
         f.Show() : Dialogs.Answering() : FileNew()
         f.TabControl1.SelectedTab = f.TabPage1
+        Using o As New Form : o.Show() : End Using
         Dim shown = Function(r As RadioButton)
-                        r.Focus() : r.PerformClick() : Application.DoEvents()
+                        f.ActiveControl = r : r.PerformClick() : Application.DoEvents()
                         Return f.TabControl1.TabPages.Cast(Of TabPage)().ToArray()
                     End Function
         Assert.Equal({f.TabPage1, f.TabPage2, f.TabPage4, f.TabPage5, f.TabPage7, f.TabPage6, f.TabPage9}, shown(f.Radio精密診断))
