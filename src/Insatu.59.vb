@@ -28,6 +28,7 @@ Partial Public Class insatu
             InjiWW1 = InjiTop
             g.DrawLine(pn, PLeft, InjiTop, PLeft + 180, InjiTop)
             fsiz = 12
+            fn.Dispose()
             fn = New Font(InsatuFont, fsiz, FontStyle.Regular)
             W = "□　注意事項　□"
             sizef = g.MeasureString(W, fn, 5000, strfmt)
@@ -49,6 +50,7 @@ Partial Public Class insatu
             g.FillRectangle(bn, hani(1), hani(2), hani(3), hani(4))
             g.DrawLine(pn, PLeft, InjiTop, PLeft + 180, InjiTop)
             fsiz = 16
+            fn.Dispose()
             fn = New Font(InsatuFont, fsiz, FontStyle.Regular)
             W = "注　意　事　項"
             sizef = g.MeasureString(W, fn, 5000, strfmt)
@@ -70,6 +72,7 @@ Partial Public Class insatu
         InjiWW1 = InjiTop
         g.DrawLine(pn, PLeft, InjiTop, PLeft + 180, InjiTop)
         fsiz = 10.5
+        fn.Dispose()
         fn = New Font(InsatuFont, fsiz, FontStyle.Regular)
         W = "＊"
         ' Only this one-glyph 10.5 pt height is used to centre every body line on InjiTop; the
@@ -197,5 +200,9 @@ Partial Public Class insatu
         g.DrawLine(pn, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(pn, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
 
+        fn.Dispose()
+        strfmt.Dispose()
+        bn.Dispose()
+        pn.Dispose()
     End Sub
 End Class
