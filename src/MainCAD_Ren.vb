@@ -25,6 +25,7 @@ Partial Public Class maincad
 
         fnt = New Font("ＭＳ Ｐゴシック", fontsice, FontStyle.Regular)
         Dim sf As New StringFormat
+        Try
 
         ' With the option off, nothing is drawn.
         If Me.部屋名表示ToolStripMenuItem.Checked = False Then Exit Sub
@@ -210,6 +211,11 @@ Partial Public Class maincad
         End If
 
 
+        Finally
+            sf.Dispose()
+            fnt.Dispose()
+            brush.Dispose()
+        End Try
     End Sub
 
 End Class
