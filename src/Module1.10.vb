@@ -44,13 +44,13 @@ Partial Module Module1
 
         ' Single arithmetic can leave a result just past a boundary. Each window is one hundredth
         ' wide, so -0.1500001 is stored as exactly -0.15.
-        If Nvalue > -0.16 And Nvalue <= -0.15 Then
+        If Nvalue > -0.16F And Nvalue <= -0.15 Then
             KenkokuSetugo1(KeisanNo1, 22) = -0.15
         ElseIf Nvalue > -0.61 And Nvalue <= -0.6 Then
             KenkokuSetugo1(KeisanNo1, 22) = -0.6
         ElseIf Nvalue > 1.04 And Nvalue <= 1.05 Then
             KenkokuSetugo1(KeisanNo1, 22) = 1.05
-        ElseIf Nvalue > 4.19 And Nvalue <= 4.2 Then
+        ElseIf Nvalue > 4.19F And Nvalue <= 4.2 Then
             KenkokuSetugo1(KeisanNo1, 22) = 4.2
         Else
             KenkokuSetugo1(KeisanNo1, 22) = Nvalue

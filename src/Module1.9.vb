@@ -175,13 +175,13 @@ Hakken:
             ' aa is a Single, so sums near these figures come out slightly off. Each window is
             ' 0.01 wide and ends at the figure it snaps to, so 1.043 becomes 1.05. Any other value
             ' is stored as aa.
-            If aa > -0.16 And aa <= -0.15 Then
+            If aa > -0.16F And aa <= -0.15 Then
                 KenkokuSetugo1(KeisanNo1, 11) = -0.15
             ElseIf aa > -0.61 And aa <= -0.6 Then
                 KenkokuSetugo1(KeisanNo1, 11) = -0.6
             ElseIf aa > 1.04 And aa <= 1.05 Then
                 KenkokuSetugo1(KeisanNo1, 11) = 1.05
-            ElseIf aa > 4.19 And aa <= 4.2 Then
+            ElseIf aa > 4.19F And aa <= 4.2 Then
                 KenkokuSetugo1(KeisanNo1, 11) = 4.2
             Else
                 KenkokuSetugo1(KeisanNo1, 11) = aa

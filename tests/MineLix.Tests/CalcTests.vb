@@ -105,6 +105,20 @@ Public Class CalcTests
         Assert.Equal("0.26", f.Label評1階Y点.Text)
     End Sub
 
+    ' Ｎ値の窓：Single の -0.16 と 4.19 は Double に広げると窓の下端をわずかに超えるが、-0.15・4.2 に丸めない
+    <Fact>
+    Public Sub Ｎ値の窓が下端の値を丸めない()
+        KeisanNo1 = 1 : KeisanNo2 = 1
+        KenkokuSetugo1(1, 10) = 0 : KenkokuSetugo2(1, 10) = -0.16 : KenkokuSetugo1(1, 21) = 0
+        N1N2KeisanSekisetu()
+        Assert.Equal(-0.16, CDbl(KenkokuSetugo1(1, 22)), 2)
+        KenkokuSetugo1(1, 10) = 4.19 : KenkokuSetugo2(1, 10) = 0
+        N1N2KeisanSekisetu()
+        Assert.Equal(4.19, CDbl(KenkokuSetugo1(1, 22)), 2)
+        N1N2Keisan()
+        Assert.Equal(4.19, CDbl(KenkokuSetugo1(1, 11)), 2)
+    End Sub
+
     ' 精密診断：剛性（列 21、壁 2.0×1.82→3）で剛心と弾力半径を求める
     <Fact>
     Public Sub 精密診断の剛心と弾力半径()
