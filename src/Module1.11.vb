@@ -506,8 +506,10 @@ Partial Module Module1
             ElseIf (KenkokuSetugo2(i, 3) = 40 Or KenkokuSetugo2(i, 3) = 41 Or KenkokuSetugo2(i, 3) = 42 Or KenkokuSetugo2(i, 3) = 43) _
                      And (KenkokuSetugo2(i, 5) = 40 Or KenkokuSetugo2(i, 5) = 41 Or KenkokuSetugo2(i, 5) = 42 Or KenkokuSetugo2(i, 5) = 43) Then
 
-                If (KenkokuSetugo2(i, 3) = 37 Or KenkokuSetugo2(i, 3) = 38) _
-                    And (KenkokuSetugo2(i, 5) = 37 Or KenkokuSetugo2(i, 5) = 38) Then
+                If ((KenkokuSetugo2(i, 2) = 4 And (KenkokuSetugo2(i, 3) = 40 Or KenkokuSetugo2(i, 3) = 41)) _
+                        Or (KenkokuSetugo2(i, 2) = 4.5 And (KenkokuSetugo2(i, 3) = 42 Or KenkokuSetugo2(i, 3) = 43))) _
+                    And ((KenkokuSetugo2(i, 4) = 4 And (KenkokuSetugo2(i, 5) = 40 Or KenkokuSetugo2(i, 5) = 41)) _
+                         Or (KenkokuSetugo2(i, 4) = 4.5 And (KenkokuSetugo2(i, 5) = 42 Or KenkokuSetugo2(i, 5) = 43))) Then
                     KenkokuSetugo2(i, 7) = 4
 
                 ElseIf ((KenkokuSetugo2(i, 2) = 2 And (KenkokuSetugo2(i, 3) = 40 Or KenkokuSetugo2(i, 3) = 41)) _
@@ -518,10 +520,12 @@ Partial Module Module1
                     ' codes 42/43.
                     KenkokuSetugo2(i, 7) = 0
 
-                ElseIf ((KenkokuSetugo2(i, 3) = 37 Or KenkokuSetugo2(i, 3) = 38) _
+                ElseIf (((KenkokuSetugo2(i, 2) = 4 And (KenkokuSetugo2(i, 3) = 40 Or KenkokuSetugo2(i, 3) = 41)) _
+                                 Or (KenkokuSetugo2(i, 2) = 4.5 And (KenkokuSetugo2(i, 3) = 42 Or KenkokuSetugo2(i, 3) = 43))) _
                             And ((KenkokuSetugo2(i, 4) = 2 And (KenkokuSetugo2(i, 5) = 40 Or KenkokuSetugo2(i, 5) = 41)) _
                                  Or (KenkokuSetugo2(i, 4) = 2.5 And (KenkokuSetugo2(i, 5) = 42 Or KenkokuSetugo2(i, 5) = 43)))) _
-                        Or ((KenkokuSetugo2(i, 5) = 37 Or KenkokuSetugo2(i, 5) = 38) _
+                        Or (((KenkokuSetugo2(i, 4) = 4 And (KenkokuSetugo2(i, 5) = 40 Or KenkokuSetugo2(i, 5) = 41)) _
+                                 Or (KenkokuSetugo2(i, 4) = 4.5 And (KenkokuSetugo2(i, 5) = 42 Or KenkokuSetugo2(i, 5) = 43))) _
                             And ((KenkokuSetugo2(i, 2) = 2 And (KenkokuSetugo2(i, 3) = 40 Or KenkokuSetugo2(i, 3) = 41)) _
                                  Or (KenkokuSetugo2(i, 2) = 2.5 And (KenkokuSetugo2(i, 3) = 42 Or KenkokuSetugo2(i, 3) = 43)))) Then
                     KenkokuSetugo2(i, 7) = 2
@@ -534,8 +538,10 @@ Partial Module Module1
                     ' level 4.5.
                     KenkokuSetugo2(i, 7) = 0.5
 
-                ElseIf (KenkokuSetugo2(i, 3) = 37 Or KenkokuSetugo2(i, 3) = 38) _
-                        Or (KenkokuSetugo2(i, 5) = 37 Or KenkokuSetugo2(i, 5) = 38) Then
+                ElseIf ((KenkokuSetugo2(i, 2) = 4 And (KenkokuSetugo2(i, 3) = 40 Or KenkokuSetugo2(i, 3) = 41)) _
+                            Or (KenkokuSetugo2(i, 2) = 4.5 And (KenkokuSetugo2(i, 3) = 42 Or KenkokuSetugo2(i, 3) = 43))) _
+                        Or ((KenkokuSetugo2(i, 4) = 4 And (KenkokuSetugo2(i, 5) = 40 Or KenkokuSetugo2(i, 5) = 41)) _
+                            Or (KenkokuSetugo2(i, 4) = 4.5 And (KenkokuSetugo2(i, 5) = 42 Or KenkokuSetugo2(i, 5) = 43))) Then
                     KenkokuSetugo2(i, 7) = 2.5
 
                 Else
