@@ -314,23 +314,25 @@ Partial Module Module1
 
         ElseIf (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41 Or KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43) _
         And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41 Or KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43) Then
-            If (KenkokuSetugo1(MMM, 3) = 37 Or KenkokuSetugo1(MMM, 3) = 38) And (KenkokuSetugo1(MMM, 5) = 37 Or KenkokuSetugo1(MMM, 5) = 38) Then
+            If ((KenkokuSetugo1(MMM, 2) = 4 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 2) = 4.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) _
+            And ((KenkokuSetugo1(MMM, 4) = 4 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 4) = 4.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) Then
                 KenkokuSetugo1(MMM, 7) = 4
             ElseIf ((KenkokuSetugo1(MMM, 2) = 2 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 2) = 2.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) _
             And ((KenkokuSetugo1(MMM, 4) = 2 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 4) = 2.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) Then
                 ' Both irregular levels at their low value give 0. For example, (code 40, level 2)
                 ' with (code 43, level 2.5) gives 0.
                 KenkokuSetugo1(MMM, 7) = 0
-            ElseIf ((KenkokuSetugo1(MMM, 3) = 37 Or KenkokuSetugo1(MMM, 3) = 38) And ((KenkokuSetugo1(MMM, 4) = 2 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) _
+            ElseIf (((KenkokuSetugo1(MMM, 2) = 4 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 2) = 4.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) And ((KenkokuSetugo1(MMM, 4) = 2 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) _
             Or (KenkokuSetugo1(MMM, 4) = 2.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43)))) _
-            Or ((KenkokuSetugo1(MMM, 5) = 37 Or KenkokuSetugo1(MMM, 5) = 38) And ((KenkokuSetugo1(MMM, 2) = 2 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) _
+            Or (((KenkokuSetugo1(MMM, 4) = 4 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 4) = 4.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) And ((KenkokuSetugo1(MMM, 2) = 2 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) _
             Or (KenkokuSetugo1(MMM, 2) = 2.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43)))) Then
                 KenkokuSetugo1(MMM, 7) = 2
             ElseIf ((KenkokuSetugo1(MMM, 2) = 2 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 2) = 2.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) _
             Or ((KenkokuSetugo1(MMM, 4) = 2 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 4) = 2.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) Then
                 ' One irregular level at its low value gives 0.5.
                 KenkokuSetugo1(MMM, 7) = 0.5
-            ElseIf (KenkokuSetugo1(MMM, 3) = 37 Or KenkokuSetugo1(MMM, 3) = 38) Or (KenkokuSetugo1(MMM, 5) = 37 Or KenkokuSetugo1(MMM, 5) = 38) Then
+            ElseIf ((KenkokuSetugo1(MMM, 2) = 4 And (KenkokuSetugo1(MMM, 3) = 40 Or KenkokuSetugo1(MMM, 3) = 41)) Or (KenkokuSetugo1(MMM, 2) = 4.5 And (KenkokuSetugo1(MMM, 3) = 42 Or KenkokuSetugo1(MMM, 3) = 43))) _
+            Or ((KenkokuSetugo1(MMM, 4) = 4 And (KenkokuSetugo1(MMM, 5) = 40 Or KenkokuSetugo1(MMM, 5) = 41)) Or (KenkokuSetugo1(MMM, 4) = 4.5 And (KenkokuSetugo1(MMM, 5) = 42 Or KenkokuSetugo1(MMM, 5) = 43))) Then
                 KenkokuSetugo1(MMM, 7) = 2.5
             Else
                 ' Neither irregular level is at its low value.

@@ -228,6 +228,19 @@ Public Class CalcTests
         Assert.Equal({4.0, 2.0, 2.5}, {CDbl(KenkokuSetugo2(1, 7)), CDbl(KenkokuSetugo2(2, 7)), CDbl(KenkokuSetugo2(3, 7))})
     End Sub
 
+    ' 筋かいの補正値（１階）も同じ：SetugoKeisanAllahosei2 が行ごとに SetugoKeisanAllahosei21 で KenkokuSetugo1 を数える
+    <Fact>
+    Public Sub 補正値_上限の40番台同士_１階()
+        Array.Clear(KenkokuSetugo1, 0, KenkokuSetugo1.Length) : Array.Clear(KenkokuSetugo2, 0, KenkokuSetugo2.Length)
+        Dim r(,) As Double = {{4, 40, 4, 40}, {4.5, 43, 2, 40}, {4, 41, 3, 42}}
+        For i = 1 To 3
+            For c = 0 To 3 : KenkokuSetugo1(i, c + 2) = r(i - 1, c) : Next
+        Next
+        KenkokuSetugoCount = 3
+        SetugoKeisanAllahosei2()
+        Assert.Equal({4.0, 2.0, 2.5}, {CDbl(KenkokuSetugo1(1, 7)), CDbl(KenkokuSetugo1(2, 7)), CDbl(KenkokuSetugo1(3, 7))})
+    End Sub
+
     ' 入力内容一覧と軸組：表示メニューの入力内容一覧が SetugoKekka に一覧を描き、Ｘ・Ｙ・斜めの軸組ボタンが軸組図を描く
     <Fact>
     Public Sub 入力内容一覧と軸組図()
