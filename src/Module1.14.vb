@@ -31,13 +31,13 @@ Partial Module Module1
 							' The flag is only ever set to 1 here and is never cleared, so the
 							' caller must reset TyokkaZahyo(0) first.
 							TyokkaZahyo(0) = 1 : Exit For
-						ElseIf CadData(i, 1) >= TyokkaZahyo(1) - SakuzuGosa And CadData(i, 3) >= TyokkaZahyo(1) - SakuzuGosa And CadData(i, 1) <= TyokkaZahyo(3) + SakuzuGosa And CadData(i, 3) <= TyokkaZahyo(3) + SakuzuGosa Then 'パターンa: 上側X1-X2, 下側Xa-Xb
+						ElseIf (CadData(i, 1) >= TyokkaZahyo(1) - SakuzuGosa And CadData(i, 3) >= TyokkaZahyo(1) - SakuzuGosa And CadData(i, 1) <= TyokkaZahyo(3) + SakuzuGosa And CadData(i, 3) <= TyokkaZahyo(3) + SakuzuGosa) Or (CadData(i, 1) >= TyokkaZahyo(3) - SakuzuGosa And CadData(i, 3) >= TyokkaZahyo(3) - SakuzuGosa And CadData(i, 1) <= TyokkaZahyo(1) + SakuzuGosa And CadData(i, 3) <= TyokkaZahyo(1) + SakuzuGosa) Then 'パターンa: 上側X1-X2, 下側Xa-Xb
 							TyokkaZahyo(0) = 1 : Exit For
 						End If
 					Else 'X1>=X2
 						If TyokkaZahyo(1) >= CadData(i, 3) - SakuzuGosa And TyokkaZahyo(3) >= CadData(i, 3) - SakuzuGosa And TyokkaZahyo(1) <= CadData(i, 1) + SakuzuGosa And TyokkaZahyo(3) <= CadData(i, 1) + SakuzuGosa Then  'パターンi: 上側X1-X2, 下側Xa-Xb
 							TyokkaZahyo(0) = 1 : Exit For
-						ElseIf CadData(i, 1) >= TyokkaZahyo(3) - SakuzuGosa And CadData(i, 3) >= TyokkaZahyo(3) - SakuzuGosa And CadData(i, 1) <= TyokkaZahyo(1) + SakuzuGosa And CadData(i, 3) <= TyokkaZahyo(1) + SakuzuGosa Then 'パターンa: 上側X1-X2, 下側Xa-Xb
+						ElseIf (CadData(i, 1) >= TyokkaZahyo(1) - SakuzuGosa And CadData(i, 3) >= TyokkaZahyo(1) - SakuzuGosa And CadData(i, 1) <= TyokkaZahyo(3) + SakuzuGosa And CadData(i, 3) <= TyokkaZahyo(3) + SakuzuGosa) Or (CadData(i, 1) >= TyokkaZahyo(3) - SakuzuGosa And CadData(i, 3) >= TyokkaZahyo(3) - SakuzuGosa And CadData(i, 1) <= TyokkaZahyo(1) + SakuzuGosa And CadData(i, 3) <= TyokkaZahyo(1) + SakuzuGosa) Then 'パターンa: 上側X1-X2, 下側Xa-Xb
 							TyokkaZahyo(0) = 1 : Exit For
 						End If
 					End If
@@ -49,13 +49,13 @@ Partial Module Module1
 					If CadData(i, 2) < CadData(i, 4) Then 'Y1<Y2
 						If TyokkaZahyo(2) >= CadData(i, 2) - SakuzuGosa And TyokkaZahyo(4) >= CadData(i, 2) - SakuzuGosa And TyokkaZahyo(2) <= CadData(i, 4) + SakuzuGosa And TyokkaZahyo(4) <= CadData(i, 4) + SakuzuGosa Then  'パターンi: 上側X1-X2, 下側Xa-Xb
 							TyokkaZahyo(0) = 1 : Exit For
-						ElseIf CadData(i, 2) >= TyokkaZahyo(2) - SakuzuGosa And CadData(i, 4) >= TyokkaZahyo(2) - SakuzuGosa And CadData(i, 2) <= TyokkaZahyo(4) + SakuzuGosa And CadData(i, 4) <= TyokkaZahyo(4) + SakuzuGosa Then 'パターンa: 上側X1-X2, 下側Xa-Xb
+						ElseIf (CadData(i, 2) >= TyokkaZahyo(2) - SakuzuGosa And CadData(i, 4) >= TyokkaZahyo(2) - SakuzuGosa And CadData(i, 2) <= TyokkaZahyo(4) + SakuzuGosa And CadData(i, 4) <= TyokkaZahyo(4) + SakuzuGosa) Or (CadData(i, 2) >= TyokkaZahyo(4) - SakuzuGosa And CadData(i, 4) >= TyokkaZahyo(4) - SakuzuGosa And CadData(i, 2) <= TyokkaZahyo(2) + SakuzuGosa And CadData(i, 4) <= TyokkaZahyo(2) + SakuzuGosa) Then 'パターンa: 上側X1-X2, 下側Xa-Xb
 							TyokkaZahyo(0) = 1 : Exit For
 						End If
 					Else 'Y1>=Y2
 						If TyokkaZahyo(2) >= CadData(i, 4) - SakuzuGosa And TyokkaZahyo(4) >= CadData(i, 4) - SakuzuGosa And TyokkaZahyo(2) <= CadData(i, 2) + SakuzuGosa And TyokkaZahyo(4) <= CadData(i, 2) + SakuzuGosa Then  'パターンi: 上側X1-X2, 下側Xa-Xb
 							TyokkaZahyo(0) = 1 : Exit For
-						ElseIf CadData(i, 2) >= TyokkaZahyo(4) - SakuzuGosa And CadData(i, 4) >= TyokkaZahyo(4) - SakuzuGosa And CadData(i, 2) <= TyokkaZahyo(2) + SakuzuGosa And CadData(i, 4) <= TyokkaZahyo(2) + SakuzuGosa Then 'パターンa: 上側X1-X2, 下側Xa-Xb
+						ElseIf (CadData(i, 2) >= TyokkaZahyo(2) - SakuzuGosa And CadData(i, 4) >= TyokkaZahyo(2) - SakuzuGosa And CadData(i, 2) <= TyokkaZahyo(4) + SakuzuGosa And CadData(i, 4) <= TyokkaZahyo(4) + SakuzuGosa) Or (CadData(i, 2) >= TyokkaZahyo(4) - SakuzuGosa And CadData(i, 4) >= TyokkaZahyo(4) - SakuzuGosa And CadData(i, 2) <= TyokkaZahyo(2) + SakuzuGosa And CadData(i, 4) <= TyokkaZahyo(2) + SakuzuGosa) Then 'パターンa: 上側X1-X2, 下側Xa-Xb
 							TyokkaZahyo(0) = 1 : Exit For
 						End If
 					End If

@@ -161,6 +161,21 @@ Public Class CalcTests
         s.Close()
     End Sub
 
+    ' 直下の耐力壁：２階の壁 x 0～3640（呼出し元が左から右へ並べる）の下に、右から左へ描いた１階の壁 x 1820～0、
+    ' 上から下へ描いた y 1820～0 が有る。下の壁は上の壁に含まれ、直下に壁が有るとされる
+    <Fact>
+    Public Sub 逆向きに描いた直下の壁を見つける()
+        Array.Clear(CadData, 0, CadData.Length)
+        Dim n = 0
+        Kabe(n, 1, 1820, 0, 0, 0) : Kabe(n, 1, 0, 1820, 0, 0) : LineCount = n
+        For Each t In {({0, 0, 3640, 0}), ({0, 0, 0, 3640})}
+            TyokkaZahyo(0) = 0 : TyokkaZahyo(5) = 2
+            For c = 1 To 4 : TyokkaZahyo(c) = t(c - 1) : Next
+            TyokkaKabeHantei()
+            Assert.Equal(1.0!, TyokkaZahyo(0))
+        Next
+    End Sub
+
     ' 接合金物計算有りの二階建て：２階にも壁、壁の端と角に柱、通り芯 X1～X4（x 0、1820、3640、7280）、
     ' Y1～Y3（y 0、1820、5460）と斜めの通り１本。１階の表示にして、読み込んだままのデータとする
     Friend Shared Function Jiku() As maincad
