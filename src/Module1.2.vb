@@ -1435,9 +1435,9 @@ Partial Module Module1
         ' Shown again only now, after every field has been reset and just before the sample load.
         maincad.Panel設計概要.Visible = True
         サンプルファイル読込()
-        ' Re-applied after the sample load. Here only PTypeChk = 2 disables detailed diagnosis,
+        ' Re-applied after the sample load. Here PTypeChk = 2 or 10 disables detailed diagnosis,
         ' and the floor-rigidity option keeps the visibility set earlier in the routine.
-        If PTypeChk = 2 Then
+        If PTypeChk = 2 Or PTypeChk = 10 Then
             maincad.Radio精密診断.Enabled = False
         Else
             maincad.Radio精密診断.Enabled = True

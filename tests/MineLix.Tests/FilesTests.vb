@@ -17,6 +17,17 @@ Public Class FilesTests
         Assert.DoesNotContain("　", m.Text)            ' the plain title, no file name after it
     End Sub
 
+    ' 新規作成 for product type 10 (general diagnosis only): the detailed diagnosis stays unavailable
+    ' after the sample load too.
+    <Fact>
+    Public Sub NewPlanOfTypeTenOffersNoDetailedDiagnosis()
+        Dim m = Main()
+        PTypeChk = 10
+        FileNew()
+        PTypeChk = 1
+        Assert.False(m.Radio精密診断.Enabled)
+    End Sub
+
     ' 開く: the sample plan (written by 名前を付けて保存) comes back row by row; its folder and name go
     ' to DATADRIVE and FileName and to the top of 読込履歴, whose item reads it again.
     <Fact>
