@@ -265,11 +265,11 @@ SampleERR:
                     ' becomes the shift itself, e.g. 0 + 50 = 50.
                     For SinCnt = 0 To SetugoTenX - 1
                         Hyo3Kekka1(SinCnt + 2, 0) = Val(Hyo3Kekka1(SinCnt + 2, 0)) + GentenIDOX
-                        Hyo3Kekka2(SinCnt + 2, 0) = Val(Hyo3Kekka1(SinCnt + 2, 0)) + GentenIDOX
+                        Hyo3Kekka2(SinCnt + 2, 0) = Val(Hyo3Kekka2(SinCnt + 2, 0)) + GentenIDOX
                     Next
                     For SinCnt = 0 To SetugoTenY - 1
                         Hyo3Kekka1(0, SinCnt + 2) = Val(Hyo3Kekka1(0, SinCnt + 2)) + GentenIDOY
-                        Hyo3Kekka2(0, SinCnt + 2) = Val(Hyo3Kekka1(0, SinCnt + 2)) + GentenIDOY
+                        Hyo3Kekka2(0, SinCnt + 2) = Val(Hyo3Kekka2(0, SinCnt + 2)) + GentenIDOY
                     Next
                 End If
 
@@ -349,10 +349,10 @@ SampleERR:
                 ElseIf Kaisu = 2 Then
 
                     For SinCnt = 0 To SetugoTenX - 1
-                        Hyo3Kekka2(SinCnt + 2, 0) = Val(Hyo3Kekka1(SinCnt + 2, 0)) + GentenIDOX
+                        Hyo3Kekka2(SinCnt + 2, 0) = Val(Hyo3Kekka2(SinCnt + 2, 0)) + GentenIDOX
                     Next
                     For SinCnt = 0 To SetugoTenY - 1
-                        Hyo3Kekka2(0, SinCnt + 2) = Val(Hyo3Kekka1(0, SinCnt + 2)) + GentenIDOY
+                        Hyo3Kekka2(0, SinCnt + 2) = Val(Hyo3Kekka2(0, SinCnt + 2)) + GentenIDOY
                     Next
 
                 End If

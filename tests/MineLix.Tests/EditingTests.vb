@@ -55,6 +55,16 @@ Public Class EditingTests
         Assert.Equal(New Double() {1820, 0}, Board.Row(1, 1, 2))
     End Sub
 
+    ' 原点自動移動 moves the table-3 axes of both floors once, each from its own value.
+    <Fact>
+    Public Sub AutoOriginMoveShiftsBothTable3AxesOnce()
+        Dim m = TwoFloors()
+        SetugoTenX = 1 : SetugoTenY = 1
+        Hyo3Kekka1(2, 0) = 1820 : Hyo3Kekka1(0, 2) = 1820 : Hyo3Kekka2(2, 0) = 1820 : Hyo3Kekka2(0, 2) = 1820
+        m.原点自動移動するToolStripMenuItem.PerformClick()
+        Assert.Equal(New Double() {-910, 910, -910, 910}, {Val(Hyo3Kekka1(2, 0)), Val(Hyo3Kekka1(0, 2)), Val(Hyo3Kekka2(2, 0)), Val(Hyo3Kekka2(0, 2))})
+    End Sub
+
     ' Each 全削除 clears its kinds on the shown floor and keeps them on floor 2; 通し柱 goes on
     ' every floor.
     <Fact>
