@@ -586,7 +586,7 @@ Partial Module Module1
                             a(1) = 1
                         Case 2
                             TaityokuRitu = (KaikoKijunTairyoku - 3) / 2
-                            a(1) = Fix(100 * (0.95 - 0.1499999999999999 * TaityokuRitu) + 0.01) / 100
+                            a(1) = Fix(100 * (0.95 - 0.09999999999999998 * TaityokuRitu) + 0.01) / 100
                         Case 3
                             TaityokuRitu = (KaikoKijunTairyoku - 3) / 2
                             a(1) = Fix(100 * (0.85 - 0.04999999999999993 * TaityokuRitu) + 0.01) / 100

@@ -119,6 +119,14 @@ Public Class CalcTests
         Assert.Equal(4.19, CDbl(KenkokuSetugo1(1, 11)), 2)
     End Sub
 
+    ' 開口の低減（第一の表、積雪 2m）：基礎 1・接合 2 は 3 で 0.95、5 で 0.85。4.8 は 0.95−0.10×0.9＝0.86
+    <Fact>
+    Public Sub 開口低減が５の表の値へ補間する()
+        Kaidate = 0 : KaikoKijunTairyoku = 4.8 : WKisoBunRui = 1 : WSetugoNo = 2 : SekisetuHukasa = 2
+        KabeTairyokuTeigen2()
+        Assert.Equal(0.86, CDbl(WSetugoTeigen), 2)
+    End Sub
+
     ' 精密診断：剛性（列 21、壁 2.0×1.82→3）で剛心と弾力半径を求める
     <Fact>
     Public Sub 精密診断の剛心と弾力半径()
