@@ -154,7 +154,8 @@ Partial Public Class SankozuSansyo
               Handles Radio調査竣工平成.CheckedChanged _
               , Radio調査竣工昭和.CheckedChanged _
               , Radio調査竣工大正.CheckedChanged _
-              , Radio調査竣工明治.CheckedChanged
+              , Radio調査竣工明治.CheckedChanged _
+              , Radio調査竣工令和.CheckedChanged
 
 
         HozonCHK = True
@@ -198,6 +199,11 @@ Partial Public Class SankozuSansyo
 
 
             Label調査竣工西暦年.Text = Str(Val(Text調査竣工年.Text) + 1988) & " 年"
+
+
+        ElseIf Radio調査竣工令和.Checked = True Then
+
+            Label調査竣工西暦年.Text = Str(Val(Text調査竣工年.Text) + 2018) & " 年"
 
 
         End If

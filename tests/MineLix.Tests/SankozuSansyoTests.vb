@@ -156,6 +156,18 @@ Public Class SankozuSansyoTests
         Shut(f)
     End Sub
 
+    ' 竣工年の年号を替えると西暦年も替わる：平成 3 から令和で 2021、昭和 50 から平成は平成の 31 年を超え、消される
+    <Fact>
+    Public Sub 竣工年の年号を替えると西暦年が替わる()
+        HokokusyoBango = 1 : TaiShindanKOHO = 1
+        For i = 0 To 500 : EhimeSyosiki(i) = "" : Next
+        Dim f = Open(2)
+        f.Radio調査竣工平成.Checked = True : f.Text調査竣工年.Text = "3"
+        f.Radio調査竣工令和.Checked = True
+        Assert.Equal(2021, Val(f.Label調査竣工西暦年.Text))
+        Shut(f)
+    End Sub
+
     <Fact>
     Public Sub EnteringAnInputBoxSelectsItsTextOnlyWhenTheSettingIsOn()
         HokokusyoBango = 1 : TaiShindanKOHO = 1
