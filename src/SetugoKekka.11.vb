@@ -379,14 +379,14 @@ SetugoKanri1:
 SetugoKanri2:
                                 KenkokuSetugo1(k + 1, 15) = "有"
                             ElseIf (CadData(i, 0) = 4 Or CadData(i, 0) = 41) And _
-                                   (CadData(i, 2) >= (CadData(i, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And _
+                                   ((CadData(i, 2) >= (CadData(i, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And _
                                    CadData(i, 2) <= (CadData(i, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa And _
                                    CadData(i, 1) >= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 - SakuzuGosa And _
                                    CadData(i, 1) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa) Or _
                                    (CadData(i, 4) >= (CadData(i, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And _
                                    CadData(i, 4) <= (CadData(i, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa And _
                                    CadData(i, 3) >= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 - SakuzuGosa And _
-                                   CadData(i, 3) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa) Then
+                                   CadData(i, 3) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa)) Then
 
                                 ' Kind 41 lines, and kind 4 lines with only one end on the centre
                                 ' line, mark the joint without any panel data. Their length is
@@ -535,14 +535,14 @@ SetugoKanri4:
                                 KenkokuSetugo2(k + 1, 15) = "有"
 
                             ElseIf (CadData(i, 0) = 4 Or CadData(i, 0) = 41) And _
-                                   (CadData(i, 2) >= (CadData(i, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And _
+                                   ((CadData(i, 2) >= (CadData(i, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And _
                                    CadData(i, 2) <= (CadData(i, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa And _
                                    CadData(i, 1) >= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 - SakuzuGosa And _
                                    CadData(i, 1) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa) Or _
                                    (CadData(i, 4) >= (CadData(i, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And _
                                    CadData(i, 4) <= (CadData(i, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa And _
                                    CadData(i, 3) >= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 - SakuzuGosa And _
-                                   CadData(i, 3) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa) Then
+                                   CadData(i, 3) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa)) Then
 
                                 For j = 1 To SinCount
                                     If SinData(j, 0) = 1 And _
@@ -693,14 +693,14 @@ SetugoKanri5:
 SetugoKanri6:
                                 KenkokuSetugo1(k + 1, 15) = "有"
                             ElseIf (CadData(i, 0) = 4 Or CadData(i, 0) = 41) And _
-                                   (CadData(i, 1) >= (CadData(i, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And _
+                                   ((CadData(i, 1) >= (CadData(i, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And _
                                    CadData(i, 1) <= (CadData(i, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa And _
                                    CadData(i, 2) >= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 - SakuzuGosa And _
                                    CadData(i, 2) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa) Or _
                                    (CadData(i, 3) >= (CadData(i, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And _
                                    CadData(i, 3) <= (CadData(i, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa And _
                                    CadData(i, 4) >= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 - SakuzuGosa And _
-                                   CadData(i, 4) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa) Then
+                                   CadData(i, 4) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa)) Then
 
                                 For j = 1 To SinCount
                                     If SinData(j, 0) = 2 And _
@@ -840,14 +840,14 @@ SetugoKanri8:
                                 KenkokuSetugo2(k + 1, 15) = "有"
 
                             ElseIf (CadData(i, 0) = 4 Or CadData(i, 0) = 41) And _
-                                   (CadData(i, 1) >= (CadData(i, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And _
+                                   ((CadData(i, 1) >= (CadData(i, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And _
                                    CadData(i, 1) <= (CadData(i, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa And _
                                    CadData(i, 2) >= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 - SakuzuGosa And _
                                    CadData(i, 2) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa) Or _
                                    (CadData(i, 3) >= (CadData(i, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And _
                                    CadData(i, 3) <= (CadData(i, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa And _
                                    CadData(i, 4) >= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 - SakuzuGosa And _
-                                   CadData(i, 4) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa) Then
+                                   CadData(i, 4) <= (Val(ListBox3.Items.Item(k).ToString) - 500000) / 10 + SakuzuGosa)) Then
 
                                 For j = 1 To SinCount
                                     If SinData(j, 0) = 2 And _
