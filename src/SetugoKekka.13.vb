@@ -44,6 +44,7 @@ Partial Public Class SetugoKekka
 
         'ビットマップ作成
         myBitmap = New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
         PictureBox1.Image = myBitmap
 
         'コンテキストを取得
@@ -195,6 +196,7 @@ FirstLineSkip:
                         g.DrawLine(myPen, 50 + 4 + (i - 1) * 40, kY + 18 + h * 34, 47 + i * 40, kY + 18 + h * 34)
                         g.DrawLine(myPen, 50 + 4 + (i - 1) * 40, kY + 22 + (h - 1) * 34, 50 + 4 + (i - 1) * 40, kY + 18 + h * 34)
                         g.DrawLine(myPen, 47 + i * 40, kY + 22 + (h - 1) * 34, 47 + i * 40, kY + 18 + h * 34)
+                        myPen.Dispose()
                     End If
                 Next h
             Next i
@@ -212,6 +214,7 @@ FirstLineSkip:
                         g.DrawLine(myPen, 50 + 4 + (i - 1) * 40, kY + 18 + h * 34, 47 + i * 40, kY + 18 + h * 34)
                         g.DrawLine(myPen, 50 + 4 + (i - 1) * 40, kY + 22 + (h - 1) * 34, 50 + 4 + (i - 1) * 40, kY + 18 + h * 34)
                         g.DrawLine(myPen, 47 + i * 40, kY + 22 + (h - 1) * 34, 47 + i * 40, kY + 18 + h * 34)
+                        myPen.Dispose()
 
                     End If
                 Next h
@@ -224,8 +227,8 @@ FirstLineSkip:
                     ' becomes 2.78 and -1.235 becomes -1.23. The result is written back into the
                     ' shared array before the band tests and the "0.00" formatting, so the printed
                     ' value and the cross always agree.
-                    SetugoKekka1(i + 1, h + 1) = Fix(Val(SetugoKekka1(i + 1, h + 1)) * 100) / 100 '２はShinDataの読み込み行数
-                    SetugoKekka2(i + 1, h + 1) = Fix(Val(SetugoKekka2(i + 1, h + 1)) * 100) / 100 '２はShinDataの読み込み行数
+                    SetugoKekka1(i + 1, h + 1) = Fix(CDec(Val(SetugoKekka1(i + 1, h + 1))) * 100) / 100 '２はShinDataの読み込み行数
+                    SetugoKekka2(i + 1, h + 1) = Fix(CDec(Val(SetugoKekka2(i + 1, h + 1))) * 100) / 100 '２はShinDataの読み込み行数
                 Next h
             Next i
 
@@ -272,6 +275,7 @@ FirstLineSkip:
                     ' The two diagonals run corner to corner over the full cell.
                     g.DrawLine(myPen, 50 + (i - 1) * 40, kY + 20 + (h - 1) * 34, 50 + i * 40, kY + 20 + h * 34)
                     g.DrawLine(myPen, 50 + (i - 1) * 40, kY + 20 + h * 34, 50 + i * 40, kY + 20 + (h - 1) * 34)
+                    myPen.Dispose()
 
 SetugoSiyo1Jump:
                 Next h
@@ -279,7 +283,7 @@ SetugoSiyo1Jump:
         ElseIf KaiHyoji = 1 Then
             For i = 1 To 50
                 For h = 1 To 50
-                    SetugoKekka2(i + 1, h + 1) = Fix(Val(SetugoKekka2(i + 1, h + 1)) * 100) / 100 '２はShinDataの読み込み行数
+                    SetugoKekka2(i + 1, h + 1) = Fix(CDec(Val(SetugoKekka2(i + 1, h + 1))) * 100) / 100 '２はShinDataの読み込み行数
                 Next h
             Next i
 
@@ -310,6 +314,7 @@ SetugoSiyo1Jump:
                     myPen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
                     g.DrawLine(myPen, 50 + (i - 1) * 40, kY + 20 + (h - 1) * 34, 50 + i * 40, kY + 20 + h * 34)
                     g.DrawLine(myPen, 50 + (i - 1) * 40, kY + 20 + h * 34, 50 + i * 40, kY + 20 + (h - 1) * 34)
+                    myPen.Dispose()
 
 SetugoSiyo2Jump1:
 
@@ -334,6 +339,7 @@ SetugoSiyo2Jump1:
 
                 If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked Then
                     If Val(Mid(SetugoKekka1(i + 1, 1), 2)) > 0 Then
+                        HyoName = ""
                         For h = 1 To SinCount
                             ' SinData kind 1 is used for the X labels here and kind 2 for the Y
                             ' labels below. If more than one row matches, the last one wins.
@@ -391,6 +397,7 @@ SetugoSiyo2Jump1:
             kY = kY + 10
             If My.Forms.maincad.任意軸名ToolStripMenuItem.Checked Then
                 If Val(Mid(SetugoKekka1(1, i + 1), 2)) > 0 Then
+                    HyoName = ""
                     For h = 1 To SinCount
                         If SinData(h, 0) = 2 And SinData(h, 9) = Val(Mid(SetugoKekka1(1, i + 1), 2)) Then
                             HyoName = SinData(h, 18)
@@ -640,6 +647,8 @@ SetugoSiyo2Jump1:
         For h = 1 To 10
             g.DrawLine(Pens.Black, 10 + h * 40, oldY, 10 + h * 40, kY)
         Next h
+
+        g.Dispose()
 
     End Sub
 

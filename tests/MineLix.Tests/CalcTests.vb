@@ -281,4 +281,18 @@ Public Class CalcTests
         Next
         Assert.Equal(3, JikuHyoji)
     End Sub
+
+    ' 倍率 3.5 の壁：１階の出隅 3.5×0.8×2−1.0＝4.6、２階の壁端のその他の柱 3.5×0.5−0.6＝1.15。表の小数２桁で 0.01 を落とさない
+    <Fact>
+    Public Sub 接合金物一覧のＮ値が小数２桁を保つ()
+        Dim f = Jiku()
+        For i = 1 To LineCount
+            If CadData(i, 0) = 4 Then CadData(i, 10) = 3.5
+        Next
+        f.Button接合金物一覧.PerformClick()
+        Dim s = My.Forms.SetugoKekka
+        s.Close()
+        Dim N = Function(t(,) As Object, r As Integer) CStr(t(r, 2)) & " " & CStr(t(r, 3)) & " " & CStr(t(r, 4))
+        Assert.Equal({"4.6 1.9 4.6", "2.4 1.15 2.4"}, {N(SetugoKekka1, 2), N(SetugoKekka2, 2)})
+    End Sub
 End Class
