@@ -156,7 +156,9 @@ Partial Public Class SetugoKekka
         myBitmap = New Bitmap(PictureBox1.Width, PictureBox1.Height)
 
         'PictureBox1に表示
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = myBitmap
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         'Bitmapオブジェクトにクライアント領域に描画するためのGraphicsオブジェクトを取得
         myGra = Graphics.FromImage(PictureBox1.Image)
@@ -169,6 +171,7 @@ Partial Public Class SetugoKekka
 
         'タイトル
         st = "入 力 内 容 一 覧"
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", 12, FontStyle.Bold)
         ' The 1000px layout width is wider than any label here, so each label is measured as a
         ' single line.
@@ -192,6 +195,7 @@ Partial Public Class SetugoKekka
 
         'タイトル
         st = "一　般　壁　量　計　算"
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
         sz = myGra.MeasureString(st, myFont, 1000, sf)
         posX = 277 - Int(sz.Width / 2)
@@ -665,6 +669,9 @@ Partial Public Class SetugoKekka
         ' The box height comes down to the end of the table plus a 20px margin: 504 + 20 = 524
         ' instead of 2660. The bitmap stays 2660 tall and only its top part is shown.
         PictureBox1.Height = posY + 20
+
+        myGra.Dispose()
+        myFont.Dispose()
 
 
     End Sub
