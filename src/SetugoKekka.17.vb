@@ -43,7 +43,9 @@ Partial Public Class SetugoKekka
         End If
 
         Dim canvas As New Bitmap(PictureBox1.Width, PictureBox1.Height)
+        Dim oldImage As Image = PictureBox1.Image
         PictureBox1.Image = canvas
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         '新しいBitmapオブジェクトに描画するためのGraphicsオブジェクトを取得する
         Dim g As Graphics = Graphics.FromImage(PictureBox1.Image)
@@ -56,6 +58,7 @@ Partial Public Class SetugoKekka
         ' With no corrected walls, only a red message is drawn, centred on the table at Pox00 +
         ' 90, and the method returns before the header.
         If ListBox4.Items.Count = 0 Then '壁無し
+            myFont.Dispose()
             myFont = New Font("ＭＳ ゴシック", 14, FontStyle.Bold)
             W = "この階に、耐力等を補正した壁は、存在しません。"
 
@@ -67,6 +70,11 @@ Partial Public Class SetugoKekka
 
             g.DrawString(W, myFont, Brushes.Red, X, Y)
 
+            g.Dispose()
+            myFont.Dispose()
+            pen1.Dispose()
+            brush1.Dispose()
+            sf.Dispose()
             Exit Sub
 
         End If
@@ -76,6 +84,7 @@ Partial Public Class SetugoKekka
 
         If ListBox4.Items.Count > 20 Then
 
+            myFont.Dispose()
             myFont = New Font("ＭＳ ゴシック", 12, FontStyle.Bold)
 
             ' Adding 0.99 before Fix rounds the page count up. 41 walls give 2.05 + 0.99 = 3.04,
@@ -91,6 +100,7 @@ Partial Public Class SetugoKekka
             g.DrawString(W, myFont, Brushes.Red, X, Y)
         End If
 
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
         W = "※壁内法高の行は、内法高/壁長>3.5の場合、筋かいの基準耐力・剛性を補正する"
 
@@ -767,6 +777,12 @@ Partial Public Class SetugoKekka
         g.DrawLine(pen1, Pox00 + 126, p1, Pox00 + 126, Poy)
         g.DrawLine(pen1, Pox00 + 144, p1, Pox00 + 144, Poy)
         g.DrawLine(pen1, Pox00 + 162, p1, Pox00 + 162, Poy)
+
+        g.Dispose()
+        myFont.Dispose()
+        pen1.Dispose()
+        brush1.Dispose()
+        sf.Dispose()
 
     End Sub
 
