@@ -13,9 +13,10 @@ Partial Public Class SetugoKekka
     If KekkaFormChk <= 1 Then
       ' Size and position are stored only from the Normal state. Maximized or minimized closes
       ' store just the state in index 0 and keep the previous bounds, so the next restore does not
-      ' get the maximized size. Index 0 is written only here, so a Normal close leaves its old
-      ' value in place.
+      ' get the maximized size. A Normal close also writes its state to index 0, so the next
+      ' open uses the state the window was last closed in.
       If Me.WindowState = FormWindowState.Normal Then
+        SetugoKekkaGamen(0) = Me.WindowState
         SetugoKekkaGamen(1) = Me.Width
         SetugoKekkaGamen(2) = Me.Height
         SetugoKekkaGamen(3) = Me.Left

@@ -264,6 +264,17 @@ Public Class CalcTests
         Assert.Equal({4.0, 2.0, 2.5}, {CDbl(KenkokuSetugo1(1, 7)), CDbl(KenkokuSetugo1(2, 7)), CDbl(KenkokuSetugo1(3, 7))})
     End Sub
 
+    ' 最大化して閉じた（その状態を覚えた）接合金物一覧を、元の大きさで閉じると、元の大きさを覚える
+    <Fact>
+    Public Sub 接合金物一覧は閉じた時の状態を覚える()
+        Dim f = Jiku()
+        SetugoKekkaGamen(0) = FormWindowState.Maximized
+        f.Button接合金物一覧.PerformClick()
+        My.Forms.SetugoKekka.WindowState = FormWindowState.Normal
+        My.Forms.SetugoKekka.Close()
+        Assert.Equal(FormWindowState.Normal, CType(SetugoKekkaGamen(0), FormWindowState))
+    End Sub
+
     ' 入力内容一覧と軸組：表示メニューの入力内容一覧が SetugoKekka に一覧を描き、Ｘ・Ｙ・斜めの軸組ボタンが軸組図を描く
     <Fact>
     Public Sub 入力内容一覧と軸組図()
