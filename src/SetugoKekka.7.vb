@@ -59,8 +59,8 @@ Partial Public Class SetugoKekka
             End If
 
             ' Matches the axis against the row label with its first character dropped, so "A12"
-            ' compares as 12. If no label matches, index keeps its value from the previous pass,
-            ' or 0 on the first pass.
+            ' compares as 12. If no label matches, index stays 0 and this axis is skipped.
+            index = 0
             For i = 0 To Max1
                 If XTori = Val(Mid(SetugoKekka1(i + 2, 1), 2)) Then
                     index = i + 2
@@ -73,6 +73,7 @@ Partial Public Class SetugoKekka
             Else
                 Max2 = 50
             End If
+            If index = 0 Then Max2 = -1
 
             For i = 0 To Max2
                 ' j is bounded by Max2 as well, so only that many KenkokuSetugo rows are read for

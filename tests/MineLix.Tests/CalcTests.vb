@@ -306,4 +306,26 @@ Public Class CalcTests
         Dim N = Function(t(,) As Object, r As Integer) CStr(t(r, 2)) & " " & CStr(t(r, 3)) & " " & CStr(t(r, 4))
         Assert.Equal({"4.6 1.9 4.6", "2.4 1.15 2.4"}, {N(SetugoKekka1, 2), N(SetugoKekka2, 2)})
     End Sub
+
+    ' Ｙ1 上に柱 50 本（x 8080～47280）を足してＸ方向の柱位置を 54 にし、最後の x 47280 に通り芯Ｘ5 と壁・両端の柱を置く：
+    ' Ｘ5 は表の 50 行に入らず、そのＹ3 の柱のＮ値 0.65 がＸ4 の行に混ざらない
+    <Fact>
+    Public Sub 表に入らない通りのＮ値が前の通りに混ざらない()
+        Dim f = Jiku()
+        Dim m As Integer = LineCount
+        For k = 1 To 51
+            If k = 51 Then Kabe(m, 1, 47280, 0, 47280, 5460) : CadData(m, 10) = 2.5
+            m += 1
+            Dim x = If(k <= 50, 7280 + k * 800, 47280), y = If(k <= 50, 0, 5460)
+            CadData(m, 0) = 6 : CadData(m, 1) = x : CadData(m, 2) = y : CadData(m, 3) = x : CadData(m, 4) = y
+            CadData(m, 7) = 26 : CadData(m, 8) = 1 : CadData(m, 9) = 3 : CadData(m, 10) = 2 : CadData(m, 11) = 1 : CadData(m, 29) = 1
+        Next
+        LineCount = m
+        SinCount += 1 : XSinCount += 1
+        SinData(SinCount, 0) = 1 : SinData(SinCount, 1) = 47280 : SinData(SinCount, 3) = 47280 : SinData(SinCount, 2) = -100000 : SinData(SinCount, 4) = 100000
+        SinData(SinCount, 7) = 2 : SinData(SinCount, 9) = XSinCount
+        f.Button接合金物一覧.PerformClick()
+        My.Forms.SetugoKekka.Close()
+        Assert.Equal("0 0.65 1.6", CStr(SetugoKekka1(5, 2)) & " " & CStr(SetugoKekka1(5, 3)) & " " & CStr(SetugoKekka1(5, 4)))
+    End Sub
 End Class
