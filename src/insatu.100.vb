@@ -57,6 +57,7 @@ Partial Public Class insatu
             g.DrawLine(pen, PLeft, InjiTop, PLeft + 160, InjiTop)
             '図面名称描写
             FF_height = 12
+            ff.Dispose()
             ff = New Font(InsatuFont, FF_height, FontStyle.Regular)
             If JikuHyoji = 1 Then
                 If maincad.任意軸名ToolStripMenuItem.Checked Then '軸名変更チェック
@@ -92,7 +93,7 @@ Partial Public Class insatu
                     If Val(XTori) > 0 Then 'チェックが入っているとき
                         For i = 1 To SinCount
                             If (SinData(i, 0) = 1) And (SinData(i, 9) = Val(XTori)) Then
-                                W = "□　X " & SinData(i, 18) & " 通 軸 組 図　□"
+                                W = "□　" & SinData(i, 18) & " 通 軸 組 図　□"
                             End If
                         Next i
                     Else
@@ -142,9 +143,11 @@ Partial Public Class insatu
                 g.FillRectangle(fonti, ss(1), ss(2), ss(3), ss(4))
                 g.DrawLine(pen, PLeft, InjiTop, PLeft + 170, InjiTop)
                 FF_height = 16
+                ff.Dispose()
                 ff = New Font(InsatuFont, FF_height, FontStyle.Regular)
             Else
                 FF_height = 12
+                ff.Dispose()
                 ff = New Font(InsatuFont, FF_height, FontStyle.Regular)
             End If
 
@@ -279,6 +282,7 @@ Partial Public Class insatu
         ss(3) = 7500
 
         '用紙枠の描写
+        pen.Dispose()
         If Checkカラー印刷.Checked Then
             pen = New Pen(Brushes.Orange)
         Else
@@ -298,6 +302,7 @@ Partial Public Class insatu
         g.DrawLine(pen, 0, -ss(2), 0, ss(3))
         g.DrawLine(pen, -ss(1), 0, ss(1), 0)
         'X通りライン描写
+        pen.Dispose()
         pen = New Pen(Brushes.Black)
         pen.Width = 20 '通芯線の太さ
         pen.DashStyle = Drawing2D.DashStyle.Dash
@@ -312,11 +317,13 @@ Partial Public Class insatu
         '座標軸（赤色）
         g.ScaleTransform(1, -1)
         FF_height = 1000
+        ff.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             ff = New Font("ＭＳ Ｐゴシック", FF_height, FontStyle.Regular)
         Else
             ff = New Font("ＭＳ Ｐ明朝", FF_height, FontStyle.Regular)
         End If
+        fonti.Dispose()
         If Checkカラー印刷.Checked Then
             fonti = New SolidBrush(Color.Red)
         Else
@@ -340,6 +347,7 @@ Partial Public Class insatu
         sx = ww_width + 100
         sy = -sfS2.Height / 2
         g.DrawString(W, ff, fonti, sx, sy)
+        fonti.Dispose()
         fonti = New SolidBrush(Color.Black)
         W = "1FL"
         sfS2 = g.MeasureString(W, ff, 2000, New StringFormat)
@@ -369,8 +377,10 @@ Partial Public Class insatu
 
         '用紙枠にグリッドを描写（グリッドは上下、左右対象でもとめる）
 9009:
+        fonti.Dispose()
         fonti = New SolidBrush(Color.Black)
         FF_height = 800
+        ff.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             ff = New Font("ＭＳ Ｐゴシック", FF_height, FontStyle.Regular)
         Else
@@ -402,6 +412,7 @@ Partial Public Class insatu
                 g.ScaleTransform(1, -1)
                 '点線有り無しの選択にする
                 If Checkグリッド印刷.Checked Then
+                    pen.Dispose()
                     pen = New Pen(Brushes.Black)
                     pen.DashStyle = Drawing2D.DashStyle.Dash
                     pen.Width = 20
@@ -418,6 +429,9 @@ Partial Public Class insatu
             End If
         Next i
         '*すでに作図が終了しています***************************
+        pen.Dispose()
+        ff.Dispose()
+        fonti.Dispose()
         Exit Sub
     End Sub
 
