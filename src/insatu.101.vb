@@ -63,6 +63,7 @@ Partial Public Class insatu
         W = "斜 " & NTori & " 通 軸 組 図"
 
         Native_height = 12
+        fnt.Dispose()
         fnt = New Font(InsatuFont, Native_height, Drawing.FontStyle.Regular)
         sz = g.MeasureString(W, fnt, 4000, sf)
         ' Centres the title in a 170-wide band from the left margin.
@@ -137,6 +138,7 @@ Partial Public Class insatu
         kaku_nt(2) = 2000
         kaku_nt(3) = 7500
 
+        Pen1.Dispose()
         If Checkカラー印刷.Checked Then
             Pen1 = New Pen(Brushes.Orange)
         Else
@@ -157,6 +159,7 @@ Partial Public Class insatu
         g.DrawLine(Pen1, 0, -kaku_nt(2), 0, kaku_nt(3))    '枠
         g.DrawLine(Pen1, -kaku_nt(1), 0, kaku_nt(1), 0)    '枠
 
+        Pen1.Dispose()
         Pen1 = New Pen(Brushes.Black)
         Pen1.Width = 5
         Pen1.DashStyle = Drawing2D.DashStyle.Dot
@@ -174,12 +177,14 @@ Partial Public Class insatu
         '文字の大きさ
         Native_height = 1000
         'フォント指定
+        fnt.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             fnt = New Font("ＭＳ Ｐゴシック", Native_height, Drawing.FontStyle.Regular)
         Else
             fnt = New Font("ＭＳ Ｐ明朝", Native_height, Drawing.FontStyle.Regular)
         End If
 
+        br.Dispose()
         If Checkカラー印刷.Checked Then
             br = New SolidBrush(Color.Red)
         Else
@@ -206,6 +211,7 @@ Partial Public Class insatu
         g.DrawString(W, fnt, br, tx, ty)
 
         ' Floor labels stay black even with colour printing.
+        br.Dispose()
         br = New SolidBrush(Color.Black)
         '文字出力　1FL
         W = "1FL"
@@ -242,11 +248,13 @@ Partial Public Class insatu
         g.ScaleTransform(1, -1) '反転を再開
 
 
+        br.Dispose()
         br = New SolidBrush(Color.Black)
 
         '文字の大きさ
         Native_height = 800
         'フォント指定
+        fnt.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             fnt = New Font("ＭＳ Ｐゴシック", Native_height, Drawing.FontStyle.Regular)
         Else
@@ -262,7 +270,7 @@ Partial Public Class insatu
             ' Stops at the first position past the frame edge; the 100-position cap ends the loop
             ' otherwise.
             If X > ww_width Then
-                Exit Sub
+                Exit Do
             End If
             If mm = 0 Then
                 mm = 1
@@ -284,6 +292,7 @@ Partial Public Class insatu
                 g.ScaleTransform(1, -1) '反転を再開　
 
                 If Checkグリッド印刷.Checked Then
+                    Pen1.Dispose()
                     Pen1 = New Pen(Brushes.Black)
                     Pen1.DashStyle = Drawing2D.DashStyle.Dot
                     Pen1.Width = 5
@@ -301,6 +310,10 @@ Partial Public Class insatu
             nn = nn + 1
         Loop Until nn > 100
 
+        Pen1.Dispose()
+        br.Dispose()
+        fnt.Dispose()
+        sf.Dispose()
     End Sub
 
 End Class
