@@ -265,6 +265,7 @@ ChkEnd2:
             ' Small print halves the 9-point font together with the cell widths. For example,
             ' scale 1 gives 4.5 points.
             size = CSng(9 * HyoBairitu / 2)
+            myFont.Dispose()
             myFont = New Font(InsatuFont, size, FontStyle.Regular)
         Else
 
@@ -285,6 +286,7 @@ ChkEnd2:
             End If
 
             size = 9 * HyoBairitu
+            myFont.Dispose()
             myFont = New Font(InsatuFont, size, FontStyle.Regular)
         End If
         ' The title follows the same conditions that later choose KenkokuSetugo1 over
@@ -1847,6 +1849,10 @@ Next_i308_6:
             g.DrawString(W, myFont, myBrush, PX, PY)
         End If
 Next_i310_1:
+        myFont.Dispose()
+        sf.Dispose()
+        myBrush.Dispose()
+        pen4.Dispose()
 
 
     End Sub
