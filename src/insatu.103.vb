@@ -186,6 +186,7 @@ PASS1013:
 
 
         Pen1.Width = 0.1
+        canselfont1.Dispose()
         ' Small print halves every scaled size, font and column width by using HyoBairitu / 2. The
         ' left margin makes up for the printer offset only up to 5. For example, PrOffsetX = 3
         ' gives PLeft = 57, while PrOffsetX = 6 gives a fixed 55.
@@ -1201,6 +1202,10 @@ PASS1013:
             g.DrawString(W, canselfont1, brush1, kugiriX1, kugiriY1)
         End If
 
+        Pen1.Dispose()
+        brush1.Dispose()
+        canselfont1.Dispose()
+        strFormat2.Dispose()
     End Sub
 
 
