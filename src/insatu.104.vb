@@ -49,6 +49,7 @@ Partial Public Class insatu
                         (CadData(j, 4) >= SinData(i, 2) - SakuzuGosa And CadData(j, 4) <= SinData(i, 2) + SakuzuGosa) Then
                             ' A new Pen starts at width 1, so the width is set again after every
                             ' colour choice.
+                            Pen1.Dispose()
                             If Checkカラー印刷.Checked Then
                                 Pen1 = New Pen(Brushes.Blue)
                             Else
@@ -57,14 +58,14 @@ Partial Public Class insatu
                             Pen1.Width = 20
                             ' Each rectangle reaches 50 beyond both ends of the line. With x1 =
                             ' 1000 and x2 = 4000: X = 950 and Width = |950 - 4050| = 3100.
-                            rectf.X = Int(Val(CadData(j, 1)) - 50)
+                            rectf.X = Int(Math.Min(Val(CadData(j, 1)), Val(CadData(j, 3))) - 50)
                             rectf.Y = 400
-                            rectf.Width = Int(Math.Abs(Val(CadData(j, 1)) - 50 - (Val(CadData(j, 3)) + 50)))
+                            rectf.Width = Int(Math.Abs(Val(CadData(j, 1)) - Val(CadData(j, 3))) + 100)
                             rectf.Height = 100
                             g.DrawRectangle(Pen1, rectf)
-                            rectf.X = Int(Val(CadData(j, 1)) - 50)
+                            rectf.X = Int(Math.Min(Val(CadData(j, 1)), Val(CadData(j, 3))) - 50)
                             rectf.Y = 3000
-                            rectf.Width = Int(Math.Abs(Val(CadData(j, 1)) - 50 - (Val(CadData(j, 3)) + 50)))
+                            rectf.Width = Int(Math.Abs(Val(CadData(j, 1)) - Val(CadData(j, 3))) + 100)
                             rectf.Height = 300
                             g.DrawRectangle(Pen1, rectf)
                             ' Set inside the inner loop, so every matching line on this grid line
@@ -111,20 +112,21 @@ Partial Public Class insatu
                         If CadData(j, 0) = 7 And CadData(j, 8) = 1 And _
                         (CadData(j, 1) >= SinData(i, 1) - SakuzuGosa And CadData(j, 1) <= SinData(i, 1) + SakuzuGosa) And _
                         (CadData(j, 3) >= SinData(i, 1) - SakuzuGosa And CadData(j, 3) <= SinData(i, 1) + SakuzuGosa) Then
+                            Pen1.Dispose()
                             If Checkカラー印刷.Checked Then
                                 Pen1 = New Pen(Brushes.Blue)
                             Else
                                 Pen1 = New Pen(Brushes.Black)
                             End If
                             Pen1.Width = 20
-                            rectf.X = Int(Val(CadData(j, 2)) - 50)
+                            rectf.X = Int(Math.Min(Val(CadData(j, 2)), Val(CadData(j, 4))) - 50)
                             rectf.Y = 400
-                            rectf.Width = Int(Math.Abs(Val(CadData(j, 2)) - 50 - (Val(CadData(j, 4)) + 50)))
+                            rectf.Width = Int(Math.Abs(Val(CadData(j, 2)) - Val(CadData(j, 4))) + 100)
                             rectf.Height = 100
                             g.DrawRectangle(Pen1, rectf)
-                            rectf.X = Int(Val(CadData(j, 2)) - 50)
+                            rectf.X = Int(Math.Min(Val(CadData(j, 2)), Val(CadData(j, 4))) - 50)
                             rectf.Y = 3000
-                            rectf.Width = Int(Math.Abs(Val(CadData(j, 2)) - 50 - (Val(CadData(j, 4)) + 50)))
+                            rectf.Width = Int(Math.Abs(Val(CadData(j, 2)) - Val(CadData(j, 4))) + 100)
                             rectf.Height = 300
                             g.DrawRectangle(Pen1, rectf)
                             LLL = 1
@@ -174,6 +176,7 @@ jiku1End:
                             If CadData(j, 0) = 7 And CadData(j, 8) = 2 And _
                             (CadData(j, 2) >= SinData(i, 2) - SakuzuGosa And CadData(j, 2) <= SinData(i, 2) + SakuzuGosa) And _
                             (CadData(j, 4) >= SinData(i, 2) - SakuzuGosa And CadData(j, 4) <= SinData(i, 2) + SakuzuGosa) Then
+                                Pen1.Dispose()
                                 If Checkカラー印刷.Checked Then
                                     Pen1 = New Pen(Brushes.Blue)
                                 Else
@@ -183,11 +186,11 @@ jiku1End:
                                 ' This is raised only on a real level-2 beam. The width fallback
                                 ' below leaves it at 0.
                                 HariXWidth2 = 1
-                                rectf.X = Int(Val(CadData(j, 1)) - 50)
+                                rectf.X = Int(Math.Min(Val(CadData(j, 1)), Val(CadData(j, 3))) - 50)
                                 ' Level 2 has only the 300-high band, at Y 6000. Level 1 also has
                                 ' the 100-high band at Y 400.
                                 rectf.Y = 6000
-                                rectf.Width = Int(Math.Abs(Val(CadData(j, 1)) - 50 - (Val(CadData(j, 3)) + 50)))
+                                rectf.Width = Int(Math.Abs(Val(CadData(j, 1)) - Val(CadData(j, 3))) + 100)
                                 rectf.Height = 300
                                 g.DrawRectangle(Pen1, rectf)
                                 LLL = 1
@@ -221,6 +224,7 @@ jiku1End:
                             If CadData(j, 0) = 7 And CadData(j, 8) = 2 And _
                             (CadData(j, 1) >= SinData(i, 1) - SakuzuGosa And CadData(j, 1) <= SinData(i, 1) + SakuzuGosa) And _
                             (CadData(j, 3) >= SinData(i, 1) - SakuzuGosa And CadData(j, 3) <= SinData(i, 1) + SakuzuGosa) Then
+                                Pen1.Dispose()
                                 If Checkカラー印刷.Checked Then
                                     Pen1 = New Pen(Brushes.Blue)
                                 Else
@@ -228,9 +232,9 @@ jiku1End:
                                 End If
                                 Pen1.Width = 20
                                 HariYWidth2 = 1
-                                rectf.X = Int(Val(CadData(j, 2)) - 50)
+                                rectf.X = Int(Math.Min(Val(CadData(j, 2)), Val(CadData(j, 4))) - 50)
                                 rectf.Y = 6000
-                                rectf.Width = Int(Math.Abs(Val(CadData(j, 2)) - 50 - (Val(CadData(j, 4)) + 50)))
+                                rectf.Width = Int(Math.Abs(Val(CadData(j, 2)) - Val(CadData(j, 4))) + 100)
                                 rectf.Height = 300
                                 g.DrawRectangle(Pen1, rectf)
                                 LLL = 1
@@ -273,15 +277,16 @@ jiku2End:
                                 If CadData(j, 0) = 7 And CadData(j, 8) = 3 And _
                                 (CadData(j, 2) >= SinData(i, 2) - SakuzuGosa And CadData(j, 2) <= SinData(i, 2) + SakuzuGosa) And _
                                 (CadData(j, 4) >= SinData(i, 2) - SakuzuGosa And CadData(j, 4) <= SinData(i, 2) + SakuzuGosa) Then
+                                    Pen1.Dispose()
                                     If Checkカラー印刷.Checked Then
                                         Pen1 = New Pen(Brushes.Blue)
                                     Else
                                         Pen1 = New Pen(Brushes.Black)
                                     End If
                                     Pen1.Width = 20
-                                    rectf.X = Int(Val(CadData(j, 1)) - 50)
+                                    rectf.X = Int(Math.Min(Val(CadData(j, 1)), Val(CadData(j, 3))) - 50)
                                     rectf.Y = 9000
-                                    rectf.Width = Int(Math.Abs(Val(CadData(j, 1)) - 50 - (Val(CadData(j, 3)) + 50)))
+                                    rectf.Width = Int(Math.Abs(Val(CadData(j, 1)) - Val(CadData(j, 3))) + 100)
                                     rectf.Height = 300
                                     g.DrawRectangle(Pen1, rectf)
                                     LLL = 1
@@ -315,15 +320,16 @@ jiku2End:
                                 If CadData(j, 0) = 7 And CadData(j, 8) = 3 And _
                                 (CadData(j, 1) >= SinData(i, 1) - SakuzuGosa And CadData(j, 1) <= SinData(i, 1) + SakuzuGosa) And _
                                 (CadData(j, 3) >= SinData(i, 1) - SakuzuGosa And CadData(j, 3) <= SinData(i, 1) + SakuzuGosa) Then
+                                    Pen1.Dispose()
                                     If Checkカラー印刷.Checked Then
                                         Pen1 = New Pen(Brushes.Blue)
                                     Else
                                         Pen1 = New Pen(Brushes.Black)
                                     End If
                                     Pen1.Width = 20
-                                    rectf.X = Int(Val(CadData(j, 2)) - 50)
+                                    rectf.X = Int(Math.Min(Val(CadData(j, 2)), Val(CadData(j, 4))) - 50)
                                     rectf.Y = 9000
-                                    rectf.Width = Int(Math.Abs(Val(CadData(j, 2)) - 50 - (Val(CadData(j, 4)) + 50)))
+                                    rectf.Width = Int(Math.Abs(Val(CadData(j, 2)) - Val(CadData(j, 4))) + 100)
                                     rectf.Height = 300
                                     g.DrawRectangle(Pen1, rectf)
                                     LLL = 1
@@ -354,6 +360,7 @@ jiku2End:
 sub1:
         ' Size 1000 matches the large drawing units used by the rectangles above. The proportional
         ' variant of the chosen print font is used.
+        Font1.Dispose()
         FontHeight = 1000
         If InsatuFont = "ＭＳ ゴシック" Then
             Font1 = New Font("ＭＳ Ｐゴシック", FontHeight, FontStyle.Regular)
@@ -369,12 +376,15 @@ sub1:
                     If Checkカラー印刷.Checked Then
                         ' In colour mode, only types 9 and 2 set a new brush.
                         If SinData(i, 7) = 9 Then   '9：溝
+                            Brush.Dispose()
                             Brush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
                         End If
                         If SinData(i, 7) = 2 Then   '2：管柱
+                            Brush.Dispose()
                             Brush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         End If
                     Else
+                        Brush.Dispose()
                         Brush = New SolidBrush(Color.Black)
                     End If
 
@@ -401,9 +411,9 @@ sub1:
                         JikumeiHenko()
                         W = JikuNameHen
                     End If
-                    ' The 2000 layout width caps the measured width. A longer label wraps, and the
-                    ' centring uses the wrapped width.
-                    mySizeF = g.MeasureString(W, Font1, 2000, sf)
+                    ' The label is measured unwrapped, as it is drawn, and the centring uses that
+                    ' width.
+                    mySizeF = g.MeasureString(W, Font1, New PointF(0, 0), sf)
 
                     ' This centres the label 30 to the right of the grid X. With X = 1820 and a
                     ' measured width of 1400: 1850 - 700 = 1150.
@@ -421,12 +431,15 @@ sub1:
                 If SinData(i, 0) = 2 Then
                     If Checkカラー印刷.Checked Then
                         If SinData(i, 7) = 9 Then   '9：溝
+                            Brush.Dispose()
                             Brush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
                         End If
                         If SinData(i, 7) = 2 Then   '2：管柱
+                            Brush.Dispose()
                             Brush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         End If
                     Else
+                        Brush.Dispose()
                         Brush = New SolidBrush(Color.Black)
                     End If
 
@@ -451,7 +464,7 @@ sub1:
                         JikumeiHenko()
                         W = JikuNameHen
                     End If
-                    mySizeF = g.MeasureString(W, Font1, 2000, sf)
+                    mySizeF = g.MeasureString(W, Font1, New PointF(0, 0), sf)
 
                     ' This centres on the grid line's Y value (column 2), which becomes the
                     ' horizontal axis in this view.
@@ -465,6 +478,10 @@ sub1:
         ' This restores the Y direction mirrored before the labels, so later drawing on g is not
         ' upside down.
         g.ScaleTransform(1, -1)
+        Font1.Dispose()
+        Brush.Dispose()
+        sf.Dispose()
+        Pen1.Dispose()
     End Sub
 
 End Class
