@@ -36,6 +36,7 @@ Partial Public Class insatu
 		Dim P() As System.Drawing.Point = 斜め軸組図文字用ポイント
 		ReDim fx(4)
 		Moji = ""
+		斜め軸組図文字用ペン.Dispose()
 		If NanameSinData(NTori, DAN) = 3 Then
 			If Checkカラー印刷.Checked = True Then
 				斜め軸組図文字用ペン = New System.Drawing.Pen(Brushes.Blue)
@@ -161,6 +162,7 @@ Partial Public Class insatu
 			Else
 			End If
 		End If
+		斜め軸組図文字用ペン.Dispose()
 		' For a two-storey building, the upper-floor band is drawn one step higher, at Y = 6000.
 		If Kaidate = 0 Then
 		ElseIf NanameSinData(NTori, DAN) = 3 Then
@@ -193,6 +195,7 @@ Partial Public Class insatu
 			End If
 		End If
 		Font大きさ = 1000
+		Font.Dispose()
 		' Only "ＭＳ ゴシック" maps to the proportional gothic font; any other InsatuFont gets the
 		' proportional Mincho font.
 		If InsatuFont = "ＭＳ ゴシック" Then
@@ -210,12 +213,15 @@ Partial Public Class insatu
 						' Only values 9 (green) and 2 (red) change the brush. Any other value
 						' keeps the brush from an earlier label, which is black at the start.
 						If SinData(i, 7) = 9 Then
+							斜め軸組図文字用ブラシ.Dispose()
 							斜め軸組図文字用ブラシ = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 125, 0)))
 						End If
 						If SinData(i, 7) = 2 Then
+							斜め軸組図文字用ブラシ.Dispose()
 							斜め軸組図文字用ブラシ = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
 						End If
 					Else
+						斜め軸組図文字用ブラシ.Dispose()
 						斜め軸組図文字用ブラシ = New System.Drawing.SolidBrush(Color.Black)
 					End If
 					If maincad.任意軸名ToolStripMenuItem.Checked Then
@@ -255,12 +261,15 @@ Partial Public Class insatu
 				If SinData(i, 0) = 2 Then
 					If Checkカラー印刷.Checked = True Then
 						If SinData(i, 7) = 9 Then
+							斜め軸組図文字用ブラシ.Dispose()
 							斜め軸組図文字用ブラシ = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 125, 0)))
 						End If
 						If SinData(i, 7) = 2 Then
+							斜め軸組図文字用ブラシ.Dispose()
 							斜め軸組図文字用ブラシ = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
 						End If
 					Else
+						斜め軸組図文字用ブラシ.Dispose()
 						斜め軸組図文字用ブラシ = New System.Drawing.SolidBrush(Color.Black)
 					End If
 					If maincad.任意軸名ToolStripMenuItem.Checked Then
@@ -304,6 +313,9 @@ Partial Public Class insatu
 		Else
 			g.TranslateTransform(-PrWidth / 2, -85 - PTop)
 		End If
+		斜め軸組図文字用ペン.Dispose()
+		斜め軸組図文字用ブラシ.Dispose()
+		Font.Dispose()
 		Thread.Sleep(100) '印刷待たない場合暴走する
 		System.Windows.Forms.Application.DoEvents() '暴走対策
 	End Sub
