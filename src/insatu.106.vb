@@ -206,6 +206,7 @@ PROCCHK2:
                 For j = 1 To LineCount
                     '柱
                     If CadData(j, 0) = 4 Or CadData(j, 0) = 41 Or CadData(j, 0) = 6 Then
+                        myPen.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             myPen = New System.Drawing.Pen(System.Drawing.Brushes.Blue)
                         Else
@@ -321,6 +322,7 @@ PROCCHK2:
                             '通り芯から離れている柱は☆無視 '20071024
                             If CadData(ItijiHyoji, 10) = 0 Then
                             Else
+                                myBrush.Dispose()
                                 myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(208, 208, 208)))
                                 ' The panel is inset 50 on each side, which is half the 100-wide
                                 ' column outline. For example, columns at X 0 and 910 on storey 1
@@ -487,6 +489,7 @@ PROCCHK2:
                             End If
 
                         ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41 Or CadData(j, 0) = 6) And CadData(j, 2) >= SinData(i, 2) - SakuzuGosa And CadData(j, 2) <= SinData(i, 2) + SakuzuGosa Then
+                            myPen.Dispose()
 
                             If Checkカラー印刷.Checked = True Then
                                 myPen = New System.Drawing.Pen(System.Drawing.Brushes.Blue)
@@ -517,6 +520,7 @@ PROCCHK2:
                             End If
 
                         ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And CadData(j, 4) >= SinData(i, 2) - SakuzuGosa And CadData(j, 4) <= SinData(i, 2) + SakuzuGosa Then
+                            myPen.Dispose()
 
                             If Checkカラー印刷.Checked = True Then
                                 myPen = New System.Drawing.Pen(System.Drawing.Brushes.Blue)
@@ -710,6 +714,7 @@ TUGI:
                         ElseIf Kaidate = 2 And Lin = 1 And Nikai = 1 And Bangou = 0 Then
                             ' ↑↑↑2階立の上が非耐震壁/下の階が耐震壁
                             If Checkカラー印刷.Checked = True Then
+                                myBrush = New SolidBrush(Color.Red)
                             Else
                                 myBrush = New SolidBrush(Color.Black)
                             End If
@@ -821,6 +826,9 @@ TUGI:
             End If
 
         Next
+        myPen.Dispose()
+        myBrush.Dispose()
+        myHatch.Dispose()
         '2006/04/04 MOD START
         g.ScaleTransform(1 / GridBairitu, -1 / GridBairitu)
 
