@@ -190,6 +190,7 @@ PswCHK2:
                            CadData(i, 1) <= SinData(j, 1) + SakuzuGosa And
                            CadData(i, 3) >= SinData(j, 1) - SakuzuGosa And
                            CadData(i, 3) <= SinData(j, 1) + SakuzuGosa Then
+                            Pen1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 Pen1 = New System.Drawing.Pen(Brushes.Blue)
                             Else
@@ -331,6 +332,7 @@ PswCHK2:
                             ' A zero strength value means no fill, no label and no brace.
                             If CadData(ItijiHyoji, 10) = 0 Then
                             Else
+                                brush1.Dispose()
                                 brush1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(208, 208, 208)))
 
                                 ' The fill is inset 50 from each column centre, so it stops at the
@@ -466,6 +468,7 @@ PswCHK2:
                            CadData(i, 1) >= SinData(j, 1) - SakuzuGosa And
                            CadData(i, 1) <= SinData(j, 1) + SakuzuGosa Then
 
+                            Pen1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 Pen1 = New System.Drawing.Pen(Brushes.Blue)
                             Else
@@ -495,6 +498,7 @@ PswCHK2:
                            CadData(i, 3) >= SinData(j, 1) - SakuzuGosa And
                            CadData(i, 3) <= SinData(j, 1) + SakuzuGosa Then
 
+                            Pen1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 Pen1 = New System.Drawing.Pen(Brushes.Blue)
                             Else
@@ -606,6 +610,7 @@ PswCHK2:
                         ' and 3 give two pieces, 500 to 3300 and 6000 to 9000. Any other
                         ' combination draws nothing.
                         If Kaidate = 1 And k = 1 And l = 1 Then
+                            brush1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 brush1 = New System.Drawing.SolidBrush(Color.Red)
                             Else
@@ -617,6 +622,7 @@ PswCHK2:
                             rec.Height = 5500
                             g.FillRectangle(brush1, rec)
                         ElseIf Kaidate = 1 And k = 0 And l = 1 Then
+                            brush1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 brush1 = New System.Drawing.SolidBrush(Color.Red)
                             Else
@@ -628,6 +634,7 @@ PswCHK2:
                             rec.Height = 3000
                             g.FillRectangle(brush1, rec)
                         ElseIf Kaidate = 1 And k = 1 And l = 0 Then
+                            brush1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 brush1 = New System.Drawing.SolidBrush(Color.Red)
                             Else
@@ -639,6 +646,7 @@ PswCHK2:
                             rec.Height = 2800
                             g.FillRectangle(brush1, rec)
                         ElseIf Kaidate = 2 And k = 1 And l = 1 And pccnt = 1 Then
+                            brush1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 brush1 = New System.Drawing.SolidBrush(Color.Red)
                             Else
@@ -650,6 +658,7 @@ PswCHK2:
                             rec.Height = 8500
                             g.FillRectangle(brush1, rec)
                         ElseIf Kaidate = 2 And k = 0 And l = 1 And pccnt = 1 Then
+                            brush1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 brush1 = New System.Drawing.SolidBrush(Color.Red)
                             Else
@@ -661,6 +670,7 @@ PswCHK2:
                             rec.Height = 6000
                             g.FillRectangle(brush1, rec)
                         ElseIf Kaidate = 2 And k = 1 And l = 1 And pccnt = 0 Then
+                            brush1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 brush1 = New System.Drawing.SolidBrush(Color.Red)
                             Else
@@ -672,6 +682,7 @@ PswCHK2:
                             rec.Height = 5500
                             g.FillRectangle(brush1, rec)
                         ElseIf Kaidate = 2 And k = 1 And l = 0 And pccnt = 1 Then
+                            brush1.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 brush1 = New System.Drawing.SolidBrush(Color.Red)
                             Else
@@ -703,6 +714,7 @@ PswCHK2:
                     ' and mid grey otherwise.
                     If CadData(i, 0) = 9 And CadData(i, 8) = 1 And CadData(i, 1) >=
                         SinData(j, 1) - SakuzuGosa And CadData(i, 1) <= SinData(j, 1) + SakuzuGosa Then
+                        brush1.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             brush1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                         Else
@@ -717,6 +729,7 @@ PswCHK2:
 
                     ElseIf CadData(i, 0) = 9 And CadData(i, 8) = 2 And CadData(i, 1) >=
                            SinData(j, 1) - SakuzuGosa And CadData(i, 1) <= SinData(j, 1) + SakuzuGosa Then
+                        brush1.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             brush1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                         Else
@@ -731,6 +744,7 @@ PswCHK2:
 
                     ElseIf CadData(i, 0) = 9 And CadData(i, 8) = 3 And CadData(i, 1) >=
                            SinData(j, 1) - SakuzuGosa And CadData(i, 1) <= SinData(j, 1) + SakuzuGosa Then
+                        brush1.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             brush1 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                         Else
@@ -746,6 +760,10 @@ PswCHK2:
                 Next i
             End If
         Next j
+        brush1.Dispose()
+        hatch1.Dispose()
+        fnt.Dispose()
+        Pen1.Dispose()
 
         ' Leaves g scaled by 1/GridBairitu with y flipped back, then shifted by half of PrWidth
         ' and by PTop plus 50, 185 or 85. The offset depends on SmollPrint and SyuturyokuHoko.
