@@ -78,6 +78,7 @@ Partial Public Class insatu
                         ' axis when its Y is within SakuzuGosa of (X - axis start X) * slope +
                         ' axis start Y. With the slope of 0.5 above, an end at X = 1400 is
                         ' expected at Y = 2200.
+                        p.Dispose()
                         If Checkカラー印刷.Checked Then
                             p = New Pen(System.Drawing.Brushes.Blue)
                         Else
@@ -179,14 +180,24 @@ Partial Public Class insatu
                         If CadData(ItijiHyoji, 10) = 0 Then
                             GoTo RNext1
                         Else
+                            sb.Dispose()
                             sb = New SolidBrush(ColorTranslator.FromOle(RGB(208, 208, 208)))
+                            If SujiNagasa1 > SujiNagasa2 Then
+                                Dim Irekae As Single
+                                Irekae = SujiNagasa1
+                                SujiNagasa1 = SujiNagasa2
+                                SujiNagasa2 = Irekae
+                                Irekae = SujiTakasa1
+                                SujiTakasa1 = SujiTakasa2
+                                SujiTakasa2 = Irekae
+                            End If
                             ' The grey fill is inset by 50 from each post centre, so it meets the
                             ' post faces. Posts at X 1000 and 2820 on the first floor give a fill
                             ' from X 1050, 1720 wide, and from Y 550, 2400 high.
                             Recta.X = Int(SujiNagasa1 + 50)
-                            Recta.Y = Int(SujiTakasa1 + 50)
+                            Recta.Y = Int(Math.Min(SujiTakasa1, SujiTakasa2) + 50)
                             Recta.Width = Int(Math.Abs((SujiNagasa1 + 50) - (SujiNagasa2 - 50)))
-                            Recta.Height = Int(Math.Abs((SujiTakasa1 + 50) - (SujiTakasa2 - 50)))
+                            Recta.Height = Int(Math.Abs(SujiTakasa1 - SujiTakasa2) - 100)
                             g.FillRectangle(sb, Recta)
 
                             ' This flip is needed so that text comes out upright. Text is placed
@@ -314,6 +325,7 @@ Partial Public Class insatu
                     ElseIf (CadData(Count, 0) = 41 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa)) And (CadData(Count, 4) >= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 4) <= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa))) Then
 
                         '   線分
+                        p.Dispose()
                         If Checkカラー印刷.Checked Then
                             p = New Pen(System.Drawing.Brushes.Blue)
                         Else
@@ -349,6 +361,7 @@ Partial Public Class insatu
                         ' Only the start end of this element is on the axis, so only the post at X
                         ' column 1 is outlined. Type 6 elements take this branch when their point
                         ' lies on the axis.
+                        p.Dispose()
                         If Checkカラー印刷.Checked Then
                             p = New Pen(System.Drawing.Brushes.Blue)
                         Else
@@ -371,6 +384,7 @@ Partial Public Class insatu
                     ElseIf ((CadData(Count, 0) = 4 Or CadData(Count, 0) = 41) And (CadData(Count, 4) >= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 4) <= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa))) Then
                         ' Only the far end of this element is on the axis, so only the post at X
                         ' column 3 is outlined.
+                        p.Dispose()
                         If Checkカラー印刷.Checked Then
                             p = New Pen(System.Drawing.Brushes.Blue)
                         Else
@@ -455,12 +469,13 @@ RNext1:
             ' Type 9 posts are filled last so they cover both the outlines and the continuous-post
             ' fills at the same spot. They are blue in colour printing and mid-grey in black and
             ' white.
+            sb.Dispose()
+            If (Checkカラー印刷.Checked) Then
+                sb = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+            Else
+                sb = New SolidBrush(ColorTranslator.FromOle(RGB(128, 128, 128)))
+            End If
             For Count = 1 To LineCount
-                If (Checkカラー印刷.Checked) Then
-                    sb = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
-                Else
-                    sb = New SolidBrush(ColorTranslator.FromOle(RGB(128, 128, 128)))
-                End If
                 ' The floor comes from column 8. A value other than 1 or 2 draws nothing.
                 If (CadData(Count, 0) = 9 And CadData(Count, 8) = 1 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa))) Then
                     Recta.X = Int(Val(CadData(Count, 1)) - 50)
@@ -476,6 +491,8 @@ RNext1:
                     g.FillRectangle(sb, Recta)
                 End If
             Next Count
+            sb.Dispose()
+            p.Dispose()
         Else
         End If
     End Sub
