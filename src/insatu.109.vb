@@ -59,6 +59,7 @@ Partial Public Class insatu
                     ' A type 4 item with both ends on the line is a wall: draw both end columns,
                     ' then the shading, area and brace.
                     If ((CadData(LinCad, 0) = 4) And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) + SakuzuGosa)) And ((CadData(LinCad, 3) >= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 3) <= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) + SakuzuGosa)) Then
+                        gPen.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             gPen = New Pen(Brushes.Blue)
                         Else
@@ -181,6 +182,7 @@ Partial Public Class insatu
                         ' A zero area in column 10 means no shading, no area label and no brace.
                         If CadData(ItijiHyoji, 10) = 0 Then Continue For	'面積表示
 
+                        gIro.Dispose()
                         gIro = New SolidBrush(ColorTranslator.FromOle(RGB(208, 208, 208)))
 
                         ' The fill stops 50 short of each column centre, which is the column face,
@@ -313,6 +315,7 @@ Partial Public Class insatu
                         g.DrawString(W, Font1, gIro, MojiCenter.X, MojiCenter.Y)
                         g.ScaleTransform(1, -1)
                     ElseIf ((CadData(LinCad, 0) = 4 Or CadData(LinCad, 0) = 41 Or CadData(LinCad, 0) = 6) And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) + SakuzuGosa)) Then
+                        gPen.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             gPen = New Pen(Brushes.Blue)
                         Else
@@ -334,6 +337,7 @@ Partial Public Class insatu
                             g.DrawRectangle(gPen, DrawRect)
                         End If
                     ElseIf ((CadData(LinCad, 0) = 4 Or CadData(LinCad, 0) = 41) And (CadData(LinCad, 3) >= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 3) <= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) + SakuzuGosa)) Then
+                        gPen.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             gPen = New Pen(Brushes.Blue)
                         Else
@@ -393,6 +397,7 @@ Partial Public Class insatu
                     Next BufSunpou
 
                     '以下開口塗分け
+                    gIro.Dispose()
                     If Checkカラー印刷.Checked = True Then
                         gIro = New SolidBrush(Color.Red)
                     Else
@@ -433,6 +438,7 @@ Partial Public Class insatu
             Next LinCad
 
             For LinCad = 1 To LineCount
+                gIro.Dispose()
                 If Checkカラー印刷.Checked = True Then
                     gIro = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                 Else
@@ -456,6 +462,12 @@ Partial Public Class insatu
                 End If
             Next LinCad
         End If
+
+        gPen.Dispose()
+        gIro.Dispose()
+        InpaHatch.Dispose()
+        Font1.Dispose()
+        sformat.Dispose()
 
     End Sub
 
