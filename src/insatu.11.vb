@@ -79,6 +79,7 @@ Partial Public Class insatu
         End If
 
         fontSize = 8
+        font.Dispose()
         ' The 8 pt version line uses the proportional face of the chosen family. Any font other
         ' than ＭＳ ゴシック falls back to ＭＳ Ｐ明朝.
         If InsatuFont = "ＭＳ ゴシック" Then
@@ -91,6 +92,7 @@ Partial Public Class insatu
         pointY = PTop - 10
         g.DrawString(W, font, Brushes.Black, pointX, pointY)
 
+        font.Dispose()
         font = New Font(InsatuFont, fontSize, FontStyle.Regular)
 
         '診断内容により文言
@@ -353,6 +355,7 @@ TAIKENCHK2:
 
                 Else
                     fontSize = 72
+                    font.Dispose()
                     font = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
 
                     W = "体験版　　　体験版"
@@ -404,6 +407,7 @@ TAIKENCHK2:
                 ' Without a passing PTypeChk value, the 1.4 layout is watermarked and no check is
                 ' run.
                 fontSize = 72
+                font.Dispose()
                 font = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
 
                 W = "体験版　　　体験版"
@@ -551,6 +555,7 @@ TAIKENCHK3:
 
             Else
                 fontSize = 72
+                font.Dispose()
                 font = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
 
                 W = "体験版"
@@ -591,6 +596,7 @@ TAIKENCHK3:
             End If
         Else
             fontSize = 72
+            font.Dispose()
             font = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
 
             W = "体験版"
@@ -632,6 +638,7 @@ TAIKENCHK3:
         End If
 
         fontSize = 10.5
+        font.Dispose()
         font = New Font(InsatuFont, fontSize, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -707,8 +714,14 @@ TAIKENCHK3:
                 g.DrawString(W, font, Brushes.Black, pointX, pointY)
             End If
 
+            pen.Dispose()
+            br.Dispose()
+            font.Dispose()
             Exit Sub
         End If
+        pen.Dispose()
+        br.Dispose()
+        font.Dispose()
     End Sub
 #End Region
 End Class
