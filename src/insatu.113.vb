@@ -202,6 +202,7 @@ Partial Public Class insatu
                 g.DrawLine(Pane1, PLeft, InjiTop, PLeft + 160, InjiTop)
 
                 TFontP = 12.0
+                NewFont.Dispose()
                 NewFont = New System.Drawing.Font(InsatuFont, TFontP, FontStyle.Regular)
                 W = "□　接 合 部 の 仕 様　□"
                 strSize = g.MeasureString(W, NewFont, 5000, format)
@@ -226,6 +227,7 @@ Partial Public Class insatu
                 g.DrawLine(Pane1, PLeft, InjiTop, PLeft + 160, InjiTop)
 
                 TFontP = 16.0
+                NewFont.Dispose()
                 NewFont = New System.Drawing.Font(InsatuFont, TFontP, FontStyle.Regular)
                 W = "接 合 部 の 仕 様"
                 strSize = g.MeasureString(W, NewFont, 5000, format)
@@ -249,6 +251,7 @@ Partial Public Class insatu
             InjiTop = InjiTop + 3
 
             TFontP = 8.0
+            NewFont.Dispose()
             NewFont = New System.Drawing.Font(InsatuFont, TFontP, FontStyle.Regular)
             W = "接合部"
             strSize = g.MeasureString(W, NewFont, 2000, format)
@@ -343,6 +346,7 @@ Partial Public Class insatu
             g.DrawLine(Pane1, PLeft, InjiTop, PLeft + 160, InjiTop)
             InjiTop = InjiTop + 4
             TFontP = 8.0
+            NewFont.Dispose()
             NewFont = New System.Drawing.Font(InsatuFont, TFontP, FontStyle.Regular)
             W = "平成12年建設省告示第1460号に適する仕様"
             strSize = g.MeasureString(W, NewFont, 1000, format)
@@ -360,6 +364,7 @@ Partial Public Class insatu
                 g.DrawLine(Pane1, PLeft, InjiTop, PLeft + 160, InjiTop)
 
                 TFontP = 12.0
+                NewFont.Dispose()
                 NewFont = New System.Drawing.Font(InsatuFont, TFontP, FontStyle.Regular)
                 If KanaKanriCHK = True Then
                     W = "□　接合部の仕様（告示表三に対応）　□"
@@ -386,6 +391,7 @@ Partial Public Class insatu
                 g.DrawLine(Pane1, PLeft, InjiTop, PLeft + 160, InjiTop)
 
                 TFontP = 16.0
+                NewFont.Dispose()
                 NewFont = New System.Drawing.Font(InsatuFont, TFontP, FontStyle.Regular)
                 If KanaKanriCHK = True Then
                     W = "接合部の仕様（告示表三に対応）"
@@ -415,6 +421,7 @@ Partial Public Class insatu
         InjiTop = InjiTop + 5
 
         TFontP = 8.0
+        NewFont.Dispose()
         NewFont = New System.Drawing.Font(InsatuFont, TFontP, FontStyle.Regular)
         W = "Ｎ　値"
         strSize = g.MeasureString(W, NewFont, 2000, format)
@@ -978,5 +985,9 @@ Partial Public Class insatu
         g.DrawLine(Pane1, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(Pane1, PLeft + 160, InjiWW1, PLeft + 160, InjiTop)
 
+        NewFont.Dispose()
+        myBrush1.Dispose()
+        Pane1.Dispose()
+        format.Dispose()
     End Sub
 End Class
