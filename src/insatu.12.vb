@@ -206,6 +206,7 @@ ProcChk2:
             InjiWW1 = InjiTop
             g.DrawLine(pen1, PLeft, InjiTop, PLeft + 180, InjiTop)
             pw = 12
+            myfont.Dispose()
             myfont = New Font(InsatuFont, pw, FontStyle.Regular)
             W = "□　耐震精密診断法１による総合評価　□"
             high = g.MeasureString(W, myfont, 5000, sf).Height
@@ -217,6 +218,7 @@ ProcChk2:
             g.DrawString(W, myfont, Brushes.Black, a, b)
 
             pw = 9
+            myfont.Dispose()
             myfont = New Font(InsatuFont, pw, FontStyle.Regular)
 
             W = "市町村名"
@@ -272,6 +274,7 @@ ProcChk2:
             g.FillRectangle(gb, PbX(1), PbX(2), PbX(3), PbX(4))
             g.DrawLine(pen1, PLeft, InjiTop, PLeft + 180, InjiTop)
             pw = 16
+            myfont.Dispose()
             myfont = New Font(InsatuFont, pw, FontStyle.Regular)
             W = "耐震精密診断法１による総合評価"
             high = g.MeasureString(W, myfont, 5000, sf).Height
@@ -348,6 +351,7 @@ ProcChk2:
 syosikigo2:
         pw = 10.5
         ' This line uses a fixed font name rather than InsatuFont.
+        myfont.Dispose()
         myfont = New Font("ＭＳ ゴシック", pw, FontStyle.Regular)
         ' The sentence carries the judgment text of the weakest direction found above.
         W = "この住宅は、建築基準法の想定する大地震で、" & Data1(1) & "。"
@@ -368,6 +372,7 @@ syosikigo2:
         InjiTop = InjiTop + 10
 
         pw = 10.5
+        myfont.Dispose()
         myfont = New Font(InsatuFont, pw, FontStyle.Regular)
         W = "各階の上部構造"
         high = g.MeasureString(W, myfont, 5000, sf).Height
@@ -400,6 +405,7 @@ syosikigo2:
         End If
 
         pw = 9
+        myfont.Dispose()
         myfont = New Font(InsatuFont, pw, FontStyle.Regular)
         pen1.Width = 0.3
 
@@ -1120,6 +1126,7 @@ syosikigo5_1:
         InjiTop = InjiTop + 10
 
         pw = 10.5
+        myfont.Dispose()
         myfont = New Font(InsatuFont, pw, FontStyle.Regular)
         ' This section is drawn whenever all earlier gates have passed. It has no gate of its own.
         W = "その他に、以下の部位が大きく壊れる可能性があります。"
@@ -1130,6 +1137,7 @@ syosikigo5_1:
         g.DrawString(W, myfont, Brushes.Black, a, b)
 
         pw = 9
+        myfont.Dispose()
         myfont = New Font(InsatuFont, pw, FontStyle.Regular)
         pen1.Width = 0.3
 
@@ -1422,9 +1430,10 @@ syosikigo5_1:
         g.DrawLine(pen1, PLeft + 65, InjiWW1, PLeft + 65, InjiTop)
 
         ' Keeps the normal path from falling into the error drawing below.
-        Exit Sub
+        GoTo Kaiho
 PrintError:
         pw = 72
+        myfont.Dispose()
         myfont = New Font("ＭＳ ゴシック", pw, FontStyle.Bold)
         W = "Print Error"
         high = g.MeasureString(W, myfont, 5000, sf).Height
@@ -1435,6 +1444,11 @@ PrintError:
         b = PTop + 140 - high / 2
         ' Silver keeps the mark visible without hiding the text drawn before the error.
         g.DrawString(W, myfont, Brushes.Silver, a, b)
+Kaiho:
+        myfont.Dispose()
+        pen1.Dispose()
+        gb.Dispose()
+        sf.Dispose()
 
 
     End Sub
