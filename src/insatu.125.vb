@@ -44,6 +44,7 @@ LBL_printfont70:
 
         'デフォルト８のサイズ  
         フォントサイズ = 8
+        フォントの設定.Dispose()
         If (InsatuFont = "ＭＳ ゴシック") Then
             フォントの設定 = New Font("ＭＳ Ｐゴシック", フォントサイズ, FontStyle.Regular)
         Else
@@ -51,6 +52,7 @@ LBL_printfont70:
         End If
         g.DrawString(W, フォントの設定, Brushes.Black, PLeft, PTop - 10)
 
+        フォントの設定.Dispose()
         フォントの設定 = New Font(InsatuFont, フォントサイズ, FontStyle.Regular)
         If SindanNaiyoChk = 0 Then
             W = "診断申込者：" & EhimeSyosiki(3) & "様"
@@ -283,6 +285,7 @@ LBL_printfont540:
                 If (PTypeChk = 859746225 Or PTypeChk = 759746315 Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1)) Then
                 Else
                     フォントサイズ = 72
+                    フォントの設定.Dispose()
                     フォントの設定 = New Font("ＭＳ ゴシック", フォントサイズ, FontStyle.Bold)
 
                     W = "体験版　　　体験版"
@@ -318,6 +321,7 @@ LBL_printfont540:
             Else
 
                 フォントサイズ = 72
+                フォントの設定.Dispose()
                 フォントの設定 = New Font("ＭＳ ゴシック", フォントサイズ, FontStyle.Bold)
 
                 W = "体験版　　　体験版"
@@ -453,6 +457,7 @@ LBL_printfont550:
             If (PTypeChk = 859746225 Or PTypeChk = 759746315 Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1)) Then
             Else
                 フォントサイズ = 72
+                フォントの設定.Dispose()
                 フォントの設定 = New Font("ＭＳ ゴシック", フォントサイズ, FontStyle.Bold)
 
                 W = "体験版"
@@ -487,6 +492,7 @@ LBL_printfont550:
 
         Else
             フォントサイズ = 72
+            フォントの設定.Dispose()
             フォントの設定 = New Font("ＭＳ ゴシック", フォントサイズ, FontStyle.Bold)
 
             W = "体験版"
@@ -520,6 +526,7 @@ LBL_printfont550:
         End If
 
         フォントサイズ = 10.5
+        フォントの設定.Dispose()
         フォントの設定 = New Font(InsatuFont, フォントサイズ, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -565,6 +572,9 @@ LBL_printfont550:
                 g.DrawString(W, フォントの設定, Brushes.Black, DrawLeft, DrawTop)
             End If
         End If
+        フォントの設定.Dispose()
+        枠の作図.Dispose()
+        ブラシの設定.Dispose()
         Exit Sub
 LBL_printfont80:
         PrintkakuninChk1 = 0
