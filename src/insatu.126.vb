@@ -152,6 +152,7 @@ oosC:
             g.DrawLine(myPen, CSng(PLeft), InjiTop, CSng(PLeft + 180), InjiTop)
 
             fontSize = 12 'フォントのサイズ（ポイント）
+            hunontei.Dispose()
             hunontei = New Font(fontName, fontSize, FontStyle.Regular)
 
             If MMkai = 1 Then
@@ -188,6 +189,7 @@ oosC:
             g.DrawLine(myPen, CSng(PLeft), InjiTop, CSng(PLeft + 180), InjiTop)
 
             fontSize = 16 'フォントのサイズ（ポイント）
+            hunontei.Dispose()
             hunontei = New Font(fontName, fontSize, FontStyle.Regular)
 
             If MMkai = 1 Then
@@ -219,6 +221,7 @@ oosC:
 
 
         fontSize = 9 'フォントのサイズ（ポイント）
+        hunontei.Dispose()
         hunontei = New Font(fontName, fontSize, FontStyle.Regular)
 
         ' The first legend line lands 8 lower, at PTop + 14, just under the 10-high title band.
@@ -420,6 +423,7 @@ oosQP:
 
             ' Body text shrinks with the table; at a scale of 0.5 it prints at 4.5 points.
             fontSize = 9 * HyoBairitu
+            hunontei.Dispose()
             hunontei = New Font(fontName, fontSize, FontStyle.Regular)
 
             ' Shading is filled before frames, crosses and text so the fill does not cover them.
@@ -911,7 +915,7 @@ oos22:
                 cmstring = "???"
             End If
             strSize = g.MeasureString(cmstring, hunontei, 3000, sf)
-            F1 = CSng(PLeft + ((i - PrintSetugoKaisi + 1) * 15) * YokoBairitu - (strSize.Width + (15 * YokoBairitu)) / 2)
+            F1 = CSng(PLeft + ((i + 1) * 15) * YokoBairitu - (strSize.Width + (15 * YokoBairitu)) / 2)
             F2 = InjiTop - strSize.Height / 2
             '文字列の描画
             g.DrawString(cmstring, hunontei, Brushes.Black, F1, F2)
@@ -934,7 +938,7 @@ oos22:
                 cmstring = KanaITIRAN(1, i)
 
                 strSize = g.MeasureString(cmstring, hunontei, 3000, sf)
-                F1 = CSng(PLeft + ((i - PrintSetugoKaisi + 1) * 15) * YokoBairitu - (strSize.Width + (15 * YokoBairitu)) / 2)
+                F1 = CSng(PLeft + ((i + 1) * 15) * YokoBairitu - (strSize.Width + (15 * YokoBairitu)) / 2)
                 F2 = InjiTop - strSize.Height / 2
                 '文字列の描画
                 g.DrawString(cmstring, hunontei, Brushes.Black, F1, F2)
@@ -946,7 +950,7 @@ oos22:
                 cmstring = KanaITIRAN(2, i)
 
                 strSize = g.MeasureString(cmstring, hunontei, 3000, sf)
-                F1 = CSng(PLeft + ((i - PrintSetugoKaisi + 1) * 15) * YokoBairitu - (strSize.Width + (15 * YokoBairitu)) / 2)
+                F1 = CSng(PLeft + ((i + 1) * 15) * YokoBairitu - (strSize.Width + (15 * YokoBairitu)) / 2)
                 F2 = InjiTop - strSize.Height / 2
                 '文字列の描画
                 g.DrawString(cmstring, hunontei, Brushes.Black, F1, F2)
@@ -1002,10 +1006,14 @@ oos22:
 
 oosNsn:
 
+        myPen.Dispose()
+        myBrush.Dispose()
+        hunontei.Dispose()
 
 Exit Sub
 InjiError:
         fontSize = 72
+        hunontei.Dispose()
         hunontei = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
         cmstring = "Print Error"
         strSize = g.MeasureString(cmstring, hunontei, 5000, sf)
@@ -1013,6 +1021,9 @@ InjiError:
         F1 = (210 / 2) - (strSize.Width / 2)
         F2 = CSng(PTop + 140 - (strSize.Height / 2))
         g.DrawString(cmstring, hunontei, Brushes.Silver, F1, F2)
+        myPen.Dispose()
+        myBrush.Dispose()
+        hunontei.Dispose()
 
     End Sub
 
