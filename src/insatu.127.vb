@@ -47,6 +47,7 @@ retrypoint:
             W = DATEprint & "  /耐震Check5 " & VERSION & "/"
         End If
         fontsize = 8
+        fontp.Dispose()
         ' The header uses the proportional variant: P Gothic when the print font is MS Gothic,
         ' otherwise P Mincho.
         If InsatuFont = "ＭＳ ゴシック" Then
@@ -57,6 +58,7 @@ retrypoint:
         X = PLeft
         Y = PTop - 10
         g.DrawString(W, fontp, Brushes.Black, X, Y)
+        fontp.Dispose()
         fontp = New System.Drawing.Font(InsatuFont, fontsize, FontStyle.Regular)
         ' If SindanNaiyoChk is outside 0 to 5, W keeps the version line, and that line is drawn
         ' again at PTop - 7.
@@ -295,6 +297,7 @@ kakuninEnd4:
                 If PTypeChk = 859746225 Or PTypeChk = 759746315 Or (PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1 Then
                 Else
                     fontsize = 72
+                    fontp.Dispose()
                     fontp = New System.Drawing.Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
                     W = "体験版　　　体験版"
 
@@ -339,6 +342,7 @@ kakuninEnd4:
                 End If
             Else
                 fontsize = 72
+                fontp.Dispose()
                 fontp = New System.Drawing.Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
                 W = "体験版　　　体験版"
 
@@ -465,6 +469,7 @@ kakuninEnd6:
             If PTypeChk = 859746225 Or PTypeChk = 759746315 Or (PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1 Then
             Else
                 fontsize = 72
+                fontp.Dispose()
                 fontp = New System.Drawing.Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
                 W = "体験版"
                 size = g.MeasureString(W, fontp, 5000, SF)
@@ -499,6 +504,7 @@ kakuninEnd6:
             End If
         Else
             fontsize = 72
+            fontp.Dispose()
             fontp = New System.Drawing.Font("ＭＳ ゴシック", fontsize, FontStyle.Bold)
             W = "体験版"
             size = g.MeasureString(W, fontp, 5000, SF)
@@ -532,6 +538,7 @@ kakuninEnd6:
             PrintkakuninChk1 = 98
         End If
         fontsize = 10.5
+        fontp.Dispose()
         fontp = New System.Drawing.Font(InsatuFont, fontsize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' A section's recorded start page replaces the running number only when it is positive
@@ -585,6 +592,9 @@ kakuninEnd6:
                 g.DrawString(W, fontp, Brushes.Black, X, Y)
             End If
         End If
+        fontp.Dispose()
+        pen1.Dispose()
+        brushp.Dispose()
         ' Without this the reset block below would run after the page is drawn and jump back to
         ' retrypoint, drawing the header a second time.
         Exit Sub
