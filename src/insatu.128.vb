@@ -174,6 +174,7 @@ Partial Public Class insatu
 
         ' The gothic setting maps to the proportional gothic face; every other setting falls back
         ' to proportional mincho.
+        font.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             font = New Font("ＭＳ Ｐゴシック", w_font, FontStyle.Regular)
         Else
@@ -355,8 +356,8 @@ Partial Public Class insatu
                         End If
                         ' 円
 
-                        wkpen = New Pen(Brushes.Black)
-                        Brush1 = New SolidBrush(ColorTranslator.FromOle(RGB(208, 208, 208)))
+                        wkpen.Color = Color.Black
+                        Brush1.Color = ColorTranslator.FromOle(RGB(208, 208, 208))
                         ' The 340-unit circle is offset by half its size, 170, so it is centred on
                         ' the joint.
                         KouhyoPoint(1) = Int(Val(Hyo3Kekka1(i + 2, 0))) - 170
@@ -382,8 +383,8 @@ Partial Public Class insatu
                         End If
                         ' 円
 
-                        wkpen = New Pen(Brushes.Black)
-                        Brush1 = New SolidBrush(ColorTranslator.FromOle(RGB(208, 208, 208)))
+                        wkpen.Color = Color.Black
+                        Brush1.Color = ColorTranslator.FromOle(RGB(208, 208, 208))
                         KouhyoPoint(1) = Int(Val(Hyo3Kekka1(i + 2, 0))) - 170
                         KouhyoPoint(2) = Int(Val(Hyo3Kekka1(0, j + 2))) - 170
                         g.FillEllipse(Brush1, KouhyoPoint(1), KouhyoPoint(2), 340, 340)
@@ -396,6 +397,10 @@ Partial Public Class insatu
 
             Next
         Next
+
+        font.Dispose()
+        wkpen.Dispose()
+        Brush1.Dispose()
 
     End Sub
 
