@@ -56,6 +56,7 @@ BasicPrint:
         FontSize = 8
         ' The top line uses the proportional variant of the gothic face. Any other InsatuFont
         ' value falls back to the proportional Mincho face.
+        myFont.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             myFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
         Else
@@ -65,6 +66,7 @@ BasicPrint:
         printy = PTop - 10
         g.DrawString(W, myFont, Brushes.Black, printX, printy)
 
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         ' A value of 0 prints the name alone. Values 1 to 5 append the diagnosis stage.
         If SindanNaiyoChk = 0 Then
@@ -344,6 +346,7 @@ ProcChkEnd4:
                     ' 登録済みの場合は何もしない
                 Else
                     FontSize = 72
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
                     W = "体験版　　　体験版"
                     ' A layout width of 5000 in millimetre page units keeps the text on one line,
@@ -390,6 +393,7 @@ ProcChkEnd4:
                 ' PTypeChk does not hold an accepted value, so the watermark is drawn without
                 ' checking again.
                 FontSize = 72
+                myFont.Dispose()
                 myFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 sizeLblTemp = g.MeasureString(W, myFont, 5000, sf)
@@ -536,6 +540,7 @@ ProcChkEnd6:
                     ' 登録済みの場合は何もしない
                 Else
                     FontSize = 72
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
                     W = "体験版"
                     sizeLblTemp = g.MeasureString(W, myFont, 5000, sf)
@@ -571,6 +576,7 @@ ProcChkEnd6:
                 End If
             Else
                 FontSize = 72
+                myFont.Dispose()
                 myFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
                 W = "体験版"
                 sizeLblTemp = g.MeasureString(W, myFont, 5000, sf)
@@ -608,6 +614,7 @@ ProcChkEnd6:
         '=================
 
         FontSize = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         ' Page numbers are drawn, and PrintMaisu is advanced, only while this box is checked.
         If Checkページ印刷.Checked Then
@@ -665,6 +672,10 @@ ProcChkEnd6:
                 g.DrawString(W, myFont, Brushes.Black, printX, printy)
             End If
         End If
+        myFont.Dispose()
+        sf.Dispose()
+        myBrush.Dispose()
+        myPen.Dispose()
         ' Without this exit, execution would fall into PrintChkClear, whose GoTo leads back to
         ' BasicPrint and would repeat the page forever.
         Exit Sub
