@@ -162,6 +162,7 @@ ProcChk2End:
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             '２階　塗りつぶし
             psize = 12
+            fontX.Dispose()
             fontX = New Font(InsatuFont, psize, FontStyle.Regular)
             If MMkai = 1 Then
                 W = "□　１階 接合金物平面図　□"
@@ -188,6 +189,7 @@ ProcChk2End:
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             '１階　塗りつぶし
             psize = 16
+            fontX.Dispose()
             fontX = New Font(InsatuFont, psize, FontStyle.Regular)
             If MMkai = 1 Then
                 W = "１階 接合金物平面図"
@@ -206,6 +208,7 @@ ProcChk2End:
         End If
 
         psize = 9
+        fontX.Dispose()
         fontX = New Font(InsatuFont, psize, FontStyle.Regular)
         InjiTop = InjiTop + 3
         W = "( 長さの単位：㎜ )"
@@ -215,6 +218,7 @@ ProcChk2End:
         g.DrawString(W, fontX, Brushes.Black, point.X, point.Y)
 
         psize = 9
+        fontX.Dispose()
         fontX = New Font(InsatuFont, psize, FontStyle.Regular)
 
         If Check金物数量.Checked = True Then
@@ -296,6 +300,9 @@ ProcChk2End:
             point.Y = PrOffsetY1 + 17.5 - (sizeX.Height / 2)
             g.DrawString(W, fontX, Brushes.Black, point.X, point.Y)
         End If
+        fontX.Dispose()
+        myPen.Dispose()
+        sb.Dispose()
     End Sub
 
 End Class
