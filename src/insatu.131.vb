@@ -59,6 +59,7 @@ Partial Public Class insatu
         For i = 1 To LineCount
 
             If CadData(i, 8) = MMkai And CadData(i, 0) = 12 Then
+                Pen4.Dispose()
 
                 If Checkカラー印刷.Checked = True Then
                     Pen4 = New Pen(ColorTranslator.FromOle(RGB(255, 153, 0)))
@@ -107,6 +108,8 @@ Partial Public Class insatu
             P = 0
             For i = 1 To LineCount
                 If CadData(i, 8) = MMkai And CadData(i, 0) = 13 And CadData(i, 9) = G1 Then
+                    Pen4.Dispose()
+                    sb.Dispose()
 
 
                     If Checkカラー印刷.Checked = True Then
@@ -254,6 +257,7 @@ Partial Public Class insatu
                 ' must stay paired.
                 g.ScaleTransform(1, -1)
                 m_FontSize = 2500
+                f.Dispose()
                 f = New Font(Module1.InsatuFont, m_FontSize, System.Drawing.FontStyle.Bold)
 
                 ' The label sits at the centre of the zone's box, truncated. For example, x from
@@ -271,5 +275,8 @@ Partial Public Class insatu
                 g.ScaleTransform(1, -1)
             End If
         Next G1
+        Pen4.Dispose()
+        sb.Dispose()
+        f.Dispose()
     End Sub
 End Class
