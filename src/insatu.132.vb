@@ -159,6 +159,7 @@ PasswordCHK18:
         '***************************************************************
 
         myFontsize = 9
+        myFont.Dispose()
         myFont = New System.Drawing.Font(InsatuFont, myFontsize, FontStyle.Regular)
         p1.Width = 0.3
         ' InjiWW1 keeps the top edge of the table so the vertical borders can be drawn once the
@@ -264,6 +265,7 @@ PasswordCHK18:
         '*************対象スパンにおける水平構面の使用状況調査書の内容を印字。
 
         myFontsize = 8
+        myFont.Dispose()
         myFont = New System.Drawing.Font(InsatuFont, myFontsize, FontStyle.Regular)
 
         For i = 0 To 24
@@ -314,6 +316,7 @@ PasswordCHK18:
         '*************対象スパンにおける水平構面の使用状況調査書の倍率を印字。
 
         myFontsize = 9
+        myFont.Dispose()
         myFont = New System.Drawing.Font(InsatuFont, myFontsize, FontStyle.Regular)
 
         For i = 0 To 24
@@ -458,6 +461,7 @@ PasswordCHK18:
 
             InjiTop = InjiTop + 3
             myFontsize = 9
+            myFont.Dispose()
             myFont = New System.Drawing.Font(InsatuFont, myFontsize, FontStyle.Regular)
 
             ' Marks come from YukaSiyoBango(17) to YukaSiyoBango(21), while the numbers printed
@@ -491,6 +495,7 @@ PasswordCHK18:
             Next
 
             myFontsize = 8
+            myFont.Dispose()
             myFont = New System.Drawing.Font(InsatuFont, myFontsize, FontStyle.Regular)
 
             W = "*"
@@ -508,6 +513,7 @@ PasswordCHK18:
             Next
 
             myFontsize = 9
+            myFont.Dispose()
             myFont = New System.Drawing.Font(InsatuFont, myFontsize, FontStyle.Regular)
 
             For i = 1 To 5
@@ -578,6 +584,7 @@ PasswordCHK18:
 
         InjiTop = InjiTop + 4
         myFontsize = 10.5
+        myFont.Dispose()
         myFont = New System.Drawing.Font(InsatuFont, myFontsize, FontStyle.Regular)
         W = ""
         W = "床 倍 率 の 算 定"
@@ -589,6 +596,7 @@ PasswordCHK18:
         g.DrawString(W, myFont, Brushes.Black, fWidth, fHeight)
 
         myFontsize = 9
+        myFont.Dispose()
         myFont = New System.Drawing.Font(InsatuFont, myFontsize, FontStyle.Regular)
 
         p1.Width = 0.1
@@ -690,13 +698,13 @@ PasswordCHK18:
 
         If Kaidate = 1 Then GoTo Mylabel6
 
-        ' The loops print positions 0 to j-1, so the non-zero entries of a storey must be packed
+        ' The loops print positions 0 to max(j, k)-1, so the non-zero entries of a storey must be packed
         ' from index 0.
         For i = 0 To 20
             If Val(YukaSeinoM3(3, i)) > 0 Then j = j + 1
         Next
 
-        ' k only affects the block height. The loop below prints j rows of both multipliers.
+        ' k counts the brace entries. The loop below prints max(j, k) rows of both multipliers.
         Dim k As Integer
 
         k = 0
@@ -725,8 +733,8 @@ PasswordCHK18:
         fHeight = InjiTop - fSize.Height / 2
         g.DrawString(W, myFont, Brushes.Black, fWidth, fHeight)
 
-        If j > 0 Then
-            For i = 0 To j - 1
+        If j > 0 Or k > 0 Then
+            For i = 0 To Math.Max(j, k) - 1
                 If Val(YukaSeinoM1(3, i)) > 0 Then
                     W = Format(Val(YukaSeinoM1(3, i)), "0.00")
                 Else
@@ -831,8 +839,8 @@ Mylabel6:
         fHeight = InjiTop - fSize.Height / 2
         g.DrawString(W, myFont, Brushes.Black, fWidth, fHeight)
 
-        If j > 0 Then
-            For i = 0 To j - 1
+        If j > 0 Or k > 0 Then
+            For i = 0 To Math.Max(j, k) - 1
                 If Val(YukaSeinoM1(2, i)) > 0 Then
                     W = Format(Val(YukaSeinoM1(2, i)), "0.00")
                 Else
@@ -931,8 +939,8 @@ Mylabel7:
         fHeight = InjiTop - fSize.Height / 2
         g.DrawString(W, myFont, Brushes.Black, fWidth, fHeight)
 
-        If j > 0 Then
-            For i = 0 To j - 1
+        If j > 0 Or k > 0 Then
+            For i = 0 To Math.Max(j, k) - 1
                 If Val(YukaSeinoM1(1, i)) > 0 Then
                     W = Format(Val(YukaSeinoM1(1, i)), "0.00")
                 Else
@@ -1014,6 +1022,7 @@ Mylabel7:
 ' The error stamp uses a fixed x of 105 and a y of PTop+140, not PLeft, and is drawn in silver.
 L2:
         myFontsize = 72
+        myFont.Dispose()
         myFont = New System.Drawing.Font("ＭＳ ゴシック", myFontsize, FontStyle.Bold)
         W = ""
         W = "Print Error"
@@ -1023,5 +1032,8 @@ L2:
         g.DrawString(W, myFont, Brushes.Silver, fWidth, fHeight)
 ' Every failed section gate ends here, with nothing further drawn.
 J10:
+        myFont.Dispose()
+        myBrush1.Dispose()
+        p1.Dispose()
     End Sub
 End Class
