@@ -46,6 +46,7 @@ Partial Public Class insatu
         ' This replaces the font created above before anything is drawn. Both header lines use 8
         ' point.
         FONT_SIZE = 8.0F                                                            'ポイント数
+        InjiFONT.Dispose()
         InjiFONT = New Font(InsatuFont, FONT_SIZE, FontStyle.Regular)               '印字用フォント設定
         x = PLeft
         y = PTop - 10
@@ -61,6 +62,7 @@ Partial Public Class insatu
         InjiTop = PTop + 15
 
         FONT_SIZE = 14.0F                                                           'ポイント数
+        InjiFONT.Dispose()
         InjiFONT = New Font(InsatuFont, FONT_SIZE, FontStyle.Regular)               '印字用フォント設定
         W = "目　　次"
         ' The 1000 mm wrap width keeps the title on one line. A 30 mm wide title gives x = PLeft +
@@ -73,6 +75,7 @@ Partial Public Class insatu
         g.DrawString(W, InjiFONT, Brushes.Black, x, y)
 
         FONT_SIZE = 10.0F                                                           'ポイント数
+        InjiFONT.Dispose()
         InjiFONT = New Font(InsatuFont, FONT_SIZE, FontStyle.Regular)               '印字用フォント設定
 
         ' Each drawn row adds 10 mm, so the 18 possible rows run from PTop + 35 to PTop + 205.
@@ -424,5 +427,9 @@ Partial Public Class insatu
 
             InjiTop = InjiTop + 10
         End If
+        InjiFONT.Dispose()
+        SF.Dispose()
+        ZM.Dispose()
+        KF.Dispose()
     End Sub
 End Class
