@@ -49,6 +49,7 @@ Partial Public Class insatu
             W = DATEprint & "  /耐震Check5 " & VERSION & "/"
         End If
         FontSize = 8
+        FT1.Dispose()
         FT1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
         ' The two header lines sit 10 mm and 7 mm above the top margin. The heading is centred on
         ' PTop.
@@ -58,6 +59,7 @@ Partial Public Class insatu
         g.DrawString(W, FT1, Brushes.Black, DrawPos, DrawPos1)
         InjiTop = PTop + 15
         FontSize = 14
+        FT1.Dispose()
         FT1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "目　　次"
         Dim SSF1 As SizeF = g.MeasureString(W, FT1, 1000, SF)
@@ -66,6 +68,7 @@ Partial Public Class insatu
         g.DrawString(W, FT1, Brushes.Black, DrawPos, DrawPos1)
         MPN = 1
         FontSize = 10
+        FT1.Dispose()
         FT1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
         ' The first entry is centred 35 mm below PTop. Each entry then moves down 10 mm.
         InjiTop = InjiTop + 20
@@ -729,6 +732,10 @@ TestLabel2:
             InjiTop = InjiTop + 10
         End If
 
+        FT1.Dispose()
+        SF.Dispose()
+        Brs1.Dispose()
+        Pen1.Dispose()
     End Sub
 
 End Class
