@@ -37,6 +37,7 @@ Partial Public Class insatu
             グリッド作図取止(e.Graphics)
             ' MMkai = Kaidate + 1 is the last floor sheet, so Kaidate = 1 gives two sheets.
             If MMkai = Kaidate + 1 Then
+                MMkai = 2
                 Pcount = 0
                 e.HasMorePages = False
             Else
@@ -71,7 +72,7 @@ Partial Public Class insatu
                                 表紙作成１(e.Graphics)
                                 ' Nothing else is ticked, so the cover is the last sheet. Every
                                 ' later test of this shape does the same for its own section.
-                                If Check総合評価.Checked = False And Check建物概要調査.Checked = False And Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And Check平面図.Checked = False And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
+                                If Check総合評価.Checked = False And Check建物概要調査.Checked = False And Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And (Check平面図.Checked = False Or Check平面図Ａ３.Checked = True) And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
                                     ' Reset block, one copy per way the job can end: every paging
                                     ' field goes back to its first value and HasMorePages becomes
                                     ' False. A new paging field must be reset in every copy.
@@ -98,7 +99,7 @@ Partial Public Class insatu
                                 GoTo syuryo
                             ElseIf HokokusyoBango = 4 Then
                                 表紙作成２(e.Graphics)
-                                If Check総合評価.Checked = False And Check建物概要調査.Checked = False And Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And Check平面図.Checked = False And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
+                                If Check総合評価.Checked = False And Check建物概要調査.Checked = False And Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And (Check平面図.Checked = False Or Check平面図Ａ３.Checked = True) And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
                                     HDprint = 1
                                     INSATUNO = 1
                                     INSATUHOKO = 1
@@ -120,7 +121,7 @@ Partial Public Class insatu
                                 GoTo syuryo
                             Else
                                 表紙作成(e.Graphics)
-                                If Check総合評価.Checked = False And Check建物概要調査.Checked = False And Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And Check平面図.Checked = False And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
+                                If Check総合評価.Checked = False And Check建物概要調査.Checked = False And Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And (Check平面図.Checked = False Or Check平面図Ａ３.Checked = True) And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
                                     HDprint = 1
                                     INSATUNO = 1
                                     INSATUHOKO = 1
@@ -192,7 +193,7 @@ Mokuji:
                                 PageKiroku(1) = PrintMaisu - 1
                             End If
                             総合評価(e.Graphics)
-                            If Check建物概要調査.Checked = False And Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And Check平面図.Checked = False And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
+                            If Check建物概要調査.Checked = False And Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And (Check平面図.Checked = False Or Check平面図Ａ３.Checked = True) And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
                                 HDprint = 1
                                 INSATUNO = 1
                                 INSATUHOKO = 1
@@ -229,7 +230,7 @@ Mokuji:
                                 ヘッダー04作図(e.Graphics)
                                 総合評価３(e.Graphics)
                                 ' Only the third sheet runs the end test.
-                                If Check建物概要調査.Checked = False And Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And Check平面図.Checked = False And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
+                                If Check建物概要調査.Checked = False And Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And (Check平面図.Checked = False Or Check平面図Ａ３.Checked = True) And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
                                     HDprint = 1
                                     INSATUNO = 1
                                     INSATUHOKO = 1
@@ -270,7 +271,7 @@ Mokuji:
                                     建物概要調査表Ａ(e.Graphics)
                                     ' Only A is ticked, so this sheet ends the section.
                                     If Check建物概要調査Ｂ.Checked = False Then
-                                        If Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And Check平面図.Checked = False And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
+                                        If Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And (Check平面図.Checked = False Or Check平面図Ａ３.Checked = True) And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
                                             HDprint = 1
                                             INSATUNO = 1
                                             INSATUHOKO = 1
@@ -304,7 +305,7 @@ Mokuji:
                                         PageKiroku(2) = PrintMaisu - 1
                                     End If
                                     建物概要調査表Ｂ(e.Graphics)
-                                    If Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And Check平面図.Checked = False And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
+                                    If Check聞取調査.Checked = False And Check伝統老朽度.Checked = False And (Check平面図.Checked = False Or Check平面図Ａ３.Checked = True) And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
                                         HDprint = 1
                                         INSATUNO = 1
                                         INSATUHOKO = 1
@@ -341,7 +342,7 @@ Mokuji:
                             PageKiroku(3) = PrintMaisu - 1
                         End If
                         聞き取り調査(e.Graphics)
-                        If Check伝統老朽度.Checked = False And Check平面図.Checked = False And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
+                        If Check伝統老朽度.Checked = False And (Check平面図.Checked = False Or Check平面図Ａ３.Checked = True) And Check水平構面.Checked = False And Check建物概要.Checked = False And Check壁仕様一覧.Checked = False And Check床面積.Checked = False And Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
                             HDprint = 1
                             INSATUNO = 1
                             INSATUHOKO = 1
@@ -696,6 +697,7 @@ Mokuji:
                                 PrintSetugoChk = 0
                                 Pcount = 0
                                 e.HasMorePages = False
+                                Exit Sub
                             Else
                                 INSATUKURUKAESI = 1
                                 INSATUNO = INSATUNO + 1
@@ -1437,6 +1439,7 @@ nyuryoku_page:
                                                         Pcount = 0
                                                         e.HasMorePages = False
                                                         PrintSetugoChk = 0
+                                                        PageChk = False
                                                     End If
                                                 Else
                                                     INSATUKURUKAESI = 1
@@ -1513,6 +1516,7 @@ FreePage:
                                                     Pcount = 0
                                                     e.HasMorePages = False
                                                     PrintSetugoChk = 0
+                                                    PageChk = False
                                                 End If
                                             Else
                                                 INSATUKURUKAESI = 1
@@ -1592,6 +1596,7 @@ FreePage:
                                                     Pcount = 0
                                                     e.HasMorePages = False
                                                     PrintSetugoChk = 0
+                                                    PageChk = False
                                                 End If
                                             Else
                                                 INSATUKURUKAESI = 1
@@ -1653,6 +1658,7 @@ FreePage:
                                                     Pcount = 0
                                                     e.HasMorePages = False
                                                     PrintSetugoChk = 0
+                                                    PageChk = False
                                                 End If
                                             Else
                                                 INSATUKURUKAESI = 1
@@ -1678,10 +1684,10 @@ FreePage:
                                     ' Pcount counts sheets of the correction list. It is raised
                                     ' before the test, so the first sheet is Pcount 1.
                                     Pcount = Pcount + 1
-                                    ' Sheets needed = whole part of count / 19 + 0.9; for example
-                                    ' 45 entries give 3.27, so 3 sheets. Up to 19 entries always
+                                    ' Sheets needed = whole part of (count + 18) / 19; for example
+                                    ' 45 entries give 3.32, so 3 sheets. Up to 19 entries always
                                     ' pass the test, and an empty list still prints one sheet.
-                                    If ListBox4.Items.Count <= 19 OrElse Pcount <= Fix(ListBox4.Items.Count / 19 + 0.9) Then
+                                    If ListBox4.Items.Count <= 19 OrElse Pcount <= Fix((ListBox4.Items.Count + 18) / 19) Then
                                         ヘッダー26作図(e.Graphics)
                                         If KabeSujiHoseiChk = True AndAlso PageKiroku(10) = 0 Then
                                             PageKiroku(10) = PrintMaisu - 1
@@ -1691,7 +1697,7 @@ FreePage:
 
                                         ' More sheets of the list remain, so the section stays on
                                         ' sub-page 1.
-                                        If Pcount + 1 <= Fix(ListBox4.Items.Count / 19 + 0.9) Then
+                                        If Pcount + 1 <= Fix((ListBox4.Items.Count + 18) / 19) Then
                                             GoTo syuryo
                                         End If
                                         INSATUKURUKAESI = 2
@@ -1903,6 +1909,7 @@ FreePage2:
                                         Pcount = 0
                                         e.HasMorePages = False
                                         PrintSetugoChk = 0
+                                        PageChk = False
                                     End If
                                 Else
                                     INSATUKURUKAESI = 1
@@ -2030,7 +2037,7 @@ FreePage2:
                                 If INSATUKURUKAESI = 1 Then
                                     ヘッダー33作図(e.Graphics)
                                     If PageKiroku(12) = 0 Then
-                                        PageKiroku(12) = PrintMaisu
+                                        PageKiroku(12) = PrintMaisu - 1
                                     End If
                                     必要保有耐力出力２(e.Graphics)
                                     INSATUKURUKAESI = 2
@@ -2597,7 +2604,8 @@ PageNumberAdd3:
                                     If PrinterEndChk = True Then
 EndChk_Hantei4:
                                         If P2T <> 0 Then
-                                            Exit Sub
+                                            MMkai = 1
+                                            Exit Do
                                         End If
                                         ' Next diagonal line: the list paging is reset, and MMkai
                                         ' 2 asks for another sheet.
@@ -3080,7 +3088,15 @@ KanamonoHeimen:
                             Exit Sub
                         End If
                     Else
+                        HDprint = 1
+                        INSATUNO = 1
+                        INSATUHOKO = 1
+                        INSATUKURUKAESI = 1
+                        MMkai = 1
+                        SyuturyokuHoko = 1
+                        YukaKukakuHoko = 1
                         PrintMaisu = 1
+                        PrintSetugoChk = 0
                         Pcount = 0
                         e.HasMorePages = False
                         Exit Sub

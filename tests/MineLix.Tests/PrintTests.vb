@@ -60,6 +60,27 @@ Public Class PrintTests
         Assert.All(preview.GetPreviewPageInfo(), Sub(i) Assert.True(Watermarked(i.Image)))
     End Sub
 
+    ' 表紙 with the plan on A3: the A4 preview is the cover alone, no blank sheet follows it.
+    <Fact>
+    Public Sub CoverWithTheA3PlanHasNoBlankSheet()
+        Dim p = Open(1)
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check表紙 Or c Is p.Check平面図 : Next
+        p.Check平面図Ａ３.Checked = True
+        Assert.Equal(1, Preview.Pages(p.Buttonプレビュー).Length)
+        p.Close()
+    End Sub
+
+    ' 軸組斜め方向 with its one diagonal axis entered, then 補足説明: the notes still follow the frame.
+    <Fact>
+    Public Sub NotesFollowAnEnteredDiagonalAxis()
+        Dim p = Open(1)
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check軸組斜め方向 Or c Is p.Check補足説明 : Next
+        Dim whole = Preview.Pages(p.Buttonプレビュー).Length
+        p.Text軸組斜め軸.Text = "1"
+        Assert.Equal(whole, Preview.Pages(p.Buttonプレビュー).Length)
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
