@@ -117,6 +117,7 @@ Partial Public Class insatu
                         INSATUNO = 31
                         PrintMaisu = 1
                         e.HasMorePages = False
+                        Exit Sub
                     End If
             End Select
         Loop
@@ -481,6 +482,7 @@ Partial Public Class insatu
 
         ' On the last storey page the job ends here by falling out of the Sub.
         If MMkai = Kaidate + 1 Then
+            MMkai = 2
             e.HasMorePages = False
         Else
             MMkai = MMkai + 1

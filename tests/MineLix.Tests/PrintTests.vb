@@ -81,6 +81,41 @@ Public Class PrintTests
         p.Close()
     End Sub
 
+    ' 直下率 of a three-storey plan: the preview draws storeys 2 and 3, and the document printed again
+    ' (as the preview's print button does) draws the same two sheets, on A4 and on A3.
+    <Fact>
+    Public Sub 直下率PrintedAgainDrawsTheSameStoreys()
+        Dim p = Open(1)
+        Kaidate = 2
+        p.Check直下率.Checked = True
+        For Each d In {(p.Buttonプレビュー, p.PrintDocument1), (p.ButtonプレビューＡ３, p.PrintDocument3)}
+            Assert.Equal(2, Preview.Pages(d.Item1).Length)
+            Dim again As New PreviewPrintController
+            d.Item2.PrintController = again
+            d.Item2.Print()
+            Assert.Equal(2, again.GetPreviewPageInfo().Length)
+        Next
+        Kaidate = 1
+        p.Close()
+    End Sub
+
+    ' The A3 sheets printed again with neither the plan nor the hardware plan ticked: the job ends
+    ' (one empty sheet) instead of turning for ever.
+    <Fact>
+    Public Sub A3SheetsWithNothingTickedEnd()
+        Dim p = Open(1)
+        p.Check平面図.Checked = True : p.Check平面図Ａ３.Checked = True
+        Preview.Pages(p.ButtonプレビューＡ３)
+        p.Check平面図.Checked = False : p.CheckＮ値一覧.Checked = False
+        p.PrintDocument3.PrintController = New PreviewPrintController
+        Dim t As New Threading.Thread(Sub() p.PrintDocument3.Print()) With {.IsBackground = True}
+        t.Start()
+        Dim ended = t.Join(10000)
+        If Not ended Then t.Abort()
+        Assert.True(ended)
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
