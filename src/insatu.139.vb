@@ -223,7 +223,7 @@ Next1:
                 For i = 0 To Combo給紙.Items.Count - 1
                     ' The index found in Combo給紙 is used to select 給紙SUBList. Both lists must
                     ' therefore hold the same sources in the same order.
-                    If InStr(Combo給紙.Items(i).ToString, 用紙名) > 0 Then
+                    If i = Combo給紙.SelectedIndex Then
                         給紙SUBList.SelectedIndex = i
                         GoTo Next2
                     End If
@@ -256,7 +256,8 @@ Next2:
             PrOffsetY = 0 'オフセット用の変数にY軸オフセットを設定
             ' PrintableArea is in hundredths of an inch, and ×0.254 turns it into millimetres. For
             ' example, 800 becomes 203.2, which rounds to 203. These values come from the page
-            ' settings before the paper size is assigned further down.
+            ' settings after the selected paper size is assigned.
+            PrintDocument1.DefaultPageSettings.PaperSize = 用紙選択List.SelectedItem
             PrOffsetX = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.X * 0.254, 0)
             PrOffsetY = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Y * 0.254, 0)
             PrWidth = Math.Round(PrintDocument1.DefaultPageSettings.PrintableArea.Width * 0.254, 0) 'プリント幅をPrWidthに代入
@@ -319,7 +320,9 @@ Next2:
             SyuturyokuHoko = 1
 
             YukaKukakuHoko = 1
-            NTori = 1
+            If Check直下率.Checked Or Not Check軸組斜め方向.Checked Or Text軸組斜め軸.Text = "" Then
+                NTori = 1
+            End If
             YTori = YYTori
             XTori = XXTori
             Pcount = 0

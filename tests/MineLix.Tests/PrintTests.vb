@@ -116,6 +116,39 @@ Public Class PrintTests
         p.Close()
     End Sub
 
+    ' 軸組斜め方向 with the second of two diagonal axes entered: that axis's frame is the one drawn.
+    <Fact>
+    Public Sub EnteredDiagonalAxisIsDrawn()
+        Dim p = Open(1)
+        NanameSinCount = 2
+        For i = 0 To 4 : NanameSinData(2, i) = NanameSinData(1, i) : Next
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check軸組斜め方向 : Next
+        p.Text軸組斜め軸.Text = "2"
+        Dim drawn As New List(Of Integer)
+        AddHandler p.PrintDocument1.PrintPage, Sub() drawn.Add(NTori)
+        Preview.Pages(p.Buttonプレビュー)
+        Assert.Equal(2, drawn.Last())
+        p.Close()
+    End Sub
+
+    ' 給紙: of the trays "Bypass Tray" and "Tray", the one chosen, "Tray", feeds the report.
+    <Fact>
+    Public Sub ChosenTrayFeedsTheReport()
+        Dim p = Open(1)
+        p.Check給紙方法.Checked = True
+        p.給紙SUBList.Items.Clear() : p.Combo給紙.Items.Clear()
+        For Each n In {"Bypass Tray", "Tray"}
+            p.給紙SUBList.Items.Add(New PaperSource With {.SourceName = n})
+            p.Combo給紙.Items.Add(n)
+        Next
+        p.Combo給紙.SelectedIndex = 1
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check表紙 : Next
+        Preview.Pages(p.Buttonプレビュー)
+        Assert.Equal("Tray", p.PrintDocument1.DefaultPageSettings.PaperSource.SourceName)
+        p.Check給紙方法.Checked = False
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
