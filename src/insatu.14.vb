@@ -201,6 +201,7 @@ PriPrint2:
             InjiWW1 = InjiTop
             g.DrawLine(pen, PLeft, InjiTop, PLeft + 180, InjiTop)
             FontSize = 12
+            Font1.Dispose()
             Font1 = New Drawing.Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
             W = "□　各部の検討－１　□"
             ss = g.MeasureString(W, Font1, 5000, sf)
@@ -210,6 +211,7 @@ PriPrint2:
             ssy = InjiTop + 5 - ss.Height / 2
             g.DrawString(W, Font1, Brushes.Black, ssx, ssy)
             FontSize = 9
+            Font1.Dispose()
             Font1 = New Drawing.Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
             W = "市町村名"
             ss = g.MeasureString(W, Font1, 5000, sf)
@@ -257,6 +259,7 @@ PriPrint2:
 
             g.DrawLine(pen, PLeft, InjiTop, PLeft + 180, InjiTop)
             FontSize = 16
+            Font1.Dispose()
             Font1 = New Drawing.Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
             W = "各 部 の 検 討 － １"
             ss = g.MeasureString(W, Font1, 5000, sf)
@@ -278,6 +281,7 @@ PriPrint2:
         If (PTypeChk = 859746225 Or PTypeChk = 759746315) Or (Siyoban5 = "" And PrintkakuninChk4 <> 88) Then
             InjiTop = InjiTop + 5
             FontSize = 10.5
+            Font1.Dispose()
             Font1 = New Drawing.Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
             W = "１．地盤"
             ss = g.MeasureString(W, Font1, 5000, sf)
@@ -285,6 +289,7 @@ PriPrint2:
             ssy = InjiTop - ss.Height / 2
             g.DrawString(W, Font1, Brushes.Black, ssx, ssy)
             FontSize = 9
+            Font1.Dispose()
             Font1 = New Drawing.Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
             ' ss here only supplies a 9-point line height. The rows that follow reuse this ss and
             ' this 9-point Font1 without measuring again.
@@ -484,6 +489,7 @@ PriPrint2:
         If (PTypeChk = 859746225 Or PTypeChk = 759746315) Or (Siyoban5 = "" And PrintkakuninChk6 <> 63) Then
             InjiTop = InjiTop + 5
             FontSize = 10.5
+            Font1.Dispose()
             Font1 = New Drawing.Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
             W = "２．基礎"
             ss = g.MeasureString(W, Font1, 5000, sf)
@@ -491,6 +497,7 @@ PriPrint2:
             ssy = InjiTop - ss.Height / 2
             g.DrawString(W, Font1, Brushes.Black, ssx, ssy)
             FontSize = 9
+            Font1.Dispose()
             Font1 = New Drawing.Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
             W = "＊"
             ss = g.MeasureString(W, Font1, 5000, sf)
@@ -847,6 +854,7 @@ PriPrint2:
         ' skipped.
         InjiTop = InjiTop + 5
         FontSize = 10.5
+        Font1.Dispose()
         Font1 = New Drawing.Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
         W = "３．水平構面の損傷"
         ss = g.MeasureString(W, Font1, 5000, sf)
@@ -854,6 +862,7 @@ PriPrint2:
         ssy = InjiTop - ss.Height / 2
         g.DrawString(W, Font1, Brushes.Black, ssx, ssy)
         FontSize = 9
+        Font1.Dispose()
         Font1 = New Drawing.Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
         W = "＊"
         ss = g.MeasureString(W, Font1, 5000, sf)
@@ -1015,11 +1024,17 @@ PriPrint2:
             g.DrawLine(pen, PLeft + 65, InjiWW2, PLeft + 65, InjiTop)
         End If
 
+        Font1.Dispose()
+        pen.Dispose()
+        BRUSH3.Dispose()
+        If brush IsNot Nothing Then brush.Dispose()
+        sf.Dispose()
         ' Keeps normal completion from falling into ErrHand.
         Exit Sub
 ErrHand:
 
         FontSize = 72
+        Font1.Dispose()
         Font1 = New Drawing.Font("ＭＳ ゴシック", FontSize, _
             Drawing.FontStyle.Bold)
         W = "Print Error"
@@ -1031,6 +1046,11 @@ ErrHand:
         ssy = PTop + 140 - (ss.Height / 2)
         g.DrawString(W, Font1, Brushes.Silver, _
             ssx, ssy)
+        Font1.Dispose()
+        pen.Dispose()
+        BRUSH3.Dispose()
+        If brush IsNot Nothing Then brush.Dispose()
+        sf.Dispose()
 
 
     End Sub
