@@ -44,11 +44,11 @@ Partial Public Class insatu
         '　　給紙方法の選択(選択された給紙装置名と同じ給紙装置を選択する）
         Dim i As Integer
         ' 給紙SUBList holds the PaperSource objects, and selecting the matching row is how the
-        ' chosen tray is kept. The first entry whose text contains the selected name wins, so a
-        ' name that appears inside an earlier tray's name selects that earlier tray.
+        ' chosen tray is kept. Both lists share the same order, so the row at the combo's
+        ' selected index is the chosen tray.
         For i = 0 To 給紙SUBList.Items.Count - 1
 
-            If InStr(給紙SUBList.Items(i).ToString, Combo給紙.SelectedItem) > 0 Then
+            If i = Combo給紙.SelectedIndex Then
                 給紙SUBList.SelectedIndex = i
                 Exit For
             End If
