@@ -39,6 +39,7 @@ Partial Public Class insatu
             W = DATEprint & "  /" & "耐震Check5 " & VERSION & "/"
         End If
         fs = 8
+        fnt.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             fnt = New Font("ＭＳ Ｐゴシック", fs, FontStyle.Regular)
         Else
@@ -49,6 +50,7 @@ Partial Public Class insatu
         g.DrawString(W, fnt, Brushes.Black, x, y)
 
         'フォントを戻す
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fs, FontStyle.Regular)
 
         If SindanNaiyoChk = 0 Then
@@ -296,6 +298,7 @@ PasChKPrintB:
                 Or (PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1 Then
                 Else
                     fs = 72
+                    fnt.Dispose()
                     fnt = New Font("ＭＳ ゴシック", fs, FontStyle.Bold)
                     W = "体験版　　　体験版"
 
@@ -337,6 +340,7 @@ PasChKPrintB:
                 End If
             Else
                 fs = 72
+                fnt.Dispose()
                 fnt = New Font("ＭＳ ゴシック", fs, FontStyle.Bold)
                 W = "体験版　　　体験版"
 
@@ -492,6 +496,7 @@ PasChKPrintC:
                 Or (PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1 Then
                 Else
                     fs = 72
+                    fnt.Dispose()
                     fnt = New Font("ＭＳ ゴシック", fs, FontStyle.Bold)
                     W = "体験版"
 
@@ -533,6 +538,7 @@ PasChKPrintC:
                 End If
             Else
                 fs = 72
+                fnt.Dispose()
                 fnt = New Font("ＭＳ ゴシック", fs, FontStyle.Bold)
                 W = "体験版"
 
@@ -574,6 +580,10 @@ PasChKPrintC:
             End If
         End If
 
+        fnt.Dispose()
+        sf.Dispose()
+        b.Dispose()
+        p1.Dispose()
         Exit Sub
 
 insatuEND:
