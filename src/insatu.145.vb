@@ -40,6 +40,7 @@ Partial Class insatu
             InjiWW1 = InjiTop
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
+            otherFont.Dispose()
             otherFont = New Font(InsatuFont, 12, FontStyle.Regular)
             ' Only floors 2 and 3 assign W here. Any other MMkai leaves W holding its previous
             ' text.
@@ -66,6 +67,7 @@ Partial Class insatu
             g.FillRectangle(mybrush, Hbrush(1), Hbrush(2), Hbrush(3), Hbrush(4))
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
+            otherFont.Dispose()
             otherFont = New Font(InsatuFont, 16, FontStyle.Regular)
 
             If MMkai = 2 Then W = "２階 耐力壁・柱直下判定図"
@@ -84,7 +86,9 @@ Partial Class insatu
 
         End If
 
+        otherFont.Dispose()
         otherFont = New Font(InsatuFont, 9, FontStyle.Regular)
+        otherFont.Dispose()
         otherFont = New Font(InsatuFont, 9, FontStyle.Regular)
         myPen.Width = 0.2
         ' When HeimenBairitu is 1 the legend sits below the plan at PTop+195. Otherwise it sits to
@@ -285,5 +289,8 @@ Partial Class insatu
             g.DrawString(W, otherFont, Brushes.Black, MojiPointX, MojiPointY)
         End If
 
+        otherFont.Dispose()
+        mybrush.Dispose()
+        myPen.Dispose()
     End Sub
 End Class
