@@ -50,20 +50,20 @@ Partial Public Class insatu
 
             If CadData(Ko, 8) = MMkai - 1 And CadData(Ko, 0) = 4 And CadData(Ko, 20) = 0 Then
                 If TaiShindanKOHO = 3 Then
-                    Bpen.Width = 40
                     Bpen = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
+                    Bpen.Width = 40
 
                     ' Equal x is tested before equal y, so a zero-length wall takes this branch.
                     ' The rectangle is 150 wide, the same as the 75 offset on each side used for
                     ' sloped walls.
                     If CadData(Ko, 1) = CadData(Ko, 3) Then
                         rana.X = Val(CadData(Ko, 1)) - 75
-                        rana.Y = Val(CadData(Ko, 2))
+                        rana.Y = Min(Val(CadData(Ko, 2)), Val(CadData(Ko, 4)))
                         rana.Width = 150
                         rana.Height = Int(Abs(Val(CadData(Ko, 2)) - Val(CadData(Ko, 4))))
                         g.DrawRectangle(Bpen, rana)
                     ElseIf CadData(Ko, 2) = CadData(Ko, 4) Then
-                        rana.X = Val(CadData(Ko, 1))
+                        rana.X = Min(Val(CadData(Ko, 1)), Val(CadData(Ko, 3)))
                         rana.Y = Val(CadData(Ko, 2)) - 75
                         rana.Width = Int(Abs(Val(CadData(Ko, 1)) - Val(CadData(Ko, 3))))
                         rana.Height = 150
@@ -263,12 +263,12 @@ wkp:
                     Bpen.Width = 40
                     If CadData(Ko, 1) = CadData(Ko, 3) Then
                         rana.X = Val(CadData(Ko, 1)) - 75
-                        rana.Y = Val(CadData(Ko, 2))
+                        rana.Y = Min(Val(CadData(Ko, 2)), Val(CadData(Ko, 4)))
                         rana.Width = 150
                         rana.Height = Int(Abs(Val(CadData(Ko, 2)) - Val(CadData(Ko, 4))))
                         g.DrawRectangle(Bpen, rana)
                     ElseIf CadData(Ko, 2) = CadData(Ko, 4) Then
-                        rana.X = Val(CadData(Ko, 1))
+                        rana.X = Min(Val(CadData(Ko, 1)), Val(CadData(Ko, 3)))
                         rana.Y = Val(CadData(Ko, 2)) - 75
                         rana.Width = Int(Abs(Val(CadData(Ko, 1)) - Val(CadData(Ko, 3))))
                         rana.Height = 150

@@ -149,6 +149,32 @@ Public Class PrintTests
         p.Close()
     End Sub
 
+    ' 直下率 drawn with wall outlines (TaiShindanKOHO 3): the walls stored end first draw the same sheet.
+    <Fact>
+    Public Sub 直下率OutlinesDoNotDependOnWallDirection()
+        Dim p = Open(1)
+        TaiShindanKOHO = 3
+        Dim dated = p.Check日付印刷.Checked
+        p.Check日付印刷.Checked = False
+        p.Check直下率.Checked = True
+        Dim before = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap)
+        For i = 1 To LineCount
+            If CadData(i, 0) = 4 Then
+                Dim x = CadData(i, 1), y = CadData(i, 2)
+                CadData(i, 1) = CadData(i, 3) : CadData(i, 2) = CadData(i, 4) : CadData(i, 3) = x : CadData(i, 4) = y
+            End If
+        Next
+        Dim after = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap), differ = 0
+        For y = 0 To before.Height - 1
+            For x = 0 To before.Width - 1
+                If before.GetPixel(x, y) <> after.GetPixel(x, y) Then differ += 1
+            Next
+        Next
+        TaiShindanKOHO = 2 : p.Check日付印刷.Checked = dated
+        Assert.Equal(0, differ)
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
