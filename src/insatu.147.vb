@@ -39,6 +39,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             '3階１階 耐力壁・柱直下判定図
             Myfont = 12                                                             'フォントサイズ
+            MyFont1.Dispose()
             MyFont1 = New Font(InsatuFont, Myfont, FontStyle.Regular)
             ' Only floors 2 and 3 assign a title. W is shared state, so any other MMkai draws
             ' whatever W last held. MMkai - 1 also indexes the ratio arrays below.
@@ -78,6 +79,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             '3階１階 耐力壁・柱直下判定図
             Myfont = 16                                                             'フォントサイズ
+            MyFont1.Dispose()
             MyFont1 = New Font(InsatuFont, Myfont, FontStyle.Regular)
             If MMkai = 2 Then
                 W = "２階 耐力壁・柱直下判定図"
@@ -101,6 +103,7 @@ Partial Public Class insatu
         End If
 
         Myfont = 9                                                             'フォントサイズ
+        MyFont1.Dispose()
         MyFont1 = New Font(InsatuFont, Myfont, FontStyle.Regular)
 
         ' Table rules are thinner than the 0.3 title rules.
@@ -305,6 +308,11 @@ Partial Public Class insatu
             g.DrawString(W, MyFont1, Brushes.Black, X, Y)
 
         End If
+
+        MyFont1.Dispose()
+        StringF.Dispose()
+        MyBrush.Dispose()
+        myPen.Dispose()
 
     End Sub
 
