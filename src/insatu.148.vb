@@ -16,7 +16,7 @@ Partial Public Class insatu
 
         ' RGB packs the three components into an OLE colour value, and FromOle reads it back as a
         ' Color with the same red, green and blue and full opacity.
-        Dim myBrush As New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(245, 255, 255)))
+        Dim myBrush As System.Drawing.SolidBrush
         ' Colour printing shades the areas pale cyan (red 245, green 255, blue 255). Otherwise the
         ' fill is white, so the areas still mask what lies beneath them without printing a tint.
         If Checkカラー印刷.Checked = True Then
@@ -664,6 +664,7 @@ Partial Public Class insatu
 nexty:
             Next yukaNo
         End If
+        myBrush.Dispose()
     End Sub
 
 
