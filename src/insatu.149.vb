@@ -10,6 +10,7 @@ Partial Public Class insatu
                 ' Only rows on the selected floor (column 8) whose type in column 0 is 2 or 5 are
                 ' drawn.
                 If CadData(i, 8) = MMkai AndAlso (CadData(i, 0) = 2 Or CadData(i, 0) = 5) Then
+                    penRoom.Dispose()
                     If Checkカラー印刷.Checked = True Then
                         penRoom = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                     Else
@@ -26,5 +27,6 @@ Partial Public Class insatu
                 End If
             Next i
         End If
+        penRoom.Dispose()
     End Sub
 End Class
