@@ -71,6 +71,7 @@ Partial Public Class insatu
         End If
 
         mojiSize_dec = mojiSize_
+        drawFont.Dispose()
         ' The version line uses the proportional form of ＭＳ ゴシック. Every other InsatuFont falls
         ' back to ＭＳ Ｐ明朝.
         If InsatuFont = "ＭＳ ゴシック" Then
@@ -82,6 +83,7 @@ Partial Public Class insatu
         drawY = PTop - 10
         g.DrawString(W, drawFont, Brushes.Black, drawX, drawY)
 
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, mojiSize_dec, FontStyle.Regular)
         ' A SindanNaiyoChk outside 0 to 5 leaves W holding the version line text, which is then
         ' drawn again at this position.
@@ -365,6 +367,7 @@ Partial Public Class insatu
                 Else
                     '印刷フォントの設定
                     mojiSize_dec = 72
+                    drawFont.Dispose()
                     drawFont = New Font("ＭＳ ゴシック", mojiSize_dec, FontStyle.Bold)
 
                     ' Five rows are drawn at PTop + 40 to PTop + 240, 50 mm apart. Each is centred
@@ -414,6 +417,7 @@ Partial Public Class insatu
             Else
                 '印刷フォントの設定
                 mojiSize_dec = 72
+                drawFont.Dispose()
                 drawFont = New Font("ＭＳ ゴシック", mojiSize_dec, FontStyle.Bold)
 
                 W = "体験版　　　体験版"
@@ -574,6 +578,7 @@ Partial Public Class insatu
             Else
                 '印刷フォントの設定
                 mojiSize_dec = 72
+                drawFont.Dispose()
                 drawFont = New Font("ＭＳ ゴシック", mojiSize_dec, FontStyle.Bold)
 
                 W = "体験版"
@@ -616,6 +621,7 @@ Partial Public Class insatu
         Else
             '印刷フォントの設定
             mojiSize_dec = 72
+            drawFont.Dispose()
             drawFont = New Font("ＭＳ ゴシック", mojiSize_dec, FontStyle.Bold)
 
             W = "体験版"
@@ -658,6 +664,7 @@ Partial Public Class insatu
 
         mojiSize_dec = 10.5
 
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, mojiSize_dec, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' On pages 31 and 32 the number jumps to a value taken from PageKiroku when that value
@@ -721,5 +728,9 @@ Partial Public Class insatu
                 g.DrawString(W, drawFont, Brushes.Black, drawX, drawY)
             End If
         End If
+        drawFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
+        sf.Dispose()
     End Sub
 End Class
