@@ -178,6 +178,7 @@ chk1:
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             FFF = 12
+            FONT_N.Dispose()
             FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
 
             W = "□　各部の検討－２　□"
@@ -189,6 +190,7 @@ chk1:
             k = InjiTop + 5 - size.Height / 2
             g.DrawString(W, FONT_N, Brushes.Black, j, k)
             FFF = 9
+            FONT_N.Dispose()
             FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
 
 
@@ -243,6 +245,7 @@ chk1:
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             FFF = 16
+            FONT_N.Dispose()
             FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
 
             W = "各 部 の 検 討 － ２"
@@ -270,6 +273,7 @@ chk1:
         End If
         InjiTop = InjiTop + 6
         FFF = 10.5
+        FONT_N.Dispose()
         FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
 
         W = "４．横架材接合部の外れ"
@@ -278,6 +282,7 @@ chk1:
         k = InjiTop - size.Height / 2
         g.DrawString(W, FONT_N, Brushes.Black, j, k)
         FFF = 9
+        FONT_N.Dispose()
         FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
         W = "＊"
         ' The height of "＊" serves as the line height for the following rows. The row texts
@@ -414,6 +419,7 @@ chk1:
         End If
         InjiTop = InjiTop + 6
         FFF = 10.5
+        FONT_N.Dispose()
         FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
 
         W = "５．屋根葺き材落下の可能性"
@@ -422,6 +428,7 @@ chk1:
         k = InjiTop - size.Height / 2
         g.DrawString(W, FONT_N, Brushes.Black, j, k)
         FFF = 9
+        FONT_N.Dispose()
         FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
         W = "＊"
         size = g.MeasureString(W, FONT_N, 5000, string_format)
@@ -659,10 +666,12 @@ chk1:
         myPen.Width = 0.1
         ' The 120 divider separates the rating text, drawn at 125, from the specification columns.
         g.DrawLine(myPen, PLeft + 120, InjiWW1, PLeft + 120, InjiTop)
+        総合評価３資源解放(FONT_N, myPen, myBrush)
         Exit Sub
 
 PrintError:
         FFF = 72
+        FONT_N.Dispose()
         FONT_N = New Font("ＭＳ ゴシック", FFF, FontStyle.Bold)
         W = "Print Error"
         size = g.MeasureString(W, FONT_N, 5000, string_format)
@@ -670,6 +679,13 @@ PrintError:
         j = 105 - size.Width / 2
         k = PTop + 140 - size.Height / 2
         g.DrawString(W, FONT_N, Brushes.Silver, j, k)
+        総合評価３資源解放(FONT_N, myPen, myBrush)
+    End Sub
+
+    Private Sub 総合評価３資源解放(ByVal f As Font, ByVal p As Pen, ByVal b As Brush)
+        f.Dispose()
+        p.Dispose()
+        b.Dispose()
     End Sub
 
 End Class
