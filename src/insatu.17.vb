@@ -130,6 +130,7 @@ Partial Public Class insatu
             InjiWW1 = InjiTop
             g.DrawLine(Pen1, PLeft, InjiTop, PLeft + 180, InjiTop) '上
             f_size = 12
+            insatuFont2.Dispose()
             insatuFont2 = New Font(InsatuFont, f_size, FontStyle.Regular)
             W = "□　建物概要調査表 Ａ　□"
             MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
@@ -138,6 +139,7 @@ Partial Public Class insatu
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY) 'フォーム名称枠
 
             f_size = 9
+            insatuFont2.Dispose()
             insatuFont2 = New Font(InsatuFont, f_size, FontStyle.Regular)
 
             W = "市町村名"
@@ -185,6 +187,7 @@ Partial Public Class insatu
             g.FillRectangle(Brush1, recF(1), recF(2), recF(3), recF(4))
             g.DrawLine(Pen1, PLeft, InjiTop, PLeft + 180, InjiTop) '上
             f_size = 16
+            insatuFont2.Dispose()
             insatuFont2 = New Font(InsatuFont, f_size, FontStyle.Regular)
             W = "建物概要調査表 Ａ"
             MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
@@ -198,6 +201,7 @@ Partial Public Class insatu
         End If
 
         f_size = 9
+        insatuFont2.Dispose()
         insatuFont2 = New Font(InsatuFont, f_size, FontStyle.Regular)
         W = "＊"
         MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
@@ -534,6 +538,7 @@ Partial Public Class insatu
         MojiPosY = InjiTop - (MojiPos.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
+        W = ""
         If EhimeSyosiki(285) = "True" Then
             W = "明治 "
         End If
@@ -2078,15 +2083,22 @@ Partial Public Class insatu
         Pen1.Width = 0.1 '細い罫線
         g.DrawLine(Pen1, PLeft + 25, InjiTop - 40, PLeft + 25, InjiTop) '中
 
+        insatuFont2.Dispose()
+        Pen1.Dispose()
+        Brush1.Dispose()
         Exit Sub
 ErrorInsatuHandler:
         f_size = 72
+        insatuFont2.Dispose()
         insatuFont2 = New Font("ＭＳ ゴシック", f_size, FontStyle.Bold)
         W = "Print Error"
         MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = 105 - (MojiPos.Width / 2)
         MojiPosY = PTop + 140 - (MojiPos.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Silver, MojiPosX, MojiPosY) 'タイトル用フォント
+        insatuFont2.Dispose()
+        Pen1.Dispose()
+        Brush1.Dispose()
 
     End Sub
 
