@@ -141,13 +141,13 @@ Partial Public Class insatu
             InjiWW1 = InjiTop
             g.DrawLine(pn, CSng(PLeft), InjiTop, CSng(PLeft + 180), InjiTop)
             FontSize = 12
-            MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
+            MyFont.Dispose() : MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "□　建物概要調査表 Ｂ　□"
             MySize = g.MeasureString(W, MyFont, 5000, sf) 'PSET
             MyPoint.X = CSng(PLeft + 5) : MyPoint.Y = InjiTop + 5 - MySize.Height / 2
             g.DrawString(W, MyFont, Brushes.Black, MyPoint.X, MyPoint.Y)
             FontSize = 9
-            MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
+            MyFont.Dispose() : MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "市町村名"
             MySize = g.MeasureString(W, MyFont, 5000, sf) 'PSET
             MyPoint.X = CSng(PLeft + 116.5 - MySize.Width / 2) : MyPoint.Y = InjiTop + 5 - MySize.Height / 2
@@ -185,7 +185,7 @@ Partial Public Class insatu
 
             g.DrawLine(pn, CSng(PLeft), InjiTop, CSng(PLeft + 180), InjiTop)
             FontSize = 16
-            MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
+            MyFont.Dispose() : MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "建物概要調査表 Ｂ"
             MySize = g.MeasureString(W, MyFont, 5000, sf) 'PSET
             MyPoint.X = CSng(PLeft + (180 - MySize.Width) / 2) : MyPoint.Y = InjiTop + 5 - MySize.Height / 2
@@ -197,7 +197,7 @@ Partial Public Class insatu
         End If
 
         FontSize = 9
-        MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
+        MyFont.Dispose() : MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "＊"
         MySize = g.MeasureString(W, MyFont, 5000, sf) 'PSET
         InjiTop = InjiTop + 7
@@ -418,9 +418,9 @@ Partial Public Class insatu
         MyPoint.X = CSng(PLeft + 101) : MyPoint.Y = CSng(InjiTop - MySize.Height / 2)
         g.DrawString(W, MyFont, Brushes.Black, MyPoint.X, MyPoint.Y)
         If InsatuFont = "ＭＳ ゴシック" Then
-            MyFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
+            MyFont.Dispose() : MyFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
         Else
-            MyFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
+            MyFont.Dispose() : MyFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
         End If
 
         If EhimeSyosiki(326) = "True" And EhimeSyosiki(329) = "True" Then
@@ -431,7 +431,7 @@ Partial Public Class insatu
         MySize = g.MeasureString(W, MyFont, 5000, sf) 'PSET
         MyPoint.X = CSng(PLeft + 130 - MySize.Width / 2) : MyPoint.Y = CSng(InjiTop - MySize.Height / 2)
         g.DrawString(W, MyFont, Brushes.Black, MyPoint.X, MyPoint.Y)
-        MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
+        MyFont.Dispose() : MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         W = "H12建告第1460号に適合す"
         MyPoint.X = CSng(PLeft + 136) : MyPoint.Y = CSng(InjiTop - MySize.Height / 2)
@@ -444,9 +444,9 @@ Partial Public Class insatu
         InjiTop = CSng(InjiTop + 2.5)
 
         If InsatuFont = "ＭＳ ゴシック" Then
-            MyFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
+            MyFont.Dispose() : MyFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
         Else
-            MyFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
+            MyFont.Dispose() : MyFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
         End If
 
         If EhimeSyosiki(326) = "True" And EhimeSyosiki(330) = "True" Then
@@ -458,7 +458,7 @@ Partial Public Class insatu
         MyPoint.X = CSng(PLeft + 130 - MySize.Width / 2) : MyPoint.Y = CSng(InjiTop - MySize.Height / 2)
         g.DrawString(W, MyFont, Brushes.Black, MyPoint.X, MyPoint.Y)
 
-        MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
+        MyFont.Dispose() : MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "羽子板ﾎﾞﾙﾄ、山形ﾌﾟﾚｰﾄ"
         MyPoint.X = CSng(PLeft + 136) : MyPoint.Y = CSng(InjiTop - MySize.Height / 2)
         g.DrawString(W, MyFont, Brushes.Black, MyPoint.X, MyPoint.Y)
@@ -483,9 +483,9 @@ Partial Public Class insatu
         InjiTop = CSng(InjiTop + 2.5)
 
         If InsatuFont = "ＭＳ ゴシック" Then
-            MyFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
+            MyFont.Dispose() : MyFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
         Else
-            MyFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
+            MyFont.Dispose() : MyFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
         End If
 
         If EhimeSyosiki(326) = "True" And EhimeSyosiki(331) = "True" Then
@@ -497,7 +497,7 @@ Partial Public Class insatu
         MyPoint.X = CSng(PLeft + 130 - MySize.Width / 2) : MyPoint.Y = CSng(InjiTop - MySize.Height / 2)
         g.DrawString(W, MyFont, Brushes.Black, MyPoint.X, MyPoint.Y)
 
-        MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
+        MyFont.Dispose() : MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "ほぞ差し、釘打ち、かすが"
         MyPoint.X = CSng(PLeft + 136) : MyPoint.Y = CSng(InjiTop - MySize.Height / 2)
         g.DrawString(W, MyFont, Brushes.Black, MyPoint.X, MyPoint.Y)
@@ -513,9 +513,9 @@ Partial Public Class insatu
         InjiTop = CSng(InjiTop + 2.5)
 
         If InsatuFont = "ＭＳ ゴシック" Then
-            MyFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
+            MyFont.Dispose() : MyFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
         Else
-            MyFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
+            MyFont.Dispose() : MyFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
         End If
 
         If EhimeSyosiki(326) = "True" And EhimeSyosiki(332) = "True" Then
@@ -527,7 +527,7 @@ Partial Public Class insatu
         MyPoint.X = CSng(PLeft + 130 - MySize.Width / 2) : MyPoint.Y = CSng(InjiTop - MySize.Height / 2)
         g.DrawString(W, MyFont, Brushes.Black, MyPoint.X, MyPoint.Y)
 
-        MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
+        MyFont.Dispose() : MyFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "ほぞ差し、釘打ち、かすが"
         MyPoint.X = CSng(PLeft + 136) : MyPoint.Y = CSng(InjiTop - MySize.Height / 2)
         g.DrawString(W, MyFont, Brushes.Black, MyPoint.X, MyPoint.Y)
@@ -1340,16 +1340,18 @@ Partial Public Class insatu
 
         g.DrawLine(pn, CSng(PLeft + 36), InjiWW1, CSng(PLeft + 36), InjiTop)
 
-        Exit Sub
+        GoTo Prn_End
 
 Prn_Err1:
         FontSize = 72
-        MyFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
+        MyFont.Dispose() : MyFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
         W = "Print Error"
         MySize = g.MeasureString(W, MyFont, 5000, sf) 'PSET
         MyPoint.X = CSng(105 - MySize.Width / 2) : MyPoint.Y = CSng(PTop + 140 - MySize.Height / 2)
         g.DrawString(W, MyFont, Brushes.Silver, MyPoint.X, MyPoint.Y)
 
+Prn_End:
+        MyFont.Dispose() : pn.Dispose() : bs1.Dispose() : sf.Dispose()
     End Sub
 
 End Class
