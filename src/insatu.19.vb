@@ -195,6 +195,7 @@ exit1_2:
             g.DrawLine(penTaiRM1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             FntRM19 = 12
+            Fnt.Dispose()
             Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
             W = "□　聞き取り調査チェックリスト　□"
             ' The 5000 layout width keeps the title on one line. InjiTop + 5 - height / 2 centres
@@ -205,6 +206,7 @@ exit1_2:
             g.DrawString(W, Fnt, Brushes.Black, InjiX, InjiY)
 
             FntRM19 = 9
+            Fnt.Dispose()
             Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
             W = "市町村名"
             sz = g.MeasureString(W, Fnt, 5000, sf)
@@ -268,6 +270,7 @@ exit1_2:
             g.DrawLine(penTaiRM1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             FntRM19 = 16
+            Fnt.Dispose()
             Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
             W = "聞き取り調査チェックリスト"
             sz = g.MeasureString(W, Fnt, 5000, sf)
@@ -286,6 +289,7 @@ exit1_2:
 
 
         FntRM19 = 9
+        Fnt.Dispose()
         Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
         penTaiRM1.Width = 0.3
 
@@ -1122,6 +1126,7 @@ exit1_2:
             g.DrawLine(penTaiRM1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             FntRM19 = 12
+            Fnt.Dispose()
             Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
             W = "□　地盤・地形状況の特定　□"
             sz = g.MeasureString(W, Fnt, 5000, sf)
@@ -1130,6 +1135,7 @@ exit1_2:
             g.DrawString(W, Fnt, Brushes.Black, InjiX, InjiY)
 
             FntRM19 = 9
+            Fnt.Dispose()
             Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
             W = "聞き取り調査、付近の地盤図を参考にして診断技術者が判断する"
             sz = g.MeasureString(W, Fnt, 5000, sf)
@@ -1156,6 +1162,7 @@ exit1_2:
             g.DrawLine(penTaiRM1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             FntRM19 = 16
+            Fnt.Dispose()
             Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
             W = "地盤・地形状況の特定"
             sz = g.MeasureString(W, Fnt, 5000, sf)
@@ -1172,6 +1179,7 @@ exit1_2:
         End If
 
         FntRM19 = 9
+        Fnt.Dispose()
         Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
         penTaiRM1.Width = 0.3
 
@@ -1589,11 +1597,16 @@ exit1_2:
         g.DrawLine(penTaiRM1, PLeft + 35, InjiWW1, PLeft + 35, InjiTop)
 
 
+        Fnt.Dispose()
+        sf.Dispose()
+        BlackBrush.Dispose()
+        penTaiRM1.Dispose()
         ' Keeps normal completion from falling into the error block.
         Exit Sub
 
 L2:
         FntRM19 = 72
+        Fnt.Dispose()
         Fnt = New System.Drawing.Font("ＭＳ ゴシック", FntRM19, FontStyle.Bold)
         W = "Print Error"
 
@@ -1602,6 +1615,10 @@ L2:
         InjiX = 105 - (sz.Width / 2)
         InjiY = PTop + 140 - (sz.Height / 2)
         g.DrawString(W, Fnt, Brushes.Silver, InjiX, InjiY)
+        Fnt.Dispose()
+        sf.Dispose()
+        BlackBrush.Dispose()
+        penTaiRM1.Dispose()
 
     End Sub
 End Class
