@@ -37,6 +37,7 @@ Partial Public Class insatu
         End If
 
         FontsizeP3 = 8
+        PrintFontL3.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             PrintFontL3 = New Font("ＭＳ Ｐゴシック", FontsizeP3, FontStyle.Regular)
         Else
@@ -45,6 +46,7 @@ Partial Public Class insatu
         StrLeft3 = PLeft
         StrTop3 = PTop - 10
         g.DrawString(W, PrintFontL3, Brushes.Black, StrLeft3, StrTop3)
+        PrintFontL3.Dispose()
         PrintFontL3 = New Font(InsatuFont, FontsizeP3, FontStyle.Regular)
 
         If SindanNaiyoChk = 0 Then
@@ -241,6 +243,7 @@ Label022:
                  ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1)) Then
                 Else
                     FontsizeP3 = 72
+                    PrintFontL3.Dispose()
                     PrintFontL3 = New Font("ＭＳ ゴシック", FontsizeP3, FontStyle.Bold)
                     W = "体験版　　　体験版"
                     StrSize3 = g.MeasureString(W, PrintFontL3, 5000, strFormat)
@@ -277,6 +280,7 @@ Label022:
                 End If
             Else
                 FontsizeP3 = 72
+                PrintFontL3.Dispose()
                 PrintFontL3 = New Font("ＭＳ ゴシック", FontsizeP3, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 StrSize3 = g.MeasureString(W, PrintFontL3, 5000, strFormat)
@@ -403,6 +407,7 @@ Label023:
                  ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1)) Then
                 Else
                     FontsizeP3 = 72
+                    PrintFontL3.Dispose()
                     PrintFontL3 = New Font("ＭＳ ゴシック", FontsizeP3, FontStyle.Bold)
                     W = "体験版"
                     StrSize3 = g.MeasureString(W, PrintFontL3, 5000, strFormat)
@@ -439,6 +444,7 @@ Label023:
                 End If
             Else
                 FontsizeP3 = 72
+                PrintFontL3.Dispose()
                 PrintFontL3 = New Font("ＭＳ ゴシック", FontsizeP3, FontStyle.Bold)
                 W = "体験版"
                 StrSize3 = g.MeasureString(W, PrintFontL3, 5000, strFormat)
@@ -477,6 +483,7 @@ Label023:
         End If
 
         FontsizeP3 = 10.5
+        PrintFontL3.Dispose()
         PrintFontL3 = New Font(InsatuFont, FontsizeP3, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
 
@@ -523,6 +530,9 @@ Label023:
 
         End If
 
+        PrintFontL3.Dispose()
+        Pen1.Dispose()
+        myBrush.Dispose()
     End Sub
 
 End Class
