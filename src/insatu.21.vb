@@ -172,6 +172,7 @@ ProcChk2End:
             InjiWW1 = InjiTop
             g.DrawLine(p, PLeft, InjiTop, PLeft + 180, InjiTop)
             myFont12 = 12
+            drawFont.Dispose()
             drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
             W = "□　伝統構法チェックリスト　□"
             strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
@@ -193,6 +194,7 @@ ProcChk2End:
             g.FillRectangle(Brs2, P3(1), P3(2), P3(3), P3(4))
             g.DrawLine(p, PLeft, InjiTop, PLeft + 180, InjiTop)
             myFont12 = 16
+            drawFont.Dispose()
             drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
             W = "伝統構法チェックリスト"
             strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
@@ -208,6 +210,7 @@ ProcChk2End:
 
 
         myFont12 = 9
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
 
         p.Width = 0.3
@@ -315,6 +318,7 @@ ProcChk2End:
             InjiWW1 = InjiTop
             g.DrawLine(p, PLeft, InjiTop, PLeft + 180, InjiTop)
             myFont12 = 12
+            drawFont.Dispose()
             drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
             W = "□　老朽度のチェックリスト　□"
             strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
@@ -336,6 +340,7 @@ ProcChk2End:
             g.FillRectangle(Brs2, P3(1), P3(2), P3(3), P3(4))
             g.DrawLine(p, PLeft, InjiTop, PLeft + 180, InjiTop)
             myFont12 = 16
+            drawFont.Dispose()
             drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
             W = "老朽度のチェックリスト"
             strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
@@ -354,6 +359,7 @@ ProcChk2End:
             Exit Sub
         End If
         myFont12 = 9
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
         InjiTop = InjiTop + 7
         W = "（１）　外部"
@@ -373,6 +379,7 @@ ProcChk2End:
 
         InjiTop = InjiTop + 2.5
         myFont12 = 8
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
         W = "部　位"
         strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
@@ -1061,6 +1068,7 @@ ProcChk2End:
 
         '2015/06/05 加工
         myFont12 = 9
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
         InjiTop = InjiTop + 7
         W = "（２）　バルコニー"
@@ -1075,6 +1083,7 @@ ProcChk2End:
 
         InjiTop = InjiTop + 2.5
         myFont12 = 8
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
         W = "部　位"
         strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
@@ -1467,6 +1476,7 @@ ProcChk2End:
 
 
         myFont12 = 9
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
         InjiTop = InjiTop + 7
         W = "（３）　内部"
@@ -1482,6 +1492,7 @@ ProcChk2End:
 
         InjiTop = InjiTop + 2.5
         myFont12 = 8
+        drawFont.Dispose()
         drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
         W = "部　位"
         strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
@@ -1926,16 +1937,24 @@ ProcChk2End:
         g.DrawLine(p, PLeft + 50, InjiWW1, PLeft + 50, InjiTop)
 
 
+Fin:
+        drawFont.Dispose()
+        p.Dispose()
+        Brs2.Dispose()
         Exit Sub
 
 Pend:
         myFont12 = 72
+        drawFont.Dispose()
         drawFont = New Font("ＭＳ ゴシック", myFont12, FontStyle.Bold)
         W = "Print Error"
         strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
         X = 105 - (strSize.Width / 2)
         Y = PTop + 140 - (strSize.Height / 2)
         g.DrawString(W, drawFont, Brushes.Silver, X, Y)
+        drawFont.Dispose()
+        p.Dispose()
+        Brs2.Dispose()
 
 
     End Sub
