@@ -16,7 +16,7 @@ Partial Public Class insatu
         Dim Wx, Wy As Single
         Dim Xf As New StringFormat
         Dim Fsize As SizeF
-        Dim R As Rectangle
+        Dim R As RectangleF
 
         ' Any runtime error from here on jumps to PrintError. The rest of the page is then
         ' replaced by a large "Print Error" mark. This includes a short or malformed Ta5work.DAT,
@@ -1634,9 +1634,9 @@ Kara_ha_Syuu9:
 
         g.DrawLine(PenW1, PLeft + 135, InjiWW1, PLeft + 135, InjiTop)    '線
 
-        ' The footnote is tied to HituyoQD(1,17), (1,18) and (2,18) only. A bracketed storey-2
-        ' balcony or storey-3 attic figure alone does not trigger it.
-        If TairyokuKeisan = 1 And (HituyoQD(1, 17) > 0 Or HituyoQD(1, 18) > 0 Or HituyoQD(2, 18) > 0) Then
+        ' The footnote is tied to HituyoQD(1,17), (2,17), (1,18), (2,18) and (3,18), the figures
+        ' that may be printed in brackets above.
+        If TairyokuKeisan = 1 And (HituyoQD(1, 17) > 0 Or HituyoQD(1, 18) > 0 Or HituyoQD(2, 18) > 0 Or HituyoQD(2, 17) > 0 Or HituyoQD(3, 18) > 0) Then
             InjiTop = InjiTop + 3
             W = "※()内面積は、補正していない実面積で、支持重量の計算時に使用します。"
             Wx = PLeft + 45
@@ -1712,13 +1712,13 @@ Kara_ha_Syuu9:
 
         ' JibanSyurui 0, 1 and 2 box the class 1, 2 and 3 label. Other values box none.
         If JibanSyurui = 0 Then
-            ' Rectangle holds integers, so these Single values are rounded to whole units. The 0.5
-            ' and 0.3 offsets may not survive.
+            ' RectangleF keeps these Single values, so the 0.5 and 0.3 offsets are drawn as
+            ' given.
             R.X = PLeft + 9.5
             R.Y = InjiTop - 0.3 - Fsize.Height / 2
             R.Width = 1 + Fsize.Width
             R.Height = 0.6 + Fsize.Height
-            g.DrawRectangle(PenW1, R)
+            g.DrawRectangle(PenW1, R.X, R.Y, R.Width, R.Height)
         End If
         W = "岩盤、硬質砂れき層その他主として第三紀以前の地層によって構成されているもの又は"
         Wx = PLeft + 49
@@ -1750,7 +1750,7 @@ Kara_ha_Syuu9:
             R.Y = InjiTop - 0.3 - Fsize.Height / 2
             R.Width = 1 + Fsize.Width
             R.Height = 0.6 + Fsize.Height
-            g.DrawRectangle(PenW1, R)
+            g.DrawRectangle(PenW1, R.X, R.Y, R.Width, R.Height)
         End If
         W = "第１種地盤及び第３種地盤以外のもの"
         Wx = PLeft + 49
@@ -1772,7 +1772,7 @@ Kara_ha_Syuu9:
             R.Y = InjiTop - 0.3 - Fsize.Height / 2
             R.Width = 1 + Fsize.Width
             R.Height = 0.6 + Fsize.Height
-            g.DrawRectangle(PenW1, R)
+            g.DrawRectangle(PenW1, R.X, R.Y, R.Width, R.Height)
         End If
         W = "腐植土、泥土その他これらに類するもので大部分が構成されている沖積層（盛土がある"
         Wx = PLeft + 49

@@ -175,6 +175,28 @@ Public Class PrintTests
         p.Close()
     End Sub
 
+    ' 建物概要 (一般診断, three storeys): a bracketed storey-2 balcony alone brings the footnote under the
+    ' area table, as a bracketed storey-1 balcony does, so the page's lines lie alike.
+    <Fact>
+    Public Sub BracketedStorey2BalconyBringsTheFootnote()
+        Dim p = Open(1)
+        Kaidate = 2 : TairyokuKeisan = 1
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check建物概要 : Next
+        Dim lines As New List(Of String)
+        For Each k In {1, 2}
+            For j = 1 To 3 : TyokuBalMenseki(j) = 0 : TyokuKoyaMenseki(j) = 0 : HituyoQD(j, 17) = 0 : HituyoQD(j, 18) = 0 : Next
+            TyokuBalMenseki(k) = 5 : HituyoQD(k, 17) = 5
+            Dim page = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap), ys As New List(Of Integer)
+            For y = 1 To page.Height - 1
+                If page.GetPixel(page.Width \ 2, y).R < 128 And page.GetPixel(page.Width \ 2, y - 1).R >= 128 Then ys.Add(y)
+            Next
+            lines.Add(String.Join(" ", ys))
+        Next
+        Kaidate = 1 : TairyokuKeisan = 2
+        Assert.Equal(lines(0), lines(1))
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
