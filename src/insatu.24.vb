@@ -190,6 +190,7 @@ Partial Public Class insatu
         End If
 
         FontSize = 8
+        Fonts.Dispose()
         Fonts = New Font(InsatuFont, FontSize, FontStyle.Regular)
         penA.Width = 0.5
         InjiTop = InjiTop + 9
@@ -319,6 +320,7 @@ Partial Public Class insatu
         g.DrawLine(penA, CSng(PLeft), InjiTop, CSng(PLeft + 180), InjiTop)
 
         FontSize = 8
+        Fonts.Dispose()
         Fonts = New Font(InsatuFont, FontSize, FontStyle.Regular)
         ' Pcount is 1-based. For example, Pcount 2 covers items 19 to 37. The loop stops early
         ' when the list runs out.
@@ -649,11 +651,16 @@ Partial Public Class insatu
         g.DrawLine(penA, CSng(PLeft + 144), InjiWW1, CSng(PLeft + 144), InjiTop)
         g.DrawLine(penA, CSng(PLeft + 162), InjiWW1, CSng(PLeft + 162), InjiTop)
 
+        Fonts.Dispose()
+        penA.Dispose()
+        brush1.Dispose()
+        df1.Dispose()
         Exit Sub
 
 errPrint:
         ' The error text uses a fixed x of 105 rather than PLeft, and a y relative to PTop.
         FontSize = 72
+        Fonts.Dispose()
         Fonts = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
         W = "Print Error"
         C = g.MeasureString(W, Fonts, 5000, df1)
@@ -662,6 +669,10 @@ errPrint:
 
         g.DrawString(W, Fonts, Brushes.Silver, PX, PY)
 
+        Fonts.Dispose()
+        penA.Dispose()
+        brush1.Dispose()
+        df1.Dispose()
     End Sub
 
 End Class
