@@ -47,6 +47,7 @@ Partial Public Class insatu
                 W = DATEprint & "  /耐震Check5 " & VERSION & "/"
             End If
             fntSize = 8
+            myFont.Dispose()
             If InsatuFont = "ＭＳ ゴシック" Then
                 myFont = New Font("ＭＳ Ｐゴシック", fntSize, FontStyle.Regular)
             Else
@@ -55,6 +56,7 @@ Partial Public Class insatu
             X1 = PLeft
             Y1 = PTop - 10
             g.DrawString(W, myFont, Brushes.Black, X1, Y1)
+            myFont.Dispose()
             myFont = New Font(InsatuFont, fntSize, FontStyle.Regular)
 
             If SindanNaiyoChk = 0 Then
@@ -266,6 +268,7 @@ Partial Public Class insatu
                   ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then Exit Do
 
                     fntSize = 72
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", fntSize, FontStyle.Bold)
 
                     W = "体験版　　　体験版"
@@ -304,6 +307,7 @@ Partial Public Class insatu
                     PrintkakuninChk1 = 98
                 Else
                     fntSize = 72
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", fntSize, FontStyle.Bold)
 
                     W = "体験版　　　体験版"
@@ -440,6 +444,7 @@ Partial Public Class insatu
                       ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then Exit Do
 
                 fntSize = 72
+                myFont.Dispose()
                 myFont = New Font("ＭＳ ゴシック", fntSize, FontStyle.Bold)
 
                 W = "体験版"
@@ -478,6 +483,7 @@ Partial Public Class insatu
                 PrintkakuninChk1 = 98
             Else
                 fntSize = 72
+                myFont.Dispose()
                 myFont = New Font("ＭＳ ゴシック", fntSize, FontStyle.Bold)
 
                 W = "体験版"
@@ -520,6 +526,7 @@ Partial Public Class insatu
         Loop
 
         fntSize = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, fntSize, FontStyle.Regular)
 
         If Checkページ印刷.Checked Then
@@ -566,6 +573,9 @@ Partial Public Class insatu
             End If
         End If
 
+        myFont.Dispose()
+        myBrush.Dispose()
+        myPen.Dispose()
     End Sub
 
 End Class
