@@ -181,6 +181,7 @@ ChkEnd2:
 
 
         印刷フォントサイズ = 9.0
+        印刷フォント.Dispose()
         印刷フォント = New Font(InsatuFont, 印刷フォントサイズ, FontStyle.Regular)                    '------------MS明朝
         ' The outer frame uses width 0.3; the loop switches to 0.1 for the row rules.
         StraightPenCOLOR.Width = 0.3                 '太
@@ -338,6 +339,7 @@ ChkEnd2:
                     If KabeYoso(i, 12) = 1 _
                         Or KabeYoso(i, 12) = 2 Or KabeYoso(i, 12) = 3 Then
                         印刷フォントサイズ = 7.0
+                        印刷フォント.Dispose()
                         印刷フォント = New Font(InsatuFont, 印刷フォントサイズ, FontStyle.Regular)                    '------------MS明朝
 
                         If KabeYoso(i, 12) = 1 Then
@@ -424,9 +426,11 @@ ChkEnd2:
                             g.DrawString(W, 印刷フォント, Brushes.Black, X1, Y1)                              '文字列を表示
                         End If
                         印刷フォントサイズ = 9.0
+                        印刷フォント.Dispose()
                         印刷フォント = New Font(InsatuFont, 印刷フォントサイズ, FontStyle.Regular)                    '通常
                     Else
                         印刷フォントサイズ = 9.0
+                        印刷フォント.Dispose()
                         印刷フォント = New Font(InsatuFont, 印刷フォントサイズ, FontStyle.Regular)                    '------------MS明朝
                         If Val(KabeYoso(i, 4)) > 0 Then
                             W = Format(KabeYoso(i, 4), "0.00")
@@ -587,18 +591,25 @@ ChkEnd2:
         g.DrawLine(StraightPenCOLOR, PLeft + 30, InjiWW1, PLeft + 30, InjiTop)    '縦１
         g.DrawLine(StraightPenCOLOR, PLeft + 140, InjiWW1, PLeft + 140, InjiTop)  '縦１
         g.DrawLine(StraightPenCOLOR, PLeft + 160, InjiWW1, PLeft + 160, InjiTop)    '縦１
+        印刷フォント.Dispose()
+        StraightPenCOLOR.Dispose()
+        DrawBrushCOLOR.Dispose()
         Exit Sub
 ' Any runtime error after On Error lands here, including from decoding, the file or Space, and
 ' prints a large grey "Print Error" instead of the rest of the table. Lines already drawn stay on
 ' the page.
 Err_Print:
         印刷フォントサイズ = 72
+        印刷フォント.Dispose()
         印刷フォント = New Font("ＭＳ ゴシック", 印刷フォントサイズ, FontStyle.Bold)
         W = "Print Error"
         MojiRec = g.MeasureString(W, 印刷フォント, 5000, sf)
         X1 = (105 - MojiRec.Width / 2)
         Y1 = (PTop + 140 - MojiRec.Height / 2)
         g.DrawString(W, 印刷フォント, Brushes.Silver, X1, Y1)                              '文字列を表示
+        印刷フォント.Dispose()
+        StraightPenCOLOR.Dispose()
+        DrawBrushCOLOR.Dispose()
     End Sub
 #End Region
 
