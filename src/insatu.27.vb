@@ -50,6 +50,7 @@ L_JUMP1:
         ftSize = 8
         ' The header line uses a proportional font. "ＭＳ ゴシック" maps to "ＭＳ Ｐゴシック", and any other
         ' printing font maps to "ＭＳ Ｐ明朝".
+        ft1.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             ft1 = New Font("ＭＳ Ｐゴシック", ftSize, FontStyle.Regular)
         Else
@@ -58,6 +59,7 @@ L_JUMP1:
         Dim TX, TY As Single
         TX = PLeft : TY = PTop - 10
         g.DrawString(W, ft1, Brushes.Black, TX, TY)
+        ft1.Dispose()
         ' Switch back to the printing font for the applicant line.
         ft1 = New Font(InsatuFont, ftSize, FontStyle.Regular)
         ' SindanNaiyoChk values 0 to 5 choose the stage suffix. For any other value, W keeps the
@@ -77,6 +79,7 @@ L_JUMP1:
         End If
         TX = PLeft : TY = PTop - 7
         g.DrawString(W, ft1, Brushes.Black, TX, TY)
+        ft1.Dispose()
         ' A value of 1 skips this first check. Any other value, including zero, runs it.
         If PTypeChk <> 1 Then
             ' If either helper executable sits beside the application, the licence comes from the
@@ -453,6 +456,7 @@ L_CHK6:
         End If
         ' The page number is printed at 10.5 points.
         ftSize = 10.5
+        ft1.Dispose()
         ft1 = New Font(InsatuFont, ftSize, FontStyle.Regular)
 2640:   If Checkページ印刷.Checked = True Then
             '*** ＩＮＳＡＴＵ３０ 平面図（１枚印刷）の印刷ページ数 +1
@@ -518,6 +522,7 @@ L_CHK6:
         End If
         ' Leave here so the reset block below does not run after drawing. Running it would clear
         ' the values the watermark branch just set.
+        ft1.Dispose() : penHead1.Dispose() : PBrushHead1.Dispose()
         Exit Sub
 ' Reached only through the GoTo at the start of the method.
 L_JUMP2:
