@@ -93,6 +93,7 @@ LABEL8001:
         End If
 
         FontSize = 9
+        Font.Dispose()
         Font = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
         pn.Width = 0.3
         InjiTop = InjiTop + 8 : InjiWW1 = InjiTop
@@ -214,6 +215,7 @@ LABEL8001:
                     End If
                 ElseIf KabeYoso(j + 10, 12) = 1 Or KabeYoso(j + 10, 12) = 2 Or KabeYoso(j + 10, 12) = 3 Then
                     FontSize = 7
+                    Font.Dispose()
                     Font = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
                     If KabeYoso(j + 10, 12) = 1 Then W = "2.0倍用金物以上"
                     If KabeYoso(j + 10, 12) = 2 Then W = "1.5倍用金物"
@@ -272,9 +274,11 @@ LABEL8001:
                         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
                     End If
                     FontSize = 9
+                    Font.Dispose()
                     Font = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
                 Else
                     FontSize = 9
+                    Font.Dispose()
                     Font = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
                     If Val(KabeYoso(j + 10, 4)) > 0 Then
                         W = Format(KabeYoso(j + 10, 4), "0.00") : W = Space(10 - Len(W)) & W
@@ -402,10 +406,14 @@ LABEL8001:
         g.DrawLine(pn, PLeft + 140, InjiWW1, PLeft + 140, InjiTop)
         g.DrawLine(pn, PLeft + 160, InjiWW1, PLeft + 160, InjiTop)
 
+        Font.Dispose()
+        pn.Dispose()
+        myBrush.Dispose()
         Exit Sub
 
 LABELerror:
         FontSize = 72
+        Font.Dispose()
         Font = New System.Drawing.Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
 
         W = "Print Error"
@@ -413,6 +421,9 @@ LABELerror:
         PointX = 105 - size.Width / 2
         PointY = PTop + 140 - size.Height / 2
         g.DrawString(W, Font, Brushes.Silver, PointX, PointY)
+        Font.Dispose()
+        pn.Dispose()
+        myBrush.Dispose()
     End Sub
 
 End Class
