@@ -29,10 +29,12 @@ Partial Public Class insatu
         Else : W = DATEprint & "  /耐震Check5 " & Module1.VERSION & "/"
         End If
         fontP = 8
+        font.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then : font = New Font("ＭＳ Ｐゴシック", fontP, FontStyle.Regular)
         Else : font = New Font("ＭＳ Ｐ明朝", fontP, FontStyle.Regular)
         End If
         Ppx = PLeft : Ppy = PTop - 10 : g.DrawString(W, font, Brushes.Black, Ppx, Ppy)
+        font.Dispose()
         font = New Font(InsatuFont, fontP, FontStyle.Regular) '指定されたフォントstyleオブジェクトを作成
 
         If SindanNaiyoChk = 0 Then : W = "診断申込者：" & EhimeSyosiki(3) & "様"
@@ -44,6 +46,7 @@ Partial Public Class insatu
         End If
 
         Ppx = PLeft : Ppy = PTop - 7 : g.DrawString(W, font, Brushes.Black, Ppx, Ppy)
+        font.Dispose()
 
         If PTypeChk <> 1 Then
             If Not Dir(System.Windows.Forms.Application.StartupPath & "\Ta5HspCk2.exe") = "" Or Not Dir(System.Windows.Forms.Application.StartupPath & "\Ta5HspCk1.exe") = "" Then
@@ -230,6 +233,7 @@ PrcEnd6:
             PrintkakuninChk5 = 12 : PrintkakuninChk3 = 47 : PrintkakuninChk6 = 63 : PrintkakuninChk4 = 88 : PrintkakuninChk9 = 42 : PrintkakuninChk0 = 64 : PrintkakuninChk2 = 35 : PrintkakuninChk7 = 57 : PrintkakuninChk8 = 19 : PrintkakuninChk1 = 98
         End If
 
+        font.Dispose()
         fontP = 10.5 : font = New Font(InsatuFont, fontP, FontStyle.Regular) '指定されたフォントstyleオブジェクトを作成
         If Checkページ印刷.Checked = True Then
             If INSATUNO = 31 And Check平面図.Checked = True And (PageKiroku(5) + 1) > 0 And (PageKiroku(5) + 1) > PrintMaisu Then
@@ -260,5 +264,6 @@ PrcEnd6:
                 Ppy = PTop - 10 : g.DrawString(W, font, Brushes.Black, Ppx, Ppy)
             End If
         End If
+        font.Dispose()
     End Sub
 End Class
