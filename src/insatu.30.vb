@@ -141,6 +141,7 @@ ProcChkEnd2:
             End If
         End If
         FontSc = 9
+        Fonto.Dispose()
         Fonto = New Font(InsatuFont, FontSc, FontStyle.Regular)
         Apen1.Width = 0.3
 
@@ -267,6 +268,7 @@ ProcChkEnd2:
                 Else
                     If KabeYoso(i1 + 20, 12) = 1 Or KabeYoso(i1 + 20, 12) = 2 Or KabeYoso(i1 + 20, 12) = 3 Then
                         FontSc = 7
+                        Fonto.Dispose()
                         Fonto = New Font(InsatuFont, FontSc, FontStyle.Regular)
                         If KabeYoso(i1 + 20, 12) = 1 Then W = "2.0倍用金物以上"
                         If KabeYoso(i1 + 20, 12) = 2 Then W = "1.5倍用金物"
@@ -332,9 +334,11 @@ ProcChkEnd2:
                             g.DrawString(W, Fonto, Brushes.Black, pt.X, pt.Y)
                         End If
                         FontSc = 9
+                        Fonto.Dispose()
                         Fonto = New Font(InsatuFont, FontSc, FontStyle.Regular)
                     Else
                         FontSc = 9
+                        Fonto.Dispose()
                         Fonto = New Font(InsatuFont, FontSc, FontStyle.Regular)
                         If Val(KabeYoso(i1 + 20, 4)) > 0 Then
                             W = Format(KabeYoso(i1 + 20, 4), "0.00")
@@ -477,6 +481,9 @@ ProcChkEnd2:
         g.DrawLine(Apen1, PLeft + 30, InjiWW1, PLeft + 30, InjiTop)
         g.DrawLine(Apen1, PLeft + 140, InjiWW1, PLeft + 140, InjiTop)
         g.DrawLine(Apen1, PLeft + 160, InjiWW1, PLeft + 160, InjiTop)
+        Fonto.Dispose()
+        Apen1.Dispose()
+        Abrush2.Dispose()
 
 
 
@@ -484,11 +491,15 @@ ProcChkEnd2:
         Exit Sub
 ErrPrint:
         FontSc = 72
+        Fonto.Dispose()
         Fonto = New Font("ＭＳ ゴシック", FontSc, FontStyle.Bold)
         W = "Print Error"
         s = g.MeasureString(W, Fonto, 5000, sf)
         pt.X = 105 - s.Width / 2.0
         pt.Y = PTop + 140 - s.Height / 2.0
         g.DrawString(W, Fonto, Brushes.Silver, pt.X, pt.Y)
+        Fonto.Dispose()
+        Apen1.Dispose()
+        Abrush2.Dispose()
     End Sub
 End Class
