@@ -68,7 +68,7 @@ PSTEP1:
             Else
                 i1 = 50
             End If
-            Dim ku As Integer
+            Dim ku As Integer = 0
             For mm = 0 To i1
                 ' Skips the first character of the header, then compares the rest with the current
                 ' height to pick the column.
@@ -84,6 +84,7 @@ PSTEP1:
             Else
                 i2 = 49
             End If
+            If ku = 0 Then i2 = -1
             For mm = 0 To i2
                 For hh = 0 To i2
                     kana2 = "" '追加
