@@ -174,6 +174,7 @@ Partial Public Class insatu
                 Item = ListBox2.Items.Count
             End If
             ' ids is the column whose header, after its first character, equals the current axis.
+            ids = 0
             For i = 0 To Item - 1
                 If YTori = Val(Mid$(SetugoKekka1(1, i + 2), 2)) Then
                     ids = i + 2
@@ -186,6 +187,7 @@ Partial Public Class insatu
             Else
                 Item = ListBox1.Items.Count
             End If
+            If ids = 0 Then Item = 0
 
             ' The ListBox1 count bounds both loops, including the SetugoKekka2 rows.
             For i = 0 To Item - 1
