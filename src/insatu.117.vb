@@ -65,10 +65,10 @@ JikuToit:
             Call SetugouKeisan2()
 
             '親符号を採用する符号を求める
-            Dim OyaJyouhou As Integer
+            Dim OyaJyouhou As Integer = 0
             ' At most 50 rows are searched. Row i+2 is matched by dropping the first character and
-            ' reading the rest as a number, so "X3" gives 3. If nothing matches, OyaJyouhou is not
-            ' set here.
+            ' reading the rest as a number, so "X3" gives 3. If nothing matches, OyaJyouhou stays 0
+            ' and this symbol is skipped.
             If ListBox1.Items.Count > 50 Then
                 Kensu = 50
             Else
@@ -86,6 +86,7 @@ JikuToit:
             Else
                 Kensu = ListBox2.Items.Count
             End If
+            If OyaJyouhou = 0 Then Kensu = 0
 
             ' i walks the result columns from 2 and j walks the joint rows from 1. Both are
             ' bounded by the ListBox2 count, for table 1 as well.
