@@ -490,8 +490,8 @@ oosQP:
                 For i = 1 To 50
                     For c = 1 To 50
                         '少数点第２位までのデータに変更
-                        SetugoKekka1(i + 1, c + 1) = (Fix(Val(SetugoKekka1(i + 1, c + 1)) * 100) / 100)
-                        SetugoKekka2(i + 1, c + 1) = (Fix(Val(SetugoKekka2(i + 1, c + 1)) * 100) / 100)
+                        SetugoKekka1(i + 1, c + 1) = (Fix(CDec(Val(SetugoKekka1(i + 1, c + 1))) * 100) / 100)
+                        SetugoKekka2(i + 1, c + 1) = (Fix(CDec(Val(SetugoKekka2(i + 1, c + 1))) * 100) / 100)
                     Next
                 Next
 
@@ -552,7 +552,7 @@ oos:
                 For i = 1 To 50
                     For c = 1 To 50
                         '少数点第２位までのデータに変更
-                        SetugoKekka2(i + 1, c + 1) = (Fix(Val(SetugoKekka2(i + 1, c + 1)) * 100) / 100)
+                        SetugoKekka2(i + 1, c + 1) = (Fix(CDec(Val(SetugoKekka2(i + 1, c + 1))) * 100) / 100)
                     Next
                 Next
 
