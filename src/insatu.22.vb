@@ -296,6 +296,7 @@ pass_tyu31:
         Wy = InjiTop - Fsize.Height / 2
         g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
 
+        W = ""
         ' Later era flags override earlier ones when more than one is "True".
         If EhimeSyosiki(285) = "True" Then
             W = "明治 "
