@@ -105,6 +105,28 @@ Public Class CalcTests
         Assert.Equal("0.26", f.Label評1階Y点.Text)
     End Sub
 
+    ' Ｎ値の窓：Single の -0.16 と 4.19 は Double に広げると窓の下端をわずかに超えるが、-0.15・4.2 に丸めない
+    <Fact>
+    Public Sub Ｎ値の窓が下端の値を丸めない()
+        KeisanNo1 = 1 : KeisanNo2 = 1
+        KenkokuSetugo1(1, 10) = 0 : KenkokuSetugo2(1, 10) = -0.16 : KenkokuSetugo1(1, 21) = 0
+        N1N2KeisanSekisetu()
+        Assert.Equal(-0.16, CDbl(KenkokuSetugo1(1, 22)), 2)
+        KenkokuSetugo1(1, 10) = 4.19 : KenkokuSetugo2(1, 10) = 0
+        N1N2KeisanSekisetu()
+        Assert.Equal(4.19, CDbl(KenkokuSetugo1(1, 22)), 2)
+        N1N2Keisan()
+        Assert.Equal(4.19, CDbl(KenkokuSetugo1(1, 11)), 2)
+    End Sub
+
+    ' 開口の低減（第一の表、積雪 2m）：基礎 1・接合 2 は 3 で 0.95、5 で 0.85。4.8 は 0.95−0.10×0.9＝0.86
+    <Fact>
+    Public Sub 開口低減が５の表の値へ補間する()
+        Kaidate = 0 : KaikoKijunTairyoku = 4.8 : WKisoBunRui = 1 : WSetugoNo = 2 : SekisetuHukasa = 2
+        KabeTairyokuTeigen2()
+        Assert.Equal(0.86, CDbl(WSetugoTeigen), 2)
+    End Sub
+
     ' 精密診断：剛性（列 21、壁 2.0×1.82→3）で剛心と弾力半径を求める
     <Fact>
     Public Sub 精密診断の剛心と弾力半径()
@@ -145,6 +167,21 @@ Public Class CalcTests
         ' 1.6×0.417→0.66：0.94、300×0.417→125：175。壁の基準耐力・剛性 3.05−0.66＝2.39、700−125＝575
         Assert.Equal("2.2 2.73 0.725 0.583 1.45 290 0.94 175 2.39 575", String.Join(" ", {6, 7, 10, 11, 13, 14, 15, 16, 19, 20}.Select(Function(c) v(c))))
         s.Close()
+    End Sub
+
+    ' 直下の耐力壁：２階の壁 x 0～3640（呼出し元が左から右へ並べる）の下に、右から左へ描いた１階の壁 x 1820～0、
+    ' 上から下へ描いた y 1820～0 が有る。下の壁は上の壁に含まれ、直下に壁が有るとされる
+    <Fact>
+    Public Sub 逆向きに描いた直下の壁を見つける()
+        Array.Clear(CadData, 0, CadData.Length)
+        Dim n = 0
+        Kabe(n, 1, 1820, 0, 0, 0) : Kabe(n, 1, 0, 1820, 0, 0) : LineCount = n
+        For Each t In {({0, 0, 3640, 0}), ({0, 0, 0, 3640})}
+            TyokkaZahyo(0) = 0 : TyokkaZahyo(5) = 2
+            For c = 1 To 4 : TyokkaZahyo(c) = t(c - 1) : Next
+            TyokkaKabeHantei()
+            Assert.Equal(1.0!, TyokkaZahyo(0))
+        Next
     End Sub
 
     ' 接合金物計算有りの二階建て：２階にも壁、壁の端と角に柱、通り芯 X1～X4（x 0、1820、3640、7280）、
@@ -200,6 +237,44 @@ Public Class CalcTests
         s.Close()
     End Sub
 
+    ' 筋かいの補正値（２階）：両側とも 40～43 の柱は倍率が上限（40・41 は 4、42・43 は 4.5）なら上限側として数える。
+    ' 上限×上限 4、上限×下限（2・2.5）2、上限×その他 2.5（40・42 と 41・43 の組は先に 0）
+    <Fact>
+    Public Sub 補正値_上限の40番台同士()
+        Array.Clear(KenkokuSetugo1, 0, KenkokuSetugo1.Length) : Array.Clear(KenkokuSetugo2, 0, KenkokuSetugo2.Length)
+        Dim r(,) As Double = {{4, 40, 4, 40}, {4.5, 43, 2, 40}, {4, 41, 3, 42}}
+        For i = 1 To 3
+            For c = 0 To 3 : KenkokuSetugo2(i, c + 2) = r(i - 1, c) : Next
+        Next
+        KenkokuSetugoCount = 3
+        SetugoKeisanAllahosei2()
+        Assert.Equal({4.0, 2.0, 2.5}, {CDbl(KenkokuSetugo2(1, 7)), CDbl(KenkokuSetugo2(2, 7)), CDbl(KenkokuSetugo2(3, 7))})
+    End Sub
+
+    ' 筋かいの補正値（１階）も同じ：SetugoKeisanAllahosei2 が行ごとに SetugoKeisanAllahosei21 で KenkokuSetugo1 を数える
+    <Fact>
+    Public Sub 補正値_上限の40番台同士_１階()
+        Array.Clear(KenkokuSetugo1, 0, KenkokuSetugo1.Length) : Array.Clear(KenkokuSetugo2, 0, KenkokuSetugo2.Length)
+        Dim r(,) As Double = {{4, 40, 4, 40}, {4.5, 43, 2, 40}, {4, 41, 3, 42}}
+        For i = 1 To 3
+            For c = 0 To 3 : KenkokuSetugo1(i, c + 2) = r(i - 1, c) : Next
+        Next
+        KenkokuSetugoCount = 3
+        SetugoKeisanAllahosei2()
+        Assert.Equal({4.0, 2.0, 2.5}, {CDbl(KenkokuSetugo1(1, 7)), CDbl(KenkokuSetugo1(2, 7)), CDbl(KenkokuSetugo1(3, 7))})
+    End Sub
+
+    ' 最大化して閉じた（その状態を覚えた）接合金物一覧を、元の大きさで閉じると、元の大きさを覚える
+    <Fact>
+    Public Sub 接合金物一覧は閉じた時の状態を覚える()
+        Dim f = Jiku()
+        SetugoKekkaGamen(0) = FormWindowState.Maximized
+        f.Button接合金物一覧.PerformClick()
+        My.Forms.SetugoKekka.WindowState = FormWindowState.Normal
+        My.Forms.SetugoKekka.Close()
+        Assert.Equal(FormWindowState.Normal, CType(SetugoKekkaGamen(0), FormWindowState))
+    End Sub
+
     ' 入力内容一覧と軸組：表示メニューの入力内容一覧が SetugoKekka に一覧を描き、Ｘ・Ｙ・斜めの軸組ボタンが軸組図を描く
     <Fact>
     Public Sub 入力内容一覧と軸組図()
@@ -216,5 +291,41 @@ Public Class CalcTests
             Assert.NotNull(f.sub_bord.Image)
         Next
         Assert.Equal(3, JikuHyoji)
+    End Sub
+
+    ' 倍率 3.5 の壁：１階の出隅 3.5×0.8×2−1.0＝4.6、２階の壁端のその他の柱 3.5×0.5−0.6＝1.15。表の小数２桁で 0.01 を落とさない
+    <Fact>
+    Public Sub 接合金物一覧のＮ値が小数２桁を保つ()
+        Dim f = Jiku()
+        For i = 1 To LineCount
+            If CadData(i, 0) = 4 Then CadData(i, 10) = 3.5
+        Next
+        f.Button接合金物一覧.PerformClick()
+        Dim s = My.Forms.SetugoKekka
+        s.Close()
+        Dim N = Function(t(,) As Object, r As Integer) CStr(t(r, 2)) & " " & CStr(t(r, 3)) & " " & CStr(t(r, 4))
+        Assert.Equal({"4.6 1.9 4.6", "2.4 1.15 2.4"}, {N(SetugoKekka1, 2), N(SetugoKekka2, 2)})
+    End Sub
+
+    ' Ｙ1 上に柱 50 本（x 8080～47280）を足してＸ方向の柱位置を 54 にし、最後の x 47280 に通り芯Ｘ5 と壁・両端の柱を置く：
+    ' Ｘ5 は表の 50 行に入らず、そのＹ3 の柱のＮ値 0.65 がＸ4 の行に混ざらない
+    <Fact>
+    Public Sub 表に入らない通りのＮ値が前の通りに混ざらない()
+        Dim f = Jiku()
+        Dim m As Integer = LineCount
+        For k = 1 To 51
+            If k = 51 Then Kabe(m, 1, 47280, 0, 47280, 5460) : CadData(m, 10) = 2.5
+            m += 1
+            Dim x = If(k <= 50, 7280 + k * 800, 47280), y = If(k <= 50, 0, 5460)
+            CadData(m, 0) = 6 : CadData(m, 1) = x : CadData(m, 2) = y : CadData(m, 3) = x : CadData(m, 4) = y
+            CadData(m, 7) = 26 : CadData(m, 8) = 1 : CadData(m, 9) = 3 : CadData(m, 10) = 2 : CadData(m, 11) = 1 : CadData(m, 29) = 1
+        Next
+        LineCount = m
+        SinCount += 1 : XSinCount += 1
+        SinData(SinCount, 0) = 1 : SinData(SinCount, 1) = 47280 : SinData(SinCount, 3) = 47280 : SinData(SinCount, 2) = -100000 : SinData(SinCount, 4) = 100000
+        SinData(SinCount, 7) = 2 : SinData(SinCount, 9) = XSinCount
+        f.Button接合金物一覧.PerformClick()
+        My.Forms.SetugoKekka.Close()
+        Assert.Equal("0 0.65 1.6", CStr(SetugoKekka1(5, 2)) & " " & CStr(SetugoKekka1(5, 3)) & " " & CStr(SetugoKekka1(5, 4)))
     End Sub
 End Class

@@ -60,6 +60,143 @@ Public Class PrintTests
         Assert.All(preview.GetPreviewPageInfo(), Sub(i) Assert.True(Watermarked(i.Image)))
     End Sub
 
+    ' 表紙 with the plan on A3: the A4 preview is the cover alone, no blank sheet follows it.
+    <Fact>
+    Public Sub CoverWithTheA3PlanHasNoBlankSheet()
+        Dim p = Open(1)
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check表紙 Or c Is p.Check平面図 : Next
+        p.Check平面図Ａ３.Checked = True
+        Assert.Equal(1, Preview.Pages(p.Buttonプレビュー).Length)
+        p.Close()
+    End Sub
+
+    ' 軸組斜め方向 with its one diagonal axis entered, then 補足説明: the notes still follow the frame.
+    <Fact>
+    Public Sub NotesFollowAnEnteredDiagonalAxis()
+        Dim p = Open(1)
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check軸組斜め方向 Or c Is p.Check補足説明 : Next
+        Dim whole = Preview.Pages(p.Buttonプレビュー).Length
+        p.Text軸組斜め軸.Text = "1"
+        Assert.Equal(whole, Preview.Pages(p.Buttonプレビュー).Length)
+        p.Close()
+    End Sub
+
+    ' 直下率 of a three-storey plan: the preview draws storeys 2 and 3, and the document printed again
+    ' (as the preview's print button does) draws the same two sheets, on A4 and on A3.
+    <Fact>
+    Public Sub 直下率PrintedAgainDrawsTheSameStoreys()
+        Dim p = Open(1)
+        Kaidate = 2
+        p.Check直下率.Checked = True
+        For Each d In {(p.Buttonプレビュー, p.PrintDocument1), (p.ButtonプレビューＡ３, p.PrintDocument3)}
+            Assert.Equal(2, Preview.Pages(d.Item1).Length)
+            Dim again As New PreviewPrintController
+            d.Item2.PrintController = again
+            d.Item2.Print()
+            Assert.Equal(2, again.GetPreviewPageInfo().Length)
+        Next
+        Kaidate = 1
+        p.Close()
+    End Sub
+
+    ' The A3 sheets printed again with neither the plan nor the hardware plan ticked: the job ends
+    ' (one empty sheet) instead of turning for ever.
+    <Fact>
+    Public Sub A3SheetsWithNothingTickedEnd()
+        Dim p = Open(1)
+        p.Check平面図.Checked = True : p.Check平面図Ａ３.Checked = True
+        Preview.Pages(p.ButtonプレビューＡ３)
+        p.Check平面図.Checked = False : p.CheckＮ値一覧.Checked = False
+        p.PrintDocument3.PrintController = New PreviewPrintController
+        Dim t As New Threading.Thread(Sub() p.PrintDocument3.Print()) With {.IsBackground = True}
+        t.Start()
+        Dim ended = t.Join(10000)
+        If Not ended Then t.Abort()
+        Assert.True(ended)
+        p.Close()
+    End Sub
+
+    ' 軸組斜め方向 with the second of two diagonal axes entered: that axis's frame is the one drawn.
+    <Fact>
+    Public Sub EnteredDiagonalAxisIsDrawn()
+        Dim p = Open(1)
+        NanameSinCount = 2
+        For i = 0 To 4 : NanameSinData(2, i) = NanameSinData(1, i) : Next
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check軸組斜め方向 : Next
+        p.Text軸組斜め軸.Text = "2"
+        Dim drawn As New List(Of Integer)
+        AddHandler p.PrintDocument1.PrintPage, Sub() drawn.Add(NTori)
+        Preview.Pages(p.Buttonプレビュー)
+        Assert.Equal(2, drawn.Last())
+        p.Close()
+    End Sub
+
+    ' 給紙: of the trays "Bypass Tray" and "Tray", the one chosen, "Tray", feeds the report.
+    <Fact>
+    Public Sub ChosenTrayFeedsTheReport()
+        Dim p = Open(1)
+        p.Check給紙方法.Checked = True
+        p.給紙SUBList.Items.Clear() : p.Combo給紙.Items.Clear()
+        For Each n In {"Bypass Tray", "Tray"}
+            p.給紙SUBList.Items.Add(New PaperSource With {.SourceName = n})
+            p.Combo給紙.Items.Add(n)
+        Next
+        p.Combo給紙.SelectedIndex = 1
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check表紙 : Next
+        Preview.Pages(p.Buttonプレビュー)
+        Assert.Equal("Tray", p.PrintDocument1.DefaultPageSettings.PaperSource.SourceName)
+        p.Check給紙方法.Checked = False
+        p.Close()
+    End Sub
+
+    ' 直下率 drawn with wall outlines (TaiShindanKOHO 3): the walls stored end first draw the same sheet.
+    <Fact>
+    Public Sub 直下率OutlinesDoNotDependOnWallDirection()
+        Dim p = Open(1)
+        TaiShindanKOHO = 3
+        Dim dated = p.Check日付印刷.Checked
+        p.Check日付印刷.Checked = False
+        p.Check直下率.Checked = True
+        Dim before = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap)
+        For i = 1 To LineCount
+            If CadData(i, 0) = 4 Then
+                Dim x = CadData(i, 1), y = CadData(i, 2)
+                CadData(i, 1) = CadData(i, 3) : CadData(i, 2) = CadData(i, 4) : CadData(i, 3) = x : CadData(i, 4) = y
+            End If
+        Next
+        Dim after = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap), differ = 0
+        For y = 0 To before.Height - 1
+            For x = 0 To before.Width - 1
+                If before.GetPixel(x, y) <> after.GetPixel(x, y) Then differ += 1
+            Next
+        Next
+        TaiShindanKOHO = 2 : p.Check日付印刷.Checked = dated
+        Assert.Equal(0, differ)
+        p.Close()
+    End Sub
+
+    ' 建物概要 (一般診断, three storeys): a bracketed storey-2 balcony alone brings the footnote under the
+    ' area table, as a bracketed storey-1 balcony does, so the page's lines lie alike.
+    <Fact>
+    Public Sub BracketedStorey2BalconyBringsTheFootnote()
+        Dim p = Open(1)
+        Kaidate = 2 : TairyokuKeisan = 1
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check建物概要 : Next
+        Dim lines As New List(Of String)
+        For Each k In {1, 2}
+            For j = 1 To 3 : TyokuBalMenseki(j) = 0 : TyokuKoyaMenseki(j) = 0 : HituyoQD(j, 17) = 0 : HituyoQD(j, 18) = 0 : Next
+            TyokuBalMenseki(k) = 5 : HituyoQD(k, 17) = 5
+            Dim page = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap), ys As New List(Of Integer)
+            For y = 1 To page.Height - 1
+                If page.GetPixel(page.Width \ 2, y).R < 128 And page.GetPixel(page.Width \ 2, y - 1).R >= 128 Then ys.Add(y)
+            Next
+            lines.Add(String.Join(" ", ys))
+        Next
+        Kaidate = 1 : TairyokuKeisan = 2
+        Assert.Equal(lines(0), lines(1))
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
