@@ -237,31 +237,19 @@ Public Class CalcTests
         s.Close()
     End Sub
 
-    ' 筋かいの補正値（２階）：両側とも 40～43 の柱は倍率が上限（40・41 は 4、42・43 は 4.5）なら上限側として数える。
+    ' 筋かいの補正値（１階・２階とも）：両側とも 40～43 の柱は倍率が上限（40・41 は 4、42・43 は 4.5）なら上限側として数える。
     ' 上限×上限 4、上限×下限（2・2.5）2、上限×その他 2.5（40・42 と 41・43 の組は先に 0）
     <Fact>
     Public Sub 補正値_上限の40番台同士()
         Array.Clear(KenkokuSetugo1, 0, KenkokuSetugo1.Length) : Array.Clear(KenkokuSetugo2, 0, KenkokuSetugo2.Length)
         Dim r(,) As Double = {{4, 40, 4, 40}, {4.5, 43, 2, 40}, {4, 41, 3, 42}}
         For i = 1 To 3
-            For c = 0 To 3 : KenkokuSetugo2(i, c + 2) = r(i - 1, c) : Next
-        Next
-        KenkokuSetugoCount = 3
-        SetugoKeisanAllahosei2()
-        Assert.Equal({4.0, 2.0, 2.5}, {CDbl(KenkokuSetugo2(1, 7)), CDbl(KenkokuSetugo2(2, 7)), CDbl(KenkokuSetugo2(3, 7))})
-    End Sub
-
-    ' 筋かいの補正値（１階）も同じ：SetugoKeisanAllahosei2 が行ごとに SetugoKeisanAllahosei21 で KenkokuSetugo1 を数える
-    <Fact>
-    Public Sub 補正値_上限の40番台同士_１階()
-        Array.Clear(KenkokuSetugo1, 0, KenkokuSetugo1.Length) : Array.Clear(KenkokuSetugo2, 0, KenkokuSetugo2.Length)
-        Dim r(,) As Double = {{4, 40, 4, 40}, {4.5, 43, 2, 40}, {4, 41, 3, 42}}
-        For i = 1 To 3
-            For c = 0 To 3 : KenkokuSetugo1(i, c + 2) = r(i - 1, c) : Next
+            For c = 0 To 3 : KenkokuSetugo1(i, c + 2) = r(i - 1, c) : KenkokuSetugo2(i, c + 2) = r(i - 1, c) : Next
         Next
         KenkokuSetugoCount = 3
         SetugoKeisanAllahosei2()
         Assert.Equal({4.0, 2.0, 2.5}, {CDbl(KenkokuSetugo1(1, 7)), CDbl(KenkokuSetugo1(2, 7)), CDbl(KenkokuSetugo1(3, 7))})
+        Assert.Equal({4.0, 2.0, 2.5}, {CDbl(KenkokuSetugo2(1, 7)), CDbl(KenkokuSetugo2(2, 7)), CDbl(KenkokuSetugo2(3, 7))})
     End Sub
 
     ' 最大化して閉じた（その状態を覚えた）接合金物一覧を、元の大きさで閉じると、元の大きさを覚える
