@@ -76,6 +76,7 @@ Partial Public Class insatu
         End If
 
         FontSize = 8
+        FontPoint.Dispose()
         ' The version line always uses a proportional face: the P gothic when the report font is
         ' the MS gothic, and the P mincho for any other report font.
         If InsatuFont = "ＭＳ ゴシック" Then
@@ -87,6 +88,7 @@ Partial Public Class insatu
         y = PTop - 10
         g.DrawString(W, FontPoint, Brushes.Black, x, y)
 
+        FontPoint.Dispose()
         FontPoint = New Font(InsatuFont, FontSize, FontStyle.Regular)
         ' SindanNaiyoChk 0 prints the name alone, and 1 to 5 add the diagnosis stage. Any other
         ' value leaves W holding the version text, which is then drawn again on the applicant
@@ -372,6 +374,7 @@ Partial Public Class insatu
                 Else
 
                     FontSize = 72
+                    FontPoint.Dispose()
                     FontPoint = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
                     W = "体験版　　　体験版"
                     ' The text is measured with a 5000-unit layout width so it is not wrapped, and
@@ -416,6 +419,7 @@ Partial Public Class insatu
             Else
 
                 FontSize = 72
+                FontPoint.Dispose()
                 FontPoint = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 Dim s As SizeF = g.MeasureString(W, FontPoint, 5000, sf)
@@ -564,6 +568,7 @@ Partial Public Class insatu
                 ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
             Else
                 FontSize = 72
+                FontPoint.Dispose()
                 FontPoint = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
                 W = "体験版"
                 Dim s As SizeF = g.MeasureString(W, FontPoint, 5000, sf)
@@ -600,6 +605,7 @@ Partial Public Class insatu
             End If
         Else
             FontSize = 72
+            FontPoint.Dispose()
             FontPoint = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
             W = "体験版"
             Dim s As SizeF = g.MeasureString(W, FontPoint, 5000, sf)
@@ -636,6 +642,7 @@ Partial Public Class insatu
         End If
 
         FontSize = 10.5
+        FontPoint.Dispose()
         FontPoint = New Font(InsatuFont, FontSize, FontStyle.Regular)
         ' PrintMaisu is the running page counter. It advances once per header drawn, and only
         ' while page numbers are printed.
@@ -692,6 +699,10 @@ Partial Public Class insatu
                 g.DrawString(W, FontPoint, Brushes.Black, x, y)
             End If
         End If
+        FontPoint.Dispose()
+        sf.Dispose()
+        penBlack.Dispose()
+        BRUSHESblack.Dispose()
     End Sub
 
 End Class
