@@ -214,6 +214,7 @@ Partial Public Class insatu
 
         ' Restores the 9-point font. The loop swaps in a 7-point font for joint details.
         FontTop = 9
+        fntSTR.Dispose()
         fntSTR = New Font(InsatuFont, FontTop, Drawing.FontStyle.Regular)
         b.Width = 0.3
         InjiTop = InjiTop + 8
@@ -368,6 +369,7 @@ Partial Public Class insatu
 
 
                     FontTop = 7
+                    fntSTR.Dispose()
 
                     fntSTR = New Font(InsatuFont, FontTop, Drawing.FontStyle.Regular)
                     If KabeYoso(i + 30, 12) = 1 Then W = "2.0倍用金物以上"
@@ -459,12 +461,14 @@ Partial Public Class insatu
                     End If
                     ' Restores 9 point so the inner and total lines print at normal size.
                     FontTop = 9
+                    fntSTR.Dispose()
 
 
                     fntSTR = New Font(InsatuFont, FontTop, Drawing.FontStyle.Regular)
 
                 Else
                     FontTop = 9
+                    fntSTR.Dispose()
 
                     fntSTR = New Font(InsatuFont, FontTop, Drawing.FontStyle.Regular)
 
@@ -642,11 +646,15 @@ Partial Public Class insatu
         g.DrawLine(b, PLeft + 30, InjiWW1, PLeft + 30, InjiTop)
         g.DrawLine(b, PLeft + 140, InjiWW1, PLeft + 140, InjiTop)
         g.DrawLine(b, PLeft + 160, InjiWW1, PLeft + 160, InjiTop)
+        fntSTR.Dispose()
+        b.Dispose()
+        bbs.Dispose()
         Exit Sub
 
 壁仕様一覧４_Err:
         ' Reached only through On Error. A large silver "Print Error" is centred on x = 105, and
         ' the method ends without Resume.
+        fntSTR.Dispose()
         FontTop = 72
         fntSTR = New Font("ＭＳ ゴシック", FontTop, Drawing.FontStyle.Bold)
         W = "Print Error"
@@ -654,6 +662,9 @@ Partial Public Class insatu
         j = 210 / 2 - (sizee.Width / 2)
         k = PTop + 140 - (sizee.Height / 2)
         g.DrawString(W, fntSTR, System.Drawing.Brushes.Silver, j, k)
+        fntSTR.Dispose()
+        b.Dispose()
+        bbs.Dispose()
 
     End Sub
 
