@@ -60,6 +60,7 @@ Partial Public Class insatu
             W = DATEprint & "  /耐震Check5 " & VERSION & "/"
         End If
         osize = 8
+        oFont.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             oFont = New Font("ＭＳ Ｐゴシック", osize, FontStyle.Regular)
         Else
@@ -69,6 +70,7 @@ Partial Public Class insatu
         PRTYY = PTop - 10
         g.DrawString(W, oFont, Brushes.Black, PRTXX, PRTYY)
 
+        oFont.Dispose()
         oFont = New Font(InsatuFont, osize, FontStyle.Regular)
         If SindanNaiyoChk = 0 Then
             W = "診断申込者：" & EhimeSyosiki(3) & "様"
@@ -289,6 +291,7 @@ Partial Public Class insatu
 
             Else
                 osize = 72
+                oFont.Dispose()
                 oFont = New Font("ＭＳ ゴシック", osize, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 Dim rr As SizeF = g.MeasureString(W, oFont, 5000, sf)
@@ -428,6 +431,7 @@ Partial Public Class insatu
 
             Else
                 osize = 72
+                oFont.Dispose()
                 oFont = New Font("ＭＳ ゴシック", osize, FontStyle.Bold)
                 W = "体験版"
                 Dim rr As SizeF = g.MeasureString(W, oFont, 5000, sf)
@@ -475,6 +479,7 @@ Partial Public Class insatu
         '8885-3-3-63  Chk6
         '****************************************************************************
         osize = 10.5
+        oFont.Dispose()
         oFont = New Font(InsatuFont, osize, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -526,6 +531,11 @@ Partial Public Class insatu
 
             End If
         End If
+
+        oFont.Dispose()
+        sf.Dispose()
+        m_brush.Dispose()
+        m_pen.Dispose()
 
     End Sub
 
