@@ -169,6 +169,7 @@ Partial Public Class insatu
             If Danper1PrChk = True Then
 
                 FontHeight = 9 'フォントの高さを表すfloat値
+                MyFont.Dispose()
                 MyFont = New System.Drawing.Font(InsatuFont, FontHeight, System.Drawing.FontStyle.Regular)
 
                 W = "＊"
@@ -576,6 +577,7 @@ Partial Public Class insatu
             If Danper2PrChk = True Then
 
                 FontHeight = 9 'フォントの高さを表すfloat値
+                MyFont.Dispose()
                 MyFont = New System.Drawing.Font(InsatuFont, FontHeight, System.Drawing.FontStyle.Regular)
 
                 Pen.Width = 0.3
@@ -589,6 +591,7 @@ Partial Public Class insatu
                 InjiTop = InjiTop + 4
 
                 W = "制震金具（壁取付タイプ）"
+                StrObj = g.MeasureString(W, MyFont, 5000, StrFormat)
 
                 InjiLeft = PLeft + 15
 
@@ -788,11 +791,16 @@ Partial Public Class insatu
 
         End If
 
+        Pen.Dispose()
+        Brush.Dispose()
+        MyFont.Dispose()
+        StrFormat.Dispose()
         Exit Sub
 
 InsEr0:
 
         FontHeight = 72 'フォントの高さを表すfloat値
+        MyFont.Dispose()
         MyFont = New System.Drawing.Font("ＭＳ ゴシック", FontHeight, System.Drawing.FontStyle.Bold)
 
         W = "Print Error"
@@ -801,6 +809,10 @@ InsEr0:
         InjiLeft = 105 - StrObj.Width / 2
         InjiY = PTop + 70 * 2 - StrObj.Height / 2
         g.DrawString(W, MyFont, System.Drawing.Brushes.Silver, InjiLeft, InjiY)
+        Pen.Dispose()
+        Brush.Dispose()
+        MyFont.Dispose()
+        StrFormat.Dispose()
 
     End Sub
 

@@ -197,6 +197,36 @@ Public Class PrintTests
         p.Close()
     End Sub
 
+    ' 壁仕様一覧５ with wall-mounted dampers alone (no joint-type block above them): the block's title
+    ' is centred on its row, midway between its two rules. The page is drawn in pixels, ten a unit,
+    ' as Mono places text by pixels under the millimetre unit.
+    <Fact>
+    Public Sub WallDamperTitleIsCentredWithoutJointDampers()
+        Dim p = Open(1)
+        Dim field = Function(n As String) GetType(insatu).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance)
+        DanperUMUchk = False : Danper2UMUchk = True : field("Danper2PrChk").SetValue(p, True)
+        p.ListBox3.Items.Clear() : p.ListBox3.Items.Add("D1;1.5;100")
+        PLeft = 20 : field("InjiTop").SetValue(p, 10.0F)
+        Dim page As New Bitmap(2100, 800)
+        Using g = Graphics.FromImage(page)
+            g.Clear(Color.White) : g.ScaleTransform(10, 10)
+            GetType(insatu).GetMethod("壁仕様一覧５", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p, {g})
+        End Using
+        Danper2UMUchk = False
+        ' The title's first character alone lies in 410 to 445; the rules reach 1970.
+        Dim rules As New List(Of Integer), ink As New List(Of Integer)
+        For y = 1 To page.Height - 1
+            If page.GetPixel(1970, y).R < 128 Then
+                If page.GetPixel(1970, y - 1).R >= 128 Then rules.Add(y)
+            ElseIf Enumerable.Range(410, 36).Any(Function(x) page.GetPixel(x, y).R < 128) Then
+                ink.Add(y)
+            End If
+        Next
+        Dim middle = (rules(0) + rules(1)) / 2
+        Assert.InRange((ink.Min() + ink.Max()) / 2, middle - 15, middle + 15)
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
