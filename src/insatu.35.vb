@@ -15,7 +15,7 @@ Partial Public Class insatu
         Dim FontPoint As Single
 
         FontPoint = 9
-        strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+        strFont = NextInsatuFont(strFont, FontPoint)
         Dim X As Single
         Dim Y As Single
 
@@ -194,7 +194,7 @@ ProcChk2:
 
         InjiTop = InjiTop + 3
         FontPoint = 10.5
-        strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+        strFont = NextInsatuFont(strFont, FontPoint)
 
         ' The title is set only for storeys 1 to 3. Any other MMkai leaves W holding whatever text
         ' it had before.
@@ -216,7 +216,7 @@ ProcChk2:
         g.DrawString(W, strFont, Brushes.Black, X, Y)
 
         FontPoint = 9
-        strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+        strFont = NextInsatuFont(strFont, FontPoint)
 
         InjiTop = InjiTop + 3
         g.DrawLine(p1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -335,14 +335,14 @@ ProcChk2:
                         ' The height note uses 6 pt and switches back to 9 pt straight after, so
                         ' the coordinates that follow are at normal size.
                         FontPoint = 6
-                        strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                        strFont = NextInsatuFont(strFont, FontPoint)
                         W = "h= " & MaxKoyaTakasa(1)
                         X = PLeft + 1
                         Y = InjiTop + (kcnt - Ku) * 3 + 0.5
 
                         g.DrawString(W, strFont, Brushes.Black, X, Y)
                         FontPoint = 9
-                        strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                        strFont = NextInsatuFont(strFont, FontPoint)
                     End If
 
                     W = Format(YukaSyuturyokuData1(kcnt, 0) / 1000, "0.0000")
@@ -366,7 +366,7 @@ ProcChk2:
                     ' For shapes other than 2 and 10, column 1 holds text, which is printed small
                     ' at the left edge in place of the coordinates. Column 0 is not printed.
                     FontPoint = 6
-                    strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                    strFont = NextInsatuFont(strFont, FontPoint)
                     ' This assigns the array element straight to the string W, so the element is
                     ' converted to text as it stands, without the /1000 scaling used for
                     ' coordinates.
@@ -402,14 +402,14 @@ ProcChk2:
                 ElseIf YukaSyuturyokuData2(kcnt, 5) = 10 Then
                     If YukaSyuturyokuData2(kcnt, 2) < 99999999 Then
                         FontPoint = 6
-                        strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                        strFont = NextInsatuFont(strFont, FontPoint)
                         W = "h= " & MaxKoyaTakasa(2)
                         X = PLeft + 1
                         Y = InjiTop + (kcnt - Ku) * 3 + 0.5
 
                         g.DrawString(W, strFont, Brushes.Black, X, Y)
                         FontPoint = 9
-                        strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                        strFont = NextInsatuFont(strFont, FontPoint)
                     End If
 
                     W = Format(YukaSyuturyokuData2(kcnt, 0) / 1000, "0.0000")
@@ -431,7 +431,7 @@ ProcChk2:
                     g.DrawString(W, strFont, Brushes.Black, X, Y)
                 Else
                     FontPoint = 6
-                    strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                    strFont = NextInsatuFont(strFont, FontPoint)
                     W = YukaSyuturyokuData2(kcnt, 1)
                     X = PLeft + 1
                     Y = InjiTop + (kcnt - Ku) * 3 + 0.5
@@ -463,14 +463,14 @@ ProcChk2:
                     g.DrawString(W, strFont, Brushes.Black, X, Y)
                 ElseIf YukaSyuturyokuData3(kcnt, 5) = 10 Then
                     FontPoint = 6
-                    strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                    strFont = NextInsatuFont(strFont, FontPoint)
                     W = "h= " & MaxKoyaTakasa(3)
                     X = PLeft + 1
                     Y = InjiTop + (kcnt - Ku) * 3 + 0.5
 
                     g.DrawString(W, strFont, Brushes.Black, X, Y)
                     FontPoint = 9
-                    strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                    strFont = NextInsatuFont(strFont, FontPoint)
 
                     W = Format(YukaSyuturyokuData3(kcnt, 0) / 1000, "0.0000")
                     W = Space(10 - Len(W)) & W
@@ -491,7 +491,7 @@ ProcChk2:
                     g.DrawString(W, strFont, Brushes.Black, X, Y)
                 Else
                     FontPoint = 6
-                    strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                    strFont = NextInsatuFont(strFont, FontPoint)
                     W = YukaSyuturyokuData3(kcnt, 1)
                     X = PLeft + 1
                     Y = InjiTop + (kcnt - Ku) * 3 + 0.5
@@ -503,7 +503,7 @@ ProcChk2:
             ' Reset to 9 pt for every row, because the non-rectangle branch above leaves the font
             ' at 6 pt.
             FontPoint = 9
-            strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+            strFont = NextInsatuFont(strFont, FontPoint)
 
             If MMkai = 1 Then
                 W = Format(YukaSyuturyokuData1(kcnt, 4), "0.0000")
@@ -1067,7 +1067,7 @@ Skip1851:
                 Ku = 0
                 For kcnt = 1 To YukaMaisu(MMkai)
                     FontPoint = 9
-                    strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                    strFont = NextInsatuFont(strFont, FontPoint)
 
                     If MMkai = 2 Then
                         If YukaSyuturyokuData2(kcnt, 9) < 2 Then
@@ -1102,7 +1102,7 @@ Skip1851:
                         ElseIf YukaSyuturyokuData2(kcnt, 5) = 10 Then
                             If YukaSyuturyokuData2(kcnt, 2) < 99999999 Then
                                 FontPoint = 6
-                                strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                                strFont = NextInsatuFont(strFont, FontPoint)
                                 W = "h= " & MaxKoyaTakasa(2)
                                 strSize = g.MeasureString(W, strFont, 5000, sf)
                                 X = PLeft + 1
@@ -1112,7 +1112,7 @@ Skip1851:
                                     g.DrawString(W, strFont, Brushes.Black, X, Y)
                                 End If
                                 FontPoint = 9
-                                strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                                strFont = NextInsatuFont(strFont, FontPoint)
                             End If
 
                             W = Format(YukaSyuturyokuData2(kcnt, 0) / 1000, "0.0000")
@@ -1138,7 +1138,7 @@ Skip1851:
                             End If
                         Else
                             FontPoint = 6
-                            strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                            strFont = NextInsatuFont(strFont, FontPoint)
                             W = YukaSyuturyokuData2(kcnt, 1)
                             strSize = g.MeasureString(W, strFont, 5000, sf)
                             X = PLeft + 1
@@ -1178,7 +1178,7 @@ Skip1851:
                             End If
                         ElseIf YukaSyuturyokuData3(kcnt, 5) = 10 Then
                             FontPoint = 6
-                            strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                            strFont = NextInsatuFont(strFont, FontPoint)
                             W = "h= " & MaxKoyaTakasa(3)
                             strSize = g.MeasureString(W, strFont, 5000, sf)
                             X = PLeft + 1
@@ -1188,7 +1188,7 @@ Skip1851:
                                 g.DrawString(W, strFont, Brushes.Black, X, Y)
                             End If
                             FontPoint = 9
-                            strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                            strFont = NextInsatuFont(strFont, FontPoint)
 
                             W = Format(YukaSyuturyokuData3(kcnt, 0) / 1000, "0.0000")
                             W = Space(10 - Len(W)) & W
@@ -1213,7 +1213,7 @@ Skip1851:
                             End If
                         Else
                             FontPoint = 6
-                            strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                            strFont = NextInsatuFont(strFont, FontPoint)
                             W = YukaSyuturyokuData3(kcnt, 1)
                             strSize = g.MeasureString(W, strFont, 5000, sf)
                             X = PLeft + 1
@@ -1225,7 +1225,7 @@ Skip1851:
                         End If
                     End If
                     FontPoint = 9
-                    strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+                    strFont = NextInsatuFont(strFont, FontPoint)
 
                     ' When YukamensekiKoryoChk is True and TairyokuKeisan is above 1, the rows are
                     ' printed as deductions. For example, an area of 4.5 prints as "-4.5000", and
@@ -2266,7 +2266,7 @@ Skip2073:
         ' right-aligned just below the frame and does not advance InjiTop.
         If KoyauraSakujoMenseki(MMkai) > 0 Then
             FontPoint = 7
-            strFont = New Font(InsatuFont, FontPoint, System.Drawing.FontStyle.Regular)
+            strFont = NextInsatuFont(strFont, FontPoint)
             W = "★上の階の小屋裏等物置を示す。"
             strSize = g.MeasureString(W, strFont, 5000, sf)
             X = PLeft + 180 - strSize.Width
@@ -2274,6 +2274,10 @@ Skip2073:
 
             g.DrawString(W, strFont, Brushes.Black, X, Y)
         End If
+        strFont.Dispose()
+        p1.Dispose()
+        Brush1.Dispose()
+        sf.Dispose()
         Exit Sub
 
 ' This is the error path. A large silver "Print Error" is drawn at a fixed position that does not
@@ -2281,6 +2285,7 @@ Skip2073:
 ' occurred.
 Label1:
         FontPoint = 72
+        If strFont IsNot Nothing Then strFont.Dispose()
         strFont = New Font("ＭＳ ゴシック", FontPoint, System.Drawing.FontStyle.Bold)
         W = "Print Error"
         strSize = g.MeasureString(W, strFont, 5000, sf)
@@ -2288,9 +2293,18 @@ Label1:
         Y = PTop + 140 - strSize.Height / 2
 
         g.DrawString(W, strFont, Brushes.Silver, X, Y)
+        strFont.Dispose()
+        p1.Dispose()
+        Brush1.Dispose()
+        sf.Dispose()
 
         Exit Sub
 
     End Sub
+
+    Private Function NextInsatuFont(ByVal oldFont As Font, ByVal size As Single) As Font
+        If oldFont IsNot Nothing Then oldFont.Dispose()
+        Return New Font(InsatuFont, size, System.Drawing.FontStyle.Regular)
+    End Function
 
 End Class
