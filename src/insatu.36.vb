@@ -79,6 +79,7 @@ Partial Public Class insatu
             W = DATEprint & "  /耐震Check5 " & VERSION & "/"
         End If
         Fsize11 = 8
+        myFont15.Dispose()
 
         ' The version line always uses a proportional face: P Gothic when the body font is ＭＳ
         ' ゴシック, otherwise P Mincho.
@@ -91,6 +92,7 @@ Partial Public Class insatu
         PY = PTop - 10
         g.DrawString(W, myFont15, Brushes.Black, PX, PY)
 
+        myFont15.Dispose()
         myFont15 = New Font(InsatuFont, Fsize11, FontStyle.Regular)
         ' Only values 0 to 5 rebuild W. Any other value leaves W holding the version text from
         ' above.
@@ -248,6 +250,7 @@ PRENT122:
         ' HeimenBairitu 1.4 selects the wide layout: the watermark is centred at x = 205 mm with
         ' doubled text, and the page number uses the wider offsets below. Every other value uses
         ' the 105 mm layout.
+        myFont15.Dispose()
         If HeimenBairitu = 1.4 Then
             ' Codes 859746225 and 759746315 are accepted on their own. 859746220 and 759746300 are
             ' accepted only when TaiShindan is 1. A page already unaccepted goes straight to the
@@ -617,6 +620,7 @@ PRENT126:
 
         ' The page number uses the body font at 10.5 pt.
         Fsize11 = 10.5
+        myFont15.Dispose()
         myFont15 = New Font(InsatuFont, Fsize11, FontStyle.Regular)
 
         If Checkページ印刷.Checked Then
@@ -679,6 +683,10 @@ PRENT126:
                 g.DrawString(W, myFont15, Brushes.Black, PX, PY)
             End If
         End If
+        myFont15.Dispose()
+        stringFormat15.Dispose()
+        myPen.Dispose()
+        stringDrawingBrush.Dispose()
     End Sub
 
 End Class
