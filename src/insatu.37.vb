@@ -154,7 +154,7 @@ ProcChkEnd2:
         g.DrawLine(pn, PLeft, InjiTop, PLeft + 181, InjiTop)
 
         Warikomi = 9
-        f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
 
         InjiTop = InjiTop + 3
         ' 階数
@@ -274,7 +274,7 @@ ProcChkEnd2:
 
 
             Warikomi = 7
-            f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+            f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
             '２
             W = "2"
             mSize = g.MeasureString(W, f, 5000, sf)
@@ -284,7 +284,7 @@ ProcChkEnd2:
 
         End If
         Warikomi = 9
-        f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
         InjiTop = InjiTop + 4
         ' 壁長[m]
         W = "m"
@@ -351,7 +351,7 @@ ProcChkEnd2:
 
         ' 壁
         Warikomi = 8
-        f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
         InjiTop = InjiTop - 1.5
         If HokoChk = True Then
             If TairyokuKeisan = 3 Then '強制入力
@@ -1423,7 +1423,7 @@ Skip1Y:
         End If
 
         Warikomi = 9
-        f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
         InjiTop = InjiTop + 3
 
         W = "合計"
@@ -1487,7 +1487,7 @@ Skip1Y:
             g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
 
             Warikomi = 7
-            f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+            f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
             '２
             W = "2"
             mSize = g.MeasureString(W, f, 5000, sf)
@@ -1507,7 +1507,7 @@ Skip1Y:
         End If
 
         Warikomi = 9
-        f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
         InjiTop = InjiTop + 4
 
         ' Ｑ　耐力
@@ -1619,16 +1619,16 @@ SkipPrintKenTotal:
         y1 = InjiTop - mSize.Height / 2
         g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
         If InsatuFont = "ＭＳ ゴシック" Then
-            f = New System.Drawing.Font("ＭＳ Ｐゴシック", Warikomi, FontStyle.Regular)
+            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐゴシック", Warikomi, FontStyle.Regular)
 
         Else
-            f = New System.Drawing.Font("ＭＳ Ｐ明朝", Warikomi, FontStyle.Regular)
+            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐ明朝", Warikomi, FontStyle.Regular)
         End If
         If MMkai = 1 Then W = Strings.Right(maincad.Label基礎仕様.Text, 1) Else W = ""
         x1 = PLeft + 40
         y1 = InjiTop - mSize.Height / 2
         g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
-        f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
 
         '接合部仕様
         W = "接合部仕様"
@@ -1637,9 +1637,9 @@ SkipPrintKenTotal:
         y1 = InjiTop - mSize.Height / 2
         g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
         If InsatuFont = "ＭＳ ゴシック" Then
-            f = New System.Drawing.Font("ＭＳ Ｐゴシック", Warikomi, FontStyle.Regular)
+            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐゴシック", Warikomi, FontStyle.Regular)
         Else
-            f = New System.Drawing.Font("ＭＳ Ｐ明朝", Warikomi, FontStyle.Regular)
+            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐ明朝", Warikomi, FontStyle.Regular)
         End If
         If WWSetugoNo(MMkai) = 1 Then W = "Ⅰ"
         If WWSetugoNo(MMkai) = 2 Then W = "Ⅱ"
@@ -1648,7 +1648,7 @@ SkipPrintKenTotal:
         x1 = PLeft + 130
         y1 = InjiTop - mSize.Height / 2
         g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
-        f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
 
 
         InjiTop = InjiTop + 3
@@ -1681,19 +1681,21 @@ SkipPrintLine:
 
         End If
 
+        f.Dispose() : pn.Dispose() : brB.Dispose()
         Exit Sub
 
 
 PError:
 
         Warikomi = 72
-        f = New System.Drawing.Font("ＭＳ ゴシック", Warikomi, FontStyle.Bold)
+        f.Dispose() : f = New System.Drawing.Font("ＭＳ ゴシック", Warikomi, FontStyle.Bold)
 
         W = "Print Error"
         mSize = g.MeasureString(W, f, 5000, sf)
         x1 = 105 - mSize.Width / 2
         y1 = PTop + 140 - mSize.Height / 2
         g.DrawString(W, f, System.Drawing.Brushes.Silver, x1, y1)
+        f.Dispose() : pn.Dispose() : brB.Dispose()
 
     End Sub
 End Class
