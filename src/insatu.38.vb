@@ -68,12 +68,14 @@ Partial Public Class insatu
         Fontsize = 8
         ' The version line uses the proportional Gothic font when InsatuFont is MS Gothic, and
         ' proportional Mincho otherwise.
+        Font.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             Font = New Font("ＭＳ Ｐゴシック", Fontsize, System.Drawing.FontStyle.Regular)
         Else
             Font = New Font("ＭＳ Ｐ明朝", Fontsize, System.Drawing.FontStyle.Regular)
         End If
         g.DrawString(W, Font, Brushes.Black, PLeft, PTop - 10)
+        Font.Dispose()
         Font = New Font(InsatuFont, Fontsize, System.Drawing.FontStyle.Regular)
         If SindanNaiyoChk = 0 Then
             W = "診断申込者：" & EhimeSyosiki(3) & "様"
@@ -331,6 +333,7 @@ psys_label4:
                     ' centred on its x and y. For example, a measured width of 180 mm gives TateX
                     ' = 205 - 90 = 115.
                     Fontsize = 72
+                    Font.Dispose()
                     Font = New Font("ＭＳ ゴシック", Fontsize, System.Drawing.FontStyle.Bold)
                     W = "体験版　　　体験版"
                     size = g.MeasureString(W, Font, 5000, sf)
@@ -370,6 +373,7 @@ psys_label4:
                 ' PTypeChk is not an accepted code, so the watermark is drawn without checking
                 ' again.
                 Fontsize = 72
+                Font.Dispose()
                 Font = New Font("ＭＳ ゴシック", Fontsize, System.Drawing.FontStyle.Bold)
                 W = "体験版　　　体験版"
                 size = g.MeasureString(W, Font, 5000, sf)
@@ -511,6 +515,7 @@ psys_label6:
             If PTypeChk = 859746225 Or PTypeChk = 759746315 Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
             Else
                 Fontsize = 72
+                Font.Dispose()
                 Font = New Font("ＭＳ ゴシック", Fontsize, System.Drawing.FontStyle.Bold)
                 W = "体験版"
                 size = g.MeasureString(W, Font, 5000, sf)
@@ -545,6 +550,7 @@ psys_label6:
         Else
             ' PTypeChk is not an accepted code, so the watermark is drawn without checking again.
             Fontsize = 72
+            Font.Dispose()
             Font = New Font("ＭＳ ゴシック", Fontsize, System.Drawing.FontStyle.Bold)
             W = "体験版"
             size = g.MeasureString(W, Font, 5000, sf)
@@ -579,6 +585,7 @@ psys_label6:
         End If
 
         Fontsize = 10.5
+        Font.Dispose()
         Font = New Font(InsatuFont, Fontsize, System.Drawing.FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' A page that starts the plan drawings continues from the recorded page count. It is
@@ -634,6 +641,10 @@ psys_label6:
                 g.DrawString(W, Font, Brushes.Black, TateX, YokoY)
             End If
         End If
+        Font.Dispose()
+        sf.Dispose()
+        MyPen.Dispose()
+        MyBrush.Dispose()
 
     End Sub
 End Class
