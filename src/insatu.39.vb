@@ -188,6 +188,7 @@ PrcChk2:
         ' bottom of the section.
         WW1 = 0
         Fsiz = 9
+        Fcpy9.Dispose()
         Fcpy9 = New Font(InsatuFont, Fsiz, FontStyle.Regular)   '印刷ﾌｫﾝﾄ
 
 
@@ -482,6 +483,7 @@ PrcChk2:
         ' Rows use an 8-point font and the totals go back to 9 points. The font is replaced each
         ' time rather than resized.
         Fsiz = 8
+        Fcpy9.Dispose()
         Fcpy9 = New Font(InsatuFont, Fsiz, FontStyle.Regular)   '印刷ﾌｫﾝﾄ
 
         ' Rows are drawn from their top edge, not centred. The 1.5 pull-back puts the first row's
@@ -2795,6 +2797,7 @@ PrcChk2:
             End If
 
             Fsiz = 9
+            Fcpy9.Dispose()
             Fcpy9 = New Font(InsatuFont, Fsiz, FontStyle.Regular)   '印刷ﾌｫﾝﾄ
             InjiTop = InjiTop + 3
             W = "合計"
@@ -2879,6 +2882,7 @@ PrcChk2:
 
             ' The specification texts use the proportional variant. ＭＳ ゴシック maps to ＭＳ Ｐゴシック, and
             ' any other print font maps to ＭＳ Ｐ明朝.
+            Fcpy9.Dispose()
             If InsatuFont = "ＭＳ ゴシック" Then
                 Fcpy9 = New Font("ＭＳ Ｐゴシック", Fsiz, FontStyle.Regular)   '印刷ﾌｫﾝﾄ
             Else
@@ -2898,6 +2902,7 @@ PrcChk2:
 
             ' The fixed-pitch print font is restored for the heading, then swapped again for the
             ' joint text.
+            Fcpy9.Dispose()
             Fcpy9 = New Font(InsatuFont, Fsiz, FontStyle.Regular)   '印刷ﾌｫﾝﾄ
             W = "接合部仕様"
             canvasSizeF = g.MeasureString(W, Fcpy9, 5000, ofmt)
@@ -2905,6 +2910,7 @@ PrcChk2:
             bTy = InjiTop - (canvasSizeF.Height / 2.0F)
             g.DrawString(W, Fcpy9, Brushes.Black, bTx, bTy)
 
+            Fcpy9.Dispose()
             If InsatuFont = "ＭＳ ゴシック" Then
                 Fcpy9 = New Font("ＭＳ Ｐゴシック", Fsiz, FontStyle.Regular)   '印刷ﾌｫﾝﾄ
             Else
@@ -2931,6 +2937,7 @@ PrcChk2:
 
             ' The normal font is restored so the footnote and later sections start from
             ' InsatuFont.
+            Fcpy9.Dispose()
             Fcpy9 = New Font(InsatuFont, Fsiz, FontStyle.Regular)   '印刷ﾌｫﾝﾄ
 
             InjiTop = InjiTop + 3
@@ -2966,6 +2973,7 @@ PrcChk2:
         If KaikoKijunTairyokuChk = 1 And WW1 = 1 Then
             InjiTop = InjiTop + 3
             Fsiz = 8
+            Fcpy9.Dispose()
             Fcpy9 = New Font(InsatuFont, Fsiz, FontStyle.Regular)   '印刷ﾌｫﾝﾄ
             W = "※有開口耐力壁は、開口係数を考慮した（）内数値で、接合係数・劣化係数を算定する。"
             ' The wider 6000 layout limit keeps this long line from wrapping. It is right-aligned
@@ -2975,15 +2983,17 @@ PrcChk2:
             bTy = InjiTop - (canvasSizeF.Height / 2.0F)
             g.DrawString(W, Fcpy9, Brushes.Black, bTx, bTy)
             Fsiz = 9
+            Fcpy9.Dispose()
             Fcpy9 = New Font(InsatuFont, Fsiz, FontStyle.Regular)   '印刷ﾌｫﾝﾄ
         End If
 
         ' Leaving here keeps the normal path out of the error handler below.
-        Exit Sub
+        GoTo PrnEnd
 Err_Renamed:
         ' The error stamp uses a fixed 72-point bold font in silver, so it shows over any partly
         ' printed table.
         Fsiz = 72
+        Fcpy9.Dispose()
         Fcpy9 = New Font("ＭＳ ゴシック", Fsiz, FontStyle.Bold)   '印刷ﾌｫﾝﾄ
         W = "Print Error"
         ' 文字列の幅を取得します。
@@ -2994,5 +3004,9 @@ Err_Renamed:
         bTy = PTop + 140 - (canvasSizeF.Height / 2.0F)
         g.DrawString(W, Fcpy9, Brushes.Silver, bTx, bTy)
 
+PrnEnd:
+        Fcpy9.Dispose()
+        ipen.Dispose()
+        fbru.Dispose()
     End Sub
 End Class
