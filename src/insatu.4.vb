@@ -99,6 +99,7 @@ Partial Public Class insatu
 
         '日付
         fs = 8
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fs, FontStyle.Regular)
         strPrn = DATEprint
         strSize = g.MeasureString(strPrn, fnt, 5000, sf)
@@ -108,6 +109,7 @@ Partial Public Class insatu
         g.DrawString(strPrn, fnt, Brushes.Black, LinX, LinY)
 
         fs = 10.5
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fs, FontStyle.Regular)
         strPrn = "2012年改訂版　木造住宅の耐震診断と補強方法"
         strSize = g.MeasureString(strPrn, fnt, 5000, sf)
@@ -118,10 +120,12 @@ Partial Public Class insatu
         g.DrawString(strPrn, fnt, Brushes.Black, LinX, LinY)
 
         fs = 20
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fs, FontStyle.Regular)
         ' The 20 pt font is replaced with 14 pt for this longer title.
         If HokokusyoBango = 3 Then
             fs = 14
+            fnt.Dispose()
             fnt = New Font(InsatuFont, fs, FontStyle.Regular)
             strPrn = "仙台市戸建木造住宅耐震診断支援事業"
         Else
@@ -138,6 +142,7 @@ Partial Public Class insatu
         g.DrawString(strPrn, fnt, Brushes.Black, LinX, LinY)
 
         fs = 10.5
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fs, FontStyle.Regular)
         ' The string is cleared so that other report numbers print only the construction method. A
         ' method code other than 1 to 3 leaves this line empty or holding only the prefix.
@@ -186,6 +191,7 @@ Partial Public Class insatu
         End If
 
         fs = 14
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fs, FontStyle.Regular)
         strSize = g.MeasureString(strPrn, fnt, 5000, sf)
         LinX = PLeft + (180 - strSize.Width) / 2
@@ -195,6 +201,7 @@ Partial Public Class insatu
 PrINT:
         '申込者
         fs = 10.5
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fs, FontStyle.Regular)
         strPrn = "診断申込者"
         strSize = g.MeasureString(strPrn, fnt, 5000, sf)
@@ -203,6 +210,7 @@ PrINT:
         g.DrawString(strPrn, fnt, Brushes.Black, LinX, LinY)
 
         fs = 12
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fs, FontStyle.Regular)
 
         ' Names under 13 characters get 様 at a fixed column. Longer ones would run into that
@@ -240,6 +248,7 @@ PrINT:
 
         '報告日
         fs = 10.5
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fs, FontStyle.Regular)
         strPrn = "報告年月日"
         strSize = g.MeasureString(strPrn, fnt, 5000, sf)
@@ -356,10 +365,11 @@ PrINT:
 
         '事務所印刷
         fs = 10.5
+        fnt.Dispose()
         fnt = New Font(InsatuFont, fs, FontStyle.Regular)
-        ' Rows are placed at PTop + InjiTop, and InjiTop already includes PTop. For example, PTop
-        ' 10 puts the first present row at 10 + (10 + 194 + 6) = 220 mm.
-        InjiTop = PTop + 194
+        ' Rows are placed at PTop + InjiTop, so InjiTop holds only the offset below PTop. For
+        ' example, PTop 10 puts the first present row at 10 + (194 + 6) = 210 mm.
+        InjiTop = 194
         If Komoku(1) <> "" Then '郵便番号
             ' Each field that is present moves down 6 mm. Empty fields take no space, so the
             ' remaining rows close up.
@@ -484,10 +494,14 @@ PrINT:
             g.DrawString(strPrn, fnt, Brushes.Black, LinX, LinY)
         End If
 
+        fnt.Dispose()
+        pn.Dispose()
+        sf.Dispose()
         Exit Sub
 
 PrintError:
         fs = 72
+        If fnt IsNot Nothing Then fnt.Dispose()
         fnt = New Font("ＭＳ ゴシック", fs, FontStyle.Bold)
         strPrn = "Print Error"
         strSize = g.MeasureString(strPrn, fnt, 5000, sf)
@@ -496,6 +510,9 @@ PrintError:
         LinX = (105) - (strSize.Width / 2)
         LinY = PTop + 140 - (strSize.Height / 2)
         g.DrawString(strPrn, fnt, Brushes.Silver, LinX, LinY)
+        fnt.Dispose()
+        If pn IsNot Nothing Then pn.Dispose()
+        If sf IsNot Nothing Then sf.Dispose()
 
     End Sub
 End Class

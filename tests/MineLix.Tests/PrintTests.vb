@@ -227,6 +227,27 @@ Public Class PrintTests
         p.Close()
     End Sub
 
+    ' 表紙 with the office's 氏名 alone: its row, the office block's first, lies 200 mm below the top
+    ' margin (the preview draws the page's text as if its millimetres were pixels), not a margin lower.
+    <Fact>
+    Public Sub CoverOfficeBlockSitsBelowTheTopMargin()
+        Dim p = Open(1)
+        Dim dated = p.Check日付印刷.Checked
+        p.Check日付印刷.Checked = False
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check表紙 : Next
+        Dim blank = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap)
+        Komoku(4) = "氏名"
+        Dim named = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap), top = -1
+        Komoku(4) = "" : p.Check日付印刷.Checked = dated
+        For y = named.Height - 1 To 0 Step -1
+            For x = 0 To named.Width - 1
+                If blank.GetPixel(x, y) <> named.GetPixel(x, y) Then top = y : Exit For
+            Next
+        Next
+        Assert.InRange(top, CInt(PTop) + 200 - 1, CInt(PTop) + 200 + 4)
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
