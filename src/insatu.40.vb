@@ -62,13 +62,13 @@ Partial Public Class insatu
         ' The version line uses the proportional face that matches the chosen print face. Gothic
         ' pairs with P gothic, and any other face gets P mincho.
         If InsatuFont = "ＭＳ ゴシック" Then
-            Wf33 = New Font("ＭＳ Ｐゴシック", ft33, FontStyle.Regular)
+            Wf33.Dispose() : Wf33 = New Font("ＭＳ Ｐゴシック", ft33, FontStyle.Regular)
         Else
-            Wf33 = New Font("ＭＳ Ｐ明朝", ft33, FontStyle.Regular)
+            Wf33.Dispose() : Wf33 = New Font("ＭＳ Ｐ明朝", ft33, FontStyle.Regular)
         End If
         g.DrawString(W, Wf33, Brushes.Black, CSng(PLeft), CSng(PTop - 10))
 
-        Wf33 = New Font(InsatuFont, ft33, FontStyle.Regular)
+        Wf33.Dispose() : Wf33 = New Font(InsatuFont, ft33, FontStyle.Regular)
 
         ' SindanNaiyoChk 0 prints the name only. Values 1 to 5 append the diagnosis stage.
         If SindanNaiyoChk = 0 Then
@@ -348,7 +348,7 @@ JumpProc4:
                     GoTo Jump2304
                 Else
 
-                    Wf33 = New Font("ＭＳ ゴシック", 72, FontStyle.Bold)
+                    Wf33.Dispose() : Wf33 = New Font("ＭＳ ゴシック", 72, FontStyle.Bold)
                     W = "体験版　　　体験版"
                     Dim rec33 As SizeF
                     ' A layout width of 5000 keeps the text on one line. The left edge is 205
@@ -389,7 +389,7 @@ JumpProc4:
 
                 End If
             Else
-                Wf33 = New Font("ＭＳ ゴシック", 72, FontStyle.Bold)
+                Wf33.Dispose() : Wf33 = New Font("ＭＳ ゴシック", 72, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 Dim rec33 As SizeF
                 rec33 = g.MeasureString(W, Wf33, 5000, sf33)
@@ -538,7 +538,7 @@ JumpProc6:
                     GoTo Jump2304
                 Else
 
-                    Wf33 = New Font("ＭＳ ゴシック", 72, FontStyle.Bold)
+                    Wf33.Dispose() : Wf33 = New Font("ＭＳ ゴシック", 72, FontStyle.Bold)
                     W = "体験版"
                     Dim rec33 As SizeF
                     rec33 = g.MeasureString(W, Wf33, 5000, sf33)
@@ -570,7 +570,7 @@ JumpProc6:
 
                 End If
             Else
-                Wf33 = New Font("ＭＳ ゴシック", 72, FontStyle.Bold)
+                Wf33.Dispose() : Wf33 = New Font("ＭＳ ゴシック", 72, FontStyle.Bold)
                 W = "体験版"
                 Dim rec33 As SizeF
                 rec33 = g.MeasureString(W, Wf33, 5000, sf33)
@@ -606,7 +606,7 @@ JumpProc6:
 
 Jump2304:
 
-        Wf33 = New Font(InsatuFont, 10.5, FontStyle.Regular)
+        Wf33.Dispose() : Wf33 = New Font(InsatuFont, 10.5, FontStyle.Regular)
 
         ' With page numbers off, the method returns before PrintMaisu is advanced, so the counter
         ' is left unchanged.
@@ -642,6 +642,7 @@ Jump2304:
                 End If
             End If
         Else
+            Wf33.Dispose() : sf33.Dispose() : myPen33.Dispose() : myBrush33.Dispose()
             Exit Sub
         End If
         ' The counter advances once for every page number that is drawn.
@@ -670,6 +671,7 @@ Jump2304:
             End If
             g.DrawString(W, Wf33, Brushes.Black, ft33, CSng(PTop - 10))
         End If
+        Wf33.Dispose() : sf33.Dispose() : myPen33.Dispose() : myBrush33.Dispose()
 
     End Sub
 
