@@ -145,6 +145,7 @@ Partial Public Class insatu
         End If
 
         fontHight = 9
+        INJI_FONT.Dispose()
         INJI_FONT = New Font(InsatuFont, fontHight, FontStyle.Regular)
 
         InjiTop = InjiTop + 5
@@ -270,6 +271,7 @@ Partial Public Class insatu
         End If
 
         fontHight = 7
+        INJI_FONT.Dispose()
         INJI_FONT = New Font(InsatuFont, fontHight, FontStyle.Regular)
         W = "2"
         fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
@@ -277,6 +279,7 @@ Partial Public Class insatu
         Yy2 = InjiTop - (fontSize1.Height)
         g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
         fontHight = 9
+        INJI_FONT.Dispose()
         INJI_FONT = New Font(InsatuFont, fontHight, FontStyle.Regular)
         InjiTop = InjiTop + 4
         W = "m"
@@ -334,6 +337,7 @@ Partial Public Class insatu
         End If
 
         fontHight = 8
+        INJI_FONT.Dispose()
         INJI_FONT = New Font(InsatuFont, fontHight, FontStyle.Regular)
         InjiTop = InjiTop - 1.5
 
@@ -1854,6 +1858,7 @@ NEXT_NO1:
             End If
 
             fontHight = 9
+            INJI_FONT.Dispose()
             INJI_FONT = New Font(InsatuFont, fontHight, FontStyle.Regular)
             InjiTop = InjiTop + 3
 
@@ -1902,6 +1907,7 @@ NEXT_NO1:
             g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
             fontHight = 7
+            INJI_FONT.Dispose()
             INJI_FONT = New Font(InsatuFont, fontHight, FontStyle.Regular)
             W = "2"
             fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
@@ -1909,6 +1915,7 @@ NEXT_NO1:
             Yy2 = InjiTop - (fontSize1.Height)
             g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
             fontHight = 9
+            INJI_FONT.Dispose()
             INJI_FONT = New Font(InsatuFont, fontHight, FontStyle.Regular)
 
             InjiTop = InjiTop + 4
@@ -1981,16 +1988,26 @@ NEXT_NO1:
             g.DrawLine(pen1, PLeft, InjiWW3, PLeft + 181, InjiWW3)
         End If
         '---------------------------------------------------------
+        印刷資源解放(INJI_FONT, pen1, Brush, stdFmt)
         Exit Sub
 
 Print_ERR:
         fontHight = 72
+        INJI_FONT.Dispose()
         INJI_FONT = New Font("ＭＳ ゴシック", fontHight, FontStyle.Bold)
         W = "Print Error"
         fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
         Xx1 = 105 - (fontSize1.Width / 2)
         Yy2 = PTop + 140 - (fontSize1.Height / 2)
         g.DrawString(W, INJI_FONT, Brushes.Silver, Xx1, Yy2)
+        印刷資源解放(INJI_FONT, pen1, Brush, stdFmt)
+    End Sub
+
+    Private Sub 印刷資源解放(ByVal f As Font, ByVal p As Pen, ByVal b As SolidBrush, ByVal sf As StringFormat)
+        f.Dispose()
+        p.Dispose()
+        b.Dispose()
+        sf.Dispose()
     End Sub
 #End Region
 #End Region
