@@ -63,6 +63,7 @@ PR00:
         End If
 
         FontHeight = 8
+        newFont.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             newFont = New Font("ＭＳ Ｐゴシック", FontHeight, FontStyle.Regular)
         Else
@@ -73,6 +74,7 @@ PR00:
         y1 = PTop - 10
         g.DrawString(W, newFont, Brushes.Black, x1, y1)
 
+        newFont.Dispose()
         newFont = New Font(InsatuFont, FontHeight, FontStyle.Regular)
 
         If SindanNaiyoChk = 0 Then
@@ -326,6 +328,7 @@ PR00:
                     TaiShindan = 1) Then                '電算版または精密版または簡易版フォルダ内実行プログラム
                 Else
                     FontHeight = 72
+                    newFont.Dispose()
                     newFont = New Font("ＭＳ ゴシック", FontHeight, FontStyle.Bold)
                     W = "体験版　　　体験版"
                     Charsize = g.MeasureString(W, newFont, 5000, sf)
@@ -363,6 +366,7 @@ PR00:
                 End If
             Else
                 FontHeight = 72
+                newFont.Dispose()
                 newFont = New Font("ＭＳ ゴシック", FontHeight, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 Charsize = g.MeasureString(W, newFont, 5000, sf)
@@ -516,6 +520,7 @@ PR00:
                     TaiShindan = 1) Then                '電算版または精密版または簡易版フォルダ内実行プログラム
                 Else
                     FontHeight = 72
+                    newFont.Dispose()
                     newFont = New Font("ＭＳ ゴシック", FontHeight, FontStyle.Bold)
                     W = "体験版"
                     Charsize = g.MeasureString(W, newFont, 5000, sf)
@@ -553,6 +558,7 @@ PR00:
                 End If
             Else
                 FontHeight = 72
+                newFont.Dispose()
                 newFont = New Font("ＭＳ ゴシック", FontHeight, FontStyle.Bold)
                 W = "体験版"
                 Charsize = g.MeasureString(W, newFont, 5000, sf)
@@ -594,6 +600,7 @@ PR00:
         '       フッダー 頁
         '--------------------------------------------------
         FontHeight = 10.5
+        newFont.Dispose()
         newFont = New Font(InsatuFont, FontHeight, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             If (INSATUNO = 31 And Check平面図.Checked = True And (PageKiroku(5) + 1) > 0 And (PageKiroku(5) + 1) > PrintMaisu) Then
@@ -636,5 +643,8 @@ PR00:
             End If
         End If
 
+        newFont.Dispose()
+        Pen.Dispose()
+        SolidBrush.Dispose()
     End Sub
 End Class
