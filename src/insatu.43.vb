@@ -192,6 +192,7 @@ ProcChk2End:
             g.DrawLine(P1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             TextWidth = 12
+            Font11.Dispose()
             Font11 = New Font(InsatuFont, TextWidth, FontStyle.Regular)
 
             W = "□　剛性率の算定　□"
@@ -215,6 +216,7 @@ ProcChk2End:
             g.FillRectangle(B1, NN(1), NN(2), NN(3), NN(4))
             g.DrawLine(P1, PLeft, InjiTop, PLeft + 180, InjiTop)
             TextWidth = 16
+            Font11.Dispose()
             Font11 = New Font(InsatuFont, TextWidth, FontStyle.Regular)
 
             W = "剛 性 率 の 算 定"
@@ -237,6 +239,7 @@ ProcChk2End:
         End If
 
         TextWidth = 9
+        Font11.Dispose()
         Font11 = New Font(InsatuFont, TextWidth, FontStyle.Regular)
         P1.Width = 0.3
         InjiTop = InjiTop + 5
@@ -981,6 +984,7 @@ ProcChk2End:
         ' right.
         g.DrawLine(P1, PLeft + 45, InjiWW1, PLeft + 45, InjiTop)
 
+        ReleaseDrawingObjects(Font11, P1, B1, SF)
         Exit Sub
 
 ' The error banner is placed from the page origin, centred on x = 105 mm and y = PTop + 140 mm,
@@ -988,13 +992,21 @@ ProcChk2End:
 ' error.
 ErrHandler:
         TextWidth = 72
+        Font11.Dispose()
         Font11 = New Font("ＭＳ ゴシック", TextWidth, FontStyle.Bold)
         W = "Print Error"
         HW = g.MeasureString(W, Font11, 5000, SF)
         S_X = 105 - HW.Width / 2
         S_Y = PTop + 140 - HW.Height / 2
         g.DrawString(W, Font11, Brushes.Silver, S_X, S_Y)
+        ReleaseDrawingObjects(Font11, P1, B1, SF)
 
+    End Sub
+
+    Private Shared Sub ReleaseDrawingObjects(ByVal ParamArray items() As IDisposable)
+        For Each item As IDisposable In items
+            If item IsNot Nothing Then item.Dispose()
+        Next
     End Sub
 
 End Class
