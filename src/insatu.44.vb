@@ -46,6 +46,7 @@ Partial Public Class insatu
         End If
 
         PrintFont = 8
+        f.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             f = New Font("ＭＳ Ｐゴシック", PrintFont, FontStyle.Regular)
         Else
@@ -55,6 +56,7 @@ Partial Public Class insatu
         py = PTop - 10
         g.DrawString(W, f, Brushes.Black, px, py)
 
+        f.Dispose()
         f = New Font(InsatuFont, PrintFont, FontStyle.Regular)
         If SindanNaiyoChk = 0 Then
             W = "診断申込者：" + EhimeSyosiki(3) + "様"
@@ -307,6 +309,7 @@ Partial Public Class insatu
                 '5個  40         -50=-10  90-50=40   140-50=90    190-50=140    240-50=190
 
                 PrintFont = 72
+                f.Dispose()
                 f = New Font("ＭＳ ゴシック", PrintFont, FontStyle.Bold)
                 W = "体験版" + "　　　" + "体験版"
                 sizef = g.MeasureString(W, f, 5000, sf)
@@ -452,6 +455,7 @@ Partial Public Class insatu
 
             If PTypeChk = 859746225 Or PTypeChk = 759746315 Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
             Else
+                f.Dispose()
                 PrintFont = 72 : f = New Font("ＭＳ ゴシック", PrintFont, FontStyle.Bold)
                 W = "体験版"
                 sizef = g.MeasureString(W, f, 5000, sf)
@@ -483,6 +487,7 @@ Partial Public Class insatu
                 PrintkakuninChk1 = 98 ''すべて
             End If
         Else
+            f.Dispose()
             PrintFont = 72 : f = New Font("ＭＳ ゴシック", PrintFont, FontStyle.Bold)
             W = "体験版"
             sizef = g.MeasureString(W, f, 5000, sf)
@@ -515,6 +520,7 @@ Partial Public Class insatu
         End If
 
         PrintFont = 10.5
+        f.Dispose()
         f = New Font(InsatuFont, PrintFont, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             If INSATUNO = 31 And Check平面図.Checked = True And PageKiroku(5) + 1 > 0 And PageKiroku(5) + 1 > PrintMaisu Then
@@ -558,5 +564,8 @@ Partial Public Class insatu
             End If
         End If
 
+        f.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
     End Sub
 End Class
