@@ -151,6 +151,7 @@ Partial Public Class insatu
         InjiWW1 = InjiTop
         g.DrawLine(aPen1, PLeft, InjiTop, PLeft + 181, InjiTop)
         FontSave = 9
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSave, FontStyle.Regular)
         '
         InjiTop += 3
@@ -322,6 +323,7 @@ Partial Public Class insatu
         Y1 = InjiTop - WW3.Height - 1.5
         g.DrawString(W, myFont, Brushes.Black, X1, Y1)
         FontSave = 7
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSave, FontStyle.Regular)
         W = "2"
         WW3 = g.MeasureString(W, myFont, 5000, stf)
@@ -333,6 +335,7 @@ Partial Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, X1, Y1)
         ' The font returns to 9 points, which the following rows depend on.
         FontSave = 9
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontSave, FontStyle.Regular)
         ' The torsional rigidity is printed as stored, with no division by 1000 and no unit.
         W = Format(SumKabeNejiriXK(MMkai) + SumKabeNejiriYK(MMkai), "0.000")
@@ -470,10 +473,14 @@ Partial Public Class insatu
         g.DrawLine(aPen1, PLeft, InjiTop, PLeft + 181, InjiTop)
         g.DrawLine(aPen1, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(aPen1, PLeft + 181, InjiWW1, PLeft + 181, InjiTop)
+        myFont.Dispose()
+        aPen1.Dispose()
+        DBrush.Dispose()
         ' Exit Sub keeps a normal run from falling into the error handler.
         Exit Sub
 ERR_Insatu:
         FontSave = 72
+        myFont.Dispose()
         ' The error mark uses a fixed font name, not InsatuFont.
         myFont = New Font("ＭＳ ゴシック", FontSave, FontStyle.Bold)
         W = "Print Error"
@@ -483,5 +490,8 @@ ERR_Insatu:
         X1 = 105 - WW3.Width / 2
         Y1 = PTop + 140 - WW3.Height / 2
         g.DrawString(W, myFont, Brushes.Silver, X1, Y1)
+        myFont.Dispose()
+        aPen1.Dispose()
+        DBrush.Dispose()
     End Sub
 End Class
