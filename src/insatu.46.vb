@@ -72,6 +72,7 @@ Partial Public Class insatu
         End If
 
         mysize1 = 8
+        myFont.Dispose()
         ' Any InsatuFont other than "ＭＳ ゴシック" gets the proportional Mincho face.
         If InsatuFont = "ＭＳ ゴシック" Then
             myFont = New Font("ＭＳ Ｐゴシック", mysize1, FontStyle.Regular)
@@ -83,6 +84,7 @@ Partial Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, TIP_LEFT, TIP_TOP)
 
         ' mysize1 is still 8, so the applicant line uses InsatuFont at 8 points.
+        myFont.Dispose()
         myFont = New Font(InsatuFont, mysize1, FontStyle.Regular)
         '2012-01-20
         If SindanNaiyoChk = 0 Then
@@ -360,6 +362,7 @@ PTypeChkJump4:
                     ' x = 205 mm for this page width. For example, a measured width of 180 mm
                     ' gives a left edge of 115 mm.
                     mysize1 = 72
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", mysize1, FontStyle.Bold)
                     W = "体験版" & "　　　" & "体験版"
                     ' With a layout width of 5000 mm, the 72-point text is measured on one line
@@ -399,6 +402,7 @@ PTypeChkJump4:
                 End If
             Else
                 mysize1 = 72
+                myFont.Dispose()
                 myFont = New Font("ＭＳ ゴシック", mysize1, FontStyle.Bold)
                 W = "体験版" & "　　　" & "体験版"
                 TIP_SIZE = g.MeasureString(W, myFont, 5000, sf)
@@ -542,6 +546,7 @@ PTypeChkJump6:
                 If PTypeChk = 859746225 Or PTypeChk = 759746315 Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
                 Else
                     mysize1 = 72
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", mysize1, FontStyle.Bold)
                     W = "体験版"
                     TIP_SIZE = g.MeasureString(W, myFont, 5000, sf)
@@ -577,6 +582,7 @@ PTypeChkJump6:
                 End If
             Else
                 mysize1 = 72
+                myFont.Dispose()
                 myFont = New Font("ＭＳ ゴシック", mysize1, FontStyle.Bold)
                 W = "体験版"
                 TIP_SIZE = g.MeasureString(W, myFont, 5000, sf)
@@ -612,6 +618,7 @@ PTypeChkJump6:
 
         '平面図文字
         mysize1 = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, mysize1, FontStyle.Regular)
         '頁
         If Checkページ印刷.Checked = True Then
@@ -671,5 +678,8 @@ PTypeChkJump6:
                 g.DrawString(W, myFont, Brushes.Black, TIP_LEFT, TIP_TOP)
             End If
         End If
+        myFont.Dispose()
+        Pen.Dispose()
+        SolidBrush.Dispose()
     End Sub
 End Class
