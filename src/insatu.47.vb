@@ -172,6 +172,7 @@ Partial Public Class insatu
         ' early also skips the vertical frame sides drawn at the end.
         If PTypeChk <> 859746225 And PTypeChk <> 759746315 And (Siyoban5 = "" Or PrintkakuninChk2 <> 35) Then Exit Sub
         f = 9
+        font.Dispose()
         font = New Font(InsatuFont, f, FontStyle.Regular)
         InjiTop = InjiTop + 3
         If HokoChk Then
@@ -327,6 +328,7 @@ Partial Public Class insatu
         ' A 7 pt "2" is drawn as the superscript of each squared term. The size goes back to 9 pt
         ' right after.
         f = 7
+        font.Dispose()
         font = New Font(InsatuFont, f, FontStyle.Regular)
 
         W = "2"
@@ -338,6 +340,7 @@ Partial Public Class insatu
         ba = InjiTop - sz.Height
         g.DrawString(W, font, Brushes.Black, bf, ba)
         f = 9
+        font.Dispose()
         font = New Font(InsatuFont, f, FontStyle.Regular)
         ' Kr is printed without dividing by 1000 and without a unit.
         W = Format(SumKabeNejiriX(MMkai) + SumKabeNejiriY(MMkai), "0.000")
@@ -441,17 +444,20 @@ Partial Public Class insatu
         g.DrawLine(p, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(p, PLeft + 181, InjiWW1, PLeft + 181, InjiTop)
 
+        p.Dispose() : b.Dispose() : font.Dispose() : sf.Dispose()
         Exit Sub
 
 Proc_Err2:
         f = 72
         ' The error text uses a fixed font and is centred at x = 105 and y = PTop + 140,
         ' independent of PLeft and InjiTop.
+        font.Dispose()
         font = New Font("ＭＳ ゴシック", f, FontStyle.Bold)
         W = "Print Error"
         sz = g.MeasureString(W, font, 5000, sf)
         bf = 105 - (sz.Width / 2)
         ba = PTop + 140 - (sz.Height / 2)
         g.DrawString(W, font, Brushes.Silver, bf, ba)
+        p.Dispose() : b.Dispose() : font.Dispose() : sf.Dispose()
     End Sub
 End Class
