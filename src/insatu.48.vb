@@ -33,6 +33,7 @@ Partial Public Class insatu
             End If
         End If
         wFontSize = 9
+        myFont.Dispose()
         myFont = New Font(InsatuFont, wFontSize, FontStyle.Regular)
         P.Width = 0.3
         InjiTop = InjiTop + 5
@@ -1266,6 +1267,9 @@ skip1:
         g.DrawLine(P, PLeft, InjiTop, PLeft + 181, InjiTop)
         g.DrawLine(P, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(P, PLeft + 181, InjiWW1, PLeft + 181, InjiTop)
+        P.Dispose()
+        gBrush.Dispose()
+        myFont.Dispose()
         If (PTypeChk = 859746225 Or PTypeChk = 759746315) Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
             Exit Sub
         Else
@@ -1283,6 +1287,7 @@ Err008:
         '##### 印字エラー処理 #####
         '########################
         wFontSize = 72
+        myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", wFontSize, FontStyle.Bold)
         W = "Print Error"
         wSZ = g.MeasureString(W, myFont, 5000, wSFormat)
@@ -1291,5 +1296,8 @@ Err008:
         wL = 105 - wSZ.Width / 2
         wT = PTop + 140 - (wSZ.Height / 2)
         g.DrawString(W, myFont, Brushes.Silver, wL, wT)
+        P.Dispose()
+        gBrush.Dispose()
+        myFont.Dispose()
     End Sub
 End Class
