@@ -35,6 +35,7 @@ Partial Public Class insatu
             Exit Sub
         End If
 
+        myfont.Dispose()
         myFontSize = 9 ''引数を代入
         myfont = New Font(InsatuFont, myFontSize, FontStyle.Regular) '文字フォントサイズの取得    
         myPen.Width = 0.3
@@ -1658,12 +1659,13 @@ Pinto3:
         g.DrawLine(myPen, PLeft, InjiWW1, PLeft, InjiTop)
         g.DrawLine(myPen, PLeft + 181, InjiWW1, PLeft + 181, InjiTop)
 
-        Exit Sub
+        GoTo Dispose_Renamed
 Err_Renamed:
 
         ' Any runtime error above lands here. A large silver "Print Error" is drawn over whatever
         ' part of the table is already on the page, centred at x = 105 and y = PTop + 140, and the
         ' method then ends.
+        myfont.Dispose()
         myFontSize = 72 '  文字表示が変わる
         myfont = New Font("ＭＳ ゴシック", myFontSize, FontStyle.Bold) '文字フォントサイズの取得
 
@@ -1675,6 +1677,12 @@ Err_Renamed:
         x = 105 - (oSize1.Width / 2)
         y = (PTop + 140) - (oSize1.Height / 2)
         g.DrawString(W, myfont, Brushes.Silver, x, y) '描画
+
+Dispose_Renamed:
+        myfont.Dispose()
+        myff.Dispose()
+        myBrush.Dispose()
+        myPen.Dispose()
 
 
     End Sub
