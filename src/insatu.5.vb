@@ -51,6 +51,7 @@ LABEL_200201_00:
         Fs = 8 'フォントサイズ
         ' The header line uses the proportional variant of the chosen family. Any font other than
         ' ＭＳ ゴシック falls back to ＭＳ Ｐ明朝.
+        newFont.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             newFont = New Font("ＭＳ Ｐゴシック", Fs, FontStyle.Regular)
         Else
@@ -59,6 +60,7 @@ LABEL_200201_00:
 
         g.DrawString(W, newFont, Brushes.Black, PLeft, PTop - 10)
         ' Go back to the user's font, still at 8 pt, for the applicant line.
+        newFont.Dispose()
         newFont = New Font(InsatuFont, Fs, FontStyle.Regular)
 
         '診断申込者名
@@ -369,12 +371,14 @@ LABEL_200201_00:
                 Else
                     Dim size As SizeF
                     Fs = 72 'フォントサイズ
+                    newFont.Dispose()
                     newFont = New Font("ＭＳ ゴシック", Fs, FontStyle.Bold)
                     Dim sf As New StringFormat
                     W = "体験版" & "　　　" & "体験版"
                     ' The layout width of 5000 is far wider than the page, so the text never wraps
                     ' and the measured width is the full line.
                     size = g.MeasureString(W, newFont, 5000, sf)
+                    sf.Dispose()
                     ' Five rows 50 mm apart, each centred on its y value. With PTop = 10 the
                     ' centres fall at 50, 100, 150, 200 and 250 mm.
                     g.DrawString(W, newFont, Brushes.Silver, 205 - (size.Width / 2), PTop + 40 - (size.Height / 2))
@@ -401,10 +405,12 @@ LABEL_200201_00:
             Else
                 Dim size As SizeF
                 Fs = 72 'フォントサイズ
+                newFont.Dispose()
                 newFont = New Font("ＭＳ ゴシック", Fs, FontStyle.Bold)
                 Dim sf As New StringFormat
                 W = "体験版" & "　　　" & "体験版"
                 size = g.MeasureString(W, newFont, 5000, sf)
+                sf.Dispose()
                 g.DrawString(W, newFont, Brushes.Silver, 205 - (size.Width / 2), PTop + 40 - (size.Height / 2))
                 g.DrawString(W, newFont, Brushes.Silver, 205 - (size.Width / 2), PTop + 90 - (size.Height / 2))
                 g.DrawString(W, newFont, Brushes.Silver, 205 - (size.Width / 2), PTop + 140 - (size.Height / 2))
@@ -555,10 +561,12 @@ LABEL_200201_00:
                 Else
                     Dim size As SizeF
                     Fs = 72 'フォントサイズ
+                    newFont.Dispose()
                     newFont = New Font("ＭＳ ゴシック", Fs, FontStyle.Bold)
                     W = "体験版"
                     Dim sf As New StringFormat
                     size = g.MeasureString(W, newFont, 5000, sf)
+                    sf.Dispose()
                     g.DrawString(W, newFont, Brushes.Silver, 105 - (size.Width / 2), PTop + 40 - (size.Height / 2))
                     Siyoban5 = W
                     g.DrawString(W, newFont, Brushes.Silver, 105 - (size.Width / 2), PTop + 90 - (size.Height / 2))
@@ -582,10 +590,12 @@ LABEL_200201_00:
             Else
                 Dim size As SizeF
                 Fs = 72 'フォントサイズ
+                newFont.Dispose()
                 newFont = New Font("ＭＳ ゴシック", Fs, FontStyle.Bold)
                 W = "体験版"
                 Dim sf As New StringFormat
                 size = g.MeasureString(W, newFont, 5000, sf)
+                sf.Dispose()
                 g.DrawString(W, newFont, Brushes.Silver, 105 - (size.Width / 2), PTop + 40 - (size.Height / 2))
                 g.DrawString(W, newFont, Brushes.Silver, 105 - (size.Width / 2), PTop + 90 - (size.Height / 2))
                 Siyoban5 = W
@@ -609,6 +619,7 @@ LABEL_200201_00:
 
 LABEL_200201_05:
         Fs = 10.5 'フォントサイズ
+        newFont.Dispose()
         newFont = New Font(InsatuFont, Fs, FontStyle.Regular)
         '頁表示
         If Checkページ印刷.Checked = True Then
@@ -647,6 +658,7 @@ LABEL_200201_05:
                 Dim size As SizeF
                 Dim sf As New StringFormat
                 size = g.MeasureString(W, newFont, 1000, sf)
+                sf.Dispose()
                 ' Only HeimenBairitu = 1 uses the narrow position, centred at PLeft + 90. Any
                 ' other value, 1.4 included, centres at PLeft + 180.
                 If HeimenBairitu = 1 Then
@@ -658,6 +670,7 @@ LABEL_200201_05:
                 Dim size As SizeF
                 Dim sf As New StringFormat
                 size = g.MeasureString(W, newFont, 1000, sf)
+                sf.Dispose()
                 ' The top-right number is right-aligned: its right edge sits at PLeft + 175, or at
                 ' PLeft + 385 when HeimenBairitu is not 1.
                 If HeimenBairitu = 1 Then
@@ -670,6 +683,9 @@ LABEL_200201_05:
         End If
 
         ' Exit here so the reset block below is not run a second time after drawing.
+        Pen1.Dispose()
+        SB.Dispose()
+        newFont.Dispose()
         Exit Sub
 
 ' This block clears the check values and Siyoban5, then returns to the drawing code at the top. It
