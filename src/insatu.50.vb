@@ -65,6 +65,7 @@ Partial Public Class insatu
             W = DATEprint & "  /耐震Check5 " & VERSION & "/"
         End If
 
+        pFont.Dispose()
         pSizeF = 8
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
             pFont = New Font("ＭＳ Ｐゴシック", pSizeF, FontStyle.Regular)
@@ -76,6 +77,7 @@ Partial Public Class insatu
         psx = PLeft
         psY = PTop - 10
         g.DrawString(W, pFont, Brushes.Black, psx, psY)
+        pFont.Dispose()
         pFont = New Font(Module1.InsatuFont, pSizeF, FontStyle.Regular)
 
 
@@ -99,6 +101,7 @@ Partial Public Class insatu
         psx = PLeft
         psY = PTop - 7
         g.DrawString(W, pFont, Brushes.Black, psx, psY)
+        pFont.Dispose()
 
         ' When PTypeChk is already 1, the first check is skipped and the licence test below fails,
         ' so the watermark is drawn.
@@ -674,6 +677,7 @@ PK6:
 
         ' The page number is drawn at 10.5 pt in the print font.
         pSizeF = 10.5
+        pFont.Dispose()
         pFont = New Font(Module1.InsatuFont, pSizeF, FontStyle.Regular)
         '透写のスケール位置の関係で連続印刷が紙から外れるので指定された数字変更 SF
         If Checkページ印刷.Checked = True Then
@@ -736,6 +740,10 @@ PK6:
                 g.DrawString(W, pFont, Brushes.Black, psx, psY)
             End If
         End If
+        pFont.Dispose()
+        psF4.Dispose()
+        Brush1.Dispose()
+        PEN1.Dispose()
 
     End Sub
 
