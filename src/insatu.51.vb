@@ -71,6 +71,7 @@ Partial Public Class insatu
             g.DrawLine(oPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             f = 12
+            MyFont.Dispose()
             MyFont = New Font(InsatuFont, f, FontStyle.Regular)
             W = "□　劣化度による低減係数　□"
             MyStringSize = g.MeasureString(W, MyFont, 5000, sf)
@@ -99,6 +100,7 @@ Partial Public Class insatu
             g.DrawLine(oPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             f = 16
+            MyFont.Dispose()
             MyFont = New Font(InsatuFont, f, FontStyle.Regular)
             W = "劣化度による低減係数"
             MyStringSize = g.MeasureString(W, MyFont, 5000, sf)
@@ -122,6 +124,7 @@ Partial Public Class insatu
 
         '表の内容
         f = 9
+        MyFont.Dispose()
         MyFont = New Font(InsatuFont, f, FontStyle.Regular)
         oPen.Width = 0.3
         ' This leaves a 6 mm gap between the title band and the table.
@@ -997,6 +1000,10 @@ Partial Public Class insatu
 
 
         '戻り
+        MyFont.Dispose()
+        sf.Dispose()
+        MyBrush.Dispose()
+        oPen.Dispose()
         Exit Sub
 
         '--------------------------------------------------------------------------------
@@ -1007,12 +1014,17 @@ PrnErr:
         ' path away from it. The mark uses a fixed 72-point bold font instead of InsatuFont. It is
         ' centred 105 mm from the page origin horizontally and 140 mm below PTop.
         f = 72
+        MyFont.Dispose()
         MyFont = New Font("ＭＳ ゴシック", f, FontStyle.Bold)
         W = "Print Error"
         MyStringSize = g.MeasureString(W, MyFont, 5000, sf)
         MyPointX = 105 - MyStringSize.Width / 2
         MyPointY = PTop + 140 - MyStringSize.Height / 2
         g.DrawString(W, MyFont, Brushes.Silver, MyPointX, MyPointY)
+        MyFont.Dispose()
+        sf.Dispose()
+        MyBrush.Dispose()
+        oPen.Dispose()
 
     End Sub
 
