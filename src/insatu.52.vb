@@ -565,5 +565,7 @@ SKIP2:
                 g.DrawString(W, font, System.Drawing.Brushes.Black, XX, XXX)
             End If
         End If
+        pen.Dispose()
+        myBrush.Dispose()
     End Sub
 End Class
