@@ -15,7 +15,9 @@ Partial Public Class insatu
         Dim DATECHK2 As Date
         Dim p0 As Process
         Dim PEN As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        PEN.Dispose()
         Dim str_color As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        str_color.Dispose()
         Dim F_sgn As Single
         Dim PFONT As Font
         F_sgn = 9
@@ -63,6 +65,7 @@ insatu_Start:
         End If
 
         F_sgn = 8
+        PFONT.Dispose()
         ' The 8 pt version line uses a proportional face: P Gothic when the print font is MS
         ' Gothic, P Mincho for any other font.
         If InsatuFont = "ＭＳ ゴシック" Then
@@ -73,6 +76,7 @@ insatu_Start:
         g.DrawString(W, PFONT, Brushes.Black, PLeft, PTop - 10)
 
         ' The applicant line goes back to the chosen print font at the same 8 pt size.
+        PFONT.Dispose()
         PFONT = New System.Drawing.Font(InsatuFont, F_sgn, FontStyle.Regular)
 
         ' For a value outside 0 to 5, W keeps the version text, and that text is drawn again 3 mm
@@ -336,6 +340,7 @@ ProcChk4_End:
                     GoTo Find_Taiken3
                 End If
                 F_sgn = 72
+                PFONT.Dispose()
                 PFONT = New System.Drawing.Font("ＭＳ ゴシック", F_sgn, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 MojiSize = g.MeasureString(W, PFONT, 5000, sf) '文字列の幅と高さを取得
@@ -360,6 +365,7 @@ ProcChk4_End:
                 PrintkakuninChk1 = 98
             Else
                 F_sgn = 72
+                PFONT.Dispose()
                 PFONT = New System.Drawing.Font("ＭＳ ゴシック", F_sgn, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 MojiSize = g.MeasureString(W, PFONT, 5000, sf) '文字列の幅と高さを取得
@@ -491,6 +497,7 @@ ProcChk6_End:
                 GoTo Find_Taiken3
             End If
             F_sgn = 72
+            PFONT.Dispose()
             PFONT = New System.Drawing.Font("ＭＳ ゴシック", F_sgn, FontStyle.Bold)
             W = "体験版"
             MojiSize = g.MeasureString(W, PFONT, 5000, sf) '文字列の幅と高さを取得
@@ -513,6 +520,7 @@ ProcChk6_End:
             PrintkakuninChk1 = 98
         Else
             F_sgn = 72
+            PFONT.Dispose()
             PFONT = New System.Drawing.Font("ＭＳ ゴシック", F_sgn, FontStyle.Bold)
             W = "体験版"
             MojiSize = g.MeasureString(W, PFONT, 5000, sf) '文字列の幅と高さを取得
@@ -536,6 +544,7 @@ ProcChk6_End:
         End If
 Find_Taiken3:
         F_sgn = 10.5
+        PFONT.Dispose()
         PFONT = New System.Drawing.Font(InsatuFont, F_sgn, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then 'ページ印刷中なら
             ' A recorded end page is used only when it is ahead of the running count. Example:
@@ -592,6 +601,7 @@ Find_Taiken3:
                 End If
             End If
         End If
+        PFONT.Dispose()
         Exit Sub
 
 ' This runs before anything is drawn. PrintkakuninChk0 to 9 and Siyoban5 are set only on the
