@@ -141,6 +141,7 @@ bbb_flag:
             InjiWW1 = InjiTop
             g.DrawLine(Pen1, PLeft, InjiTop, PLeft + 180, InjiTop)
             Ppointsize = 12
+            Fontchk1.Dispose()
             Fontchk1 = New Font(InsatuFont, Ppointsize, FontStyle.Regular)
             W = "□　荷重表・支持重量　□"
             sizef = g.MeasureString(W, Fontchk1, 5000, SF1)
@@ -162,6 +163,7 @@ bbb_flag:
             g.DrawLine(Pen1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             Ppointsize = 16
+            Fontchk1.Dispose()
             Fontchk1 = New Font(InsatuFont, Ppointsize, FontStyle.Regular)
             W = "荷 重 表 ・ 支 持 重 量"
             sizef = g.MeasureString(W, Fontchk1, 5000, SF1)
@@ -173,6 +175,7 @@ bbb_flag:
             g.DrawLine(Pen1, PLeft, InjiWW1, PLeft, InjiTop)
             g.DrawLine(Pen1, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
         End If
+        Sbrush1.Dispose()
 
         If PTypeChk = 859746225 Or PTypeChk = 759746315 Then
         Else
@@ -187,6 +190,7 @@ bbb_flag:
 
 
         Ppointsize = 9
+        Fontchk1.Dispose()
         Fontchk1 = New Font(InsatuFont, Ppointsize, FontStyle.Regular)
 
         '荷重表
@@ -1786,16 +1790,24 @@ bbb_flag:
         g.DrawLine(Pen1, PLeft + 138, InjiWW2, PLeft + 138, InjiTop)
 
         g.DrawLine(Pen1, PLeft + 159, InjiWW2, PLeft + 159, InjiTop)
+        Fontchk1.Dispose()
+        SF1.Dispose()
+        Pen1.Dispose()
         Exit Sub
 
 ErrHandle:
         Ppointsize = 72
+        Fontchk1.Dispose()
         Fontchk1 = New Font("ＭＳ ゴシック", Ppointsize, FontStyle.Bold)
         W = "Print Error"
         sizef = g.MeasureString(W, Fontchk1, 5000, SF1)
         X = 105 - (sizef.Width / 2)
         Y = PTop + 140 - sizef.Height / 2
         g.DrawString(W, Fontchk1, Brushes.Silver, X, Y)
+        Fontchk1.Dispose()
+        SF1.Dispose()
+        Pen1.Dispose()
+        Sbrush1.Dispose()
 
     End Sub
 End Class
