@@ -68,6 +68,7 @@ PRINTHEAD:
         FontPoint = 8
         ' Only this exact family string selects the proportional gothic face. Any other InsatuFont
         ' gets the proportional Mincho face.
+        Font10.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             Font10 = New Font("ＭＳ Ｐゴシック", FontPoint, FontStyle.Regular)
         Else
@@ -79,6 +80,7 @@ PRINTHEAD:
         g.DrawString(W, Font10, Brushes.Black, px, py)  ' 文字を描画する
 
         '印刷方向下側に文字を入れる
+        Font10.Dispose()
         Font10 = New Font(InsatuFont, FontPoint, FontStyle.Regular)
         ' Only values 0 to 5 set W here. Any other value leaves W holding the version line, which
         ' is then drawn again 3 mm lower.
@@ -342,6 +344,7 @@ End_Check4:
                 If PTypeChk = 859746225 Or PTypeChk = 759746315 Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
                 Else
                     FontPoint = 72
+                    Font10.Dispose()
                     Font10 = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
                     W = "体験版　　　体験版"
                     ' A layout width of 5000 keeps the 72 pt text on one line, so the measured
@@ -384,6 +387,7 @@ End_Check4:
                 End If
             Else
                 FontPoint = 72
+                Font10.Dispose()
                 Font10 = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 Dim stringSize As SizeF = g.MeasureString(W, Font10, 5000, sf)
@@ -526,6 +530,7 @@ End_Check6:
                 If PTypeChk = 859746225 Or PTypeChk = 759746315 Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
                 Else
                     FontPoint = 72
+                    Font10.Dispose()
                     Font10 = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
                     W = "体験版"
                     Dim stringSize As SizeF = g.MeasureString(W, Font10, 5000, sf)
@@ -559,6 +564,7 @@ End_Check6:
                 End If
             Else
                 FontPoint = 72
+                Font10.Dispose()
                 Font10 = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
                 W = "体験版"
                 Dim stringSize As SizeF = g.MeasureString(W, Font10, 5000, sf)
@@ -594,6 +600,7 @@ End_Check6:
         ' The page number uses the chosen family at 10.5 pt. When page printing is off, PrintMaisu
         ' is not advanced.
         FontPoint = 10.5
+        Font10.Dispose()
         Font10 = New Font(InsatuFont, FontPoint, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' For the plan-drawing job, the number jumps to the recorded page plus 1 when that is
@@ -658,6 +665,10 @@ End_Check6:
         End If
         ' Without this, execution would fall into PRINTSTART and jump back to PRINTHEAD, drawing
         ' the header again without end.
+        Font10.Dispose()
+        myBrush1.Dispose()
+        pi.Dispose()
+        sf.Dispose()
         Exit Sub
 
 PRINTSTART:
