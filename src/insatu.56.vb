@@ -221,6 +221,7 @@ pprocbk1:
 
 
             timefont = 12
+            insfont.Dispose()
             insfont = New Font(InsatuFont, timefont, FontStyle.Regular)
 
 
@@ -253,6 +254,7 @@ pprocbk1:
             g.DrawLine(pn, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             timefont = 16
+            insfont.Dispose()
             insfont = New Font(InsatuFont, timefont, FontStyle.Regular)
 
             W = "必 要 耐 力 ・ 保 有 耐 力"
@@ -277,6 +279,7 @@ pprocbk1:
         If PTypeChk <> 859746225 And PTypeChk <> 759746315 And (Siyoban5 = "" Or PrintkakuninChk4 <> 88) Then Exit Sub
 
         timefont = 9
+        insfont.Dispose()
         insfont = New Font(InsatuFont, timefont, FontStyle.Regular)
 
         pn.Width = 0.3
@@ -1343,16 +1346,19 @@ pprocbk1:
         g.DrawLine(pn, PLeft + 140, InjiWW2, PLeft + 140, InjiTop)
         g.DrawLine(pn, PLeft + 160, InjiWW2, PLeft + 160, InjiTop)
 
+        pn.Dispose() : nb.Dispose() : sf.Dispose() : insfont.Dispose()
         Exit Sub
 ' The mark is drawn in 72 pt bold silver at a fixed x of 105 mm and at PTop + 140 mm, whatever
 ' PLeft is. An error raised inside this handler is not caught here and passes to the caller.
 Err_insatu:
+        insfont.Dispose()
         timefont = 72 : insfont = New Font("ＭＳ ゴシック", timefont, FontStyle.Bold)
         W = "Print Error"
         sz = g.MeasureString(W, insfont, 5000, sf)
         plx = 105 - sz.Width / 2
         ply = PTop + 140 - sz.Height / 2
         g.DrawString(W, insfont, Brushes.Silver, plx, ply)
+        pn.Dispose() : nb.Dispose() : sf.Dispose() : insfont.Dispose()
 
     End Sub
 
