@@ -181,6 +181,7 @@ Partial Public Class insatu
             '   上部構造評点計算書　　標題
             '*********************************************
             Fh1 = 12
+            Font2.Dispose()
             Font2 = New Font(InsatuFont, Fh1, FontStyle.Regular)
             W = "□　上部構造評点計算表　□"
             Titlesize = g.MeasureString(W, Font2, 5000, sf)
@@ -214,6 +215,7 @@ Partial Public Class insatu
             '   耐震用必要耐力・保有耐力計算表　　標題
             '*********************************************
             Fh1 = 16
+            Font2.Dispose()
             Font2 = New Font(InsatuFont, Fh1, FontStyle.Regular)
             W = "必 要 耐 力 ・ 保 有 耐 力"
             Titlesize = g.MeasureString(W, Font2, 5000, sf)
@@ -236,6 +238,7 @@ Partial Public Class insatu
         ' The gate just above ends the page after the title band unless PTypeChk is 859746225 or
         ' 759746315, or Siyoban5 is non-empty and PrintkakuninChk5 equals 12. Every later gate
         ' uses the same form with its own flag and number.
+        Font2.Dispose()
         Font2 = New Font(InsatuFont, Fh1, FontStyle.Regular)
 
         '計算なしの場合
@@ -1744,6 +1747,9 @@ Noprint2:
         g.DrawLine(P1, PLeft + 140, InjiWW2, PLeft + 140, InjiTop)
         g.DrawLine(P1, PLeft + 160, InjiWW2, PLeft + 160, InjiTop)
 
+        P1.Dispose()
+        Brush1.Dispose()
+        Font2.Dispose()
         ' This exit is needed so the normal path does not fall through into ErrPrint and stamp the
         ' error mark on a complete page.
         Exit Sub
@@ -1754,12 +1760,16 @@ ErrPrint:
         ' The mark uses a fixed 72-point font in silver so that it stands out over the partly
         ' printed page.
         Fh1 = 72
+        Font2.Dispose()
         Font2 = New Font("ＭＳ ゴシック", Fh1, FontStyle.Bold)
         W = "Print Error"
         Titlesize = g.MeasureString(W, Font2, 5000, sf)
         x = (105.0! - (Titlesize.Width / 2))
         y = PTop + 140 - (Titlesize.Height / 2)
         g.DrawString(W, Font2, Brushes.Silver, x, y)
+        P1.Dispose()
+        Brush1.Dispose()
+        Font2.Dispose()
     End Sub
 
 End Class
