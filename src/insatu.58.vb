@@ -65,6 +65,7 @@ Partial Public Class insatu
         FontSz = 8
         ' The version line uses the proportional variant of the print font. Any InsatuFont other
         ' than MS Gothic falls back to P Mincho.
+        FONT1.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             FONT1 = New Font("ＭＳ Ｐゴシック", FontSz, FontStyle.Regular)
         Else
@@ -75,6 +76,7 @@ Partial Public Class insatu
         posY = PTop - 10
         g.DrawString(W, FONT1, Brushes.Black, posX, posY)
         ' This restores the user's print font for the applicant line.
+        FONT1.Dispose()
         FONT1 = New Font(InsatuFont, FontSz, FontStyle.Regular)
         ' For a SindanNaiyoChk outside 0 to 5, W is left unchanged, and the version line is drawn
         ' again 3 mm lower.
@@ -274,6 +276,7 @@ Partial Public Class insatu
                     ' PTop+240. Each row is centred on its measured size, so a change of font or
                     ' text keeps it centred.
                     FontSz = 72
+                    FONT1.Dispose()
                     FONT1 = New Font("ＭＳ ゴシック", FontSz, FontStyle.Bold)
                     W = "体験版　　　体験版"
                     StrSize = g.MeasureString(W, FONT1, 5000, TextFormat)
@@ -309,6 +312,7 @@ Partial Public Class insatu
                 End If
             Else
                 FontSz = 72
+                FONT1.Dispose()
                 FONT1 = New Font("ＭＳ ゴシック", FontSz, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 StrSize = g.MeasureString(W, FONT1, 5000, TextFormat)
@@ -414,6 +418,7 @@ Partial Public Class insatu
             If (PTypeChk = 859746225 Or PTypeChk = 759746315) Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
             Else
                 FontSz = 72
+                FONT1.Dispose()
                 FONT1 = New Font("ＭＳ ゴシック", FontSz, FontStyle.Bold)
                 W = "体験版"
                 StrSize = g.MeasureString(W, FONT1, 5000, TextFormat)
@@ -449,6 +454,7 @@ Partial Public Class insatu
             End If
         Else
             FontSz = 72
+            FONT1.Dispose()
             FONT1 = New Font("ＭＳ ゴシック", FontSz, FontStyle.Bold)
             W = "体験版"
             StrSize = g.MeasureString(W, FONT1, 5000, TextFormat)
@@ -485,6 +491,7 @@ Partial Public Class insatu
 
         ' The page number is drawn in the user's print font at 10.5 pt.
         FontSz = 10.5
+        FONT1.Dispose()
         FONT1 = New Font(InsatuFont, FontSz, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' For print jobs 31 and 32, the number jumps to the recorded page count plus one, but
@@ -539,7 +546,9 @@ Partial Public Class insatu
                 posY = PTop - 10
                 g.DrawString(W, FONT1, Brushes.Black, posX, posY)
             End If
+            FONT1.Dispose() : BlackPen.Dispose() : BR.Dispose()
             Exit Sub
         End If
+        FONT1.Dispose() : BlackPen.Dispose() : BR.Dispose()
     End Sub
 End Class
