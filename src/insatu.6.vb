@@ -48,6 +48,7 @@ Partial Public Class insatu
             PLeft -= 4
         End If
 
+        myFont.Dispose()
         FontS = 8
         myFont = New Font(InsatuFont, FontS, FontStyle.Regular)
         W = DATEprint
@@ -59,6 +60,7 @@ Partial Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, myCenterX, myCenterY)
 
 
+        myFont.Dispose()
         FontS = 10.5
         myFont = New Font(InsatuFont, FontS, FontStyle.Regular)
         W = "【申込者用・市町村用・受託団体用・診断員用】"
@@ -147,6 +149,7 @@ Partial Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, myCenterX, myCenterY)
 
 
+        myFont.Dispose()
         FontS = 20
         myFont = New Font(InsatuFont, FontS, FontStyle.Regular)
         W = "木造住宅耐震診断結果報告書"
@@ -172,6 +175,7 @@ Partial Public Class insatu
             ElseIf SindanNaiyoChk = 5 Then
                 W = "改 修 工 事 完 了 時"
             End If
+            myFont.Dispose()
             FontS = 14
             myFont = New Font(InsatuFont, FontS, FontStyle.Regular)
             mySize = g.MeasureString(W, myFont, 5000, myFormat)
@@ -180,6 +184,7 @@ Partial Public Class insatu
             g.DrawString(W, myFont, Brushes.Black, myCenterX, myCenterY)
         End If
 
+        myFont.Dispose()
         FontS = 10.5
         myFont = New Font(InsatuFont, FontS, FontStyle.Regular)
         W = "診断申込者"
@@ -189,6 +194,7 @@ Partial Public Class insatu
         g.DrawString(W, myFont, Brushes.Black, myCenterX, myCenterY)
 
         '文字列
+        myFont.Dispose()
         FontS = 12
         myFont = New Font(InsatuFont, FontS, FontStyle.Regular)
         ' Len counts characters, not printed width. Names under 13 characters get 様 at fixed
@@ -221,6 +227,7 @@ Partial Public Class insatu
         g.DrawLine(myPen, X(1), X(2), X(3), X(4))
 
 
+        myFont.Dispose()
         FontS = 10.5
         myFont = New Font(InsatuFont, FontS, FontStyle.Regular)
         ' Only the opening bracket is measured. Shifting the whole text left by its width makes
@@ -404,6 +411,7 @@ Partial Public Class insatu
         g.DrawLine(myPen, X(1), X(2), X(3), X(4))
 
 
+        myFont.Dispose()
         FontS = 10.5
         myFont = New Font(InsatuFont, FontS, FontStyle.Regular)
 
@@ -458,6 +466,7 @@ Partial Public Class insatu
 
         ' The three flags are compared with the exact string "True". If more than one matches, the
         ' later check wins.
+        W = ""
         If EhimeSyosiki(470) = "True" Then W = "一級建築士事務所"
         If EhimeSyosiki(471) = "True" Then W = "二級建築士事務所"
         If EhimeSyosiki(472) = "True" Then W = "木造級建築士事務所"
@@ -716,6 +725,7 @@ Partial Public Class insatu
 
         ' The program name uses the proportional variant of the chosen face. Only the gothic face
         ' maps to Pゴシック; any other InsatuFont value gets P明朝.
+        myFont.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             myFont = New Font("ＭＳ Ｐゴシック", FontS, FontStyle.Regular)
         Else
@@ -732,6 +742,7 @@ Partial Public Class insatu
 
         ' Restores the page font before the review box label is drawn. The label is measured with
         ' myFont, so skipping this would change its centring.
+        myFont.Dispose()
         myFont = New Font(InsatuFont, FontS, FontStyle.Regular) 'ゴシックに戻す
         ' The outer frame and the 65 mm column divider are drawn last, from InjiWW1 down to the
         ' final InjiTop, so they span however many lines the rows took.
@@ -765,17 +776,24 @@ Partial Public Class insatu
         myPen.Width = 0.1
         g.DrawLine(myPen, PLeft + 65, InjiWW1, PLeft + 65, InjiTop)
 
+        myFont.Dispose()
+        myPen.Dispose()
+        myFormat.Dispose()
         Exit Sub
 MyErr1:
         ' The error text is 72 pt bold silver, centred on x = 105 mm from the origin without
         ' PLeft. An error raised inside this handler is not caught here and passes to the caller.
         FontS = 72
+        If myFont IsNot Nothing Then myFont.Dispose()
         myFont = New Font("ＭＳ ゴシック", FontS, FontStyle.Bold)
         W = "Print Error"
         mySize = g.MeasureString(W, myFont, 5000, myFormat)
         myCenterX = 105 - mySize.Width / 2
         myCenterY = PTop + 140 - mySize.Height / 2
         g.DrawString(W, myFont, Brushes.Silver, myCenterX, myCenterY)
+        myFont.Dispose()
+        myPen.Dispose()
+        myFormat.Dispose()
 
     End Sub
 

@@ -248,6 +248,29 @@ Public Class PrintTests
         p.Close()
     End Sub
 
+    ' 表紙 of HokokusyoBango 2 with none of the three office kinds chosen: the value cell beside
+    ' 建築士事務所種別 stays blank, so it holds no ink that the cover with 一級建築士事務所 chosen lacks.
+    <Fact>
+    Public Sub CoverLeavesAnUnchosenOfficeKindBlank()
+        Dim p = Open(1)
+        Dim dated = p.Check日付印刷.Checked, kinds = {EhimeSyosiki(470), EhimeSyosiki(471), EhimeSyosiki(472)}
+        HokokusyoBango = 2 : p.Check日付印刷.Checked = False
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check表紙 : Next
+        For i = 470 To 472 : EhimeSyosiki(i) = "" : Next
+        Dim none = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap)
+        EhimeSyosiki(470) = "True"
+        Dim chosen = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap), extra = 0
+        For i = 0 To 2 : EhimeSyosiki(470 + i) = kinds(i) : Next
+        HokokusyoBango = 1 : p.Check日付印刷.Checked = dated
+        For y = 0 To none.Height - 1
+            For x = 0 To none.Width - 1
+                If none.GetPixel(x, y).R < 128 And chosen.GetPixel(x, y).R >= 128 Then extra += 1
+            Next
+        Next
+        Assert.Equal(0, extra)
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
