@@ -60,6 +60,7 @@ Extent100:
             W = DATEprint & "  /耐震Check5 " & VERSION & "/"
         End If
         Fsyz = 8
+        myFont.Dispose()
         ' The 8 pt line uses the proportional face of the chosen family. Any font other than this
         ' one falls back to the Mincho face.
         If InsatuFont = "ＭＳ ゴシック" Then
@@ -69,6 +70,7 @@ Extent100:
         End If
 
         g.DrawString(W, myFont, Brushes.Black, CSng(PLeft), CSng(PTop - 10))
+        myFont.Dispose()
 
         myFont = New Font(InsatuFont, Fsyz, FontStyle.Regular)
         ' A SindanNaiyoChk outside 0 to 5 leaves W holding the version text from above, and that
@@ -403,6 +405,7 @@ Extent100:
                     PrintkakuninChk7 = 57
                     PrintkakuninChk8 = 19
                     PrintkakuninChk1 = 98
+                    myFont12.Dispose()
                 End If
             Else
                 Dim myFont12 As Font
@@ -438,6 +441,7 @@ Extent100:
                 PrintkakuninChk7 = 57
                 PrintkakuninChk8 = 19
                 PrintkakuninChk1 = 98
+                myFont12.Dispose()
 
             End If
 
@@ -590,6 +594,7 @@ Extent100:
                 PrintkakuninChk7 = 57
                 PrintkakuninChk8 = 19
                 PrintkakuninChk1 = 98
+                myFont12.Dispose()
             End If
 
         Else
@@ -629,9 +634,11 @@ Extent100:
             PrintkakuninChk7 = 57
             PrintkakuninChk8 = 19
             PrintkakuninChk1 = 98
+            myFont12.Dispose()
 
         End If
         Fsyz = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, Fsyz, FontStyle.Regular)
 
         If Checkページ印刷.Checked Then
@@ -688,6 +695,10 @@ Extent100:
                 g.DrawString(W, myFont, Brushes.Black, Fsx, Fsy)
             End If
         End If
+        myFont.Dispose()
+        Pen1.Dispose()
+        myBrush.Dispose()
+        sf.Dispose()
         Exit Sub
     End Sub
 End Class
