@@ -38,6 +38,7 @@ Partial Public Class insatu
             g.DrawLine(pen1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             fontsize = 12
+            font1.Dispose()
             font1 = New Font(InsatuFont, fontsize, FontStyle.Regular)
             ' MMkai must be 1 to 3, otherwise W keeps whatever it held before.
             If MMkai = 1 Then W = "□　１ 階 平 面 図　□"
@@ -69,6 +70,7 @@ Partial Public Class insatu
             g.DrawLine(pen1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             fontsize = 16
+            font1.Dispose()
             font1 = New Font(InsatuFont, fontsize, FontStyle.Regular)
             If MMkai = 1 Then W = "１ 階 平 面 図"
             If MMkai = 2 Then W = "２ 階 平 面 図"
@@ -90,6 +92,7 @@ Partial Public Class insatu
         '--------------------------------------------------------------------------------
 
         fontsize = 9
+        font1.Dispose()
         font1 = New Font(InsatuFont, fontsize, FontStyle.Regular)
         InjiTop = InjiTop + 3
         W = "( 長さの単位：㎜ )"
@@ -129,6 +132,7 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 3.5
         fontsize = 9
+        font1.Dispose()
         font1 = New Font(InsatuFont, fontsize, FontStyle.Regular)
         If KitenHyoji = 0 Then W = "Ｘ座標" Else W = "Ｘ方向距離"
         wsize = g.MeasureString(W, font1, 5000, stringF1)
@@ -520,6 +524,11 @@ Partial Public Class insatu
         '================================================================================
 
         HeimenNo = 1
+
+        font1.Dispose()
+        pen1.Dispose()
+        brush1.Dispose()
+        stringF1.Dispose()
 
         Exit Sub
 
