@@ -89,6 +89,7 @@ Partial Public Class insatu
 
         p(1) = ww_width
         p(2) = ww_height
+        myPen.Dispose()
         If Checkカラー印刷.Checked = True Then
             myPen = New Pen(Brushes.Orange)
             myPen.Width = 40
@@ -122,6 +123,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, -p(1), 0, p(1), 0)
         End If
 
+        myPen2.Dispose()
         If Checkカラー印刷.Checked = True Then
             myPen2 = New SolidBrush(Color.Red)
         Else
@@ -138,6 +140,7 @@ Partial Public Class insatu
             Fontsaiz = Fix(Fontsaiz / 1.4)
         End If
         ' Any font other than the gothic one falls back to proportional Mincho.
+        MyFont.Dispose()
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
             MyFont = New Font("ＭＳ Ｐゴシック", Fontsaiz, FontStyle.Regular)
         Else
@@ -160,6 +163,7 @@ Partial Public Class insatu
         '=====================================
         g.ScaleTransform(1.0#, -1.0)
 
+        myPen2.Dispose()
         myPen2 = New SolidBrush(Color.Black)
 
 
@@ -167,6 +171,7 @@ Partial Public Class insatu
         If HeimenBairitu = 1.4 Then
             Fontsaiz = Fix(Fontsaiz / 1.4)
         End If
+        MyFont.Dispose()
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
             MyFont = New Font("ＭＳ Ｐゴシック", Fontsaiz, FontStyle.Regular)
         Else
@@ -205,6 +210,7 @@ Partial Public Class insatu
 
 
             If Checkグリッド印刷.Checked = True Then
+                myPen.Dispose()
                 myPen = New Pen(Brushes.Black)
                 myPen.DashStyle = DashStyle.Dash
 
@@ -247,6 +253,7 @@ jump1:
             End If
 
             If Checkグリッド印刷.Checked = True Then
+                myPen.Dispose()
                 myPen = New Pen(Brushes.Black)
                 myPen.DashStyle = DashStyle.Dash
 
