@@ -195,6 +195,7 @@ Partial Public Class insatu
                                 YukaRect.Width = Int(System.Math.Abs(Val(wxx1) - Val(wxx2)))
                                 YukaRect.Height = Int(System.Math.Abs(Val(wyy1) - Val(wyy2)))
                                 'キャンセル指定ならば面積が白の面積を上書きする。
+                                mybrush.Dispose()
                                 mybrush = New SolidBrush(Color.White)
                                 If GRIDinsatuCHK = True Then
 
@@ -202,8 +203,11 @@ Partial Public Class insatu
                                     g.FillRectangle(mybrush, YukaRect)
                                 End If
 
+                                mybrush.Dispose()
+                                myPen.Dispose()
                                 If Checkカラー印刷.Checked = True Then
                                     If CadData(i, 5) = "Bal" And BalPriChk = False Then
+                                        Heimenbrush.Dispose()
                                         Heimenbrush = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                         g.FillRectangle(Heimenbrush, YukaRect)
                                     End If
@@ -213,6 +217,7 @@ Partial Public Class insatu
                                     g.DrawRectangle(myPen, YukaRect)
                                 Else
                                     If CadData(i, 5) = "Bal" And BalPriChk = False Then
+                                        Heimenbrush.Dispose()
                                         Heimenbrush = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                         g.FillRectangle(Heimenbrush, YukaRect)
                                     End If
@@ -226,6 +231,7 @@ Partial Public Class insatu
                                 If HeimenBairitu = 1.4 Then
                                     iFontSize = Fix(iFontSize / 1.4)
                                 End If
+                                myFont.Dispose()
                                 If InsatuFont = "ＭＳ ゴシック" Then
                                     myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", iFontSize, System.Drawing.FontStyle.Regular)
                                 Else
@@ -289,6 +295,8 @@ Partial Public Class insatu
                                 sx(jj) = Int(Val(aaaX(jj)))
                                 sy(jj) = Int(Val(aaaY(jj)))
                             Next
+                            mybrush.Dispose()
+                            myPen.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 mybrush = New SolidBrush(Color.White)
                                 myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -311,11 +319,14 @@ Partial Public Class insatu
                             End If
 
                             If CadData(i, 5) = "Bal" And BalPriChk = False Then
+                                Heimenbrush.Dispose()
                                 Heimenbrush = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                 g.FillPolygon(Heimenbrush, atpl)
                             End If
                             g.DrawPolygon(myPen, atpl)
 
+                            mybrush.Dispose()
+                            myPen.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 mybrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -328,6 +339,7 @@ Partial Public Class insatu
                             If HeimenBairitu = 1.4 Then
                                 iFontSize = Fix(iFontSize / 1.4)
                             End If
+                            myFont.Dispose()
                             If InsatuFont = "ＭＳ ゴシック" Then
                                 myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", iFontSize, System.Drawing.FontStyle.Regular)
                             Else
@@ -393,6 +405,8 @@ Partial Public Class insatu
                                 sy(jj) = Int(Val(aaaY(jj)))
                             Next
 
+                            mybrush.Dispose()
+                            myPen.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 mybrush = New SolidBrush(Color.White)
                                 myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -415,11 +429,14 @@ Partial Public Class insatu
 
 
                             If CadData(i, 5) = "Bal" And BalPriChk = False Then
+                                Heimenbrush.Dispose()
                                 Heimenbrush = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, Color.Black, Color.White)
                                 g.FillPolygon(Heimenbrush, atpl)
                             End If
                             g.DrawPolygon(myPen, atpl)
 
+                            mybrush.Dispose()
+                            myPen.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 mybrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -432,6 +449,7 @@ Partial Public Class insatu
                             If HeimenBairitu = 1.4 Then
                                 iFontSize = Fix(iFontSize / 1.4)
                             End If
+                            myFont.Dispose()
                             If InsatuFont = "ＭＳ ゴシック" Then
                                 myFont = New System.Drawing.Font("ＭＳ Ｐゴシック", iFontSize, System.Drawing.FontStyle.Regular)
                             Else
