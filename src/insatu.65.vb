@@ -273,6 +273,7 @@ Partial Public Class insatu
                                 p.Y = Int(Val(wyy1))
                                 p.Width = Int(Math.Abs(Val(wxx1) - Val(wxx2)))
                                 p.Height = Int(Math.Abs(Val(wyy1) - Val(wyy2)))
+                                PG1.Dispose()
                                 PG1 = New System.Drawing.SolidBrush(System.Drawing.Color.White)
                                 ' With grid printing on, the white fill is skipped so whatever
                                 ' lies beneath is not covered.
@@ -281,21 +282,27 @@ Partial Public Class insatu
                                     ' The hatch is laid after the white fill and before the
                                     ' outline, so the outline stays on top.
                                     If CadData(HJC, 5) = "Bal" And BalPriChk = False Then
+                                        HatchBrush1.Dispose()
                                         HatchBrush1 = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, System.Drawing.Color.Black, System.Drawing.Color.White)
                                         g.FillRectangle(HatchBrush1, p)
                                     End If
                                     ' PG1 becomes the outline colour here, and it is also the
                                     ' brush used for the room name below.
+                                    PG1.Dispose()
                                     PG1 = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                                    PENP.Dispose()
                                     PENP = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     PENP.Width = 20
                                     g.DrawRectangle(PENP, p) '青い色
                                 Else
                                     If CadData(HJC, 5) = "Bal" And BalPriChk = False Then
+                                        HatchBrush1.Dispose()
                                         HatchBrush1 = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, System.Drawing.Color.Black, System.Drawing.Color.White)
                                         g.FillRectangle(HatchBrush1, p)
                                     End If
+                                    PG1.Dispose()
                                     PG1 = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
+                                    PENP.Dispose()
                                     PENP = New Pen(Brushes.Black)  '黒い色
                                     PENP.Width = 20
                                     g.DrawRectangle(PENP, p) '黒い色
@@ -309,6 +316,7 @@ Partial Public Class insatu
                                     FSize = Fix(FSize / 1.4)
                                 End If
 
+                                FONTY2.Dispose()
                                 ' Only this exact font name selects the proportional gothic face.
                                 ' Any other setting falls to the proportional mincho face.
                                 If InsatuFont = "ＭＳ ゴシック" Then
@@ -390,6 +398,8 @@ Partial Public Class insatu
                                 h(HJC2) = Int(Val(aaaY(HJC2)))
                             Next
 
+                            PG1.Dispose()
+                            PENP.Dispose()
                             'ｶﾗｰ印刷
                             If Checkカラー印刷.Checked = True Then
                                 PG1 = New System.Drawing.SolidBrush(System.Drawing.Color.White)
@@ -417,6 +427,7 @@ Partial Public Class insatu
                                 g.FillPolygon(PG1, PG2_POINT)
                             End If
                             If CadData(HJC, 5) = "Bal" And BalPriChk = False Then
+                                HatchBrush1.Dispose()
                                 HatchBrush1 = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, System.Drawing.Color.Black, System.Drawing.Color.White)
                                 g.FillPolygon(HatchBrush1, PG2_POINT)
                             End If
@@ -428,6 +439,7 @@ Partial Public Class insatu
                                 FSize = Fix(FSize / 1.4)
                             End If
 
+                            FONTY2.Dispose()
                             If InsatuFont = "ＭＳ ゴシック" Then
                                 FONTY2 = New Font("ＭＳ Ｐゴシック", FSize, FontStyle.Regular)
                             Else
@@ -512,6 +524,8 @@ Partial Public Class insatu
                             h(HJC2) = Int(Val(aaaY(HJC2)))
                         Next
 
+                        PG1.Dispose()
+                        PENP.Dispose()
                         If Checkカラー印刷.Checked = True Then
 
                             PG1 = New System.Drawing.SolidBrush(System.Drawing.Color.White)
@@ -537,6 +551,7 @@ Partial Public Class insatu
                             g.FillPolygon(PG1, PG2_POINT)
                         End If
                         If CadData(HJC, 5) = "Bal" And BalPriChk = False Then
+                            HatchBrush1.Dispose()
                             HatchBrush1 = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, System.Drawing.Color.Black, System.Drawing.Color.White)
                             g.FillPolygon(HatchBrush1, PG2_POINT)
                         End If
@@ -548,6 +563,7 @@ Partial Public Class insatu
                             FSize = Fix(FSize / 1.4)
                         End If
 
+                        FONTY2.Dispose()
                         If InsatuFont = "ＭＳ ゴシック" Then
                             FONTY2 = New Font("ＭＳ Ｐゴシック", FSize, FontStyle.Regular)
                         Else
