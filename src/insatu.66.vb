@@ -108,6 +108,7 @@ Partial Public Class insatu
                             rec.Width = CInt(Int(Math.Abs(Val(wxx1) - Val(wxx2))))
                             rec.Height = CInt(Int(Math.Abs(Val(wyy1) - Val(wyy2))))
 
+                            Sen.Dispose() : myBrush.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 153, 0)))
                                 Sen = New Pen(ColorTranslator.FromOle(RGB(0, 153, 0)))
@@ -180,6 +181,7 @@ Partial Public Class insatu
                             yyy(i) = CSng(Int(Val(aaaY(i))))   'n点図形
                         Next i
 
+                        Sen.Dispose() : myBrush.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             myBrush = New SolidBrush(Color.White)
                             Sen = New Pen(ColorTranslator.FromOle(RGB(0, 153, 0)))
@@ -213,5 +215,6 @@ Partial Public Class insatu
                 End If
             Next SetCount
         Next LayCount
+        Sen.Dispose() : myBrush.Dispose()
     End Sub
 End Class
