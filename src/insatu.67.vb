@@ -43,6 +43,7 @@ Partial Public Class insatu
             W = DATEprint & "  /耐震Check5 " & VERSION & "/"
         End If
         FontPoint = 8.0!
+        fPrint.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             fPrint = New Font("ＭＳ Ｐゴシック", FontPoint, FontStyle.Regular)
         Else
@@ -50,6 +51,7 @@ Partial Public Class insatu
         End If
         g.DrawString(W, fPrint, Brushes.Black, CSng(PLeft), CSng(PTop - 10))
 
+        fPrint.Dispose()
         fPrint = New Font(InsatuFont, FontPoint, FontStyle.Regular)
 
         If SindanNaiyoChk = 0 Then
@@ -300,6 +302,7 @@ ProcChk4:
                         Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
                 Else
                     FontPoint = CSng(72)
+                    fPrint.Dispose()
                     fPrint = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
                     W = "体験版　　　体験版"
                     Dim strSize As SizeF = g.MeasureString(W, fPrint, 5000, strFORMAT)
@@ -324,6 +327,7 @@ ProcChk4:
                 End If
             Else
                 FontPoint = CSng(72)
+                fPrint.Dispose()
                 fPrint = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 Dim strSize As SizeF = g.MeasureString(W, fPrint, 5000, strFORMAT)
@@ -463,6 +467,7 @@ ProcChk6:
                     Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
             Else
                 FontPoint = CSng(72)
+                fPrint.Dispose()
                 fPrint = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
                 W = "体験版"
                 Dim strSize As SizeF = g.MeasureString(W, fPrint, 5000, strFORMAT)
@@ -486,6 +491,7 @@ ProcChk6:
             End If
         Else
             FontPoint = CSng(72)
+            fPrint.Dispose()
             fPrint = New Font("ＭＳ ゴシック", FontPoint, FontStyle.Bold)
             W = "体験版"
             Dim strSize As SizeF = g.MeasureString(W, fPrint, 5000, strFORMAT)
@@ -510,6 +516,7 @@ ProcChk6:
 
 insatu1:
         FontPoint = CSng(10.5)
+        fPrint.Dispose()
         fPrint = New Font(InsatuFont, FontPoint, FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -555,7 +562,7 @@ insatu1:
                 End If
             End If
 
-            Exit Sub
+            GoTo NextPrint
 
         End If
         GoTo NextPrint
@@ -575,5 +582,8 @@ insatu1:
         GoTo 20
 
 NextPrint:
+        pen.Dispose()
+        FontColor.Dispose()
+        fPrint.Dispose()
     End Sub
 End Class
