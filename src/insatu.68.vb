@@ -12,12 +12,14 @@ Partial Public Class insatu
                 pp(2) = Val(CadData(i%, 2)) 'ペン座標格納
                 pp(3) = Val(CadData(i%, 3)) 'ペン座標格納
                 pp(4) = Val(CadData(i%, 4)) 'ペン座標格納
+                p.Dispose()
                 p = New Pen(Brushes.White)      'ペン色の設定
                 p.Width = 50         'ペン幅の設定
                 p.DashStyle = Drawing2D.DashStyle.Solid
                 g.DrawLine(p, pp(1), pp(2), pp(3), pp(4))
             End If
         Next i%
+        p.Dispose()
 
     End Sub
 
