@@ -69,6 +69,7 @@ Partial Public Class insatu
         ' BackA(1) and BackA(2) are half-sizes, so the frame runs from minus to plus each value.
         BackA(1) = Int(ww_width)
         BackA(2) = Int(ww_height)
+        p.Dispose()
         'Pen色の設定
 
         If Me.Checkカラー印刷.Checked = True Then
@@ -101,6 +102,7 @@ Partial Public Class insatu
             g.DrawLine(p, -BackA(1), 0, BackA(1), 0)
         End If
         '座標文字
+        bsh.Dispose()
         If Checkカラー印刷.Checked = True Then
             bsh = New System.Drawing.SolidBrush(Color.Red)
         Else
@@ -108,6 +110,7 @@ Partial Public Class insatu
         End If
         g.ScaleTransform(1, -1)
         'フォント作成、文字列描画
+        FontNameMyu.Dispose()
         WW = CSng(900 / (1 + GridBairitu))
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
             FontNameMyu = New System.Drawing.Font("ＭＳ Ｐゴシック", WW, Drawing.FontStyle.Regular)
@@ -130,8 +133,10 @@ Partial Public Class insatu
         g.DrawString(W, FontNameMyu, bsh, P_XA, P_YA)
         g.ScaleTransform(1, -1)
         '座標文字
+        bsh.Dispose()
         bsh = New System.Drawing.SolidBrush(Color.Black)
         'フォント作成
+        FontNameMyu.Dispose()
         WW = CSng(600 / (1 + GridBairitu))
         If Module1.InsatuFont = "ＭＳ ゴシック" Then
             FontNameMyu = New System.Drawing.Font("ＭＳ Ｐゴシック", WW, Drawing.FontStyle.Regular)
@@ -167,6 +172,7 @@ PrDW:
             j = 0 : GoTo PRDH1
         End If
         If Checkグリッド印刷.Checked = True Then
+            p.Dispose()
             p = New System.Drawing.Pen(Brushes.Black)
             p.DashStyle = Drawing2D.DashStyle.Dash
             p.Width = 20
@@ -207,6 +213,7 @@ PRDH2:
             j = 0 : GoTo BackTIDEOUT1
         End If
         If Checkグリッド印刷.Checked = True Then
+            p.Dispose()
             p = New System.Drawing.Pen(Brushes.Black)
             p.DashStyle = Drawing2D.DashStyle.Dash
             p.Width = 20
@@ -220,6 +227,10 @@ BackTIDEOUT1:
         i = i + 1
         If i <= 100 Then GoTo PRDH2
 BackTIDEOUT:
+        p.Dispose()
+        bsh.Dispose()
+        FontNameMyu.Dispose()
+        stfCenter.Dispose()
     End Sub
     '○--- 印刷前パスワードチェック
     Private Sub PasswordCHK29()
