@@ -66,6 +66,7 @@ REF98:
         End If
 
         Mojisize = 8
+        Moji.Dispose()
         ' The version line uses the proportional variant of the chosen font family.
         If InsatuFont = "ＭＳ ゴシック" Then
             Moji = New System.Drawing.Font("ＭＳ Ｐゴシック", Mojisize, Drawing.FontStyle.Regular)
@@ -77,6 +78,7 @@ REF98:
         ' apart.
         g.DrawString(W, Moji, Brushes.Black, CSng(PLeft), CSng(PTop - 10))
 
+        Moji.Dispose()
         Moji = New System.Drawing.Font(InsatuFont, Mojisize, Drawing.FontStyle.Regular)
         ' Only values 0 to 5 choose a stage label after the applicant's name.
         If SindanNaiyoChk = 0 Then
@@ -320,6 +322,7 @@ REF63:
                 End If
 
                 Mojisize = 72
+                Moji.Dispose()
                 Moji = New System.Drawing.Font("ＭＳ ゴシック", Mojisize, Drawing.FontStyle.Bold) 'ＭＳ ゴシック
                 W = "体験版　　　体験版"
                 MojiSize5 = g.MeasureString(W, Moji, 5000, MojiKaku)
@@ -358,6 +361,7 @@ REF63:
                 PrintkakuninChk1 = 98
             Else
                 Mojisize = 72
+                Moji.Dispose()
                 Moji = New System.Drawing.Font("ＭＳ ゴシック", Mojisize, Drawing.FontStyle.Bold) 'ＭＳ ゴシック
                 W = "体験版　　　体験版"
                 MojiSize6 = g.MeasureString(W, Moji, 5000, MojiKaku)
@@ -491,6 +495,7 @@ REF64:
             End If
 
             Mojisize = 72
+            Moji.Dispose()
             Moji = New System.Drawing.Font("ＭＳ ゴシック", Mojisize, Drawing.FontStyle.Bold) 'ＭＳ ゴシック
             W = "体験版"
             MojiSize5 = g.MeasureString(W, Moji, 5000, MojiKaku)
@@ -527,6 +532,7 @@ REF64:
             ' This branch is reached when PTypeChk did not pass at all. The watermark always comes
             ' out here.
             Mojisize = 72
+            Moji.Dispose()
             Moji = New System.Drawing.Font("ＭＳ ゴシック", Mojisize, Drawing.FontStyle.Bold) 'ＭＳ ゴシック
             W = "体験版"
             MojiSize6 = g.MeasureString(W, Moji, 5000, MojiKaku)
@@ -561,6 +567,7 @@ REF64:
 
 REF2:
         Mojisize = 10.5
+        Moji.Dispose()
         Moji = New System.Drawing.Font(InsatuFont, Mojisize, Drawing.FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -611,6 +618,7 @@ REF2:
             End If
         End If
 
+        Moji.Dispose()
         ' Stops here so the REF99 reset block, placed below, never runs after the page is drawn.
         Exit Sub
 
