@@ -66,6 +66,7 @@ Partial Public Class insatu
         Else
             W = DATEprint & "  " & "/耐震Check5 " & VERSION & "/"
         End If
+        myFont.Dispose()
         Size = 8.0F ' 大きさ
         ' The version line uses the proportional face that matches the chosen print font, at 8 pt.
         ' The next step switches back to the chosen font at the same size.
@@ -77,6 +78,7 @@ Partial Public Class insatu
 
         g.DrawString(W, myFont, Brushes.Black, CSng(PLeft), CSng(PTop - 10))
 
+        myFont.Dispose()
         myFont = New Font(Module1.InsatuFont, Size, FontStyle.Regular)
 
         ' Any SindanNaiyoChk outside 0 to 5 leaves W as it was, so the previous text is drawn
@@ -95,6 +97,7 @@ Partial Public Class insatu
             W = "診断申込者：" & EhimeSyosiki(3) & "様　　改修工事完了時"
         End If
         g.DrawString(W, myFont, Brushes.Black, CSng(PLeft), CSng(PTop - 7))
+        myFont.Dispose()
         ' The licence is checked again only while PTypeChk is not 1. Once it is 1, this block is
         ' skipped and the watermark branches below decide.
         If PTypeChk <> 1 Then
@@ -641,6 +644,7 @@ Partial Public Class insatu
         End If
 
         ' The page number uses the chosen print font at 10.5 pt.
+        myFont.Dispose()
         Size = 10.5F ' 大きさ
         myFont = New Font(Module1.InsatuFont, Size, FontStyle.Regular)
 
@@ -707,5 +711,8 @@ Partial Public Class insatu
             End If
         End If
 
+        myFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
     End Sub
 End Class
