@@ -15,18 +15,21 @@ Partial Public Class insatu
         Dim SF As New StringFormat
         ' In the enlarged-building view nothing is drawn, not even labels.
         If MMkai = 1 And KonKozoWarimasi = 1.2 Then '任意図 建物拡大用画面モード時 作画しない
+            pn1.Dispose() : Brush1.Dispose() : Font1.Dispose() : SF.Dispose()
             Exit Sub
         End If
 
         Jika = 800
         ' Label size is in drawing units. At plan scale 1.4 it shrinks to Fix(800 / 1.4) = 571.
         If HeimenBairitu = 1.4 Then Jika = Fix(Jika / 1.4)
+        Font1.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             Font1 = New System.Drawing.Font("ＭＳ Ｐゴシック", Jika, FontStyle.Regular)
         Else
             Font1 = New System.Drawing.Font("ＭＳ Ｐ明朝", Jika, FontStyle.Regular)
         End If
 
+        pn1.Dispose() : Brush1.Dispose()
         If Checkカラー印刷.Checked = True Then
             pn1 = New Pen(Brushes.Red)
             Brush1 = New SolidBrush(Color.Red)
@@ -66,6 +69,7 @@ Partial Public Class insatu
 
         ' Centre of rigidity is blue in colour printing, so it can be told apart from the red
         ' centre of gravity.
+        pn1.Dispose() : Brush1.Dispose()
         If Checkカラー印刷.Checked = True Then
             pn1 = New Pen(Brushes.Blue)
             Brush1 = New SolidBrush(Color.Blue)
@@ -109,7 +113,7 @@ Partial Public Class insatu
             End If
         End If
         ' The 剛 label picks its coordinates by the same rule as the marker.
-        If TairyokuKeisan < 3 Then
+        If TaiShindan = 2 Or TairyokuKeisan < 3 Then
             g.ScaleTransform(1, -1)
             W = "剛"
             If TaiShindan = 2 Then
@@ -125,5 +129,6 @@ Partial Public Class insatu
             End If
             g.ScaleTransform(1, -1)  '座標軸の戻し
         End If
+        pn1.Dispose() : Brush1.Dispose() : Font1.Dispose() : SF.Dispose()
     End Sub
 End Class

@@ -271,6 +271,24 @@ Public Class PrintTests
         p.Close()
     End Sub
 
+    ' 平面図 in colour of a 精密診断 plan (TaiShindan 2): the centre of rigidity, drawn in blue, keeps its
+    ' label 剛 with TairyokuKeisan 3 as with 2.
+    <Fact>
+    Public Sub RigidityCentreOf精密診断KeepsItsLabel()
+        Dim p = Open(1), shindan = TaiShindan, keisan = TairyokuKeisan
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check平面図 : Next
+        p.Checkカラー印刷.Checked = True
+        TaiShindan = 2
+        Dim blue As New List(Of String)
+        For Each k In {2, 3}
+            TairyokuKeisan = k
+            blue.Add(String.Join(" ", Tinted(Preview.Pages(p.Buttonプレビュー)(0), Function(c) c.B = 255 And c.R = c.G And c.R < 200)))
+        Next
+        TaiShindan = shindan : TairyokuKeisan = keisan : p.Checkカラー印刷.Checked = False
+        Assert.Equal(blue(0), blue(1))
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
@@ -291,6 +309,17 @@ Public Class PrintTests
         Return {p.Check表紙, p.Check総合評価, p.Check建物概要調査, p.Check聞取調査, p.Check伝統老朽度, p.Check平面図, p.Check水平構面,
                 p.Check建物概要, p.Check壁仕様一覧, p.Check床面積, p.Check耐力要素, p.Check劣化度低減, p.Check必要保有耐力, p.Check注意事項,
                 p.Check軸組Ｘ方向, p.Check軸組Ｙ方向, p.Check軸組斜め方向, p.CheckＮ値一覧, p.Check補足説明}
+    End Function
+
+    ' The points of a page whose colour passes the test.
+    Private Shared Function Tinted(page As Image, tint As Func(Of Color, Boolean)) As List(Of Point)
+        Dim b = CType(page, Bitmap), pts As New List(Of Point)
+        For y = 0 To b.Height - 1
+            For x = 0 To b.Width - 1
+                If tint(b.GetPixel(x, y)) Then pts.Add(New Point(x, y))
+            Next
+        Next
+        Return pts
     End Function
 
     ' The watermark is drawn in silver.
