@@ -51,6 +51,7 @@ Partial Class insatu
                 W = DATEprint & "  /耐震Check5 " & VERSION & "/"                   '###213
             End If
             PointF2 = 8
+            F1.Dispose()
             If InsatuFont = "ＭＳ ゴシック" Then
                 F1 = New Font("ＭＳ Ｐゴシック", PointF2, FontStyle.Regular)        '###224
             Else
@@ -60,6 +61,7 @@ Partial Class insatu
             ypos = PTop - 10
             g.DrawString(W, F1, Brushes.Black, xpos, ypos)														'###105
 
+            F1.Dispose()
             F1 = New Font(InsatuFont, PointF2, FontStyle.Regular)                                               '###224
             If SindanNaiyoChk = 0 Then
                 W = "診断申込者：" & EhimeSyosiki(3) & "様"
@@ -77,6 +79,7 @@ Partial Class insatu
             xpos = PLeft
             ypos = PTop - 7
             g.DrawString(W, F1, Brushes.Black, xpos, ypos)                      '###105
+            F1.Dispose()
             '	ADOロック解除
             If PTypeChk <> 1 Then
                 If Dir(Application.StartupPath & "\Ta5HspCk2.exe") <> "" Or Dir(Application.StartupPath & "\Ta5HspCk1.exe") <> "" Then
@@ -460,6 +463,7 @@ JPT2:
             End If
 
             PointF2 = 10.5
+            F1.Dispose()
             F1 = New Font(InsatuFont, PointF2, FontStyle.Regular)      '###613
             If Checkページ印刷.Checked = True Then
                 If INSATUNO = 31 And Check平面図.Checked = True And PageKiroku(5) + 1 > 0 And PageKiroku(5) + 1 > PrintMaisu Then
@@ -506,6 +510,10 @@ JPT2:
             End If
             Exit Do
         Loop
+        F1.Dispose()
+        sf.Dispose()
+        Brush6.Dispose()
+        Pen2.Dispose()
     End Sub
 
 End Class
