@@ -21,11 +21,21 @@ Partial Public Class insatu
         Dim sf As New StringFormat
 
         ' No marker is drawn for this level and ratio combination.
-        If MMkai = 1 And KonKozoWarimasi = 1.2 Then Exit Sub
+        If MMkai = 1 And KonKozoWarimasi = 1.2 Then
+            Pen1.Dispose()
+            sb.Dispose()
+            myFont.Dispose()
+            sf.Dispose()
+            Exit Sub
+        End If
 
         書体サイズ = 800
         ' At the 1.4 scale the label shrinks: Fix(800 / 1.4) = 571.
         If HeimenBairitu = 1.4 Then 書体サイズ = Fix(書体サイズ / 1.4)
+
+        myFont.Dispose()
+        Pen1.Dispose()
+        sb.Dispose()
 
         If (InsatuFont = "ＭＳ ゴシック") Then
             myFont = New Font("ＭＳ Ｐゴシック", 書体サイズ, FontStyle.Regular)
@@ -99,8 +109,8 @@ Partial Public Class insatu
 
             g.ScaleTransform(1, -1)
             sz = g.MeasureString(W, myFont, 1000, sf)
-            Xpoint = MaxWidthX1(MMkai) + 80
-            Ypoint = -MaxWidthY1(MMkai) - 80 - sz.Height
+            Xpoint = MaxWidthX2(MMkai) + 80
+            Ypoint = -MaxWidthY2(MMkai) - 80 - sz.Height
             g.DrawString(W, myFont, sb, Xpoint, Ypoint)
             g.ScaleTransform(1, -1)
         ElseIf KitenHyoji = 4 Then
@@ -113,17 +123,22 @@ Partial Public Class insatu
             End If
             Pen1.Width = 30
             xx(1) = MaxWidthX2(MMkai)
-            xx(2) = MaxWidthY2(MMkai)
+            xx(2) = MaxWidthY1(MMkai)
             Dim sz As System.Drawing.SizeF
             g.DrawEllipse(Pen1, xx(1) - 50, xx(2) - 50, 100, 100)
 
             g.ScaleTransform(1, -1)
             sz = g.MeasureString(W, myFont, 1000, sf)
-            Xpoint = MaxWidthX1(MMkai) + 80
+            Xpoint = MaxWidthX2(MMkai) + 80
             Ypoint = -MaxWidthY1(MMkai) + 80
             g.DrawString(W, myFont, sb, Xpoint, Ypoint)
             g.ScaleTransform(1, -1)
         End If
+
+        Pen1.Dispose()
+        sb.Dispose()
+        myFont.Dispose()
+        sf.Dispose()
 
     End Sub
 

@@ -289,6 +289,30 @@ Public Class PrintTests
         p.Close()
     End Sub
 
+    ' 平面図 in colour with the origin 右下: the red reference point (circle and 基点) lies on the level
+    ' of 左下's and lines up with 右上's label, right of 左下's.
+    <Fact>
+    Public Sub ReferencePoint右下IsMarkedAtTheLowerRight()
+        Dim p = Open(1)
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check平面図 : Next
+        p.Checkカラー印刷.Checked = True
+        Dim red As Func(Of Color, Boolean) = Function(c) c.R = 255 And c.G = c.B And c.G < 200
+        Dim origin = p.GroupBox4.Controls.OfType(Of RadioButton)().First(Function(r) r.Checked)
+        p.Radio原点ＤＦ.Checked = True
+        Dim plain = Tinted(Preview.Pages(p.Buttonプレビュー)(0), red), marks As New List(Of Rectangle)
+        For Each r In {p.Radio原点左下, p.Radio原点右上, p.Radio原点右下}
+            r.Checked = True
+            Dim pts = Tinted(Preview.Pages(p.Buttonプレビュー)(0), red).Except(plain).ToList()
+            marks.Add(Rectangle.FromLTRB(pts.Min(Function(q) q.X), pts.Min(Function(q) q.Y), pts.Max(Function(q) q.X) + 1, pts.Max(Function(q) q.Y) + 1))
+        Next
+        origin.Checked = True : p.Checkカラー印刷.Checked = False
+        Assert.Equal(marks(0).Top, marks(2).Top)
+        Assert.Equal(marks(0).Bottom, marks(2).Bottom)
+        Assert.Equal(marks(1).Left, marks(2).Left)
+        Assert.True(marks(1).Left > marks(0).Right)
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
