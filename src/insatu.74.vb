@@ -44,12 +44,14 @@ Partial Public Class insatu
             W = DATEprint & "  " & "/耐震Check5 " & VERSION & "/"
         End If
         fonthight = 8
+        font_obj.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             font_obj = New System.Drawing.Font("ＭＳ Ｐゴシック", fonthight, System.Drawing.FontStyle.Regular)
         Else
             font_obj = New System.Drawing.Font("ＭＳ Ｐ明朝", fonthight, System.Drawing.FontStyle.Regular)
         End If
         g.DrawString(W, font_obj, System.Drawing.Brushes.Black, PLeft, PTop - 10)
+        font_obj.Dispose()
         font_obj = New System.Drawing.Font(InsatuFont, fonthight, System.Drawing.FontStyle.Regular)
         If SindanNaiyoChk = 0 Then
             W = "診断申込者：" & EhimeSyosiki(3) & "様"
@@ -65,6 +67,7 @@ Partial Public Class insatu
             W = "診断申込者：" & EhimeSyosiki(3) & "様　　改修工事完了時"
         End If
         g.DrawString(W, font_obj, System.Drawing.Brushes.Black, PLeft, PTop - 7)
+        font_obj.Dispose()
 
 ヘッド3:
         If PTypeChk <> 1 Then
@@ -569,6 +572,7 @@ Partial Public Class insatu
 
 印刷2:
         fonthight = 10.5
+        font_obj.Dispose()
         font_obj = New System.Drawing.Font(InsatuFont, fonthight, System.Drawing.FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -614,6 +618,9 @@ Partial Public Class insatu
                 g.DrawString(W, font_obj, System.Drawing.Brushes.Black, memoX, memoY)
             End If
         End If
+        font_obj.Dispose()
+        LPen01.Dispose()
+        SlbBrush01.Dispose()
         Exit Sub
 印刷1:
         PrintkakuninChk1 = 0
