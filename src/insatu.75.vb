@@ -16,7 +16,7 @@ Partial Public Class insatu
         Dim fnt As New Font(InsatuFont, Jisu, FontStyle.Regular)
         Dim sf As New StringFormat()
 
-        If TairyokuKeisan <> 3 Then Exit Sub
+        If TairyokuKeisan <> 3 Then PenB.Dispose() : BlushB.Dispose() : fnt.Dispose() : Exit Sub
 
         ' Label size is in drawing units. With HeimenBairitu 1.4 it becomes Fix(800 / 1.4) = 571.
         Jisu = 800
@@ -24,6 +24,7 @@ Partial Public Class insatu
             Jisu = Fix(Jisu / 1.4)
         End If
 
+        fnt.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             fnt = New Font("ＭＳ Ｐゴシック", Jisu, FontStyle.Regular)
         Else
@@ -31,8 +32,8 @@ Partial Public Class insatu
         End If
 
         ' A zero span in either direction stops before anything is drawn, X lines included.
-        If MaxWidthX1(MMkai) = MaxWidthX2(MMkai) Then Exit Sub
-        If MaxWidthY1(MMkai) = MaxWidthY2(MMkai) Then Exit Sub
+        If MaxWidthX1(MMkai) = MaxWidthX2(MMkai) Then PenB.Dispose() : BlushB.Dispose() : fnt.Dispose() : Exit Sub
+        If MaxWidthY1(MMkai) = MaxWidthY2(MMkai) Then PenB.Dispose() : BlushB.Dispose() : fnt.Dispose() : Exit Sub
         ' The ends may come in either order; the smaller one is the base.
         If MaxWidthX1(MMkai) < MaxWidthX2(MMkai) Then
             ' Quarter points, truncated by Fix. Example: ends 1000 and 5000 give span 4000, so
@@ -43,6 +44,8 @@ Partial Public Class insatu
             Jusoku1 = Fix((MaxWidthX1(MMkai) - MaxWidthX2(MMkai)) / 4 + MaxWidthX2(MMkai))
             jusoku2 = Fix(MaxWidthX1(MMkai) - (MaxWidthX1(MMkai) - MaxWidthX2(MMkai)) / 4)
         End If
+        PenB.Dispose()
+        BlushB.Dispose()
         If Checkカラー印刷.Checked = True Then
             PenB = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(105, 51, 0)))
             BlushB = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(105, 51, 0)))
@@ -94,6 +97,8 @@ Partial Public Class insatu
             jusoku2 = Fix(MaxWidthY1(MMkai) - (MaxWidthY1(MMkai) - MaxWidthY2(MMkai)) / 4)
         End If
 
+        PenB.Dispose()
+        BlushB.Dispose()
         If Checkカラー印刷.Checked = True Then
             PenB = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(105, 51, 0)))
             BlushB = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(105, 51, 0)))
@@ -131,5 +136,8 @@ Partial Public Class insatu
         g.DrawString(W, fnt, BlushB, ML, MH)
 
         g.ScaleTransform(1, -1)
+        PenB.Dispose()
+        BlushB.Dispose()
+        fnt.Dispose()
     End Sub
 End Class
