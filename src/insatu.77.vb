@@ -39,6 +39,7 @@ Partial Public Class insatu
             g.DrawLine(PR1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             FontSize1 = 12
+            MyFont.Dispose()
             MyFont = New Font(InsatuFont, FontSize1, FontStyle.Regular)
 
             ' If MMkai is not 1 to 3, W keeps whatever text it held before this method.
@@ -72,6 +73,7 @@ Partial Public Class insatu
 
             'タイトル '---16/06/20 005
             FontSize1 = 16
+            MyFont.Dispose()
             MyFont = New Font(InsatuFont, FontSize1, FontStyle.Regular)
 
 
@@ -94,6 +96,7 @@ Partial Public Class insatu
         End If
 
         FontSize1 = 9
+        MyFont.Dispose()
         MyFont = New Font(InsatuFont, FontSize1, FontStyle.Regular)
 
         InjiTop = InjiTop + 3
@@ -106,6 +109,7 @@ Partial Public Class insatu
 
 
         FontSize1 = 9
+        MyFont.Dispose()
         MyFont = New Font(InsatuFont, FontSize1, FontStyle.Regular)
 
         PR1.Width = 0.2
@@ -156,6 +160,7 @@ Partial Public Class insatu
 
             InjiTop = InjiTop + 3.5
             FontSize1 = 9
+            MyFont.Dispose()
             MyFont = New Font(InsatuFont, FontSize1, FontStyle.Regular)
 
 
@@ -566,6 +571,11 @@ Partial Public Class insatu
 
         End If
 
+
+        MyFont.Dispose()
+        SF.Dispose()
+        MyBrush1.Dispose()
+        PR1.Dispose()
 
         ' HeimenNo is set after the legend whether or not the table was drawn.
         HeimenNo = 1
