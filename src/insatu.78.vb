@@ -165,6 +165,7 @@ TEGT01:
             InjiWW1 = InjiTop
             g.DrawLine(MyPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             FontPoint = 12
+            MyFont.Dispose()
             MyFont = New Font(Module1.InsatuFont, FontPoint, FontStyle.Regular)
             ' An MMkai outside 1 to 3 leaves W holding its earlier text.
             If MMkai = 1 Then W = "□　改修　１階平面図　□"
@@ -195,6 +196,7 @@ TEGT01:
             g.FillRectangle(MYbrush, Rect(1), Rect(2), Rect(3), Rect(4))
             g.DrawLine(MyPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             FontPoint = 16
+            MyFont.Dispose()
             MyFont = New Font(Module1.InsatuFont, FontPoint, FontStyle.Regular)
             If MMkai = 1 Then W = "改修　１階平面図"
             If MMkai = 2 Then W = "改修　２階平面図"
@@ -214,6 +216,7 @@ TEGT01:
             g.DrawLine(MyPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
         End If
         FontPoint = 9
+        MyFont.Dispose()
         MyFont = New Font(Module1.InsatuFont, FontPoint, FontStyle.Regular)
         InjiTop += 3
 
@@ -228,6 +231,7 @@ TEGT01:
         g.DrawString(W, MyFont, Brushes.Black, Xx, Yy)
 
         FontPoint = 9
+        MyFont.Dispose()
         MyFont = New Font(Module1.InsatuFont, FontPoint, FontStyle.Regular)
 
         Dim X1, Y1 As Integer
@@ -287,6 +291,9 @@ TEGT01:
 
         End If
         HeimenNo = 2
+        MyFont.Dispose()
+        MyPen.Dispose()
+        MYbrush.Dispose()
 
     End Sub
 
