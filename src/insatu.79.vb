@@ -146,6 +146,7 @@ ProcChk2End:
             g.DrawLine(PaF, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             SFontHeight = 12
+            SFont.Dispose()
             SFont = New System.Drawing.Font(InsatuFont, SFontHeight, System.Drawing.FontStyle.Regular)
             If MMkai = 1 Then
                 W = "□　改修　１階平面図　□"
@@ -177,6 +178,7 @@ ProcChk2End:
             g.DrawLine(PaF, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             SFontHeight = 16
+            SFont.Dispose()
             SFont = New System.Drawing.Font(InsatuFont, SFontHeight, System.Drawing.FontStyle.Regular)
 
             If MMkai = 1 Then
@@ -207,6 +209,7 @@ ProcChk2End:
 
         '' 単位
         SFontHeight = 9
+        SFont.Dispose()
         SFont = New System.Drawing.Font(InsatuFont, SFontHeight, System.Drawing.FontStyle.Regular)
         InjiTop = InjiTop + 3
         W = "( 長さの単位：㎜ )"
@@ -219,6 +222,7 @@ ProcChk2End:
 
 
         SFontHeight = 9
+        SFont.Dispose()
         SFont = New System.Drawing.Font(InsatuFont, SFontHeight, System.Drawing.FontStyle.Regular)
 
         PaF.Width = 0.2
@@ -250,6 +254,10 @@ ProcChk2End:
 
         ''----------------------
         HeimenNo = 2
+        SFont.Dispose()
+        PaF.Dispose()
+        Bsh.Dispose()
+        SFmt.Dispose()
     End Sub
 
 
