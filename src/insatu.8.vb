@@ -65,6 +65,7 @@ Partial Public Class insatu
         g.DrawRectangle(Pen1, Rct)
 
         Fsize1 = 8
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Fsize1, FontStyle.Regular)
         W = DATEprint
         sizeStr = g.MeasureString(W, Font1, 5000, sf)
@@ -74,6 +75,7 @@ Partial Public Class insatu
         g.DrawString(W, Font1, Brushes.Black, StrX, StrY)
 
         Fsize1 = 10.5
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Fsize1, FontStyle.Regular)
         W = "2012年改訂版　木造住宅の耐震診断と補強方法"
         sizeStr = g.MeasureString(W, Font1, 5000, sf)
@@ -84,6 +86,7 @@ Partial Public Class insatu
         g.DrawString(W, Font1, Brushes.Black, StrX, StrY)
 
         Fsize1 = 20
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Fsize1, FontStyle.Regular)
         If TaiShindan = 1 Then
             W = "木造住宅の耐震一般診断報告書"
@@ -96,6 +99,7 @@ Partial Public Class insatu
         g.DrawString(W, Font1, Brushes.Black, StrX, StrY)
 
         Fsize1 = 10.5
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Fsize1, FontStyle.Regular)
         ' W is cleared so the diagnosis prefix appears only when HokokusyoBango = 3. A
         ' TaiShindanKOHO outside 1 to 3 adds no method name.
@@ -142,6 +146,7 @@ Partial Public Class insatu
         If SindanNaiyoChk = 0 Then
         Else
             Fsize1 = 14
+            Font1.Dispose()
             Font1 = New Font(InsatuFont, Fsize1, FontStyle.Regular)
             sizeStr = g.MeasureString(W, Font1, 5000, sf)
             StrX = PLeft + (180 - sizeStr.Width) / 2
@@ -150,6 +155,7 @@ Partial Public Class insatu
         End If
 
         Fsize1 = 10.5
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Fsize1, FontStyle.Regular)
         W = "診断申込者"
         sizeStr = g.MeasureString(W, Font1, 5000, sf)
@@ -158,6 +164,7 @@ Partial Public Class insatu
         g.DrawString(W, Font1, Brushes.Black, StrX, StrY)
 
         Fsize1 = 12
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Fsize1, FontStyle.Regular)
         ' Len counts characters. A name under 13 characters gets 様 in a fixed column at PLeft +
         ' 125. A longer name would reach that column, so 様 follows it after a full-width space.
@@ -188,6 +195,7 @@ Partial Public Class insatu
         g.DrawLine(Pen1, Siten(1), Siten(2), Siten(3), Siten(4))
 
         Fsize1 = 10.5
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Fsize1, FontStyle.Regular)
         W = "診断年月日"
         sizeStr = g.MeasureString(W, Font1, 5000, sf)
@@ -286,10 +294,11 @@ Partial Public Class insatu
         g.DrawLine(Pen1, Siten(1), Siten(2), Siten(3), Siten(4))
 
         Fsize1 = 10.5
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Fsize1, FontStyle.Regular)
-        ' PTop is added again when each line is drawn, so with PTop = 10 this heading lands at 10
-        ' + 164 = 174 mm.
-        InjiTop = PTop + 154
+        ' Lines are placed at PTop + InjiTop, so InjiTop holds only the offset below PTop. With PTop
+        ' = 10 this heading lands at 10 + 154 = 164 mm.
+        InjiTop = 154
         W = "報告・作成者"
         sizeStr = g.MeasureString(W, Font1, 5000, sf)
         StrX = PLeft + 25
@@ -304,6 +313,7 @@ Partial Public Class insatu
         g.DrawLine(Pen1, Siten(1), Siten(2), Siten(3), Siten(4))
 
         Fsize1 = 10.5
+        Font1.Dispose()
         Font1 = New Font(InsatuFont, Fsize1, FontStyle.Regular)
 
         ' Each non-empty field moves down 6 mm before drawing. Empty fields leave no gap, so the
@@ -474,18 +484,25 @@ Partial Public Class insatu
         StrY = PTop + InjiTop
         g.DrawString(W, Font1, Brushes.Black, StrX, StrY)
 
+        Font1.Dispose()
+        sf.Dispose()
+        Pen1.Dispose()
         Exit Sub
 
 ' The banner is centred on x = 105 without PLeft and drawn in silver, so it shows over whatever
 ' was drawn before the error.
 Err_Renamed:
         Fsize1 = 72
+        If Font1 IsNot Nothing Then Font1.Dispose()
         Font1 = New Font("ＭＳ ゴシック", Fsize1, FontStyle.Bold)
         W = "Print Error"
         sizeStr = g.MeasureString(W, Font1, 5000, sf)
         StrX = 105 - sizeStr.Width / 2
         StrY = PTop + 140 - sizeStr.Height / 2
         g.DrawString(W, Font1, Brushes.Silver, StrX, StrY)
+        Font1.Dispose()
+        If sf IsNot Nothing Then sf.Dispose()
+        If Pen1 IsNot Nothing Then Pen1.Dispose()
 
     End Sub
 End Class
