@@ -40,6 +40,7 @@ Label02:
 
             ' 描画する文字列を決定する
             Pfont = 8
+            fontp.Dispose()
             If InsatuFont = "ＭＳ ゴシック" Then
                 fontp = New System.Drawing.Font("ＭＳ Ｐゴシック", Pfont, Drawing.FontStyle.Regular)
             Else
@@ -50,6 +51,7 @@ Label02:
             y = PTop - 10
             .DrawString(W, fontp, Brushes.Black, x, y)
 
+            fontp.Dispose()
             fontp = New System.Drawing.Font(InsatuFont, Pfont, Drawing.FontStyle.Regular)
             If SindanNaiyoChk = 0 Then
                 W = "診断申込者：" & EhimeSyosiki(3) & "様"
@@ -302,6 +304,7 @@ Label02:
                         GoTo SKIPTYUUI
                     End If
                     Pfont = 72
+                    fontp.Dispose()
                     fontp = New System.Drawing.Font("ＭＳ ゴシック", Pfont, System.Drawing.FontStyle.Bold)
                     W = "体験版　　　体験版"
                     stringSize = g.MeasureString(W, fontp, 5000, sf)
@@ -333,6 +336,7 @@ Label02:
                     PrintkakuninChk1 = 98
                 Else
                     Pfont = 72
+                    fontp.Dispose()
                     fontp = New System.Drawing.Font("ＭＳ ゴシック", Pfont, System.Drawing.FontStyle.Bold)
                     W = "体験版　　　体験版"
                     stringSize = g.MeasureString(W, fontp, 5000, sf)
@@ -479,6 +483,7 @@ Label02:
                 If ((PTypeChk = 859746225) Or (PTypeChk = 759746315)) Or (((PTypeChk = 859746220) Or (PTypeChk = 759746300)) And TaiShindan = 1) Then
                 Else
                     Pfont = 72
+                    fontp.Dispose()
                     fontp = New Font("ＭＳ ゴシック", Pfont, FontStyle.Bold)
                     W = "体験版"
                     stringSize = g.MeasureString(W, fontp, 5000, sf)
@@ -511,6 +516,7 @@ Label02:
                 End If
             Else
                 Pfont = 72
+                fontp.Dispose()
                 fontp = New Font("ＭＳ ゴシック", Pfont, FontStyle.Bold)
                 W = "体験版"
                 stringSize = g.MeasureString(W, fontp, 5000, sf)
@@ -543,6 +549,7 @@ Label02:
             End If
 SKIPTYUUI:
             Pfont = 10.5
+            fontp.Dispose()
             fontp = New System.Drawing.Font(InsatuFont, Pfont, Drawing.FontStyle.Regular)
 
             'ページ数
@@ -587,5 +594,8 @@ SKIPTYUUI:
                 .DrawString(W, fontp, Brushes.Black, x, y)
             End If
         End With
+        fontp.Dispose()
+        pn.Dispose()
+        sb40.Dispose()
     End Sub
 End Class
