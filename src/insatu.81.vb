@@ -32,6 +32,7 @@ Partial Public Class insatu
             InjiWW1 = InjiTop
             g.DrawLine(Pn, CSng(Module1.PLeft), InjiTop, CSng(Module1.PLeft + 180), InjiTop)
             FontSize = 12
+            Fnt.Dispose()
             Fnt = New Font(Module1.InsatuFont, FontSize, FontStyle.Regular)
             ' If MMkai is not 1 to 3, W keeps its earlier text.
             If MMkai = 1 Then
@@ -62,6 +63,7 @@ Partial Public Class insatu
             g.FillRectangle(Brs, Rect(1), Rect(2), Rect(3), Rect(4))
             g.DrawLine(Pn, CSng(Module1.PLeft), InjiTop, CSng(Module1.PLeft + 180), InjiTop)
             FontSize = 16
+            Fnt.Dispose()
             Fnt = New Font(Module1.InsatuFont, FontSize, FontStyle.Regular)
             If MMkai = 1 Then
                 W = "接合部１階平面図"
@@ -96,6 +98,7 @@ Partial Public Class insatu
         Next
 
         FontSize = 9
+        Fnt.Dispose()
         Fnt = New Font(Module1.InsatuFont, FontSize, FontStyle.Regular)
         InjiTop = InjiTop + 3
         W = "( 長さの単位：㎜ )"
@@ -106,6 +109,7 @@ Partial Public Class insatu
         g.DrawString(W, Fnt, Brushes.Black, X, Y)
 
         FontSize = 9
+        Fnt.Dispose()
         Fnt = New Font(Module1.InsatuFont, FontSize, FontStyle.Regular)
         Pn.Width = 0.2F
         ' With HeimenBairitu 1 the legend sits at PTop + 195; otherwise it sits at PTop + 30,
@@ -151,5 +155,9 @@ Partial Public Class insatu
             g.DrawString(W, Fnt, Brushes.Black, X, Y)
         End If
         HeimenNo = 3
+        Fnt.Dispose()
+        Sf.Dispose()
+        Brs.Dispose()
+        Pn.Dispose()
     End Sub
 End Class
