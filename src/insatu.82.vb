@@ -67,6 +67,7 @@ Partial Class insatu
             W = DATEprint & "  /耐震Check5 " & VERSION & "/"
         End If
         ch = 8
+        Fonto.Dispose()
         ' The proportional form of the chosen gothic font is used; every other InsatuFont gets
         ' proportional Mincho.
         If InsatuFont = "ＭＳ ゴシック" Then
@@ -80,6 +81,7 @@ Partial Class insatu
         PTop2 = PTop - 10
         g.DrawString(W, Fonto, Brushes.Black, PLeft2, PTop2)
 
+        Fonto.Dispose()
         Fonto = New Font(InsatuFont, ch, FontStyle.Regular)
         ' A SindanNaiyoChk outside 0 to 5 leaves W holding the version line, which is then drawn
         ' at PTop - 7.
@@ -364,6 +366,7 @@ topnext4:
                     ' PTop + 240, 50 mm apart. With PTop 10, the centres fall at 50, 100, 150, 200
                     ' and 250 mm.
                     ch = 72
+                    Fonto.Dispose()
                     Fonto = New Font("ＭＳ ゴシック", ch, FontStyle.Bold)
                     W = "体験版　　　体験版"
                     myFontSize = g.MeasureString(W, Fonto, 5000, myStringFormat)
@@ -400,6 +403,7 @@ topnext4:
                 End If
             Else
                 ch = 72
+                Fonto.Dispose()
                 Fonto = New Font("ＭＳ ゴシック", ch, FontStyle.Bold)
                 W = "体験版　　　体験版"
                 myFontSize = g.MeasureString(W, Fonto, 5000, myStringFormat)
@@ -546,6 +550,7 @@ topnext6:
                 If PTypeChk = 859746225 Or PTypeChk = 759746315 Or (PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1 Then
                 Else
                     ch = 72
+                    Fonto.Dispose()
                     Fonto = New Font("ＭＳ ゴシック", ch, FontStyle.Bold)
                     W = "体験版"
                     myFontSize = g.MeasureString(W, Fonto, 5000, myStringFormat)
@@ -578,6 +583,7 @@ topnext6:
                 End If
             Else
                 ch = 72
+                Fonto.Dispose()
                 Fonto = New Font("ＭＳ ゴシック", ch, FontStyle.Bold)
                 W = "体験版"
                 myFontSize = g.MeasureString(W, Fonto, 5000, myStringFormat)
@@ -613,6 +619,7 @@ topnext6:
         ' The page number is drawn only when page printing is checked. Each drawn number uses one
         ' PrintMaisu.
         ch = 10.5
+        Fonto.Dispose()
         Fonto = New Font(InsatuFont, ch, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
             ' Plan pages (INSATUNO 31) jump to PageKiroku(5) + 1 only when that is ahead of
@@ -673,6 +680,10 @@ topnext6:
             g.DrawString(W, Fonto, Brushes.Black, PLeft2, PTop2)
         End If
 
+        Fonto.Dispose()
+        PEN1.Dispose()
+        BlushBk.Dispose()
+        myStringFormat.Dispose()
 
     End Sub
 
