@@ -49,6 +49,7 @@ Partial Public Class insatu
                 g.DrawLine(Wpen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
                 Ftext = 12
+                f.Dispose()
                 f = New Font(InsatuFont, Ftext, FontStyle.Regular)
                 ' W is a field, so a floor number outside 1 to 3 leaves the previous title in
                 ' place.
@@ -81,6 +82,7 @@ Partial Public Class insatu
                 g.DrawLine(Wpen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
                 Ftext = 16
+                f.Dispose()
                 f = New Font(InsatuFont, Ftext, FontStyle.Regular)
                 If MMkai = 1 Then W = "接合部１階平面図"
                 If MMkai = 2 Then W = "接合部２階平面図"
@@ -112,6 +114,7 @@ Partial Public Class insatu
                 Next
 
                 Ftext = 9
+                f.Dispose()
                 f = New Font(InsatuFont, Ftext, FontStyle.Regular)
             InjiTop = InjiTop + 3
 
@@ -125,6 +128,7 @@ Partial Public Class insatu
 
 
             Ftext = 9
+            f.Dispose()
             f = New Font(InsatuFont, Ftext, FontStyle.Regular)
             Wpen.Width = 0.2
 
@@ -155,6 +159,7 @@ Partial Public Class insatu
             End If
 
 
+            f.Dispose() : Wpen.Dispose() : sb.Dispose() : sf.Dispose()
             ' This records that the joint plan was drawn last.
             HeimenNo = 3
 
@@ -337,6 +342,7 @@ Partial Public Class insatu
             g.DrawLine(Wpen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             Ftext = 12
+            f.Dispose()
             f = New Font(InsatuFont, Ftext, FontStyle.Regular)
             ' Only floor 1 sets a foundation title. Any other floor keeps the previous W.
             If MMkai = 1 Then W = "□　基 礎 平 面 図　□"
@@ -364,6 +370,7 @@ Partial Public Class insatu
             g.DrawLine(Wpen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             Ftext = 16
+            f.Dispose()
             f = New Font(InsatuFont, Ftext, FontStyle.Regular)
             If MMkai = 1 Then W = "　基 礎 平 面 図　"
 
@@ -393,6 +400,7 @@ Partial Public Class insatu
 
 
             Ftext = 9
+            f.Dispose()
             f = New Font(InsatuFont, Ftext, FontStyle.Regular)
             InjiTop = InjiTop + 3
 
@@ -405,6 +413,7 @@ Partial Public Class insatu
 
 
             Ftext = 9
+            f.Dispose()
             f = New Font(InsatuFont, Ftext, FontStyle.Regular)
             Wpen.Width = 0.2
 
@@ -454,6 +463,7 @@ Partial Public Class insatu
             End If
         End If
 
+        f.Dispose() : Wpen.Dispose() : sb.Dispose() : sf.Dispose()
         HeimenNo = 4
     End Sub
 End Class
