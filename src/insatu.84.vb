@@ -214,6 +214,7 @@ DepartPCOK:
             End If
         Next
         FontSizeA = 9
+        fontinsatu.Dispose()
         fontinsatu = New Font(InsatuFont, FontSizeA, FontStyle.Regular)
         InjiTop = InjiTop + 3
         W = "( 長さの単位：㎜ )"
@@ -223,6 +224,7 @@ DepartPCOK:
         fontY = InjiTop - szf.Height / 2
         g.DrawString(W, fontinsatu, Brushes.Black, fontX, fontY)
         FontSizeA = 9
+        fontinsatu.Dispose()
         fontinsatu = New Font(InsatuFont, FontSizeA, FontStyle.Regular)
         PENINJI.Width = 0.2
         ' With PrOffsetX 3 the mark goes at 302; above 5 it is fixed at 300.
@@ -243,6 +245,10 @@ DepartPCOK:
             g.DrawString(W, fontinsatu, Brushes.Black, fontX, fontY)
         End If
 KaishuOK809:
+        fontinsatu.Dispose()
+        Fontsys.Dispose()
+        PENINJI.Dispose()
+        fillSJis21.Dispose()
         HeimenNo = 4
     End Sub
 
