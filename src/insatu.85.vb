@@ -66,6 +66,7 @@ Partial Public Class insatu
                 W = DATEprint & "  /耐震Check5 " & VERSION & "/"
             End If
             SIZE = 8
+            Font.Dispose()
             If InsatuFont = "ＭＳ ゴシック" Then
                 Font = New Font("ＭＳ Ｐゴシック", SIZE, FontStyle.Regular)
             Else
@@ -74,6 +75,7 @@ Partial Public Class insatu
             Ptimex = CSng(PLeft) : Ptimey = CSng(PTop - 10)
             g.DrawString(W, Font, Brushes.Black, Ptimex, Ptimey)
             'フォント
+            Font.Dispose()
             Font = New Font(InsatuFont, SIZE, FontStyle.Regular)
 
             ' Values of SindanNaiyoChk outside 0 to 5 leave W holding the version line text.
@@ -377,6 +379,7 @@ Partial Public Class insatu
                         ' mm below PTop. Each copy is centred on x = 205 mm. For example, a text
                         ' 180 mm wide starts at 205 - 90 = 115 mm.
                         SIZE = 72
+                        Font.Dispose()
                         Font = New Font("ＭＳ ゴシック", SIZE, FontStyle.Bold)
                         W = "体験版　　　体験版"
                         ' The 5000 mm layout width keeps the watermark on one line, so the
@@ -418,6 +421,7 @@ Partial Public Class insatu
                     End If
                 Else
                     SIZE = 72
+                    Font.Dispose()
                     Font = New Font("ＭＳ ゴシック", SIZE, FontStyle.Bold)
                     W = "体験版　　　体験版"
                     ansize = g.MeasureString(W, Font, 5000, sf)
@@ -584,6 +588,7 @@ Partial Public Class insatu
                       TaiShindan = 1 Then
                     Else
                         SIZE = 72
+                        Font.Dispose()
                         Font = New Font("ＭＳ ゴシック", SIZE, FontStyle.Bold)
                         W = "体験版"
                         ansize = g.MeasureString(W, Font, 5000, sf)
@@ -618,6 +623,7 @@ Partial Public Class insatu
                     End If
                 Else
                     SIZE = 72
+                    Font.Dispose()
                     Font = New Font("ＭＳ ゴシック", SIZE, FontStyle.Bold)
                     W = "体験版"
                     ansize = g.MeasureString(W, Font, 5000, sf)
@@ -654,6 +660,7 @@ Partial Public Class insatu
             '縦サイズ　
             SIZE = 10.5 '中間ポイントは小数点が入る
             'フォント
+            Font.Dispose()
             Font = New Font(InsatuFont, SIZE, FontStyle.Regular)
             ' PrintMaisu only advances when page numbers are printed, because the Exit Do below
             ' skips the increment.
@@ -716,6 +723,10 @@ Partial Public Class insatu
             End If
             Exit Do
         Loop
+        Font.Dispose()
+        sf.Dispose()
+        MojiBlack.Dispose()
+        p.Dispose()
     End Sub
 
 End Class
