@@ -37,6 +37,7 @@ Partial Public Class insatu
             '１行目
             g.DrawLine(pen0, PLeft, InjiTop, PLeft + 180, InjiTop)
             FonSize = 12 '2010/02/25
+            drawFont.Dispose()
             drawFont = New System.Drawing.Font(InsatuFont, FonSize, FontStyle.Regular)
 
             '２行目
@@ -76,6 +77,7 @@ Partial Public Class insatu
             g.FillRectangle(drawBrush, wDim(1), wDim(2), wDim(3), wDim(4))
             g.DrawLine(pen0, PLeft, InjiTop, PLeft + 180, InjiTop)
             FonSize = 16
+            drawFont.Dispose()
             drawFont = New System.Drawing.Font(InsatuFont, FonSize, FontStyle.Regular)
 
             '２行目
@@ -125,6 +127,7 @@ Partial Public Class insatu
         Next
 
         FonSize = 9
+        drawFont.Dispose()
         drawFont = New System.Drawing.Font(InsatuFont, FonSize, FontStyle.Regular)
 
         InjiTop = InjiTop + 3
@@ -138,6 +141,7 @@ Partial Public Class insatu
         g.DrawString(W, drawFont, System.Drawing.Brushes.Black, PosX, PosY)
         '-----------------------------------------------------------------------------
         FonSize = 9
+        drawFont.Dispose()
         drawFont = New System.Drawing.Font(InsatuFont, FonSize, FontStyle.Regular)
         pen0.Width = 0.2
 
@@ -198,6 +202,11 @@ Partial Public Class insatu
         End If
 
         HeimenNo = 5
+
+        drawFont.Dispose()
+        pen0.Dispose()
+        drawBrush.Dispose()
+        stringFormat.Dispose()
 
     End Sub
 
