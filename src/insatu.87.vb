@@ -60,6 +60,7 @@ RETRY_ETO:
         End If
 
         FontH = 8
+        fo.Dispose()
         ' The version line uses the proportional counterpart of the chosen report font at 8 pt.
         ' The applicant line below goes back to InsatuFont at the same size.
         If InsatuFont = "ＭＳ ゴシック" Then
@@ -70,6 +71,7 @@ RETRY_ETO:
         Huyo = PLeft
         Huyo2 = PTop - 10
         g.DrawString(W, fo, System.Drawing.Brushes.Black, Huyo, Huyo2)
+        fo.Dispose()
         fo = New System.Drawing.Font(InsatuFont, FontH, System.Drawing.FontStyle.Regular)
         ' Only SindanNaiyoChk values 0 to 5 set W. Any other value leaves W holding the version
         ' line, which is then drawn again 3 mm lower.
@@ -357,6 +359,7 @@ RETRY_ETO:
                     ' Five copies are drawn 50 mm apart, each centred on x 205 mm. For example,
                     ' with PTop 10 the vertical centres fall at 50, 100, 150, 200 and 250 mm.
                     FontH = 72
+                    fo.Dispose()
                     fo = New System.Drawing.Font("ＭＳ ゴシック", FontH, System.Drawing.FontStyle.Bold)
                     W = "体験版　　　体験版"
                     objSize = g.MeasureString(W, fo, 5000, sf)
@@ -393,6 +396,7 @@ RETRY_ETO:
                 End If
             Else
                 FontH = 72
+                fo.Dispose()
                 fo = New System.Drawing.Font("ＭＳ ゴシック", FontH, System.Drawing.FontStyle.Bold)
                 W = "体験版　　　体験版"
                 objSize = g.MeasureString(W, fo, 5000, sf)
@@ -542,6 +546,7 @@ RETRY_ETO:
                     ' The narrow layout draws a single word centred on x 105 mm at the same five
                     ' heights.
                     FontH = 72
+                    fo.Dispose()
                     fo = New System.Drawing.Font("ＭＳ ゴシック", FontH, System.Drawing.FontStyle.Bold)
                     W = "体験版"
                     objSize = g.MeasureString(W, fo, 5000, sf)
@@ -575,6 +580,7 @@ RETRY_ETO:
                 End If
             Else
                 FontH = 72
+                fo.Dispose()
                 fo = New System.Drawing.Font("ＭＳ ゴシック", FontH, System.Drawing.FontStyle.Bold)
                 W = "体験版"
                 objSize = g.MeasureString(W, fo, 5000, sf)
@@ -610,6 +616,7 @@ RETRY_ETO:
 
         ' The page number is drawn at 10.5 pt in the report font.
         FontH = 10.5
+        fo.Dispose()
         fo = New System.Drawing.Font(InsatuFont, FontH, System.Drawing.FontStyle.Regular)
 
         If Checkページ印刷.Checked = True Then
@@ -669,5 +676,9 @@ RETRY_ETO:
                 g.DrawString(W, fo, System.Drawing.Brushes.Black, Huyo, Huyo2)
             End If
         End If
+        fo.Dispose()
+        sf.Dispose()
+        pn.Dispose()
+        sb.Dispose()
     End Sub
 End Class
