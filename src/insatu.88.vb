@@ -48,6 +48,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)    '罫線（横線）
 
             FontPoint = 12
+            MyFont.Dispose()
             MyFont = New System.Drawing.Font(InsatuFont, FontPoint, FontStyle.Regular)
             ' Only floors 1 to 3 set the title; any other MMkai leaves W holding whatever text was
             ' last drawn.
@@ -76,6 +77,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)    '罫線（横線）
 
             FontPoint = 16
+            MyFont.Dispose()
             MyFont = New System.Drawing.Font(InsatuFont, FontPoint, FontStyle.Regular)
             If MMkai = 1 Then W = "劣化　１階平面図"
             If MMkai = 2 Then W = "劣化　２階平面図"
@@ -110,6 +112,7 @@ Partial Public Class insatu
         Next
 
         FontPoint = 9
+        MyFont.Dispose()
         MyFont = New System.Drawing.Font(InsatuFont, FontPoint, FontStyle.Regular)
 
         ' The unit note is centered 3 mm below the band, with its right edge at PLeft + 165.
@@ -121,6 +124,7 @@ Partial Public Class insatu
         g.DrawString(W, MyFont, Brushes.Black, X, Y)
 
         FontPoint = 9
+        MyFont.Dispose()
         MyFont = New System.Drawing.Font(InsatuFont, FontPoint, FontStyle.Regular)
 
         myPen.Width = 0.2
@@ -152,6 +156,10 @@ Partial Public Class insatu
 
         ' This page always leaves HeimenNo at 5.
         HeimenNo = 5
+
+        myPen.Dispose()
+        myBrush.Dispose()
+        MyFont.Dispose()
 
     End Sub
 
@@ -192,6 +200,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)    '罫線（横線）
 
             FontPoint = 12
+            MyFont.Dispose()
             MyFont = New System.Drawing.Font(InsatuFont, FontPoint, FontStyle.Regular)
             If MMkai = 1 Then W = "□　２層 水平構面図　□"
             If MMkai = 2 Then W = "□　３層 水平構面図　□"
@@ -216,6 +225,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)    '罫線（横線）
 
             FontPoint = 16
+            MyFont.Dispose()
             MyFont = New System.Drawing.Font(InsatuFont, FontPoint, FontStyle.Regular)
             If MMkai = 1 Then W = "２層 水平構面図"
             If MMkai = 2 Then W = "３層 水平構面図"
@@ -232,6 +242,7 @@ Partial Public Class insatu
         End If
 
         FontPoint = 9
+        MyFont.Dispose()
         MyFont = New System.Drawing.Font(InsatuFont, FontPoint, FontStyle.Regular)
 
         InjiTop = InjiTop + 3.0
@@ -244,6 +255,7 @@ Partial Public Class insatu
 
         ' The diaphragm note uses 10.5 pt, larger than the 9 pt unit note.
         FontPoint = 10.5
+        MyFont.Dispose()
         MyFont = New System.Drawing.Font(InsatuFont, FontPoint, FontStyle.Regular)
         myPen.Width = 0.2
 
@@ -289,6 +301,10 @@ Partial Public Class insatu
         Y = InjiTop - MySize.Height / 2
         g.DrawString(W, MyFont, Brushes.Black, X, Y)
 
+        myPen.Dispose()
+        myBrush.Dispose()
+        MyFont.Dispose()
+
     End Sub
 
     ''' <summary>
@@ -325,6 +341,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)    '罫線（横線）
 
             FontPoint = 12
+            MyFont.Dispose()
             MyFont = New System.Drawing.Font(InsatuFont, FontPoint, FontStyle.Regular)
             W = "□　水平構面の仕様　□"
 
@@ -347,6 +364,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)    '罫線（横線）
 
             FontPoint = 16
+            MyFont.Dispose()
             MyFont = New System.Drawing.Font(InsatuFont, FontPoint, FontStyle.Regular)
             W = "水 平 構 面 の 仕 様"
             MySize = g.MeasureString(W, MyFont, 5000, Sp)
@@ -359,6 +377,10 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiWW1, PLeft, InjiTop)   '罫線（縦線）
             g.DrawLine(myPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)   '罫線（縦線）
         End If
+
+        myPen.Dispose()
+        myBrush.Dispose()
+        MyFont.Dispose()
 
     End Sub
 
