@@ -186,6 +186,7 @@ LL1:
             g.DrawLine(G_Pen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             G_Font_size = 12 'フォントの大きさ
+            G_Font.Dispose()
             G_Font = New Font(InsatuFont, G_Font_size, FontStyle.Regular) 'フォント
             W = "□　建築概要　□"
             sizef = g.MeasureString(W, G_Font, 5000, sf)
@@ -218,6 +219,7 @@ LL1:
             g.DrawLine(G_Pen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             G_Font_size = 16 'フォントの大きさ
+            G_Font.Dispose()
             G_Font = New Font(InsatuFont, G_Font_size, FontStyle.Regular) 'フォント
             W = "建　築　物　概　要"
             sizef = g.MeasureString(W, G_Font, 5000, sf)
@@ -236,6 +238,9 @@ LL1:
             g.DrawLine(G_Pen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
 
         End If
+        G_Font.Dispose()
+        G_Brush.Dispose()
+        G_Pen.Dispose()
     End Sub
 #End Region
 
