@@ -65,6 +65,7 @@ Partial Public Class insatu
                 W = DATEprint & "  /耐震Check5 " & VERSION & "/"
             End If
             Myn = 8
+            MyFont.Dispose()
             ' The header line uses the proportional form of the report font at 8 point.
             If InsatuFont = "ＭＳ ゴシック" Then
                 MyFont = New System.Drawing.Font("ＭＳ Ｐゴシック", Myn, System.Drawing.FontStyle.Regular)
@@ -78,6 +79,7 @@ Partial Public Class insatu
             g.DrawString(W, MyFont, System.Drawing.Brushes.Black, Myx, Myy)
             ' The report font is restored for the applicant line. Myn is still 8, so that line is
             ' also 8 point.
+            MyFont.Dispose()
             MyFont = New System.Drawing.Font(InsatuFont, Myn, System.Drawing.FontStyle.Regular)
 
             '一行表紙
@@ -374,6 +376,7 @@ Partial Public Class insatu
 
                         '体験版ですという表示
                         Myn = 72
+                        MyFont.Dispose()
                         MyFont = New System.Drawing.Font("ＭＳ ゴシック", Myn, System.Drawing.FontStyle.Bold)
                         W = "体験版　　　体験版"
                         ' A layout width of 5000 stops the 72-point text from wrapping. The
@@ -422,6 +425,7 @@ Partial Public Class insatu
 
                     '体験版ですという表示
                     Myn = 72
+                    MyFont.Dispose()
                     MyFont = New System.Drawing.Font("ＭＳ ゴシック", Myn, System.Drawing.FontStyle.Bold)
                     W = "体験版　　　体験版"
                     Psize = g.MeasureString(W, MyFont, 5000, MyFmt)
@@ -576,6 +580,7 @@ Partial Public Class insatu
 
                         '体験版ですという表示
                         Myn = 72
+                        MyFont.Dispose()
                         MyFont = New System.Drawing.Font("ＭＳ ゴシック", Myn, System.Drawing.FontStyle.Bold)
                         W = "体験版"
                         Psize = g.MeasureString(W, MyFont, 5000, MyFmt)
@@ -617,6 +622,7 @@ Partial Public Class insatu
 
                     '体験版ですという表示
                     Myn = 72
+                    MyFont.Dispose()
                     MyFont = New System.Drawing.Font("ＭＳ ゴシック", Myn, System.Drawing.FontStyle.Bold)
                     W = "体験版"
                     Psize = g.MeasureString(W, MyFont, 5000, MyFmt)
@@ -656,6 +662,7 @@ Partial Public Class insatu
 
             ' The page number is drawn at 10.5 point in the report font.
             Myn = 10.5
+            MyFont.Dispose()
             MyFont = New System.Drawing.Font(InsatuFont, Myn, System.Drawing.FontStyle.Regular)
             If Checkページ印刷.Checked = True Then
                 ' For INSATUNO 31 and 32, numbering jumps to the page recorded in PageKiroku, but
@@ -719,6 +726,9 @@ Partial Public Class insatu
             Exit Do
 
         Loop
+        MyFont.Dispose()
+        MyPen0.Dispose()
+        MyPen2.Dispose()
 
     End Sub
 
