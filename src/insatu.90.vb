@@ -59,6 +59,7 @@ Partial Public Class insatu
             W = DATEprint & "  /耐震Check5 " & VERSION & "/"
         End If
         fSize = 8
+        fontDraw.Dispose()
         ' This uses the proportional face of the chosen family. Every font other than this gothic
         ' gets the Mincho face.
         If InsatuFont = "ＭＳ ゴシック" Then
@@ -70,6 +71,7 @@ Partial Public Class insatu
         sngY = PTop - 10
         g.DrawString(W, fontDraw, Brushes.Black, sngX, sngY)
         ' The name line returns to the chosen print font at 8 points.
+        fontDraw.Dispose()
         fontDraw = New System.Drawing.Font(InsatuFont, fSize, FontStyle.Regular)
 
         ' A value outside 0 to 5 leaves W holding the version text built above.
@@ -341,6 +343,7 @@ Partial Public Class insatu
                 If PTypeChk = 859746225 Or PTypeChk = 759746315 Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
                 Else
                     fSize = 72
+                    fontDraw.Dispose()
                     fontDraw = New System.Drawing.Font("ＭＳ ゴシック", fSize, FontStyle.Bold)
 
                     W = "体験版　　　体験版"
@@ -390,6 +393,7 @@ Partial Public Class insatu
                 End If
             Else
                 fSize = 72
+                fontDraw.Dispose()
                 fontDraw = New System.Drawing.Font("ＭＳ ゴシック", fSize, FontStyle.Bold)
 
                 W = "体験版　　　体験版"
@@ -533,6 +537,7 @@ Partial Public Class insatu
             If PTypeChk = 859746225 Or PTypeChk = 759746315 Or ((PTypeChk = 859746220 Or PTypeChk = 759746300) And TaiShindan = 1) Then
             Else
                 fSize = 72
+                fontDraw.Dispose()
                 fontDraw = New System.Drawing.Font("ＭＳ ゴシック", fSize, FontStyle.Bold)
 
                 W = "体験版"
@@ -571,6 +576,7 @@ Partial Public Class insatu
             End If
         Else
             fSize = 72
+            fontDraw.Dispose()
             fontDraw = New System.Drawing.Font("ＭＳ ゴシック", fSize, FontStyle.Bold)
 
             W = "体験版"
@@ -608,6 +614,7 @@ Partial Public Class insatu
         End If
 
         fSize = 10.5
+        fontDraw.Dispose()
         fontDraw = New System.Drawing.Font(InsatuFont, fSize, FontStyle.Regular)
         If Checkページ印刷.Checked = True Then
 
@@ -665,6 +672,9 @@ Partial Public Class insatu
                 g.DrawString(W, fontDraw, Brushes.Black, sngX, sngY)
             End If
         End If
+        fontDraw.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
     End Sub
 
 End Class
