@@ -35,6 +35,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             InsatuFontSize = 12
+            InsatuFont.Dispose()
             InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "□　壁仕様一覧　□"
             ' The 5000 layout width only keeps the title on one line. The measured size is used
@@ -64,6 +65,7 @@ Partial Public Class insatu
             '① 塗りつぶしあり終わり
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             InsatuFontSize = 16
+            InsatuFont.Dispose()
             InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "壁　仕　様　一　覧"
             sz = g.MeasureString(W, InsatuFont, 5000, sf)
@@ -82,6 +84,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
         End If
         InsatuFontSize = 8
+        InsatuFont.Dispose()
         InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
         ' TaiShindan picks the cap: 1 gives 10 kN and 2 gives 14 kN. Only these two values replace
         ' the title text held in W.
@@ -97,6 +100,10 @@ Partial Public Class insatu
         ' Centres the note in the row below the band, 15 mm under PTop.
         MojiTop = InjiTop + 5 - sz.Height / 2
         g.DrawString(W, InsatuFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
+        InsatuFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
+        sf.Dispose()
 
     End Sub
     ''' <summary>
@@ -132,6 +139,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             InsatuFontSize = 12
+            InsatuFont.Dispose()
             InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "□　制震金具一覧　□"
             sz = g.MeasureString(W, InsatuFont, 5000, sf)
@@ -156,6 +164,7 @@ Partial Public Class insatu
             '① 塗りつぶしあり終わり
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             InsatuFontSize = 16
+            InsatuFont.Dispose()
             InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "制　震　金　具　一　覧"
             sz = g.MeasureString(W, InsatuFont, 5000, sf)
@@ -169,6 +178,10 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiWW1, PLeft, InjiTop)
             g.DrawLine(myPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
         End If
+        InsatuFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
+        sf.Dispose()
     End Sub
 
     ''' <summary>
@@ -203,6 +216,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             InsatuFontSize = 12
+            InsatuFont.Dispose()
             InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "□　床　面　積　□"
             sz = g.MeasureString(W, InsatuFont, 5000, sf)
@@ -227,6 +241,7 @@ Partial Public Class insatu
             '① 塗りつぶしあり終わり
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             InsatuFontSize = 16
+            InsatuFont.Dispose()
             InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "床　面　積"
             sz = g.MeasureString(W, InsatuFont, 5000, sf)
@@ -240,6 +255,10 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiWW1, PLeft, InjiTop)
             g.DrawLine(myPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
         End If
+        InsatuFont.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
+        sf.Dispose()
     End Sub
 
 
