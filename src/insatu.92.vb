@@ -73,6 +73,7 @@ Partial Public Class insatu
             End If
             ' The version line uses the proportional form of the chosen font at 8 pt.
             fontSize = 8
+            myFont.Dispose()
             If InsatuFont = "ＭＳ ゴシック" Then
                 myFont = New Font("ＭＳ Ｐゴシック", fontSize, FontStyle.Regular)
             Else
@@ -84,6 +85,7 @@ Partial Public Class insatu
             g.DrawString(W, myFont, Brushes.Black, posX, posY)
 
             ' The applicant line goes back to the chosen print font and stays at 8 pt.
+            myFont.Dispose()
             myFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
             '文字列作成
 
@@ -369,6 +371,7 @@ Partial Public Class insatu
                         ' text measures on one line. For example, a width of 180 gives posX = 205
                         ' - 90 = 115.
                         fontSize = 72
+                        myFont.Dispose()
                         myFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
                         W = "体験版　　　体験版"
                         Dim ms As SizeF
@@ -408,6 +411,7 @@ Partial Public Class insatu
                 Else
 
                     fontSize = 72
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
                     W = "体験版　　　体験版"
                     Dim ms As SizeF
@@ -565,6 +569,7 @@ Partial Public Class insatu
                     ' In the narrow layout a single word is centred at x = 105 mm, with the same
                     ' five rows.
                     fontSize = 72
+                    myFont.Dispose()
                     myFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
                     W = "体験版"
                     Dim ms As SizeF
@@ -603,6 +608,7 @@ Partial Public Class insatu
                 ' PTypeChk was already 1, or held a level not in the accepted set. Either way the
                 ' watermark is drawn with no check.
                 fontSize = 72
+                myFont.Dispose()
                 myFont = New Font("ＭＳ ゴシック", fontSize, FontStyle.Bold)
                 W = "体験版"
                 Dim ms As SizeF
@@ -640,6 +646,7 @@ Partial Public Class insatu
         End While
 
         fontSize = 10.5
+        myFont.Dispose()
         myFont = New Font(InsatuFont, fontSize, FontStyle.Regular)
 
         ' Each branch sets W to the page number text.
@@ -702,6 +709,11 @@ Partial Public Class insatu
                 g.DrawString(W, myFont, Brushes.Black, posX, posY)
             End If
         End If
+
+        myFont.Dispose()
+        pn.Dispose()
+        br.Dispose()
+        sf.Dispose()
 
     End Sub
 
