@@ -197,6 +197,122 @@ Public Class PrintTests
         p.Close()
     End Sub
 
+    ' 壁仕様一覧５ with wall-mounted dampers alone (no joint-type block above them): the block's title
+    ' is centred on its row, midway between its two rules. The page is drawn in pixels, ten a unit,
+    ' as Mono places text by pixels under the millimetre unit.
+    <Fact>
+    Public Sub WallDamperTitleIsCentredWithoutJointDampers()
+        Dim p = Open(1)
+        Dim field = Function(n As String) GetType(insatu).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance)
+        DanperUMUchk = False : Danper2UMUchk = True : field("Danper2PrChk").SetValue(p, True)
+        p.ListBox3.Items.Clear() : p.ListBox3.Items.Add("D1;1.5;100")
+        PLeft = 20 : field("InjiTop").SetValue(p, 10.0F)
+        Dim page As New Bitmap(2100, 800)
+        Using g = Graphics.FromImage(page)
+            g.Clear(Color.White) : g.ScaleTransform(10, 10)
+            GetType(insatu).GetMethod("壁仕様一覧５", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p, {g})
+        End Using
+        Danper2UMUchk = False
+        ' The title's first character alone lies in 410 to 445; the rules reach 1970.
+        Dim rules As New List(Of Integer), ink As New List(Of Integer)
+        For y = 1 To page.Height - 1
+            If page.GetPixel(1970, y).R < 128 Then
+                If page.GetPixel(1970, y - 1).R >= 128 Then rules.Add(y)
+            ElseIf Enumerable.Range(410, 36).Any(Function(x) page.GetPixel(x, y).R < 128) Then
+                ink.Add(y)
+            End If
+        Next
+        Dim middle = (rules(0) + rules(1)) / 2
+        Assert.InRange((ink.Min() + ink.Max()) / 2, middle - 15, middle + 15)
+        p.Close()
+    End Sub
+
+    ' 表紙 with the office's 氏名 alone: its row, the office block's first, lies 200 mm below the top
+    ' margin (the preview draws the page's text as if its millimetres were pixels), not a margin lower.
+    <Fact>
+    Public Sub CoverOfficeBlockSitsBelowTheTopMargin()
+        Dim p = Open(1)
+        Dim dated = p.Check日付印刷.Checked
+        p.Check日付印刷.Checked = False
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check表紙 : Next
+        Dim blank = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap)
+        Komoku(4) = "氏名"
+        Dim named = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap), top = -1
+        Komoku(4) = "" : p.Check日付印刷.Checked = dated
+        For y = named.Height - 1 To 0 Step -1
+            For x = 0 To named.Width - 1
+                If blank.GetPixel(x, y) <> named.GetPixel(x, y) Then top = y : Exit For
+            Next
+        Next
+        Assert.InRange(top, CInt(PTop) + 200 - 1, CInt(PTop) + 200 + 4)
+        p.Close()
+    End Sub
+
+    ' 表紙 of HokokusyoBango 2 with none of the three office kinds chosen: the value cell beside
+    ' 建築士事務所種別 stays blank, so it holds no ink that the cover with 一級建築士事務所 chosen lacks.
+    <Fact>
+    Public Sub CoverLeavesAnUnchosenOfficeKindBlank()
+        Dim p = Open(1)
+        Dim dated = p.Check日付印刷.Checked, kinds = {EhimeSyosiki(470), EhimeSyosiki(471), EhimeSyosiki(472)}
+        HokokusyoBango = 2 : p.Check日付印刷.Checked = False
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check表紙 : Next
+        For i = 470 To 472 : EhimeSyosiki(i) = "" : Next
+        Dim none = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap)
+        EhimeSyosiki(470) = "True"
+        Dim chosen = CType(Preview.Pages(p.Buttonプレビュー).Single(), Bitmap), extra = 0
+        For i = 0 To 2 : EhimeSyosiki(470 + i) = kinds(i) : Next
+        HokokusyoBango = 1 : p.Check日付印刷.Checked = dated
+        For y = 0 To none.Height - 1
+            For x = 0 To none.Width - 1
+                If none.GetPixel(x, y).R < 128 And chosen.GetPixel(x, y).R >= 128 Then extra += 1
+            Next
+        Next
+        Assert.Equal(0, extra)
+        p.Close()
+    End Sub
+
+    ' 平面図 in colour of a 精密診断 plan (TaiShindan 2): the centre of rigidity, drawn in blue, keeps its
+    ' label 剛 with TairyokuKeisan 3 as with 2.
+    <Fact>
+    Public Sub RigidityCentreOf精密診断KeepsItsLabel()
+        Dim p = Open(1), shindan = TaiShindan, keisan = TairyokuKeisan
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check平面図 : Next
+        p.Checkカラー印刷.Checked = True
+        TaiShindan = 2
+        Dim blue As New List(Of String)
+        For Each k In {2, 3}
+            TairyokuKeisan = k
+            blue.Add(String.Join(" ", Tinted(Preview.Pages(p.Buttonプレビュー)(0), Function(c) c.B = 255 And c.R = c.G And c.R < 200)))
+        Next
+        TaiShindan = shindan : TairyokuKeisan = keisan : p.Checkカラー印刷.Checked = False
+        Assert.Equal(blue(0), blue(1))
+        p.Close()
+    End Sub
+
+    ' 平面図 in colour with the origin 右下: the red reference point (circle and 基点) lies on the level
+    ' of 左下's and lines up with 右上's label, right of 左下's.
+    <Fact>
+    Public Sub ReferencePoint右下IsMarkedAtTheLowerRight()
+        Dim p = Open(1)
+        For Each c In ReportKinds(p) : c.Checked = c Is p.Check平面図 : Next
+        p.Checkカラー印刷.Checked = True
+        Dim red As Func(Of Color, Boolean) = Function(c) c.R = 255 And c.G = c.B And c.G < 200
+        Dim origin = p.GroupBox4.Controls.OfType(Of RadioButton)().First(Function(r) r.Checked)
+        p.Radio原点ＤＦ.Checked = True
+        Dim plain = Tinted(Preview.Pages(p.Buttonプレビュー)(0), red), marks As New List(Of Rectangle)
+        For Each r In {p.Radio原点左下, p.Radio原点右上, p.Radio原点右下}
+            r.Checked = True
+            Dim pts = Tinted(Preview.Pages(p.Buttonプレビュー)(0), red).Except(plain).ToList()
+            marks.Add(Rectangle.FromLTRB(pts.Min(Function(q) q.X), pts.Min(Function(q) q.Y), pts.Max(Function(q) q.X) + 1, pts.Max(Function(q) q.Y) + 1))
+        Next
+        origin.Checked = True : p.Checkカラー印刷.Checked = False
+        Assert.Equal(marks(0).Top, marks(2).Top)
+        Assert.Equal(marks(0).Bottom, marks(2).Bottom)
+        Assert.Equal(marks(1).Left, marks(2).Left)
+        Assert.True(marks(1).Left > marks(0).Right)
+        p.Close()
+    End Sub
+
     ' The plan of CalcTests, shown in 概要, with 印刷 chosen in the edition given; the print form
     ' places its pages by the fixed margins (Mono gives no printable area) and prints no contents.
     Private Shared Function Open(edition As Integer) As insatu
@@ -217,6 +333,17 @@ Public Class PrintTests
         Return {p.Check表紙, p.Check総合評価, p.Check建物概要調査, p.Check聞取調査, p.Check伝統老朽度, p.Check平面図, p.Check水平構面,
                 p.Check建物概要, p.Check壁仕様一覧, p.Check床面積, p.Check耐力要素, p.Check劣化度低減, p.Check必要保有耐力, p.Check注意事項,
                 p.Check軸組Ｘ方向, p.Check軸組Ｙ方向, p.Check軸組斜め方向, p.CheckＮ値一覧, p.Check補足説明}
+    End Function
+
+    ' The points of a page whose colour passes the test.
+    Private Shared Function Tinted(page As Image, tint As Func(Of Color, Boolean)) As List(Of Point)
+        Dim b = CType(page, Bitmap), pts As New List(Of Point)
+        For y = 0 To b.Height - 1
+            For x = 0 To b.Width - 1
+                If tint(b.GetPixel(x, y)) Then pts.Add(New Point(x, y))
+            Next
+        Next
+        Return pts
     End Function
 
     ' The watermark is drawn in silver.
