@@ -25,6 +25,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 181, InjiTop)
 
             myFontSize = 12
+            myFont.Dispose()
             myFont = New Font(InsatuFont, myFontSize, FontStyle.Regular)
             '文字列と書式を指定
             Dim sf As New StringFormat()
@@ -55,6 +56,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 181, InjiTop)
 
             myFontSize = 16
+            myFont.Dispose()
             myFont = New Font(InsatuFont, myFontSize, FontStyle.Regular)
             '文字列と書式を指定
             Dim sf As New StringFormat()
@@ -72,6 +74,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft + 181, InjiWW1, PLeft + 181, InjiTop)
         End If
         myFontSize = 8
+        myFont.Dispose()
         myFont = New Font(InsatuFont, myFontSize, FontStyle.Regular)
         ' When HutatabiChk is True the specification legend is skipped once and the flag is
         ' cleared, so the next call prints it again.
@@ -101,6 +104,9 @@ Partial Public Class insatu
         Else
             HutatabiChk = False
         End If
+        myFont.Dispose()
+        bPen.Dispose()
+        myPen.Dispose()
     End Sub
 
     '筋かい面材高さ補正凡例　印刷ルーチン---------------------------------------------------------------------
@@ -264,6 +270,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 181, InjiTop)
 
             myFontSize = 12
+            myFont.Dispose()
             myFont = New Font(InsatuFont, myFontSize, FontStyle.Regular)
             '文字列と書式を指定
             Dim sf As New StringFormat()
@@ -291,6 +298,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 181, InjiTop)
 
             myFontSize = 16
+            myFont.Dispose()
             myFont = New Font(InsatuFont, myFontSize, FontStyle.Regular)
             '文字列と書式を指定
             Dim sf As New StringFormat()
@@ -317,6 +325,7 @@ Partial Public Class insatu
             End If
         End If
         myFontSize = 8
+        myFont.Dispose()
         myFont = New Font(InsatuFont, myFontSize, FontStyle.Regular)
         W = "※壁内法高の行は、内法高/壁長>3.5の場合、筋かいの基準耐力・剛性を補正する"
 
@@ -344,6 +353,9 @@ Partial Public Class insatu
         W = "※基準耐力の合計が、14kNを超える場合は、14kNとする"
 
         g.DrawString(W, myFont, Brushes.Black, x1, y1)
+        myFont.Dispose()
+        bPen.Dispose()
+        myPen.Dispose()
 
     End Sub
 
@@ -369,6 +381,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 181, InjiTop)
 
             myFontSize = 12
+            myFont.Dispose()
             myFont = New Font(InsatuFont, myFontSize, FontStyle.Regular)
             '文字列と書式を指定
             Dim sf As New StringFormat()
@@ -408,6 +421,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 181, InjiTop)
 
             myFontSize = 16
+            myFont.Dispose()
             myFont = New Font(InsatuFont, myFontSize, FontStyle.Regular)
             '文字列と書式を指定
             Dim sf As New StringFormat()
@@ -435,6 +449,9 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft + 181, InjiWW1, PLeft + 181, InjiTop)
 
         End If
+        myFont.Dispose()
+        bPen.Dispose()
+        myPen.Dispose()
     End Sub
 
     '斜め軸位置タイトル見出し作成---------------------------------------------------------------------------------------
@@ -444,6 +461,7 @@ Partial Public Class insatu
         '文字列と書式を指定
         Dim sf As New StringFormat()
         myFontSize = 12
+        myFont.Dispose()
         myFont = New Font(InsatuFont, myFontSize, FontStyle.Regular)
         W = "斜 め 通 表 示"
         Dim sz As SizeF = g.MeasureString(W, myFont, 1000, sf)
@@ -453,6 +471,7 @@ Partial Public Class insatu
         x = PLeft + (170 - sz.Width) / 2
         y = PTop + 2
         g.DrawString(W, myFont, Brushes.Black, x, y)
+        myFont.Dispose()
     End Sub
 
 End Class
