@@ -91,6 +91,7 @@ Partial Public Class insatu
                                 myRectangle.Y = Int(Val(wyy1))
                                 myRectangle.Width = Int(Abs(Val(wxx1) - Val(wxx2)))
                                 myRectangle.Height = Int(Abs(Val(wyy1) - Val(wyy2)))
+                                myBrush.Dispose()
                                 myBrush = New System.Drawing.SolidBrush(System.Drawing.Color.White)
                                 ' With GRIDinsatuCHK set, the white fill is skipped and only the
                                 ' hatch and outline are drawn over what is already on the page.
@@ -100,8 +101,11 @@ Partial Public Class insatu
                                 ' The order is fill, then hatch, then outline. A fill after the
                                 ' hatch would hide it, and the outline comes last so nothing
                                 ' covers it.
+                                myBrush.Dispose()
+                                myPen5.Dispose()
                                 If Checkカラー印刷.Checked = True Then
                                     If CadData(J, 5) = "Bal" And BalPriChk = False Then
+                                        myHatchBrush.Dispose()
                                         myHatchBrush = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, System.Drawing.Color.Black, System.Drawing.Color.White)
                                         g.FillRectangle(myHatchBrush, myRectangle)
                                     End If
@@ -113,6 +117,7 @@ Partial Public Class insatu
                                     g.DrawRectangle(myPen5, myRectangle)
                                 Else
                                     If CadData(J, 5) = "Bal" And BalPriChk = False Then
+                                        myHatchBrush.Dispose()
                                         myHatchBrush = New System.Drawing.Drawing2D.HatchBrush(System.Drawing.Drawing2D.HatchStyle.ForwardDiagonal, System.Drawing.Color.Black, System.Drawing.Color.White)
                                         g.FillRectangle(myHatchBrush, myRectangle)
                                     End If
@@ -177,6 +182,8 @@ Partial Public Class insatu
                                 N = N + 1
                             Loop Until N >= 3 + 1
 
+                            myBrush.Dispose()
+                            myPen5.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 myBrush = New System.Drawing.SolidBrush(System.Drawing.Color.White)
                                 myPen5 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -251,6 +258,8 @@ Partial Public Class insatu
                                 N = N + 1
                             Loop Until N >= 2 + 1
 
+                            myBrush.Dispose()
+                            myPen5.Dispose()
                             If Checkカラー印刷.Checked = True Then
                                 myBrush = New System.Drawing.SolidBrush(System.Drawing.Color.White)
                                 myPen5 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
@@ -276,6 +285,9 @@ Partial Public Class insatu
             Next
         End If
 
+        myPen5.Dispose()
+        myBrush.Dispose()
+        myHatchBrush.Dispose()
     End Sub
 
     Private Sub 斜め軸用壁作成(ByVal g As System.Drawing.Graphics)
@@ -305,6 +317,7 @@ Partial Public Class insatu
             For LINEN = 1 To LineCount
                 ' Type 4 rows are walls drawn as lines, and type 6 rows are single posts.
                 If CadData(LINEN, 0) = 4 Then    'LINE
+                    Dim oldPen2 As System.Drawing.Pen = myPen2
                     If Checkカラー印刷.Checked = True Then
                         ' Column 7 selects the wall colour for codes 10 through 20. Any other code
                         ' keeps the pen from the previous wall, or black for the first.
@@ -349,6 +362,7 @@ Partial Public Class insatu
                             myPen2 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(128, 128, 128)))
                         End If
                     End If
+                    If myPen2 IsNot oldPen2 Then oldPen2.Dispose()
                     ' KabeHotomeChk selects the heavier wall width of 120 instead of 80.
                     If KabeHotomeChk = False Then
                         myPen2.Width = 80
@@ -381,12 +395,14 @@ Partial Public Class insatu
                 End If
             Next LINEN
             If NanameSinCount > 0 Then
+                FONT2.Dispose()
                 FontSize2 = 1500
                 If InsatuFont = "ＭＳ ゴシック" Then
                     FONT2 = New System.Drawing.Font("ＭＳ Ｐゴシック", FontSize2, System.Drawing.FontStyle.Regular)
                 Else
                     FONT2 = New System.Drawing.Font("ＭＳ Ｐ明朝", FontSize2, System.Drawing.FontStyle.Regular)
                 End If
+                myPen2.Dispose()
                 myPen2 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(128, 128, 128)))
                 myPen2.Width = 150
                 ' Axes are numbered from 1 in NanameSinData order, and the number is centred on
@@ -417,6 +433,9 @@ Partial Public Class insatu
             End If
         End If
 
+        myPen2.Dispose()
+        FONT1.Dispose()
+        FONT2.Dispose()
     End Sub
 
 End Class
