@@ -76,6 +76,7 @@ nextpage:
         End If
 
         PrintFontSize = 8
+        PrintFont.Dispose()
         ' Only the exact name "ＭＳ ゴシック" maps to the proportional gothic. Every other InsatuFont
         ' gets the proportional mincho for this line.
         If InsatuFont = "ＭＳ ゴシック" Then
@@ -94,6 +95,7 @@ nextpage:
         g.DrawString(W, PrintFont, _
                System.Drawing.Brushes.Black, X0, Y0)
 
+        PrintFont.Dispose()
         PrintFont = New Drawing.Font(InsatuFont, PrintFontSize, _
                     System.Drawing.FontStyle.Regular)
         ' If SindanNaiyoChk is outside 0 to 5, W is not reassigned and the version line is drawn a
@@ -116,6 +118,7 @@ nextpage:
 
         g.DrawString(W, PrintFont, _
                System.Drawing.Brushes.Black, X0, Y0)
+        PrintFont.Dispose()
 
         Dim PASSWORD2 As String
         Dim Reg As Microsoft.Win32.RegistryKey
@@ -713,6 +716,7 @@ nextpage:
         End If
 
         PrintFontSize = 10.5
+        PrintFont.Dispose()
         PrintFont = New Drawing.Font(InsatuFont, PrintFontSize, _
                 System.Drawing.FontStyle.Regular)
 
@@ -775,6 +779,10 @@ nextpage:
 
             End If
         End If
+
+        PrintFont.Dispose()
+        F1.Dispose()
+        SB1.Dispose()
 
     End Sub
 
