@@ -17,7 +17,8 @@ Partial Public Class insatu
         Dim my_sizef As SizeF
         Dim InsatuFont2 As Font
         Dim lx, k, s, os As Integer
-        Dim os2, fx, fy As Integer
+        Dim os2 As Integer
+        Dim fx, fy As Single
         Dim operationLL
         Dim operationLH
         Dim i As Integer
@@ -313,8 +314,6 @@ Partial Public Class insatu
                         If TaiShindanKOHO = 3 Then
 
 
-                            pen_byou.Width = 40
-
                             ' Column 7 carries the colour code. Codes outside 10 to 20 and 50 to
                             ' 59 match none of these lines, so the pen left by the previous step
                             ' stays in use.
@@ -352,6 +351,7 @@ Partial Public Class insatu
                                 End If
 
                             End If
+                            pen_byou.Width = 40
 
                             '線分による作図
                             If CadData(os, 1) = CadData(os, 3) Then '縦
@@ -1428,37 +1428,37 @@ L1048:
 
                         Else '斜め
                             ' Sloped dampers take their direction from columns 26 to 29, not from
-                            ' the drawn end points. Each step moves num(1), num(2) along that
-                            ' direction before the next stroke. The four moves of -200, -200, +200
-                            ' and +200 bring the point back to the start.
+                            ' the drawn end points. Each stroke runs from a tip 200 along that
+                            ' direction from num(1), num(2), held in num(5), num(6), to a side
+                            ' point 100 across it from num(1), num(2).
                             operationLL = CadData(os, 28) - CadData(os, 26)
                             operationLH = CadData(os, 29) - CadData(os, 27)
                             fx = operationLL / Math.Sqrt((operationLL ^ 2) + (operationLH ^ 2))
                             fy = operationLH / Math.Sqrt((operationLL ^ 2) + (operationLH ^ 2))
 
-                            num(1) = -200 * fx + num(1)
-                            num(2) = -200 * fy + num(2)
+                            num(5) = -200 * fx + num(1)
+                            num(6) = -200 * fy + num(2)
                             num(3) = 100 * fy + num(1)
                             num(4) = -100 * fx + num(2)
-                            g.DrawLine(pen_byou, num(1), num(2), num(3), num(4))
+                            g.DrawLine(pen_byou, num(5), num(6), num(3), num(4))
 
-                            num(1) = -200 * fx + num(1)
-                            num(2) = -200 * fy + num(2)
+                            num(5) = -200 * fx + num(1)
+                            num(6) = -200 * fy + num(2)
                             num(3) = -100 * fy + num(1)
                             num(4) = 100 * fx + num(2)
-                            g.DrawLine(pen_byou, num(1), num(2), num(3), num(4))
+                            g.DrawLine(pen_byou, num(5), num(6), num(3), num(4))
 
-                            num(1) = 200 * fx + num(1)
-                            num(2) = 200 * fy + num(2)
+                            num(5) = 200 * fx + num(1)
+                            num(6) = 200 * fy + num(2)
                             num(3) = 100 * fy + num(1)
                             num(4) = -100 * fx + num(2)
-                            g.DrawLine(pen_byou, num(1), num(2), num(3), num(4))
+                            g.DrawLine(pen_byou, num(5), num(6), num(3), num(4))
 
-                            num(1) = 200 * fx + num(1)
-                            num(2) = 200 * fy + num(2)
+                            num(5) = 200 * fx + num(1)
+                            num(6) = 200 * fy + num(2)
                             num(3) = -100 * fy + num(1)
                             num(4) = 100 * fx + num(2)
-                            g.DrawLine(pen_byou, num(1), num(2), num(3), num(4))
+                            g.DrawLine(pen_byou, num(5), num(6), num(3), num(4))
 
                         End If
 

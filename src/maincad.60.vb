@@ -15,7 +15,7 @@ Partial Public Class maincad
         ' branch that sets no colour draws with whatever pen was made last.
         Dim PG01 As New Pen(ColorTranslator.FromOle(RGB(&H33, 0, &HCC)))
         Dim WB As New SolidBrush(ColorTranslator.FromOle(RGB(&HF5, &HFF, &HFF)))
-        Dim j, k, KK(6), C, D As Integer
+        Dim j, k, KK(6) As Integer, C, D As Single
         Dim WW, EE As Object
         Dim KOKA As Double
         Dim rec As Rectangle
@@ -992,33 +992,31 @@ STR1:
                         ' differ, because their distance is the divisor.
                         WW = Val(CadData(k, 28)) - Val(CadData(k, 26))
                         EE = Val(CadData(k, 29)) - Val(CadData(k, 27))
-                        ' C and D are Integers, so each axis of the unit direction is rounded to
-                        ' -1, 0 or 1. Example: a direction of (300, 400) gives 0.6 and 0.8, so C =
-                        ' D = 1.
+                        ' C and D are the unit direction, e.g. 0.6 and 0.8 for (300, 400).
                         C = WW / Math.Sqrt(WW ^ 2 + EE ^ 2)
                         D = EE / Math.Sqrt(WW ^ 2 + EE ^ 2)
-                        ' Each step moves on from the point set by the step before, so these four
-                        ' blocks must stay in this order.
-                        KK(1) = -200 * C + KK(1)
-                        KK(2) = -200 * D + KK(2)
+                        ' Each stroke runs from a tip 200 along the axis from KK(1), KK(2), held in
+                        ' KK(5), KK(6), to a side point 100 across it.
+                        KK(5) = -200 * C + KK(1)
+                        KK(6) = -200 * D + KK(2)
                         KK(3) = 100 * D + KK(1)
                         KK(4) = (-100) * C + KK(2)
-                        G.DrawLine(PG01, KK(1), KK(2), KK(3), KK(4))
-                        KK(1) = -200 * C + KK(1)
-                        KK(2) = -200 * D + KK(2)
+                        G.DrawLine(PG01, KK(5), KK(6), KK(3), KK(4))
+                        KK(5) = -200 * C + KK(1)
+                        KK(6) = -200 * D + KK(2)
                         KK(3) = (-100) * D + KK(1)
                         KK(4) = 100 * C + KK(2)
-                        G.DrawLine(PG01, KK(1), KK(2), KK(3), KK(4))
-                        KK(1) = 200 * C + KK(1)
-                        KK(2) = 200 * D + KK(2)
+                        G.DrawLine(PG01, KK(5), KK(6), KK(3), KK(4))
+                        KK(5) = 200 * C + KK(1)
+                        KK(6) = 200 * D + KK(2)
                         KK(3) = 100 * D + KK(1)
                         KK(4) = (-100) * C + KK(2)
-                        G.DrawLine(PG01, KK(1), KK(2), KK(3), KK(4))
-                        KK(1) = 200 * C + KK(1)
-                        KK(2) = 200 * D + KK(2)
+                        G.DrawLine(PG01, KK(5), KK(6), KK(3), KK(4))
+                        KK(5) = 200 * C + KK(1)
+                        KK(6) = 200 * D + KK(2)
                         KK(3) = (-100) * D + KK(1)
                         KK(4) = 100 * C + KK(2)
-                        G.DrawLine(PG01, KK(1), KK(2), KK(3), KK(4))
+                        G.DrawLine(PG01, KK(5), KK(6), KK(3), KK(4))
                     End If
                 End If
             End If

@@ -356,6 +356,34 @@ Public Class PrintTests
         Next
         Return n > 500
     End Function
+
+    ' 平面図 with wall outlines (TaiShindanKOHO 3) and a damper on the axis (0, 0)–(3000, 4000), drawn at a
+    ' tenth: the wall's outline keeps the width 40 (4 pixels a side), and the damper is the diamond 400
+    ' along the axis and 200 across it, centred on its point.
+    <Fact>
+    Public Sub WallOutlineKeepsItsWidthAndSlopedDamperIsADiamond()
+        Dim p = Open(1)
+        Array.Clear(CadData, 0, CadData.Length)
+        CadData(1, 0) = 4 : CadData(1, 2) = -1000 : CadData(1, 4) = 1000 : CadData(1, 8) = 1 : CadData(1, 9) = 1
+        CadData(2, 0) = 201 : CadData(2, 1) = 1000 : CadData(2, 8) = 1 : CadData(2, 12) = 3 : CadData(2, 28) = 3000 : CadData(2, 29) = 4000
+        LineCount = 2 : TaiShindanKOHO = 3 : Danper2UMUchk = True
+        GetType(insatu).GetField("MMkai", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(p, 1)
+        Dim page As New Bitmap(300, 400)
+        Using g = Graphics.FromImage(page)
+            g.Clear(Color.White) : g.TranslateTransform(100, 200) : g.ScaleTransform(0.1, 0.1)
+            GetType(insatu).GetMethod("壁柱作図", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(p, {g})
+        End Using
+        TaiShindanKOHO = 2 : Danper2UMUchk = False
+        Dim ink = Function(x As Integer, y As Integer) page.GetPixel(x, y).R < 200
+        ' The wall at x 0, pixel 100, across its middle row; the damper at (1000, 0), pixel (200, 200), with its
+        ' tips ±(120, 160) and sides ±(80, −60) from there, and the pen's 20 beyond them.
+        Assert.InRange(Enumerable.Range(80, 40).Count(Function(x) ink(x, 200)), 7, 9)
+        Dim pts = (From x In Enumerable.Range(150, 100) From y In Enumerable.Range(150, 100) Where ink(x, y) Select New Point(x, y)).ToList()
+        Dim xs = pts.Select(Function(q) q.X), ys = pts.Select(Function(q) q.Y)
+        Assert.InRange(xs.Min() + xs.Max(), 398, 402) : Assert.InRange(ys.Min() + ys.Max(), 398, 402)
+        Assert.InRange(xs.Max() - xs.Min(), 25, 31) : Assert.InRange(ys.Max() - ys.Min(), 31, 37)
+        p.Close()
+    End Sub
 End Class
 
 ' Presses a preview button and takes the pages its PrintPreviewDialog draws, then closes the dialog;
