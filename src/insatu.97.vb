@@ -45,6 +45,7 @@ Partial Public Class insatu
             W = DATEprint & "  /耐震Check5 " & VERSION & "/"
         End If
         DfontSize = 8
+        DrawFont.Dispose()
         If InsatuFont = "ＭＳ ゴシック" Then
             DrawFont = New Font("ＭＳ Ｐゴシック", DfontSize, FontStyle.Regular)
         Else
@@ -52,6 +53,7 @@ Partial Public Class insatu
         End If
         g.DrawString(W, DrawFont, Brushes.Black, PLeft, PTop - 10)
 
+        DrawFont.Dispose()
         DrawFont = New Font(InsatuFont, DfontSize, FontStyle.Regular)
         If SindanNaiyoChk = 0 Then
             W = "診断申込者：" & EhimeSyosiki(3) & "様"
@@ -69,6 +71,7 @@ Partial Public Class insatu
 
 
         g.DrawString(W, DrawFont, Brushes.Black, PLeft, PTop - 7)
+        DrawFont.Dispose()
 
 
         Dim Daybangou As String
@@ -422,6 +425,7 @@ JJ19996:
         End If
 
         DfontSize = 10.5
+        DrawFont.Dispose()
         DrawFont = New Font(InsatuFont, DfontSize, FontStyle.Regular)
 
         'ページナンバー印刷
@@ -462,6 +466,10 @@ JJ19996:
             End If
         End If
 
+        DrawFont.Dispose()
+        pn.Dispose()
+        drawBrush.Dispose()
+        fmt.Dispose()
     End Sub
 
 End Class
