@@ -28,7 +28,7 @@ Partial Public Class insatu
         myFontStyle = FontStyle.Regular
         fnt = New Font(InsatuFont, fsize, myFontStyle)
 
-        If SinCount = 0 Then Exit Sub
+        If SinCount = 0 Then BrushA.Dispose() : Exit Sub
 
         ' The label size shrinks as the grid scale grows. For example, GridBairitu 2 gives 300,
         ' and with HeimenBairitu 1.4 that becomes Fix(300/1.4) = 214.
@@ -41,6 +41,7 @@ Partial Public Class insatu
         End If
 
         For i = 1 To SinCount
+            BrushA.Dispose()
             If SinData(i, 0) = 1 Then
                 If Checkカラー印刷.Checked Then
                     ' In colour, code 9 in field 7 is drawn green and every other code red.
@@ -142,6 +143,7 @@ Partial Public Class insatu
 
             End If
         Next i
+        BrushA.Dispose()
 
     End Sub
 
@@ -167,11 +169,12 @@ Partial Public Class insatu
         Dim YY(3) As Single
 
         ' Nothing is drawn unless dampers are present.
-        If DanperUMUchk = False Then Exit Sub
-        If LineCount = 0 Then Exit Sub
+        If DanperUMUchk = False Then PenA.Dispose() : BrushA.Dispose() : Exit Sub
+        If LineCount = 0 Then PenA.Dispose() : BrushA.Dispose() : Exit Sub
 
         For i = 1 To LineCount
             If CadData(i, 8) = MMkai And CadData(i, 0) = 200 Then
+                BrushA.Dispose()
                 If CadData(i, 10) = 0 Or CadData(i, 10) = 4 Then
                     If CadData(i, 10) = 0 Then
                         BrushA = New SolidBrush(Color.White)
@@ -278,6 +281,8 @@ Partial Public Class insatu
                 End If
             End If
         Next i
+        BrushA.Dispose()
+        PenA.Dispose()
     End Sub
 #End Region
 
