@@ -397,7 +397,7 @@ Partial Public Class keisan_kekka
             '------------------------------------------------
             '  １－１：床面積　
             '------------------------------------------------
-            ListView3.Items.Clear()
+            ListView3.Clear()
             ' The first column is 1 pixel wide, which hides the empty item text, so every value
             ' sits in a subitem. Rows 0 and 1 are headers and units, row 2 holds the values, and
             ' row 3 holds the distances.
@@ -528,7 +528,7 @@ Partial Public Class keisan_kekka
             End If
 
             '偏心充足サブウインドウ項目
-            ListView4.Items.Clear()
+            ListView4.Clear()
 
             If TairyokuKeisan < 3 Then
 
@@ -573,7 +573,7 @@ Partial Public Class keisan_kekka
                 Label20.Text = ""
             End If
 
-            ListView5.Items.Clear()
+            ListView5.Clear()
 
             If TairyokuKeisan < 3 Then
 
@@ -605,7 +605,7 @@ Partial Public Class keisan_kekka
 
             ' ListView8 always has three rows: headers, units, and the six X values in sKekka
             ' order.
-            ListView8.Items.Clear()
+            ListView8.Clear()
 
             '  ２－１：壁耐力
 
@@ -639,11 +639,11 @@ Partial Public Class keisan_kekka
             ListView8.Items(1).SubItems.Add("")
             ListView8.Items(1).BackColor = Color.FromKnownColor(KnownColor.Control)
 
-            If maincad.Check偏心充足計算.Checked = True Then
+            If maincad.Check偏心充足計算.Checked = True And TaiShindan = 1 And TaiShindanKOHO <> 2 Then
                 ' This is late-bound string arithmetic. Both strings are parsed as numbers, and
-                ' the difference is stored back as plain text without the "0.00" format, so
-                ' "12.50" - "2.50" shows as 10.
-                sKekka(0) = sKekka(0) - sKekka(1)
+                ' the difference is stored back with the "0.00" format, so
+                ' "12.50" - "2.50" shows as 10.00.
+                sKekka(0) = Format(sKekka(0) - sKekka(1), "0.00")
             End If
 
             ListView8.Items.Add("")
@@ -655,7 +655,7 @@ Partial Public Class keisan_kekka
             ListView8.Items(2).SubItems.Add(sKekka(5))
 
             '★★偏心充足計算　Y方向　ListView9　を用意
-            ListView9.Items.Clear()
+            ListView9.Clear()
 
             ListView9.Columns.Add("", 1, HorizontalAlignment.Left)
             ListView9.Columns.Add("", 55, HorizontalAlignment.Center)
@@ -684,9 +684,9 @@ Partial Public Class keisan_kekka
             ListView9.Items(1).SubItems.Add("")
             ListView9.Items(1).BackColor = Color.FromKnownColor(KnownColor.Control)
 
-            If maincad.Check偏心充足計算.Checked = True Then
-                ' Same late-bound subtraction for Y, with the same loss of the two-decimal format.
-                sKekkaY(0) = sKekkaY(0) - sKekkaY(1)
+            If maincad.Check偏心充足計算.Checked = True And TaiShindan = 1 And TaiShindanKOHO <> 2 Then
+                ' Same late-bound subtraction for Y, with the same two-decimal format.
+                sKekkaY(0) = Format(sKekkaY(0) - sKekkaY(1), "0.00")
             End If
 
             ListView9.Items.Add("")

@@ -145,7 +145,7 @@ Partial Public Class keisan_kekka
 
         ' 住宅品確法
 
-        ListView10.Items.Clear()
+        ListView10.Clear()
         ListView10.Columns.Add("", 1, HorizontalAlignment.Left)
         ListView10.Columns.Add("", 86, HorizontalAlignment.Left)
         ListView10.Columns.Add("", 70, HorizontalAlignment.Right)
@@ -164,7 +164,7 @@ Partial Public Class keisan_kekka
         ListView10.Items(3).SubItems.Add("充 足 率")
         ListView10.Items(3).SubItems.Add(Format(JusokuRituX(HyojiKaisu, 1), "0.00"))
 
-        ListView11.Items.Clear()
+        ListView11.Clear()
         ListView11.Columns.Add("", 1, HorizontalAlignment.Left)
         ListView11.Columns.Add("", 86, HorizontalAlignment.Left)
         ListView11.Columns.Add("", 70, HorizontalAlignment.Right)
@@ -181,7 +181,7 @@ Partial Public Class keisan_kekka
         ListView11.Items(3).SubItems.Add("充 足 率")
         ListView11.Items(3).SubItems.Add(Format(JusokuRituX(HyojiKaisu, 0), "0.00"))
 
-        ListView12.Items.Clear()
+        ListView12.Clear()
         ListView12.Columns.Add("", 1, HorizontalAlignment.Left)
         ListView12.Columns.Add("", 86, HorizontalAlignment.Left)
         ListView12.Columns.Add("", 70, HorizontalAlignment.Right)
@@ -198,7 +198,7 @@ Partial Public Class keisan_kekka
         ListView12.Items(3).SubItems.Add("充 足 率")
         ListView12.Items(3).SubItems.Add(Format(JusokuRituY(HyojiKaisu, 0), "0.00"))
 
-        ListView13.Items.Clear()
+        ListView13.Clear()
         ListView13.Columns.Add("", 1, HorizontalAlignment.Left)
         ListView13.Columns.Add("", 86, HorizontalAlignment.Left)
         ListView13.Columns.Add("", 70, HorizontalAlignment.Right)

@@ -316,4 +316,24 @@ Public Class CalcTests
         My.Forms.SetugoKekka.Close()
         Assert.Equal("0 0.65 1.6", CStr(SetugoKekka1(5, 2)) & " " & CStr(SetugoKekka1(5, 3)) & " " & CStr(SetugoKekka1(5, 4)))
     End Sub
+
+    ' 計算結果で２階を見てから１階に戻す（偏心充足に開口考慮、柱負担 1.00）：偏心充足の表は７列のままで、
+    ' 壁耐力は柱負担を一度だけ引いた 7.28−1.00＝6.28
+    <Fact>
+    Public Sub 階を切り替えても列が増えず柱負担を一度だけ引く()
+        Dialogs.Answering()
+        Dim f = Plan(2)
+        f.Show() : Application.DoEvents()
+        Plan(2) : Kaisu = 1 : PTypeChk = 1
+        Tool(f.ToolStrip１階, "Click", EventArgs.Empty)
+        f.Check偏心充足計算.Checked = True
+        HozonCHK = False : stuvwxy = False : stuuwxy = False : stuvvxy = False : stuvxxy = False : sttvwxy = False : stuwwxy = False
+        Tool(f.ToolStrip計算結果, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Dim k = My.Forms.keisan_kekka
+        SumHasiraRyoXK(1) = 1
+        k.Radio２階.Checked = True : k.Radio１階.Checked = True
+        Assert.Equal(7, k.ListView8.Columns.Count)
+        Assert.Equal("6.28", k.ListView8.Items(2).SubItems(1).Text)
+        k.Close()
+    End Sub
 End Class
