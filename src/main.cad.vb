@@ -300,7 +300,7 @@ NyuryokuMukou2:
                     If YukaJuhukuUMU = True Then
                         '一旦入力を無効にする
                         For J = 1 To LineCount
-                            If CadData(J, 0) = 2 And _
+                            If (CadData(J, 0) = 2 Or CadData(J, 0) = 10) And _
                                CadData(J, 9) = Kaku4Count And _
                                CadData(J, 8) = Kaisu Then
                                 For K = 0 To 38
@@ -560,7 +560,7 @@ NyuryokuMukou4:
                     For J = 1 To LineCount
                         ' Kind 21 rows in the same group and story are removed along with the kind
                         ' 2 edges.
-                        If (CadData(J, 0) = 2 Or CadData(J, 0) = 21) And _
+                        If (CadData(J, 0) = 2 Or CadData(J, 0) = 21 Or CadData(J, 0) = 10) And _
                            CadData(J, 9) = Kaku4Count And _
                            CadData(J, 8) = Kaisu Then
                             For K = 0 To 38
