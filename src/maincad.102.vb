@@ -19,8 +19,11 @@ Partial Public Class maincad
         If sub_bord.Width < 10 Then Exit Sub
         If sub_bord.Height < 10 Then Exit Sub
 
+        If gSub IsNot Nothing Then gSub.Dispose()
+        Dim oldImage As Image = sub_bord.Image
         Bit = New Bitmap(sub_bord.Width, sub_bord.Height)
         sub_bord.Image = Bit
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         gSub = System.Drawing.Graphics.FromImage(sub_bord.Image)
         gSub.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
 
@@ -43,6 +46,7 @@ Partial Public Class maincad
         Dim ghSubT As Integer = Int(hSub * 4 / 5 + hSub * GentenY)
         Dim ghSubB As Integer = Int(-hSub / 5 + hSub * GentenY)
         Dim p As New Pen(ColorTranslator.FromOle(RGB(240, 240, 240)))
+        Dim oldP As Pen
 
         If ghSubB < 0 And ghSubT > 0 Then
             gSub.DrawLine(Pens.Orange, gwSubL, 0, gwSubR, 0)
@@ -58,6 +62,7 @@ Partial Public Class maincad
             ' Stops once both mirrored lines are off-screen; otherwise at most 200 lines per side.
             ' If GRID parses to 0, every line falls on x = 0 and all 200 passes run.
             If -gSub2 < gwSubL And gSub2 > gwSubR Then Exit For
+            oldP = p
             If tZZ = 0 Then
                 tZZ = 1
                 ' The setting makes solid lines one shade darker than dashed ones; at GridColor 3
@@ -87,6 +92,7 @@ Partial Public Class maincad
                             p = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(122, 122, 122)))
                     End Select
                 End If
+                If p IsNot oldP Then oldP.Dispose()
                 p.DashStyle = Drawing2D.DashStyle.Solid
             Else
                 tZZ = 0
@@ -100,6 +106,7 @@ Partial Public Class maincad
                     Case 3
                         p = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(122, 122, 122)))
                 End Select
+                If p IsNot oldP Then oldP.Dispose()
                 p.DashStyle = Drawing2D.DashStyle.Dash
                 ' Below this scale only the solid lines are drawn.
                 If scaleFactor < 0.025 Then Continue For
@@ -114,6 +121,7 @@ Partial Public Class maincad
             End If
         Next iSub
 
+        oldP = p
         Select Case GridColor
             Case 0
                 p = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(230, 230, 230)))
@@ -124,6 +132,7 @@ Partial Public Class maincad
             Case 3
                 p = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(122, 122, 122)))
         End Select
+        If p IsNot oldP Then oldP.Dispose()
         p.DashStyle = Drawing2D.DashStyle.Dash
         ' Floor guides sit at fixed world heights 500, 3300, 6300 and 9300. Kaidate 0 draws the
         ' first two, 1 the first three, any other value all four, matching the labels below.
@@ -193,6 +202,7 @@ Partial Public Class maincad
         If scaleFactor > 0.04 Then
             FontSize3 = Fix(FontSize3 * 0.04 / scaleFactor)
         End If
+        FontSub.Dispose()
         FontSub = New System.Drawing.Font("ＭＳ Ｐゴシック", FontSize3, FontStyle.Regular)
 
         ' Z0 is drawn only when height 0 falls inside the frame, right-aligned against the left
@@ -206,7 +216,7 @@ Partial Public Class maincad
         End If
 
         If Not DXF_HyojiChk = True Then
-            If gwSubL + gwSub3 < 0 And gwSubR - gwSub4 > 0 Then
+            If gwSubL + gwSub3 < 0 And gwSubR - gwSub3 > 0 Then
                 If JikuHyoji = 2 Or (JikuHyoji = 3 And NanameSinData(NTori, 0) = 4) Then
                     Main_Str = "Y0"
                 ElseIf JikuHyoji = 1 Or (JikuHyoji = 3 And NanameSinData(NTori, 0) = 3) Then
@@ -263,6 +273,7 @@ Partial Public Class maincad
             FontSize3 = Fix(FontSize3 * 0.04 / scaleFactor)
         End If
 
+        FontSub.Dispose()
         FontSub = New System.Drawing.Font("ＭＳ Ｐゴシック", FontSize3, FontStyle.Regular)
 
         For iSub = 1 To 100
@@ -270,7 +281,7 @@ Partial Public Class maincad
             ' 3640 and their negatives.
             gSub2 = Int(iSub * Val(GRID) * 2)
             If -gSub2 < gwSubL + gwSub3 And gSub2 > gwSubR - gwSub3 Then Exit For
-            If gSub2 < gwSubR - gwSub4 And gSub2 > gwSubL + gwSub3 Then
+            If gSub2 < gwSubR - gwSub3 And gSub2 > gwSubL + gwSub3 Then
                 Main_Str = CStr(gSub2)
                 strSize = gSub.MeasureString(Main_Str, FontSub, 4000, TenkaFormat)
                 DrawX = gSub2 - Round(strSize.Width / 2, 0)
@@ -289,6 +300,8 @@ Partial Public Class maincad
 
         ' Undoes the flip above, restoring the Y-up world transform on gSub.
         gSub.ScaleTransform(1, -1)
+        FontSub.Dispose()
+        p.Dispose()
     End Sub
 
 End Class

@@ -107,4 +107,17 @@ Public Class DisplayTests
             Return Convert.ToBase64String(ms.ToArray())
         End Using
     End Function
+
+    ' Ｘ方向軸組の目盛の数字：中心が右の白枠（枠の外）にくる数字は、負の数字と同じく描かない
+    <Fact>
+    Public Sub 軸組図の目盛の数字は枠の外に出ない()
+        Dim f = CalcTests.Jiku()
+        CalcTests.Tool(f.ToolStripＸ方向軸組, "Click", EventArgs.Empty)
+        Dim w = f.sub_bord.Width, ws = Int(w / scaleFactor)
+        GentenX = (ws / 2 - Int(2 * Val(GRID)) - 25 / scaleFactor) / ws
+        GetType(maincad).GetMethod("GamenSaiHyoji2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+        GentenX = 0
+        Dim b As Bitmap = f.sub_bord.Image
+        Assert.DoesNotContain(Enumerable.Range(0, 25 * b.Height), Function(k) b.GetPixel(w - 25 + k Mod 25, k \ 25).R < 160 And b.GetPixel(w - 25 + k Mod 25, k \ 25).A = 255)
+    End Sub
 End Class
