@@ -690,6 +690,7 @@ goto4:
         End If
 
 goto5:
+        myPen.Dispose()
         '**寸法値の表示
         myString = ""
 
@@ -792,6 +793,7 @@ goto5:
         ' Int truncates here, while CInt above rounds. With scaleFactor 0.7 the sizes are 14 and
         ' 17.
         mySize = Int(10 / scaleFactor)
+        myFont.Dispose()
         myFont = New Font("ＭＳ Ｐゴシック", mySize, FontStyle.Bold)
 
         If JikuHyoji = 1 Then
@@ -831,10 +833,12 @@ goto5:
                     ' brush of the previous labelled row, or the initial green.
                     If Val(SinData(r, 7)) = 9 Then
 
+                        myBrush.Dispose()
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
                     End If
                     If Val(SinData(r, 7)) = 2 Then
 
+                        myBrush.Dispose()
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
 
@@ -891,10 +895,12 @@ goto5:
                     End If
                     If Val(SinData(r, 7)) = 9 Then
 
+                        myBrush.Dispose()
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
                     End If
                     If Val(SinData(r, 7)) = 2 Then
 
+                        myBrush.Dispose()
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
                     gSub.ScaleTransform(1, -1)
@@ -911,6 +917,9 @@ goto5:
             Next r
         End If
 
+        myFont.Dispose()
+        myFormat.Dispose()
+        myBrush.Dispose()
     End Sub
 
 #End Region
