@@ -180,6 +180,7 @@ Partial Public Class maincad
 
         gSub.ScaleTransform(1, -1)
         wkInt = Int(10 / scaleFactor)
+        fontd.Dispose()
         fontd = New Font("ＭＳ Ｐゴシック", wkInt, FontStyle.Bold)
         If NanameSinData(NTori, 0) = 3 Then
             For wkI = 1 To SinCount
@@ -212,9 +213,11 @@ Partial Public Class maincad
                     ' The brush changes only for layer 9 (green) or 2 (red). Any other layer keeps
                     ' the brush of the previous axis, or the initial green.
                     If Val(SinData(wkI, 7)) = 9 Then   '書込レイヤー
+                        brhd.Dispose()
                         brhd = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
                     End If
                     If Val(SinData(wkI, 7)) = 2 Then   '書込レイヤー
+                        brhd.Dispose()
                         brhd = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
 
@@ -254,9 +257,11 @@ Partial Public Class maincad
                     End If
 
                     If Val(SinData(wkI, 7)) = 9 Then   '書込レイヤー
+                        brhd.Dispose()
                         brhd = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
                     End If
                     If Val(SinData(wkI, 7)) = 2 Then   '書込レイヤー
+                        brhd.Dispose()
                         brhd = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                     End If
 
@@ -271,6 +276,10 @@ Partial Public Class maincad
             Next
 
         End If
+        fontd.Dispose()
+        brhd.Dispose()
+        sf.Dispose()
+        penstr.Dispose()
     End Sub
 
 End Class
