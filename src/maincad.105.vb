@@ -66,7 +66,7 @@ Partial Public Class maincad
                        Val(CadData(Itiji, 4)) <= Val(SinData(Loop2, 2)) + SakuzuGosa Then
                                 ' RGB builds an OLE colour value and FromOle turns it into a
                                 ' Color. Every outline in this pass uses RGB(51, 0, 204).
-                                PenMidori = New System.Drawing.Pen _
+                                If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                           (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 ' Each end gets a box 100 wide, centred on its X. An end at 4550
                                 ' gives a box from 4500 to 4600. Int rounds down, so 4550.7 gives
@@ -188,7 +188,7 @@ Partial Public Class maincad
                                 Val(CadData(Itiji, 2)) <= Val(SinData(Loop2, 2)) + SakuzuGosa And _
                                 Val(CadData(Itiji, 4)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
                                 Val(CadData(Itiji, 4)) <= Val(SinData(Loop2, 2)) + SakuzuGosa Then
-                                    PenMidori = New System.Drawing.Pen _
+                                    If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                               (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     Rec.X = Int(Val(CadData(Itiji, 1))) - 50
                                     Rec.Y = 500
@@ -204,7 +204,7 @@ Partial Public Class maincad
                                     If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41 Or Val(CadData(Itiji, 0)) = 6) And _
                                     (Val(CadData(Itiji, 2)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
                                     Val(CadData(Itiji, 2)) <= Val(SinData(Loop2, 2)) + SakuzuGosa) Then
-                                        PenMidori = New System.Drawing.Pen _
+                                        If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                   (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                         Rec.X = Int(Val(CadData(Itiji, 1))) - 50
                                         Rec.Y = 500
@@ -217,7 +217,7 @@ Partial Public Class maincad
                                         If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41) And _
                                        Val(CadData(Itiji, 4)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
                                        Val(CadData(Itiji, 4)) <= Val(SinData(Loop2, 2)) + SakuzuGosa Then
-                                            PenMidori = New System.Drawing.Pen _
+                                            If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                       (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                             Rec.X = Int(Val(CadData(Itiji, 3))) - 50
                                             Rec.Y = 500
@@ -235,9 +235,9 @@ Partial Public Class maincad
                                 If Val(CadData(Itiji, 0)) = 4 And _
                            Val(CadData(Itiji, 2)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
                            Val(CadData(Itiji, 2)) <= Val(SinData(Loop2, 2)) + SakuzuGosa And _
-                           Val(CadData(Itiji, 4)) >= Val(SinData(Loop2, 2)) - 50 And _
-                           Val(CadData(Itiji, 4)) <= Val(SinData(Loop2, 2)) + 50 Then
-                                    PenMidori = New System.Drawing.Pen _
+                           Val(CadData(Itiji, 4)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
+                           Val(CadData(Itiji, 4)) <= Val(SinData(Loop2, 2)) + SakuzuGosa Then
+                                    If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                               (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     ' The floor 2 box starts at Y 3300 and is 2700 high, ending at
                                     ' 6000. That leaves a 300 gap above the floor 1 band.
@@ -320,9 +320,9 @@ Partial Public Class maincad
                                     If Val(CadData(Itiji, 0)) = 41 And _
                                     Val(CadData(Itiji, 2)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
                                     Val(CadData(Itiji, 2)) <= Val(SinData(Loop2, 2)) + SakuzuGosa And _
-                                    Val(CadData(Itiji, 4)) >= Val(SinData(Loop2, 2)) - 50 And _
-                                    Val(CadData(Itiji, 4)) <= Val(SinData(Loop2, 2)) + 50 Then
-                                        PenMidori = New System.Drawing.Pen _
+                                    Val(CadData(Itiji, 4)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
+                                    Val(CadData(Itiji, 4)) <= Val(SinData(Loop2, 2)) + SakuzuGosa Then
+                                        If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                   (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                         Rec.X = Int(Val(CadData(Itiji, 1))) - 50
                                         Rec.Y = 3300
@@ -336,7 +336,7 @@ Partial Public Class maincad
                                         If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41 Or Val(CadData(Itiji, 0)) = 6) And _
                                    (Val(CadData(Itiji, 2)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
                                    Val(CadData(Itiji, 2)) <= Val(SinData(Loop2, 2)) + SakuzuGosa) Then
-                                            PenMidori = New System.Drawing.Pen _
+                                            If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                       (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                             Rec.X = Int(Val(CadData(Itiji, 1))) - 50
                                             Rec.Y = 3300
@@ -348,7 +348,7 @@ Partial Public Class maincad
                                             If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41) And _
                                        Val(CadData(Itiji, 4)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
                                        Val(CadData(Itiji, 4)) <= Val(SinData(Loop2, 2)) + SakuzuGosa Then
-                                                PenMidori = New System.Drawing.Pen _
+                                                If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                           (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                 Rec.X = Int(Val(CadData(Itiji, 3))) - 50
                                                 Rec.Y = 3300
@@ -368,7 +368,7 @@ Partial Public Class maincad
                                Val(CadData(Itiji, 2)) <= Val(SinData(Loop2, 2)) + SakuzuGosa And _
                                Val(CadData(Itiji, 4)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
                                Val(CadData(Itiji, 4)) <= Val(SinData(Loop2, 2)) + SakuzuGosa Then
-                                        PenMidori = New System.Drawing.Pen _
+                                        If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                   (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                         Rec.X = Int(Val(CadData(Itiji, 1))) - 50
                                         ' The floor 3 box starts 300 above the end of floor 2 and
@@ -450,7 +450,7 @@ Partial Public Class maincad
                                         Val(CadData(Itiji, 2)) <= Val(SinData(Loop2, 2)) + SakuzuGosa And _
                                        Val(CadData(Itiji, 4)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
                                        Val(CadData(Itiji, 4)) <= Val(SinData(Loop2, 2)) + SakuzuGosa Then
-                                            PenMidori = New System.Drawing.Pen _
+                                            If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                       (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                             Rec.X = Int(Val(CadData(Itiji, 1))) - 50
                                             Rec.Y = 6300
@@ -463,7 +463,7 @@ Partial Public Class maincad
                                             If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41 Or Val(CadData(Itiji, 0)) = 6) And _
                                        (Val(CadData(Itiji, 2)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
                                        Val(CadData(Itiji, 2)) <= Val(SinData(Loop2, 2)) + SakuzuGosa) Then
-                                                PenMidori = New System.Drawing.Pen _
+                                                If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                           (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                 Rec.X = Int(Val(CadData(Itiji, 1))) - 50
                                                 Rec.Y = 6300
@@ -474,7 +474,7 @@ Partial Public Class maincad
                                                 If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41) And _
                                            Val(CadData(Itiji, 4)) >= Val(SinData(Loop2, 2)) - SakuzuGosa And _
                                            Val(CadData(Itiji, 4)) <= Val(SinData(Loop2, 2)) + SakuzuGosa Then
-                                                    PenMidori = New System.Drawing.Pen _
+                                                    If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                               (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                     Rec.X = Int(Val(CadData(Itiji, 3))) - 50
                                                     Rec.Y = 6300
@@ -511,7 +511,7 @@ Partial Public Class maincad
                                    Val(CadData(Itiji, 1)) <= Val(SinData(Loop2, 1)) + SakuzuGosa And _
                                    Val(CadData(Itiji, 3)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                    Val(CadData(Itiji, 3)) <= Val(SinData(Loop2, 1)) + SakuzuGosa Then
-                                    PenMidori = New System.Drawing.Pen _
+                                    If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                               (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     ' The box is 100 wide and centred on the start Y. A start at
                                     ' 2000 gives a box from 1950 to 2050.
@@ -600,7 +600,7 @@ Partial Public Class maincad
                                     Val(CadData(Itiji, 1)) <= Val(SinData(Loop2, 1)) + SakuzuGosa And _
                                     Val(CadData(Itiji, 3)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                     Val(CadData(Itiji, 3)) <= Val(SinData(Loop2, 1)) + SakuzuGosa Then
-                                        PenMidori = New System.Drawing.Pen _
+                                        If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                   (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                         Rec.X = Int(Val(CadData(Itiji, 2))) - 50
                                         Rec.Y = 500
@@ -615,7 +615,7 @@ Partial Public Class maincad
                                         If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41 Or Val(CadData(Itiji, 0)) = 6) And _
                                         (Val(CadData(Itiji, 1)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                         Val(CadData(Itiji, 1)) <= Val(SinData(Loop2, 1)) + SakuzuGosa) Then
-                                            PenMidori = New System.Drawing.Pen _
+                                            If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                       (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                             Rec.X = Int(Val(CadData(Itiji, 2))) - 50
                                             Rec.Y = 500
@@ -628,7 +628,7 @@ Partial Public Class maincad
                                             If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41) And _
                                             Val(CadData(Itiji, 3)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                             Val(CadData(Itiji, 3)) <= Val(SinData(Loop2, 1)) + SakuzuGosa Then
-                                                PenMidori = New System.Drawing.Pen _
+                                                If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                           (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                 Rec.X = Int(Val(CadData(Itiji, 4))) - 50
                                                 Rec.Y = 500
@@ -648,7 +648,7 @@ Partial Public Class maincad
                                        Val(CadData(Itiji, 1)) <= Val(SinData(Loop2, 1)) + SakuzuGosa And _
                                        Val(CadData(Itiji, 3)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                        Val(CadData(Itiji, 3)) <= Val(SinData(Loop2, 1)) + SakuzuGosa Then
-                                        PenMidori = New System.Drawing.Pen _
+                                        If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                   (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                         Rec.X = Int(Val(CadData(Itiji, 2))) - 50
                                         Rec.Y = 3300
@@ -726,7 +726,7 @@ Partial Public Class maincad
                                         Val(CadData(Itiji, 1)) <= Val(SinData(Loop2, 1)) + SakuzuGosa And _
                                       Val(CadData(Itiji, 3)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                       Val(CadData(Itiji, 3)) <= Val(SinData(Loop2, 1)) + SakuzuGosa Then
-                                            PenMidori = New System.Drawing.Pen _
+                                            If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                       (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                             Rec.X = Int(Val(CadData(Itiji, 2))) - 50
                                             Rec.Y = 3300
@@ -739,7 +739,7 @@ Partial Public Class maincad
                                             If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41 Or Val(CadData(Itiji, 0)) = 6) And _
                                           (Val(CadData(Itiji, 1)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                           Val(CadData(Itiji, 1)) <= Val(SinData(Loop2, 1)) + SakuzuGosa) Then
-                                                PenMidori = New System.Drawing.Pen _
+                                                If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                           (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                 Rec.X = Int(Val(CadData(Itiji, 2))) - 50
                                                 Rec.Y = 3300
@@ -750,7 +750,7 @@ Partial Public Class maincad
                                                 If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41) And _
                                               Val(CadData(Itiji, 3)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                               Val(CadData(Itiji, 3)) <= Val(SinData(Loop2, 1)) + SakuzuGosa Then
-                                                    PenMidori = New System.Drawing.Pen _
+                                                    If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                               (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                     Rec.X = Int(Val(CadData(Itiji, 4))) - 50
                                                     Rec.Y = 3300
@@ -770,7 +770,7 @@ Partial Public Class maincad
                                             Val(CadData(Itiji, 1)) <= Val(SinData(Loop2, 1)) + SakuzuGosa And _
                                             Val(CadData(Itiji, 3)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                             Val(CadData(Itiji, 3)) <= Val(SinData(Loop2, 1)) + SakuzuGosa Then
-                                            PenMidori = New System.Drawing.Pen _
+                                            If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                       (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                             Rec.X = Int(Val(CadData(Itiji, 2))) - 50
                                             Rec.Y = 6300
@@ -847,7 +847,7 @@ Partial Public Class maincad
                                             Val(CadData(Itiji, 1)) <= Val(SinData(Loop2, 1)) + SakuzuGosa And _
                                            Val(CadData(Itiji, 3)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                            Val(CadData(Itiji, 3)) <= Val(SinData(Loop2, 1)) + SakuzuGosa Then
-                                                PenMidori = New System.Drawing.Pen _
+                                                If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                           (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                 Rec.X = Int(Val(CadData(Itiji, 2))) - 50
                                                 Rec.Y = 6300
@@ -860,7 +860,7 @@ Partial Public Class maincad
                                                 If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41 Or Val(CadData(Itiji, 0)) = 6) And _
                                                (Val(CadData(Itiji, 1)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                                Val(CadData(Itiji, 1)) <= Val(SinData(Loop2, 1)) + SakuzuGosa) Then
-                                                    PenMidori = New System.Drawing.Pen _
+                                                    If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                               (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                     Rec.X = Int(Val(CadData(Itiji, 2))) - 50
                                                     Rec.Y = 6300
@@ -871,7 +871,7 @@ Partial Public Class maincad
                                                     If (Val(CadData(Itiji, 0)) = 4 Or Val(CadData(Itiji, 0)) = 41) And _
                                            Val(CadData(Itiji, 3)) >= Val(SinData(Loop2, 1)) - SakuzuGosa And _
                                            Val(CadData(Itiji, 3)) <= Val(SinData(Loop2, 1)) + SakuzuGosa Then
-                                                        PenMidori = New System.Drawing.Pen _
+                                                        If PenMidori Is Nothing Then PenMidori = New System.Drawing.Pen _
                                                                   (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                                         Rec.X = Int(Val(CadData(Itiji, 4))) - 50
                                                         Rec.Y = 6300
@@ -998,7 +998,7 @@ Partial Public Class maincad
                         ' and 6000 to 9000. Any other mix, including one floor alone under Kaidate
                         ' 2, draws no red bar.
                         If Kaidate = 1 And Hyoujiflg = 1 And Itiflg = 1 Then
-                            BrushRed = New System.Drawing.SolidBrush _
+                            If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                             (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                             ' The red bar is 120 wide and centred on the column X. It is wider
                             ' than the 100-wide end boxes drawn earlier, so it covers them.
@@ -1008,7 +1008,7 @@ Partial Public Class maincad
                             Rec.Height = 5500
                             gSub.FillRectangle(BrushRed, Rec)
                         ElseIf Kaidate = 1 And Hyoujiflg = 0 And Itiflg = 1 Then
-                            BrushRed = New System.Drawing.SolidBrush _
+                            If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                             (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                             Rec.X = Int(Val(CadData(Itiji, 1))) - 60
                             ' This bar starts at 3000, the bottom of the floor 1 band, rather than
@@ -1019,7 +1019,7 @@ Partial Public Class maincad
                             gSub.FillRectangle(BrushRed, Rec)
 
                         ElseIf Kaidate = 1 And Hyoujiflg = 1 And Itiflg = 0 Then
-                            BrushRed = New System.Drawing.SolidBrush _
+                            If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                             (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                             Rec.X = Int(Val(CadData(Itiji, 1))) - 60
                             ' The bar ends at 3300, covering the gap between the floor 1 and floor
@@ -1029,7 +1029,7 @@ Partial Public Class maincad
                             Rec.Height = 2800
                             gSub.FillRectangle(BrushRed, Rec)
                         ElseIf Kaidate = 2 And Hyoujiflg = 1 And Itiflg = 1 And Band = 1 Then
-                            BrushRed = New System.Drawing.SolidBrush _
+                            If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                             (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                             Rec.X = Int(Val(CadData(Itiji, 1))) - 60
                             ' The bar runs the full height of all three bands, 500 to 9000.
@@ -1039,7 +1039,7 @@ Partial Public Class maincad
                             gSub.FillRectangle(BrushRed, Rec)
 
                         ElseIf Kaidate = 2 And Hyoujiflg = 0 And Itiflg = 1 And Band = 1 Then
-                            BrushRed = New System.Drawing.SolidBrush _
+                            If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                             (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                             Rec.X = Int(Val(CadData(Itiji, 1))) - 60
                             Rec.Y = 3000
@@ -1048,7 +1048,7 @@ Partial Public Class maincad
                             gSub.FillRectangle(BrushRed, Rec)
 
                         ElseIf Kaidate = 2 And Hyoujiflg = 1 And Itiflg = 1 And Band = 0 Then
-                            BrushRed = New System.Drawing.SolidBrush _
+                            If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                             (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                             Rec.X = Int(Val(CadData(Itiji, 1))) - 60
                             Rec.Y = 500
@@ -1056,7 +1056,7 @@ Partial Public Class maincad
                             Rec.Height = 5500
                             gSub.FillRectangle(BrushRed, Rec)
                         ElseIf Kaidate = 2 And Hyoujiflg = 1 And Itiflg = 0 And Band = 1 Then
-                            BrushRed = New System.Drawing.SolidBrush _
+                            If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                             (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                             Rec.X = Int(Val(CadData(Itiji, 1))) - 60
                             Rec.Y = 500
@@ -1173,7 +1173,7 @@ Partial Public Class maincad
                             ' The floor mixes and bar extents are the same as for JikuHyoji 1.
                             ' Only the position along the elevation comes from CadData column 2.
                             If Kaidate = 1 And Hyoujiflg = 1 And Itiflg = 1 Then
-                                BrushRed = New System.Drawing.SolidBrush _
+                                If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                 (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                                 ' The red bar is 120 wide and centred on the column Y.
                                 Rec.X = Int(Val(CadData(Itiji, 2))) - 60
@@ -1183,7 +1183,7 @@ Partial Public Class maincad
                                 gSub.FillRectangle(BrushRed, Rec)
 
                             ElseIf Kaidate = 1 And Hyoujiflg = 0 And Itiflg = 1 Then
-                                BrushRed = New System.Drawing.SolidBrush _
+                                If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                 (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                                 Rec.X = Int(Val(CadData(Itiji, 2))) - 60
                                 Rec.Y = 3000
@@ -1192,7 +1192,7 @@ Partial Public Class maincad
                                 gSub.FillRectangle(BrushRed, Rec)
 
                             ElseIf Kaidate = 1 And Hyoujiflg = 1 And Itiflg = 0 Then
-                                BrushRed = New System.Drawing.SolidBrush _
+                                If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                 (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                                 Rec.X = Int(Val(CadData(Itiji, 2))) - 60
                                 Rec.Y = 500
@@ -1201,7 +1201,7 @@ Partial Public Class maincad
                                 gSub.FillRectangle(BrushRed, Rec)
 
                             ElseIf Kaidate = 2 And Hyoujiflg = 1 And Itiflg = 1 And Band = 1 Then
-                                BrushRed = New System.Drawing.SolidBrush _
+                                If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                 (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                                 Rec.X = Int(Val(CadData(Itiji, 2))) - 60
                                 Rec.Y = 500
@@ -1210,7 +1210,7 @@ Partial Public Class maincad
                                 gSub.FillRectangle(BrushRed, Rec)
 
                             ElseIf Kaidate = 2 And Hyoujiflg = 0 And Itiflg = 1 And Band = 1 Then
-                                BrushRed = New System.Drawing.SolidBrush _
+                                If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                                 Rec.X = Int(Val(CadData(Itiji, 2))) - 60
                                 Rec.Y = 3000
@@ -1219,7 +1219,7 @@ Partial Public Class maincad
                                 gSub.FillRectangle(BrushRed, Rec)
 
                             ElseIf Kaidate = 2 And Hyoujiflg = 1 And Itiflg = 1 And Band = 0 Then
-                                BrushRed = New System.Drawing.SolidBrush _
+                                If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                                 Rec.X = Int(Val(CadData(Itiji, 2))) - 60
                                 Rec.Y = 500
@@ -1228,7 +1228,7 @@ Partial Public Class maincad
                                 gSub.FillRectangle(BrushRed, Rec)
 
                             ElseIf Kaidate = 2 And Hyoujiflg = 1 And Itiflg = 0 And Band = 1 Then
-                                BrushRed = New System.Drawing.SolidBrush _
+                                If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                (System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                                 Rec.X = Int(Val(CadData(Itiji, 2))) - 60
                                 Rec.Y = 500
@@ -1249,6 +1249,8 @@ Partial Public Class maincad
         ' Third pass: type 9 lines get a filled bar on their floor band. It is drawn after the red
         ' column bars, so it covers any red bar at the same position. Only the start coordinate is
         ' matched, and floors other than 1, 2 and 3 draw nothing.
+        If BrushRed IsNot Nothing Then BrushRed.Dispose()
+        BrushRed = Nothing
         For Loop2 = 1 To SinCount
             If JikuHyoji = 1 And SinData(Loop2, 0) = 2 And SinData(Loop2, 9) = YTori Then
                 For Itiji = 1 To LineCount
@@ -1259,7 +1261,7 @@ Partial Public Class maincad
 
                         ' The brush holds RGB(51, 0, 204), the outline colour, not red. The floor
                         ' 1 fill spans Y 500 to 3000.
-                        BrushRed = New System.Drawing.SolidBrush _
+                        If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                         (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                         Rec.X = Int(Val(CadData(Itiji, 1))) - 60
                         Rec.Y = 500
@@ -1272,7 +1274,7 @@ Partial Public Class maincad
                         CadData(Itiji, 2) >= SinData(Loop2, 2) - SakuzuGosa And _
                         CadData(Itiji, 2) <= SinData(Loop2, 2) + SakuzuGosa Then
 
-                            BrushRed = New System.Drawing.SolidBrush _
+                            If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                        (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                             Rec.X = Int(Val(CadData(Itiji, 1))) - 60
                             ' The floor 2 fill spans Y 3300 to 6000.
@@ -1286,7 +1288,7 @@ Partial Public Class maincad
                             CadData(Itiji, 2) >= SinData(Loop2, 2) - SakuzuGosa And _
                             CadData(Itiji, 2) <= SinData(Loop2, 2) + SakuzuGosa Then
 
-                                BrushRed = New System.Drawing.SolidBrush _
+                                If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                       (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 Rec.X = Int(Val(CadData(Itiji, 1))) - 60
                                 ' The floor 3 fill spans Y 6300 to 9000.
@@ -1310,7 +1312,7 @@ Partial Public Class maincad
                         CadData(Itiji, 1) >= SinData(Loop2, 1) - SakuzuGosa And _
                         CadData(Itiji, 1) <= SinData(Loop2, 1) + SakuzuGosa Then
 
-                            BrushRed = New System.Drawing.SolidBrush _
+                            If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                        (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                             ' The fill is 120 wide and centred on the start Y, with the same floor
                             ' bands as the other side.
@@ -1325,7 +1327,7 @@ Partial Public Class maincad
                             CadData(Itiji, 1) >= SinData(Loop2, 1) - SakuzuGosa And _
                             CadData(Itiji, 1) <= SinData(Loop2, 1) + SakuzuGosa Then
 
-                                BrushRed = New System.Drawing.SolidBrush _
+                                If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                            (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                 Rec.X = Int(Val(CadData(Itiji, 2))) - 60
                                 Rec.Y = 3300
@@ -1338,7 +1340,7 @@ Partial Public Class maincad
                                     CadData(Itiji, 8) = 3 And _
                                 CadData(Itiji, 1) >= SinData(Loop2, 1) - SakuzuGosa And _
                                 CadData(Itiji, 1) <= SinData(Loop2, 1) + SakuzuGosa Then
-                                    BrushRed = New System.Drawing.SolidBrush _
+                                    If BrushRed Is Nothing Then BrushRed = New System.Drawing.SolidBrush _
                                                (System.Drawing.ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     Rec.X = Int(Val(CadData(Itiji, 2))) - 60
                                     Rec.Y = 6300
@@ -1352,5 +1354,7 @@ Partial Public Class maincad
                 End If
             End If
         Next Loop2
+        If PenMidori IsNot Nothing Then PenMidori.Dispose()
+        If BrushRed IsNot Nothing Then BrushRed.Dispose()
     End Sub
 End Class

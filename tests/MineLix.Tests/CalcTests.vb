@@ -336,4 +336,16 @@ Public Class CalcTests
         Assert.Equal("6.28", k.ListView8.Items(2).SubItems(1).Text)
         k.Close()
     End Sub
+
+    ' Ｘ方向軸組（Ｙ0 通り）：２階の壁 (0,0)-(1820,30) は終点が作図誤差の外。１階・３階と同じく、両端が通りに載る壁として記録しない
+    <Fact>
+    Public Sub 軸組図は２階の壁も作図誤差で通りを判定する()
+        Dim f = Jiku()
+        For i = 1 To LineCount
+            If CadData(i, 0) = 4 And CadData(i, 8) = 2 And CadData(i, 3) = 1820 And CadData(i, 4) = 0 Then CadData(i, 4) = 30
+        Next
+        Tool(f.ToolStripＸ方向軸組, "Click", EventArgs.Empty)
+        Dim d As Object(,) = Events.Field(f, "ItijiData")
+        Assert.DoesNotContain(3350.0, Enumerable.Range(1, Events.Field(f, "ItijiDataCount")).Select(Function(r) CDbl(d(r, 2))))
+    End Sub
 End Class
