@@ -43,7 +43,7 @@ Partial Public Class maincad
                         ' Only type 4 with both endpoints on the axis records a dimension span.
                         ' The branches below only draw marks.
                         If CadData(i, 0) = 4 And CadData(i, 2) >= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa And CadData(i, 2) <= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa And CadData(i, 4) >= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa And CadData(i, 4) <= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             ' The mark is 100 wide, centred on the endpoint X by the -50 offset,
                             ' and covers Y 500 to 3000. Int floors, so a fractional X shifts the
                             ' mark toward the lower value.
@@ -145,7 +145,7 @@ Partial Public Class maincad
 
                             '開き符号１で寸法線認識　左開き.....................................................................
                         ElseIf ((CadData(i, 0) = 41) And (CadData(i, 2) >= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa) And (CadData(i, 2) <= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa)) And (CadData(i, 4) >= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa) And (CadData(i, 4) <= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 1))) - 50
                             bRect.Y = 500
                             bRect.Width = 100
@@ -154,14 +154,14 @@ Partial Public Class maincad
                             bRect.X = Int(Val(CadData(i, 3))) - 50
                             gSub.DrawRectangle(dp, bRect)
                         ElseIf ((CadData(i, 0) = 4 Or CadData(i, 0) = 41 Or CadData(i, 0) = 6) And (CadData(i, 2) >= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa) And (CadData(i, 2) <= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa)) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 1))) - 50
                             bRect.Y = 500
                             bRect.Width = 100
                             bRect.Height = 2500
                             gSub.DrawRectangle(dp, bRect)
                         ElseIf (CadData(i, 0) = 4 Or CadData(i, 0) = 41) And (CadData(i, 4) >= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa) And (CadData(i, 4) <= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 3))) - 50
                             bRect.Y = 500
                             bRect.Width = 100
@@ -173,7 +173,7 @@ Partial Public Class maincad
                         ' Right-side spans use the band Y 3300 to 6000 and are recorded as Y 3350
                         ' to 5950. Otherwise this branch matches the code 1 branch.
                         If CadData(i, 0) = 4 And CadData(i, 2) >= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa And CadData(i, 2) <= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa And CadData(i, 4) >= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa And CadData(i, 4) <= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 1))) - 50
                             ' 3300 plus a height of 2700 reaches 6000, the bottom of the right
                             ' band.
@@ -253,7 +253,7 @@ Partial Public Class maincad
                             End If
                             SujikaiHyoji()
                         ElseIf ((CadData(i, 0) = 41) And (CadData(i, 2) >= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa) And (CadData(i, 2) <= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa)) And (CadData(i, 4) >= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa) And (CadData(i, 4) <= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 1))) - 50
                             bRect.Y = 3300
                             bRect.Width = 100
@@ -262,14 +262,14 @@ Partial Public Class maincad
                             bRect.X = Int(Val(CadData(i, 3))) - 50
                             gSub.DrawRectangle(dp, bRect)
                         ElseIf (CadData(i, 0) = 4 Or CadData(i, 0) = 41 Or CadData(i, 0) = 6) And (CadData(i, 2) >= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa) And (CadData(i, 2) <= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 1))) - 50
                             bRect.Y = 3300
                             bRect.Width = 100
                             bRect.Height = 2700
                             gSub.DrawRectangle(dp, bRect)
                         ElseIf (CadData(i, 0) = 4 Or CadData(i, 0) = 41) And (CadData(i, 4) >= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa) And (CadData(i, 4) <= ((CadData(i, 3) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 3))) - 50
                             bRect.Y = 3300
                             bRect.Width = 100
@@ -289,7 +289,7 @@ Partial Public Class maincad
                     '開き符号１で寸法線認識　左開き
                     If CadData(i, 8) = 1 Then
                         If CadData(i, 0) = 4 And CadData(i, 1) >= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa And CadData(i, 1) <= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa And CadData(i, 3) >= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa And CadData(i, 3) <= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             ' The mark's X is the line's Y value, so in this form marks line up
                             ' along the axis's Y extent.
                             bRect.X = Int(Val(CadData(i, 2))) - 50
@@ -372,7 +372,7 @@ Partial Public Class maincad
                             End If
                             SujikaiHyoji()
                         ElseIf ((CadData(i, 0) = 41) And (CadData(i, 1) >= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(i, 1) <= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa)) And (CadData(i, 3) >= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(i, 3) <= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 2))) - 50
                             bRect.Y = 500
                             bRect.Width = 100
@@ -381,14 +381,14 @@ Partial Public Class maincad
                             bRect.X = Int(Val(CadData(i, 4))) - 50
                             gSub.DrawRectangle(dp, bRect)
                         ElseIf (CadData(i, 0) = 4 Or CadData(i, 0) = 41 Or CadData(i, 0) = 6) And (CadData(i, 1) >= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(i, 1) <= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 2))) - 50
                             bRect.Y = 500
                             bRect.Width = 100
                             bRect.Height = 2500
                             gSub.DrawRectangle(dp, bRect)
                         ElseIf (CadData(i, 0) = 4 Or CadData(i, 0) = 41) And (CadData(i, 3) >= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(i, 3) <= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 4))) - 50
                             bRect.Y = 500
                             bRect.Width = 100
@@ -398,7 +398,7 @@ Partial Public Class maincad
                         '開き符号２で寸法線認識　右開き
                     ElseIf CadData(i, 8) = 2 Then
                         If CadData(i, 0) = 4 And CadData(i, 1) >= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa And CadData(i, 1) <= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa And CadData(i, 3) >= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa And CadData(i, 3) <= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 2))) - 50
                             bRect.Y = 3300
                             bRect.Width = 100
@@ -476,7 +476,7 @@ Partial Public Class maincad
                             End If
                             SujikaiHyoji()
                         ElseIf ((CadData(i, 0) = 41) And (CadData(i, 1) >= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(i, 1) <= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa)) And (CadData(i, 3) >= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(i, 3) <= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 2))) - 50
                             bRect.Y = 3300
                             bRect.Width = 100
@@ -485,14 +485,14 @@ Partial Public Class maincad
                             bRect.X = Int(Val(CadData(i, 4))) - 50
                             gSub.DrawRectangle(dp, bRect)
                         ElseIf (CadData(i, 0) = 4 Or CadData(i, 0) = 41 Or CadData(i, 0) = 6) And (CadData(i, 1) >= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(i, 1) <= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 2))) - 50
                             bRect.Y = 3300
                             bRect.Width = 100
                             bRect.Height = 2700
                             gSub.DrawRectangle(dp, bRect)
                         ElseIf (CadData(i, 0) = 4 Or CadData(i, 0) = 41) And (CadData(i, 3) >= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(i, 3) <= ((CadData(i, 4) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa) Then
-                            dp = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                            dp.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                             bRect.X = Int(Val(CadData(i, 4))) - 50
                             bRect.Y = 3300
                             bRect.Width = 100
@@ -546,7 +546,7 @@ Partial Public Class maincad
                     ' unfilled.
                     If Kaidate = 1 And b = 1 And c = 1 Then 'Jリムがダブル section
                         '±60に修正
-                        dp1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        dp1.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         bRect.X = Int(Val(CadData(i, 1))) - 60
                         bRect.Y = 500
                         bRect.Width = 120
@@ -554,7 +554,7 @@ Partial Public Class maincad
                         gSub.FillRectangle(dp1, bRect)
                     ElseIf Kaidate = 1 And b = 0 And c = 1 Then 'Jリムがシングル 引戸側 section
                         '±60に修正
-                        dp1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        dp1.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         bRect.X = Int(Val(CadData(i, 1))) - 60
                         bRect.Y = 3000
                         bRect.Width = 120
@@ -562,7 +562,7 @@ Partial Public Class maincad
                         gSub.FillRectangle(dp1, bRect)
                     ElseIf Kaidate = 1 And b = 1 And c = 0 Then 'Jリムがシングル 開き側 section
                         '±60に修正
-                        dp1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        dp1.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         bRect.X = Int(Val(CadData(i, 1))) - 60
                         bRect.Y = 500
                         bRect.Width = 120
@@ -603,7 +603,7 @@ Partial Public Class maincad
                     Next j
                     If Kaidate = 1 And b = 1 And c = 1 Then 'Jリムがダブル section
                         '±60に修正
-                        dp1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        dp1.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         bRect.X = Int(Val(CadData(i, 2))) - 60
                         bRect.Y = 500
                         bRect.Width = 120
@@ -611,7 +611,7 @@ Partial Public Class maincad
                         gSub.FillRectangle(dp1, bRect)
                     ElseIf Kaidate = 1 And b = 0 And c = 1 Then 'Jリムがシングル 引戸側 section
                         '±60に修正
-                        dp1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        dp1.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         bRect.X = Int(Val(CadData(i, 2))) - 60
                         bRect.Y = 3000
                         bRect.Width = 120
@@ -619,7 +619,7 @@ Partial Public Class maincad
                         gSub.FillRectangle(dp1, bRect)
                     ElseIf Kaidate = 1 And b = 1 And c = 0 Then 'Jリムがシングル 開き側 section
                         '±60に修正
-                        dp1 = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
+                        dp1.Color = ColorTranslator.FromOle(RGB(255, 0, 0))
                         bRect.X = Int(Val(CadData(i, 2))) - 60
                         bRect.Y = 500
                         bRect.Width = 120
@@ -635,14 +635,14 @@ Partial Public Class maincad
                 ' Type 9 step lines are tested on the first endpoint only. Code 1 fills Y 500 to
                 ' 3000 and code 2 fills Y 3300 to 6000, both 120 wide. Other codes draw nothing.
                 If CadData(i, 0) = 9 And CadData(i, 8) = 1 And CadData(i, 2) >= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa And CadData(i, 2) <= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa Then
-                    dp1 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                    dp1.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                     bRect.X = Int(Val(CadData(i, 1))) - 60
                     bRect.Y = 500
                     bRect.Width = 120
                     bRect.Height = 2500
                     gSub.FillRectangle(dp1, bRect)
                 ElseIf CadData(i, 0) = 9 And CadData(i, 8) = 2 And CadData(i, 2) >= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) - SakuzuGosa And CadData(i, 2) <= ((CadData(i, 1) - NanameSinData(NTori, 1)) * Tx) + NanameSinData(NTori, 2) + SakuzuGosa Then
-                    dp1 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                    dp1.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                     bRect.X = Int(Val(CadData(i, 1))) - 60
                     bRect.Y = 3300
                     bRect.Width = 120
@@ -654,14 +654,14 @@ Partial Public Class maincad
             For i = 1 To LineCount
                 ' Same as the form 3 step lines, with the roles of X and Y swapped.
                 If CadData(i, 0) = 9 And CadData(i, 8) = 1 And CadData(i, 1) >= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa And CadData(i, 1) <= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa Then
-                    dp1 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                    dp1.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                     bRect.X = Int(Val(CadData(i, 2))) - 60
                     bRect.Y = 500
                     bRect.Width = 120
                     bRect.Height = 2500
                     gSub.FillRectangle(dp1, bRect)
                 ElseIf CadData(i, 0) = 9 And CadData(i, 8) = 2 And CadData(i, 1) >= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) - SakuzuGosa And CadData(i, 1) <= ((CadData(i, 2) - NanameSinData(NTori, 2)) * Tx) + NanameSinData(NTori, 1) + SakuzuGosa Then
-                    dp1 = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
+                    dp1.Color = ColorTranslator.FromOle(RGB(51, 0, 204))
                     bRect.X = Int(Val(CadData(i, 2))) - 60
                     bRect.Y = 3300
                     bRect.Width = 120
@@ -670,5 +670,7 @@ Partial Public Class maincad
                 End If
             Next i
         End If
+        dp.Dispose()
+        dp1.Dispose()
     End Sub
 End Class
