@@ -366,10 +366,10 @@ Konko23:
 Konko24:
                                 KenkokuSetugo1(i + 1, 15) = "有"
                                 '縦
-                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And (CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) _
                                 Or (CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
-                                And CadData(j, 3) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 3) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) Then
+                                And CadData(j, 3) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 3) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa)) Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 1 And SinData(k, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                         KenkokuSetugo1(i + 1, 0) = SinData(k, 9)
@@ -470,10 +470,10 @@ Konko25:
                                 KenkokuSetugo2(i + 1, 29) = CadData(j, 16)
 Konko26:
                                 KenkokuSetugo2(i + 1, 15) = "有"
-                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And (CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) _
                                 Or (CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
-                                And CadData(j, 3) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 3) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) Then
+                                And CadData(j, 3) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 3) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa)) Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 1 And SinData(k, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                         KenkokuSetugo2(i + 1, 0) = SinData(k, 9)
@@ -618,10 +618,10 @@ Konko7:
 Konko8:
                                 KenkokuSetugo1(i + 1, 15) = "有"
                                 '縦
-                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And (CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) _
                                 Or (CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
-                                And CadData(j, 4) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 4) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) Then
+                                And CadData(j, 4) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 4) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa)) Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 2 And SinData(k, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                         KenkokuSetugo1(i + 1, 0) = SinData(k, 9)
@@ -745,10 +745,10 @@ Konko9:
 Konko10:
 
                                 KenkokuSetugo2(i + 1, 15) = "有"
-                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And (CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) _
                                 Or (CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
-                                And CadData(j, 4) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 4) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) Then
+                                And CadData(j, 4) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 4) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa)) Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 2 And SinData(k, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                         KenkokuSetugo2(i + 1, 0) = SinData(k, 9)
