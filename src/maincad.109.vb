@@ -36,6 +36,7 @@ Partial Public Class maincad
         drawFont1 = New Drawing.Font(("ＭＳ Ｐゴシック"), elevation, Drawing.FontStyle.Regular)
 
         sf1 = New Drawing.StringFormat
+        Try
 
         Dim I As Integer
         For I = 1 To 4
@@ -124,6 +125,14 @@ Partial Public Class maincad
         sng_y = -Int((Val(ItijiData(ItijiHyoji, 2)) + Val(ItijiData(ItijiHyoji, 4))) / 2) + Math.Round(SizeV1.Height, 0)
         gSub.DrawString(strd, drawFont1, Brushes.Black, sng_x, sng_y)
         gSub.ScaleTransform(1, -1)
+        Finally
+            sf1.Dispose()
+            drawFont1.Dispose()
+            mail_hb1.Dispose()
+            mail_hb0.Dispose()
+            csolid.Dispose()
+            cpen1.Dispose()
+        End Try
     End Sub
     Private Sub PasswordCHK16()
         Dim TimePss As String
