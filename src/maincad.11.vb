@@ -38,25 +38,11 @@ Partial Public Class maincad
 		' WorkY, so the point keeps its drawing position.
 		WorkX = (ptStart.X / scaleFactor) + ShiftX 'x
 		WorkY = (-ptStart.Y / scaleFactor) + ShiftY 'Y
-		' For WorkStyle 35 the construction points are divided by the old scale here. Cases 7, 8
-		' and 9 multiply them by the new scale. CInt rounds to whole drawing units, e.g. 20 px at
-		' 0.03 becomes 667.
-		If WorkStyle = 35 Then
-			ptSakuzu(0).X = CInt(ptSakuzu(0).X / scaleFactor)
-			ptSakuzu(0).Y = CInt(ptSakuzu(0).Y / scaleFactor)
-			ptSakuzu(1).X = CInt(ptSakuzu(1).X / scaleFactor)
-			ptSakuzu(1).Y = CInt(ptSakuzu(1).Y / scaleFactor)
-			' A count of 2 means only points 0 and 1 are in use, and 3 means points 0 to 2. Any
-			' other count treats all four as live.
-			If SutiNyurokuDataCount <> 2 Then
-				ptSakuzu(2).X = CInt(ptSakuzu(2).X / scaleFactor)
-				ptSakuzu(2).Y = CInt(ptSakuzu(2).Y / scaleFactor)
-				If SutiNyurokuDataCount <> 3 Then
-					ptSakuzu(3).X = CInt(ptSakuzu(3).X / scaleFactor)
-					ptSakuzu(3).Y = CInt(ptSakuzu(3).Y / scaleFactor)
-				End If
-			End If
-		End If
+		' For WorkStyle 35, cases 7, 8 and 9 divide the construction points by the old scale,
+		' WorkScale, and multiply them by the new scale. CInt rounds to whole drawing units, e.g.
+		' 20 px at 0.03 becomes 667.
+		' A count of 2 means only points 0 and 1 are in use, and 3 means points 0 to 2. Any
+		' other count treats all four as live.
 		
 		' Tag is read late-bound under Option Strict Off. A tag not listed leaves without
 		' redrawing.
@@ -177,16 +163,16 @@ Partial Public Class maincad
 						ptStart.X = (TakakuX(TakakuCount - 1) - ShiftX) * scaleFactor
 						ptStart.Y = (ShiftY - TakakuY(TakakuCount - 1)) * scaleFactor
 					ElseIf WorkStyle = 35 Then 
-						ptSakuzu(0).X = ptSakuzu(0).X * scaleFactor
-						ptSakuzu(0).Y = ptSakuzu(0).Y * scaleFactor
-						ptSakuzu(1).X = ptSakuzu(1).X * scaleFactor
-						ptSakuzu(1).Y = ptSakuzu(1).Y * scaleFactor
+						ptSakuzu(0).X = CInt(ptSakuzu(0).X / WorkScale) * scaleFactor
+						ptSakuzu(0).Y = CInt(ptSakuzu(0).Y / WorkScale) * scaleFactor
+						ptSakuzu(1).X = CInt(ptSakuzu(1).X / WorkScale) * scaleFactor
+						ptSakuzu(1).Y = CInt(ptSakuzu(1).Y / WorkScale) * scaleFactor
 						If SutiNyurokuDataCount <> 2 Then
-							ptSakuzu(2).X = ptSakuzu(2).X * scaleFactor
-							ptSakuzu(2).Y = ptSakuzu(2).Y * scaleFactor
+							ptSakuzu(2).X = CInt(ptSakuzu(2).X / WorkScale) * scaleFactor
+							ptSakuzu(2).Y = CInt(ptSakuzu(2).Y / WorkScale) * scaleFactor
 							If SutiNyurokuDataCount <> 3 Then
-								ptSakuzu(3).X = ptSakuzu(3).X * scaleFactor
-								ptSakuzu(3).Y = ptSakuzu(3).Y * scaleFactor
+								ptSakuzu(3).X = CInt(ptSakuzu(3).X / WorkScale) * scaleFactor
+								ptSakuzu(3).Y = CInt(ptSakuzu(3).Y / WorkScale) * scaleFactor
 							End If
 						End If
 					Else
@@ -281,16 +267,16 @@ Partial Public Class maincad
 						ptStart.X = (TakakuX(TakakuCount - 1) - ShiftX) * scaleFactor
 						ptStart.Y = (ShiftY - TakakuY(TakakuCount - 1)) * scaleFactor
 					ElseIf WorkStyle = 35 Then 
-						ptSakuzu(0).X = ptSakuzu(0).X * scaleFactor
-						ptSakuzu(0).Y = ptSakuzu(0).Y * scaleFactor
-						ptSakuzu(1).X = ptSakuzu(1).X * scaleFactor
-						ptSakuzu(1).Y = ptSakuzu(1).Y * scaleFactor
+						ptSakuzu(0).X = CInt(ptSakuzu(0).X / WorkScale) * scaleFactor
+						ptSakuzu(0).Y = CInt(ptSakuzu(0).Y / WorkScale) * scaleFactor
+						ptSakuzu(1).X = CInt(ptSakuzu(1).X / WorkScale) * scaleFactor
+						ptSakuzu(1).Y = CInt(ptSakuzu(1).Y / WorkScale) * scaleFactor
 						If SutiNyurokuDataCount <> 2 Then
-							ptSakuzu(2).X = ptSakuzu(2).X * scaleFactor
-							ptSakuzu(2).Y = ptSakuzu(2).Y * scaleFactor
+							ptSakuzu(2).X = CInt(ptSakuzu(2).X / WorkScale) * scaleFactor
+							ptSakuzu(2).Y = CInt(ptSakuzu(2).Y / WorkScale) * scaleFactor
 							If SutiNyurokuDataCount <> 3 Then
-								ptSakuzu(3).X = ptSakuzu(3).X * scaleFactor
-								ptSakuzu(3).Y = ptSakuzu(3).Y * scaleFactor
+								ptSakuzu(3).X = CInt(ptSakuzu(3).X / WorkScale) * scaleFactor
+								ptSakuzu(3).Y = CInt(ptSakuzu(3).Y / WorkScale) * scaleFactor
 							End If
 						End If
 					Else
@@ -387,16 +373,16 @@ Partial Public Class maincad
 						ptStart.X = (TakakuX(TakakuCount - 1) - ShiftX) * scaleFactor
 						ptStart.Y = (ShiftY - TakakuY(TakakuCount - 1)) * scaleFactor
 					ElseIf WorkStyle = 35 Then 
-						ptSakuzu(0).X = ptSakuzu(0).X * scaleFactor
-						ptSakuzu(0).Y = ptSakuzu(0).Y * scaleFactor
-						ptSakuzu(1).X = ptSakuzu(1).X * scaleFactor
-						ptSakuzu(1).Y = ptSakuzu(1).Y * scaleFactor
+						ptSakuzu(0).X = CInt(ptSakuzu(0).X / WorkScale) * scaleFactor
+						ptSakuzu(0).Y = CInt(ptSakuzu(0).Y / WorkScale) * scaleFactor
+						ptSakuzu(1).X = CInt(ptSakuzu(1).X / WorkScale) * scaleFactor
+						ptSakuzu(1).Y = CInt(ptSakuzu(1).Y / WorkScale) * scaleFactor
 						If SutiNyurokuDataCount <> 2 Then
-							ptSakuzu(2).X = ptSakuzu(2).X * scaleFactor
-							ptSakuzu(2).Y = ptSakuzu(2).Y * scaleFactor
+							ptSakuzu(2).X = CInt(ptSakuzu(2).X / WorkScale) * scaleFactor
+							ptSakuzu(2).Y = CInt(ptSakuzu(2).Y / WorkScale) * scaleFactor
 							If SutiNyurokuDataCount <> 3 Then
-								ptSakuzu(3).X = ptSakuzu(3).X * scaleFactor
-								ptSakuzu(3).Y = ptSakuzu(3).Y * scaleFactor
+								ptSakuzu(3).X = CInt(ptSakuzu(3).X / WorkScale) * scaleFactor
+								ptSakuzu(3).Y = CInt(ptSakuzu(3).Y / WorkScale) * scaleFactor
 							End If
 						End If
 					Else

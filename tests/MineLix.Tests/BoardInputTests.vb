@@ -349,6 +349,21 @@ Public Class BoardInputTests
         Return m
     End Function
 
+    ' 数値入力: 再表示 and a key the board ignores (Enter) leave the entered floor's outline points
+    ' where they were; the right button and 終了 end the input.
+    <Fact>
+    Public Sub NumericOutlineKeepsItsPointsOverRedisplayAndKeys()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton数値入力.Checked = True
+        My.Forms.zokuseihensyu.TextＸ方向長.Text = "3640" : My.Forms.zokuseihensyu.TextＹ方向長.Text = "2730"
+        My.Forms.zokuseihensyu.Button設定.PerformClick()
+        Dim p = ptSakuzu.Take(4).ToArray()
+        m.ToolStrip再表示.PerformClick()
+        Events.Raise(m.main_bord, "KeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal(p, ptSakuzu.Take(4).ToArray())
+        Board.Click(m, 910, 910, MouseButtons.Right) : My.Forms.zokuseihensyu.Button終了.PerformClick()
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
