@@ -96,8 +96,11 @@ Partial Public Class maincad
 
         ' A new bitmap is created on every call, and gSH draws into it. Nothing drawn on an
         ' earlier call carries over.
+        Dim oldImage As Image = ShigutiSubBord.Image
         bm = New Bitmap(ShigutiSubBord.Width, ShigutiSubBord.Height)
         ShigutiSubBord.Image = bm
+        If oldImage IsNot Nothing Then oldImage.Dispose()
+        If gSH IsNot Nothing Then gSH.Dispose()
         'ｸﾞﾗﾌｨｯｸｽｵﾌﾞｼﾞｪｸﾄ作成
         gSH = Graphics.FromImage(ShigutiSubBord.Image)
         'テキスト表示オプション設定
@@ -513,9 +516,9 @@ NextForAlpha:
 
         gSH.DrawLine(Pens.Black, 10, ypos, 100 + KenkokuSetugoCount * 40, ypos)
         ypos = ypos + 10
-        If (JikuHyoji = 1 And XWidth2(0) = XWidth2(1) And HariXWidth2 = 0) Then
+        If ((JikuHyoji = 1 And HariXWidth2 = 0) Or (JikuHyoji = 3 And NanameSinData(NTori, 0) = 3)) And XWidth2(0) = XWidth2(1) Then
             s = "B1"
-        ElseIf (JikuHyoji = 2 And YWidth2(0) = YWidth2(1) And HariYWidth2 = 0) Then
+        ElseIf ((JikuHyoji = 2 And HariYWidth2 = 0) Or (JikuHyoji = 3 And NanameSinData(NTori, 0) = 4)) And YWidth2(0) = YWidth2(1) Then
             s = "B1"
         Else
             s = "B2"

@@ -348,4 +348,17 @@ Public Class CalcTests
         Dim d As Object(,) = Events.Field(f, "ItijiData")
         Assert.DoesNotContain(3350.0, Enumerable.Range(1, Events.Field(f, "ItijiDataCount")).Select(Function(r) CDbl(d(r, 2))))
     End Sub
+
+    ' 斜め軸組で２階の柱位置が一つだけ：１階だけの表になり、Ｂの行も「B2」でなく「B1」と示す
+    <Fact>
+    Public Sub 斜め軸組の１階だけの表はＢの行もB1()
+        Dim f = Jiku()
+        Tool(f.ToolStrip斜め軸組, "Click", EventArgs.Empty)
+        Dim b As Bitmap = f.ShigutiSubBord.Image, s As New Bitmap(30, 14)
+        Using g = Graphics.FromImage(s), ft As New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
+            g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
+            g.DrawString("B1", ft, Brushes.Black, 0, 0)
+        End Using
+        Assert.Contains(Enumerable.Range(0, b.Height - 14), Function(y) Enumerable.Range(0, 30 * 14).All(Function(k) b.GetPixel(17 + k Mod 30, y + k \ 30) = s.GetPixel(k Mod 30, k \ 30)))
+    End Sub
 End Class
