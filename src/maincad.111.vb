@@ -9,6 +9,7 @@ Partial Public Class maincad
         Dim mondai2(4) As Integer
         Dim scpen As New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
         If KaisyuHyojiChk = True Then
+            scpen.Dispose()
             scpen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
         End If
         ' Width is set after the colour choice because the blue pen replaces the red one.
@@ -20,6 +21,7 @@ Partial Public Class maincad
         ' Int. For example, (100 + 201) / 2 = 150.5 is stored as 150.
         mondai2(0) = (Val(SujikaiZusi(2)) + Val(SujikaiZusi(4))) / 2
         g.DrawEllipse(scpen, mondai1(0) - 75, mondai2(0) - 75, 150, 150)
+        scpen.Dispose()
     End Sub
     Private Sub SujikaiView3()
         '柱状態表示
@@ -38,6 +40,7 @@ Partial Public Class maincad
         Dim mondai5 As Integer
 
         If KaisyuHyojiChk = True Then
+            scpen.Dispose()
             scpen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
         End If
         scpen.Width = 20
@@ -124,6 +127,7 @@ Partial Public Class maincad
             g.DrawLine(scpen, xx(2), yy(2), xx(3), yy(3))
             g.DrawLine(scpen, xx(1), yy(1), xx(4), yy(4))
         End If
+        scpen.Dispose()
     End Sub
     Private Sub SujikaiView10()
         If Kaidate = 2 Then
