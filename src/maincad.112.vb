@@ -93,6 +93,7 @@ Partial Public Class maincad
 
         End If
 
+        pn1.Dispose()
 
     End Sub
     ''' <summary>
@@ -170,6 +171,7 @@ Partial Public Class maincad
 
         End If
 
+        pn1.Dispose()
     End Sub
 
 End Class
