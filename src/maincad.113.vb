@@ -149,6 +149,7 @@ Partial Public Class maincad
             g.DrawLine(PenRed, X0(3), Y0(3), X0(4), Y0(4))
         End If
 
+        PenRed.Dispose()
 
     End Sub
 End Class
