@@ -85,7 +85,7 @@ Partial Public Class maincad
                     Next
                     If ichi <> 3 Then
                         For gyou = 1 To LineCount
-                            If CadData(gyou, 0) = 5 And CadData(gyou, 9) = kai Then
+                            If (CadData(gyou, 0) = 5 Or CadData(gyou, 0) = 51) And CadData(gyou, 9) = kai Then
                                 For retu = 0 To 38
                                     CadData(gyou, retu) = 0
                                 Next
