@@ -91,15 +91,15 @@ Partial Public Class maincad
                             VWxx1 = Fix(((WX + WWxx1) * 10)) / 10
                             VWxx3 = Fix(((WX + WWxx2) * 10)) / 10
                         Else
-                            VWxx3 = Fix(((WX + WWxx2) * 10)) / 10
-                            VWxx1 = Fix(((WX + WWxx1) * 10)) / 10
+                            VWxx3 = Fix(((WX + WWxx1) * 10)) / 10
+                            VWxx1 = Fix(((WX + WWxx2) * 10)) / 10
                         End If
                         If (WY + WWyy1) < (WY + WWyy2) Then
                             VWyy1 = Fix(((WY + WWyy1) * 10)) / 10
                             VWyy3 = Fix(((WY + WWyy2) * 10)) / 10
                         Else
-                            VWyy3 = Fix(((WY + WWyy2) * 10)) / 10
-                            VWyy1 = Fix(((WY + WWyy1) * 10)) / 10
+                            VWyy3 = Fix(((WY + WWyy1) * 10)) / 10
+                            VWyy1 = Fix(((WY + WWyy2) * 10)) / 10
                         End If
                     End If
                     ' For four-corner input, the test point is the midpoint of corners 0 and 2
