@@ -136,12 +136,12 @@ Partial Public Class maincad
                                 If Math.Abs(det) < EPS Then
                                     GoTo kaiuchi08
                                 End If
-                                ' The crossing is rounded toward zero to 0.1. Example: corners
+                                ' The crossing is used unrounded. Example: corners
                                 ' (0,0),(10,0),(0,10) and Y = 3 give det = 2,000,000 on edge
                                 ' (10,0)-(0,10) and a crossing at x = 7, while the vertical edge
                                 ' gives x = 0.
-                                aaaX(4) = Fix((c * f - d * e) / det * 10) / 10
-                                aaaY(4) = Fix((b * e - a * f) / det * 10) / 10
+                                aaaX(4) = (c * f - d * e) / det
+                                aaaY(4) = (b * e - a * f) / det
                                 ' The crossing is kept only if it lies within the edge's x and y
                                 ' range. Bounds are inclusive when the value rises along the edge
                                 ' and strict when it falls.

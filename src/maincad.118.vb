@@ -137,8 +137,8 @@ Partial Public Class maincad
                             End If
 
                             ' 交点座標を求める
-                            aaaX(4) = Fix((w_vectorB * w_vectorF - w_vectorE * w_vectorC) / w_ret * 10) / 10
-                            aaaY(4) = Fix((w_vectorD * w_vectorC - w_vectorA * w_vectorF) / w_ret * 10) / 10
+                            aaaX(4) = (w_vectorB * w_vectorF - w_vectorE * w_vectorC) / w_ret
+                            aaaY(4) = (w_vectorD * w_vectorC - w_vectorA * w_vectorF) / w_ret
 
                             ' === 交点が線分内にあるか判定する ===
                             If (aaaX(ci2) = aaaX(ci2 + 1)) Then

@@ -120,11 +120,10 @@ Partial Public Class maincad
                                             Continue For
                                         End If
                                         ' Cramer's rule gives the crossing of the two unbounded
-                                        ' lines, truncated toward zero to 0.1: 12.37 becomes 12.3
-                                        ' and -12.37 becomes -12.3. Index 4 is scratch space, so
+                                        ' lines, used unrounded. Index 4 is scratch space, so
                                         ' aaaX and aaaY need at least five slots.
-                                        aaaX(4) = Fix(((C * DD2 - C2 * DD)) / M * 10) / 10
-                                        aaaY(4) = Fix(((A2 * DD - A * DD2)) / M * 10) / 10
+                                        aaaX(4) = (C * DD2 - C2 * DD) / M
+                                        aaaY(4) = (A2 * DD - A * DD2) / M
                                         ' Only the opening edge is range-checked, so the reference
                                         ' line behaves as unbounded. Range tests are inclusive
                                         ' when a coordinate increases along the edge and strict
@@ -264,8 +263,8 @@ Lp12:
                                         If Math.Abs(M) < n Then
                                             Continue For
                                         End If
-                                        aaaX(4) = Fix(((C * DD2 - C2 * DD)) / M * 10) / 10
-                                        aaaY(4) = Fix(((A2 * DD - A * DD2)) / M * 10) / 10
+                                        aaaX(4) = (C * DD2 - C2 * DD) / M
+                                        aaaY(4) = (A2 * DD - A * DD2) / M
                                         If aaaX(i3) = aaaX(i3 + 1) Then
                                             If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) <= aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
                                                 GoTo Exist

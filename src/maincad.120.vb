@@ -102,10 +102,9 @@ Partial Public Class maincad
 									GoTo L1
 								End If
 								
-								' The crossing is cut toward zero to one decimal, so 12.37 becomes
-								' 12.3 and -12.37 becomes -12.3 before the range checks.
-								aaaX(5) = Fix((aa * bb2 - aa2 * bb) / Crs * 10) / 10
-								aaaY(5) = Fix((cc2 * bb - cc * bb2) / Crs * 10) / 10
+								' The crossing is used unrounded in the range checks.
+								aaaX(5) = (aa * bb2 - aa2 * bb) / Crs
+								aaaY(5) = (cc2 * bb - cc * bb2) / Crs
 								
 								
 								' The crossing must lie inside the edge's x and y range, with the
@@ -260,8 +259,8 @@ L3:
 						GoTo L1
 					End If
 					
-					aaaX(5) = Fix((dp2 * dp6 - dp9 * dp4) / Crs * 10) / 10
-					aaaY(5) = Fix((dp5 * dp4 - dp3 * dp6) / Crs * 10) / 10
+					aaaX(5) = (dp2 * dp6 - dp9 * dp4) / Crs
+					aaaY(5) = (dp5 * dp4 - dp3 * dp6) / Crs
 					
 					
 					If aaaX(a1) = aaaX(a1 + 1) Then
