@@ -142,31 +142,30 @@ Partial Public Class maincad
 
                             ' === 交点が線分内にあるか判定する ===
                             If (aaaX(ci2) = aaaX(ci2 + 1)) Then
-                                ' A rising edge accepts a crossing on either end point, but a
-                                ' falling edge accepts only one strictly between them. A crossing
-                                ' at a shared corner can therefore be recorded by one edge or by
-                                ' both.
-                                If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) <= aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
+                                ' A crossing at an edge's end point counts and one at its start
+                                ' point does not, so a shared corner is recorded once, by the edge
+                                ' that ends there.
+                                If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) < aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
                                     ' === 線分内にある時
                                     GoTo KousaJikanNai_Point_Henko
-                                ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) > aaaY(ci2 + 1))) Then
+                                ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) >= aaaY(ci2 + 1))) Then
                                     ' === 線分内にある時
                                     GoTo KousaJikanNai_Point_Henko
                                 End If
                             Else
                                 If ((aaaX(ci2) <= aaaX(ci2 + 1)) And (aaaX(ci2) <= aaaX(4)) And (aaaX(4) <= aaaX(ci2 + 1))) Then
-                                    If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) <= aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
+                                    If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) < aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
                                         ' === 線分内にある時
                                         GoTo KousaJikanNai_Point_Henko
-                                    ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) > aaaY(ci2 + 1))) Then
+                                    ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) >= aaaY(ci2 + 1))) Then
                                         ' === 線分内にある時
                                         GoTo KousaJikanNai_Point_Henko
                                     End If
-                                ElseIf ((aaaX(ci2) > aaaX(ci2 + 1)) And (aaaX(ci2) > aaaX(4)) And (aaaX(4) > aaaX(ci2 + 1))) Then
-                                    If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) <= aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
+                                ElseIf ((aaaX(ci2) > aaaX(ci2 + 1)) And (aaaX(ci2) >= aaaX(4)) And (aaaX(4) >= aaaX(ci2 + 1))) Then
+                                    If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) < aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
                                         ' === 線分内にある時
                                         GoTo KousaJikanNai_Point_Henko
-                                    ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) > aaaY(ci2 + 1))) Then
+                                    ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) >= aaaY(ci2 + 1))) Then
                                         ' === 線分内にある時
                                         GoTo KousaJikanNai_Point_Henko
                                     End If
