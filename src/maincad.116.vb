@@ -143,26 +143,26 @@ Partial Public Class maincad
                                 aaaX(4) = (c * f - d * e) / det
                                 aaaY(4) = (b * e - a * f) / det
                                 ' The crossing is kept only if it lies within the edge's x and y
-                                ' range. Bounds are inclusive when the value rises along the edge
-                                ' and strict when it falls.
+                                ' range. A crossing at the edge's end point counts and one at its
+                                ' start point does not, so a shared corner is counted once.
                                 If aaaX(zz) = aaaX(zz + 1) Then
-                                    If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) <= aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
+                                    If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) < aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
                                         GoTo kaiuchi03
-                                    ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) > aaaY(zz + 1) Then
+                                    ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) >= aaaY(zz + 1) Then
                                         GoTo kaiuchi03
                                     End If
                                     GoTo kaiuchi08
                                 ElseIf aaaX(zz) <= aaaX(zz + 1) And aaaX(zz) <= aaaX(4) And aaaX(4) <= aaaX(zz + 1) Then
-                                    If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) <= aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
+                                    If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) < aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
                                         GoTo kaiuchi03
-                                    ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) > aaaY(zz + 1) Then
+                                    ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) >= aaaY(zz + 1) Then
                                         GoTo kaiuchi03
                                     End If
                                     GoTo kaiuchi08
                                 Else
-                                    If aaaX(zz) > aaaX(zz + 1) And aaaX(zz) > aaaX(4) And aaaX(4) > aaaX(zz + 1) Then
-                                        If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) <= aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
-                                        ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) > aaaY(zz + 1) Then
+                                    If aaaX(zz) > aaaX(zz + 1) And aaaX(zz) >= aaaX(4) And aaaX(4) >= aaaX(zz + 1) Then
+                                        If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) < aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
+                                        ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) >= aaaY(zz + 1) Then
                                         Else
                                             GoTo kaiuchi08
                                         End If

@@ -125,31 +125,31 @@ Partial Public Class maincad
                                         aaaX(4) = (C * DD2 - C2 * DD) / M
                                         aaaY(4) = (A2 * DD - A * DD2) / M
                                         ' Only the opening edge is range-checked, so the reference
-                                        ' line behaves as unbounded. Range tests are inclusive
-                                        ' when a coordinate increases along the edge and strict
-                                        ' when it decreases, so an endpoint can count for one edge
-                                        ' and not the next.
+                                        ' line behaves as unbounded. The x test is inclusive at
+                                        ' both ends; the y test excludes the edge's start and
+                                        ' includes its end, so each vertex counts once, for the
+                                        ' edge that ends there.
                                         If aaaX(i3) = aaaX(i3 + 1) Then
-                                            If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) <= aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
+                                            If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) < aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
                                                 GoTo Exist1
-                                            ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) > aaaY(i3 + 1)) Then
+                                            ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) >= aaaY(i3 + 1)) Then
                                                 GoTo Exist1
                                             Else
                                                 GoTo Lp12
                                             End If
                                         Else
                                             If (aaaX(i3) <= aaaX(i3 + 1) And aaaX(i3) <= aaaX(4) And aaaX(4) <= aaaX(i3 + 1)) Then
-                                                If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) <= aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
+                                                If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) < aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
                                                     GoTo Exist1
-                                                ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) > aaaY(i3 + 1)) Then
+                                                ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) >= aaaY(i3 + 1)) Then
                                                     GoTo Exist1
                                                 Else
                                                     GoTo Lp12
                                                 End If
-                                            ElseIf (aaaX(i3) > aaaX(i3 + 1) And aaaX(i3) > aaaX(4) And aaaX(4) > aaaX(i3 + 1)) Then
-                                                If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) <= aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
+                                            ElseIf (aaaX(i3) > aaaX(i3 + 1) And aaaX(i3) >= aaaX(4) And aaaX(4) >= aaaX(i3 + 1)) Then
+                                                If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) < aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
                                                     GoTo Exist1
-                                                ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) > aaaY(i3 + 1)) Then
+                                                ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) >= aaaY(i3 + 1)) Then
                                                     GoTo Exist1
                                                 Else
                                                     GoTo Lp12
@@ -266,26 +266,26 @@ Lp12:
                                         aaaX(4) = (C * DD2 - C2 * DD) / M
                                         aaaY(4) = (A2 * DD - A * DD2) / M
                                         If aaaX(i3) = aaaX(i3 + 1) Then
-                                            If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) <= aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
+                                            If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) < aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
                                                 GoTo Exist
-                                            ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) > aaaY(i3 + 1)) Then
+                                            ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) >= aaaY(i3 + 1)) Then
                                                 GoTo Exist
                                             Else
                                                 GoTo Lp13
                                             End If
                                         Else
                                             If (aaaX(i3) <= aaaX(i3 + 1) And aaaX(i3) <= aaaX(4) And aaaX(4) <= aaaX(i3 + 1)) Then
-                                                If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) <= aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
+                                                If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) < aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
                                                     GoTo Exist
-                                                ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) > aaaY(i3 + 1)) Then
+                                                ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) >= aaaY(i3 + 1)) Then
                                                     GoTo Exist
                                                 Else
                                                     GoTo Lp13
                                                 End If
-                                            ElseIf (aaaX(i3) > aaaX(i3 + 1) And aaaX(i3) > aaaX(4) And aaaX(4) > aaaX(i3 + 1)) Then
-                                                If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) <= aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
+                                            ElseIf (aaaX(i3) > aaaX(i3 + 1) And aaaX(i3) >= aaaX(4) And aaaX(4) >= aaaX(i3 + 1)) Then
+                                                If (aaaY(i3) <= aaaY(i3 + 1) And aaaY(i3) < aaaY(4) And aaaY(4) <= aaaY(i3 + 1)) Then
                                                     GoTo Exist
-                                                ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) > aaaY(i3 + 1)) Then
+                                                ElseIf (aaaY(i3) > aaaY(i3 + 1) And aaaY(i3) > aaaY(4) And aaaY(4) >= aaaY(i3 + 1)) Then
                                                     GoTo Exist
                                                 Else
                                                     GoTo Lp13

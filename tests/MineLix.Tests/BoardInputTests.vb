@@ -364,6 +364,17 @@ Public Class BoardInputTests
         Board.Click(m, 910, 910, MouseButtons.Right) : My.Forms.zokuseihensyu.Button終了.PerformClick()
     End Sub
 
+    ' 三角床 drawn inside a larger one, its centre level with the larger one's middle corner, is an
+    ' overlap: the new triangle is discarded.
+    <Fact>
+    Public Sub TriangleInsideATriangleIsAnOverlap()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton三角床.Checked = True
+        Board.Click(m, 0, 7280) : Board.Click(m, 5460, 3640) : Board.Click(m, 7280, 0)
+        Board.Click(m, 5005, 3185) : Board.Click(m, 5005, 3640) : Board.Click(m, 4095, 4095)
+        Assert.Equal(3, LineCount)
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
