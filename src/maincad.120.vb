@@ -44,7 +44,7 @@ Partial Public Class maincad
 			LCNT = Kaku4Count
 		End If
 		
-		If Kaku4Count > 2 Then
+		If Kaku4Count >= 2 Then
 			For j = 1 To LCNT
 				K = 0
 				For nn = 1 To LineCount

@@ -375,6 +375,23 @@ Public Class BoardInputTests
         Assert.Equal(3, LineCount)
     End Sub
 
+    ' 数値入力 with 回転: a small turned floor placed inside the one turned floor already drawn is an
+    ' overlap: the new floor is discarded.
+    <Fact>
+    Public Sub TurnedFloorInsideTheOtherIsAnOverlap()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton数値入力.Checked = True
+        Dim z As zokuseihensyu = My.Forms.zokuseihensyu
+        For Each size In {"3640", "910"}
+            z.Check回転.Checked = True : z.Text回転角度.Text = "30"
+            z.TextＸ方向長.Text = size : z.TextＹ方向長.Text = size
+            z.Button設定.PerformClick()
+            Board.Click(m, 0, 0)
+            If size = "3640" Then Board.Click(m, 0, 0, MouseButtons.Right)
+        Next
+        Assert.Equal(4, LineCount)
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
