@@ -47,13 +47,13 @@ Partial Public Class maincad
                                 ' that only partly overlap add nothing.
                                 If CadData(i, 1) >= CadData(j, 1) - SakuzuGosa And CadData(i, 3) >= CadData(j, 1) - SakuzuGosa And CadData(i, 1) <= CadData(j, 3) + SakuzuGosa And CadData(i, 3) <= CadData(j, 3) + SakuzuGosa Then
                                     SekiX += Math.Abs(CadData(i, 1) - CadData(i, 3))
-                                ElseIf CadData(j, 1) >= CadData(i, 1) - SakuzuGosa And CadData(j, 3) >= CadData(i, 1) - SakuzuGosa And CadData(j, 1) <= CadData(i, 3) + SakuzuGosa And CadData(j, 3) <= CadData(i, 3) + SakuzuGosa Then
+                                ElseIf (CadData(j, 1) >= CadData(i, 1) - SakuzuGosa And CadData(j, 3) >= CadData(i, 1) - SakuzuGosa And CadData(j, 1) <= CadData(i, 3) + SakuzuGosa And CadData(j, 3) <= CadData(i, 3) + SakuzuGosa) Or (CadData(j, 1) >= CadData(i, 3) - SakuzuGosa And CadData(j, 3) >= CadData(i, 3) - SakuzuGosa And CadData(j, 1) <= CadData(i, 1) + SakuzuGosa And CadData(j, 3) <= CadData(i, 1) + SakuzuGosa) Then
                                     SekiX += Math.Abs(CadData(j, 1) - CadData(j, 3))
                                 End If
                             Else
                                 If CadData(i, 1) >= CadData(j, 3) - SakuzuGosa And CadData(i, 3) >= CadData(j, 3) - SakuzuGosa And CadData(i, 1) <= CadData(j, 1) + SakuzuGosa And CadData(i, 3) <= CadData(j, 1) + SakuzuGosa Then
                                     SekiX += Math.Abs(CadData(i, 1) - CadData(i, 3))
-                                ElseIf CadData(j, 1) >= CadData(i, 3) - SakuzuGosa And CadData(j, 3) >= CadData(i, 3) - SakuzuGosa And CadData(j, 1) <= CadData(i, 1) + SakuzuGosa And CadData(j, 3) <= CadData(i, 1) + SakuzuGosa Then
+                                ElseIf (CadData(j, 1) >= CadData(i, 1) - SakuzuGosa And CadData(j, 3) >= CadData(i, 1) - SakuzuGosa And CadData(j, 1) <= CadData(i, 3) + SakuzuGosa And CadData(j, 3) <= CadData(i, 3) + SakuzuGosa) Or (CadData(j, 1) >= CadData(i, 3) - SakuzuGosa And CadData(j, 3) >= CadData(i, 3) - SakuzuGosa And CadData(j, 1) <= CadData(i, 1) + SakuzuGosa And CadData(j, 3) <= CadData(i, 1) + SakuzuGosa) Then
                                     SekiX += Math.Abs(CadData(j, 1) - CadData(j, 3))
                                 End If
                             End If
@@ -81,13 +81,13 @@ Partial Public Class maincad
                             If CadData(j, 2) < CadData(j, 4) Then
                                 If CadData(i, 2) >= CadData(j, 2) - SakuzuGosa And CadData(i, 4) >= CadData(j, 2) - SakuzuGosa And CadData(i, 2) <= CadData(j, 4) + SakuzuGosa And CadData(i, 4) <= CadData(j, 4) + SakuzuGosa Then
                                     SekiX += Math.Abs(CadData(i, 2) - CadData(i, 4))
-                                ElseIf CadData(j, 2) >= CadData(i, 2) - SakuzuGosa And CadData(j, 4) >= CadData(i, 2) - SakuzuGosa And CadData(j, 2) <= CadData(i, 4) + SakuzuGosa And CadData(j, 4) <= CadData(i, 4) + SakuzuGosa Then
+                                ElseIf (CadData(j, 2) >= CadData(i, 2) - SakuzuGosa And CadData(j, 4) >= CadData(i, 2) - SakuzuGosa And CadData(j, 2) <= CadData(i, 4) + SakuzuGosa And CadData(j, 4) <= CadData(i, 4) + SakuzuGosa) Or (CadData(j, 2) >= CadData(i, 4) - SakuzuGosa And CadData(j, 4) >= CadData(i, 4) - SakuzuGosa And CadData(j, 2) <= CadData(i, 2) + SakuzuGosa And CadData(j, 4) <= CadData(i, 2) + SakuzuGosa) Then
                                     SekiX += Math.Abs(CadData(j, 2) - CadData(j, 4))
                                 End If
                             Else
                                 If CadData(i, 2) >= CadData(j, 4) - SakuzuGosa And CadData(i, 4) >= CadData(j, 4) - SakuzuGosa And CadData(i, 2) <= CadData(j, 2) + SakuzuGosa And CadData(i, 4) <= CadData(j, 2) + SakuzuGosa Then
                                     SekiX += Math.Abs(CadData(i, 2) - CadData(i, 4))
-                                ElseIf CadData(j, 2) >= CadData(i, 4) - SakuzuGosa And CadData(j, 4) >= CadData(i, 4) - SakuzuGosa And CadData(j, 2) <= CadData(i, 2) + SakuzuGosa And CadData(j, 4) <= CadData(i, 2) + SakuzuGosa Then
+                                ElseIf (CadData(j, 2) >= CadData(i, 2) - SakuzuGosa And CadData(j, 4) >= CadData(i, 2) - SakuzuGosa And CadData(j, 2) <= CadData(i, 4) + SakuzuGosa And CadData(j, 4) <= CadData(i, 4) + SakuzuGosa) Or (CadData(j, 2) >= CadData(i, 4) - SakuzuGosa And CadData(j, 4) >= CadData(i, 4) - SakuzuGosa And CadData(j, 2) <= CadData(i, 2) + SakuzuGosa And CadData(j, 4) <= CadData(i, 2) + SakuzuGosa) Then
                                     SekiX += Math.Abs(CadData(j, 2) - CadData(j, 4))
                                 End If
                             End If
@@ -115,13 +115,13 @@ Partial Public Class maincad
                             If CadData(j, 1) < CadData(j, 3) Then
                                 If CadData(i, 1) >= CadData(j, 1) - SakuzuGosa And CadData(i, 3) >= CadData(j, 1) - SakuzuGosa And CadData(i, 1) <= CadData(j, 3) + SakuzuGosa And CadData(i, 3) <= CadData(j, 3) + SakuzuGosa Then
                                     SekiX += Math.Abs(CadData(i, 1) - CadData(i, 3))
-                                ElseIf CadData(j, 1) >= CadData(i, 1) - SakuzuGosa And CadData(j, 3) >= CadData(i, 1) - SakuzuGosa And CadData(j, 1) <= CadData(i, 3) + SakuzuGosa And CadData(j, 3) <= CadData(i, 3) + SakuzuGosa Then
+                                ElseIf (CadData(j, 1) >= CadData(i, 1) - SakuzuGosa And CadData(j, 3) >= CadData(i, 1) - SakuzuGosa And CadData(j, 1) <= CadData(i, 3) + SakuzuGosa And CadData(j, 3) <= CadData(i, 3) + SakuzuGosa) Or (CadData(j, 1) >= CadData(i, 3) - SakuzuGosa And CadData(j, 3) >= CadData(i, 3) - SakuzuGosa And CadData(j, 1) <= CadData(i, 1) + SakuzuGosa And CadData(j, 3) <= CadData(i, 1) + SakuzuGosa) Then
                                     SekiX += Math.Abs(CadData(j, 1) - CadData(j, 3))
                                 End If
                             Else
                                 If CadData(i, 1) >= CadData(j, 3) - SakuzuGosa And CadData(i, 3) >= CadData(j, 3) - SakuzuGosa And CadData(i, 1) <= CadData(j, 1) + SakuzuGosa And CadData(i, 3) <= CadData(j, 1) + SakuzuGosa Then
                                     SekiX += Math.Abs(CadData(i, 1) - CadData(i, 3))
-                                ElseIf CadData(j, 1) >= CadData(i, 3) - SakuzuGosa And CadData(j, 3) >= CadData(i, 3) - SakuzuGosa And CadData(j, 1) <= CadData(i, 1) + SakuzuGosa And CadData(j, 3) <= CadData(i, 1) + SakuzuGosa Then
+                                ElseIf (CadData(j, 1) >= CadData(i, 1) - SakuzuGosa And CadData(j, 3) >= CadData(i, 1) - SakuzuGosa And CadData(j, 1) <= CadData(i, 3) + SakuzuGosa And CadData(j, 3) <= CadData(i, 3) + SakuzuGosa) Or (CadData(j, 1) >= CadData(i, 3) - SakuzuGosa And CadData(j, 3) >= CadData(i, 3) - SakuzuGosa And CadData(j, 1) <= CadData(i, 1) + SakuzuGosa And CadData(j, 3) <= CadData(i, 1) + SakuzuGosa) Then
                                     SekiX += Math.Abs(CadData(j, 1) - CadData(j, 3))
                                 End If
                             End If
@@ -143,13 +143,13 @@ Partial Public Class maincad
                             If CadData(j, 2) < CadData(j, 4) Then
                                 If CadData(i, 2) >= CadData(j, 2) - SakuzuGosa And CadData(i, 4) >= CadData(j, 2) - SakuzuGosa And CadData(i, 2) <= CadData(j, 4) + SakuzuGosa And CadData(i, 4) <= CadData(j, 4) + SakuzuGosa Then
                                     SekiX += Math.Abs(CadData(i, 2) - CadData(i, 4))
-                                ElseIf CadData(j, 2) >= CadData(i, 2) - SakuzuGosa And CadData(j, 4) >= CadData(i, 2) - SakuzuGosa And CadData(j, 2) <= CadData(i, 4) + SakuzuGosa And CadData(j, 4) <= CadData(i, 4) + SakuzuGosa Then
+                                ElseIf (CadData(j, 2) >= CadData(i, 2) - SakuzuGosa And CadData(j, 4) >= CadData(i, 2) - SakuzuGosa And CadData(j, 2) <= CadData(i, 4) + SakuzuGosa And CadData(j, 4) <= CadData(i, 4) + SakuzuGosa) Or (CadData(j, 2) >= CadData(i, 4) - SakuzuGosa And CadData(j, 4) >= CadData(i, 4) - SakuzuGosa And CadData(j, 2) <= CadData(i, 2) + SakuzuGosa And CadData(j, 4) <= CadData(i, 2) + SakuzuGosa) Then
                                     SekiX += Math.Abs(CadData(j, 2) - CadData(j, 4))
                                 End If
                             Else
                                 If CadData(i, 2) >= CadData(j, 4) - SakuzuGosa And CadData(i, 4) >= CadData(j, 4) - SakuzuGosa And CadData(i, 2) <= CadData(j, 2) + SakuzuGosa And CadData(i, 4) <= CadData(j, 2) + SakuzuGosa Then
                                     SekiX += Math.Abs(CadData(i, 2) - CadData(i, 4))
-                                ElseIf CadData(j, 2) >= CadData(i, 4) - SakuzuGosa And CadData(j, 4) >= CadData(i, 4) - SakuzuGosa And CadData(j, 2) <= CadData(i, 2) + SakuzuGosa And CadData(j, 4) <= CadData(i, 2) + SakuzuGosa Then
+                                ElseIf (CadData(j, 2) >= CadData(i, 2) - SakuzuGosa And CadData(j, 4) >= CadData(i, 2) - SakuzuGosa And CadData(j, 2) <= CadData(i, 4) + SakuzuGosa And CadData(j, 4) <= CadData(i, 4) + SakuzuGosa) Or (CadData(j, 2) >= CadData(i, 4) - SakuzuGosa And CadData(j, 4) >= CadData(i, 4) - SakuzuGosa And CadData(j, 2) <= CadData(i, 2) + SakuzuGosa And CadData(j, 4) <= CadData(i, 2) + SakuzuGosa) Then
                                     SekiX += Math.Abs(CadData(j, 2) - CadData(j, 4))
                                 End If
                             End If

@@ -361,4 +361,14 @@ Public Class CalcTests
         End Using
         Assert.Contains(Enumerable.Range(0, b.Height - 14), Function(y) Enumerable.Range(0, 30 * 14).All(Function(k) b.GetPixel(17 + k Mod 30, y + k \ 30) = s.GetPixel(k Mod 30, k \ 30)))
     End Sub
+
+    ' 直下率：右から左へ描いた２階の壁 x 3640～0 の下に１階の壁 x 0～1820 が有り、その長さが直下に有る：Ｘ方向 0.50
+    <Fact>
+    Public Sub 逆向きに描いた上の壁の直下率()
+        Array.Clear(CadData, 0, CadData.Length)
+        Dim n = 0
+        Kabe(n, 2, 3640, 0, 0, 0) : Kabe(n, 1, 0, 0, 1820, 0) : LineCount = n : Kaidate = 1
+        GetType(maincad).GetMethod("TyokkaRitu", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(My.Forms.maincad, Nothing)
+        Assert.Equal(0.5, CDbl(TyokaKabeRituX(1)))
+    End Sub
 End Class
