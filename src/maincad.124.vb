@@ -28,12 +28,12 @@ Partial Public Class maincad
             If CadData(i, 8) = SumiKMM And (CadData(i, 0) = 2 Or CadData(i, 0) = 5) Then
                 wkflg = 0
                 For j = 0 To ListBox3.Items.Count - 1
-                    ' Decodes the value written at 43 and 54: (500123 - 500000) / 10 = 12.3. The
-                    ' encoding and decoding must change together.
-                    wk = (Val(ListBox3.Items(j).ToString) - 500000) / 10
-                    ' Duplicates are found by exact Double equality, so values that differ only by
-                    ' rounding become separate entries.
-                    If wk = CadData(i, 2) Then
+                    ' Reads back the value written at 43 and 54 in its encoded form (500123 for
+                    ' 12.3). The encoding and decoding must change together.
+                    wk = CDbl(ListBox3.Items(j))
+                    ' Duplicates are found by exact equality of the encoded values, so a coordinate
+                    ' is compared with the same computation that stored it.
+                    If wk = CadData(i, 2) * 10 + 500000 Then
                         wkflg = 1
                     End If
                 Next
@@ -45,8 +45,8 @@ Partial Public Class maincad
                 ' coordinate is listed once.
                 wkflg = 0
                 For j = 0 To ListBox3.Items.Count - 1
-                    wk = (Val(ListBox3.Items(j).ToString) - 500000) / 10
-                    If wk = CadData(i, 4) Then
+                    wk = CDbl(ListBox3.Items(j))
+                    If wk = CadData(i, 4) * 10 + 500000 Then
                         wkflg = 1
                     End If
                 Next
@@ -75,8 +75,8 @@ Partial Public Class maincad
                 If YWY = CadData(i, 2) Then
                     wkflg = 0
                     For j = 0 To ListBox4.Items.Count - 1
-                        wk = (Val(ListBox4.Items(j).ToString) - 500000) / 10
-                        If wk = CadData(i, 1) Then
+                        wk = CDbl(ListBox4.Items(j))
+                        If wk = CadData(i, 1) * 10 + 500000 Then
                             wkflg = 1
                         End If
                     Next
@@ -87,8 +87,8 @@ Partial Public Class maincad
                 ElseIf YWY = CadData(i, 4) Then
                     wkflg = 0
                     For j = 0 To ListBox4.Items.Count - 1
-                        wk = (Val(ListBox4.Items(j).ToString) - 500000) / 10
-                        If wk = CadData(i, 3) Then
+                        wk = CDbl(ListBox4.Items(j))
+                        If wk = CadData(i, 3) * 10 + 500000 Then
                             wkflg = 1
                         End If
                     Next
