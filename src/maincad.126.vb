@@ -107,10 +107,10 @@ CadData(i, 4) <= CadData(j, 4) - over Then
                             If (a >= b - 0.1 And a <= b + 0.1) Or _
                                (a <= b - 0.1 And a >= b + 0.1) Then
                                 'x座標同じ？
-                                If (CadData(i, 1) >= CadData(j, 1) + over And _
-                                    CadData(i, 1) <= CadData(j, 3) - over) And _
-                            (CadData(i, 3) >= CadData(j, 1) + over And _
-                             CadData(i, 3) <= CadData(j, 3) - over) Then
+                                If (CadData(i, 1) >= CadData(j, 1) - over And _
+                                    CadData(i, 1) <= CadData(j, 3) + over) And _
+                            (CadData(i, 3) >= CadData(j, 1) - over And _
+                             CadData(i, 3) <= CadData(j, 3) + over) Then
                                     'y座標同じ？
                                     If (CadData(i, 2) >= ((CadData(i, 1) - _
                                                            CadData(j, 1)) * b + _
@@ -196,10 +196,10 @@ CadData(i, 4) <= CadData(j, 4) - over Then
                                 If (a >= b - 0.1 And a <= b + 0.1) Or _
                                    (a <= b - 0.1 And a >= b + 0.1) Then
                                     'x座標同じ？
-                                    If (CadData(i, 1) >= CadData(j, 1) + over And _
-                                        CadData(i, 1) <= CadData(j, 3) - over) And _
-                                (CadData(i, 3) >= CadData(j, 1) + over And _
-                                 CadData(i, 3) <= CadData(j, 3) - over) Then
+                                    If (CadData(i, 1) >= CadData(j, 1) - over And _
+                                        CadData(i, 1) <= CadData(j, 3) + over) And _
+                                (CadData(i, 3) >= CadData(j, 1) - over And _
+                                 CadData(i, 3) <= CadData(j, 3) + over) Then
                                         'y座標同じ？
                                         If (CadData(i, 2) >= ((CadData(i, 1) - _
                                                                CadData(j, 1)) * b + _
@@ -278,10 +278,10 @@ CadData(i, 4) <= CadData(j, 4) - over Then
                                 If (a >= b - 0.1 And a <= b + 0.1) Or _
                                    (a <= b - 0.1 And a >= b + 0.1) Then
                                     'x座標同じ？
-                                    If (CadData(i, 3) >= CadData(j, 3) + over And _
-                                        CadData(i, 3) <= CadData(j, 1) - over) And _
-                                (CadData(i, 1) >= CadData(j, 3) + over And _
-                                 CadData(i, 1) <= CadData(j, 1) - over) Then
+                                    If (CadData(i, 3) >= CadData(j, 3) - over And _
+                                        CadData(i, 3) <= CadData(j, 1) + over) And _
+                                (CadData(i, 1) >= CadData(j, 3) - over And _
+                                 CadData(i, 1) <= CadData(j, 1) + over) Then
                                         'y座標同じ？
                                         If (CadData(i, 4) >= ((CadData(i, 3) - _
                                                                CadData(j, 3)) * b + _

@@ -195,4 +195,15 @@ Public Class EditingTests
         Return m
     End Function
 
+    ' 壁重複整理: a diagonal wall laid twice on the same place is deleted once.
+    <Fact>
+    Public Sub DoubledDiagonalWallIsDeleted()
+        Dim m = BoardInputTests.Plan(1, "RadioButton壁入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 910)
+        LineCount = 2
+        For c = 0 To 38 : CadData(2, c) = CadData(1, c) : Next
+        m.壁重複整理ToolStripMenuItem.PerformClick()
+        Assert.Equal(New Integer() {3, 1}, {CInt(CadData(1, 12)), LineCount})
+    End Sub
+
 End Class
