@@ -39,7 +39,7 @@ Partial Public Class maincad
         HyoujiX = (ptStart.X / scaleFactor) + SikiX
         HyoujiY = (-(ptStart.Y) / scaleFactor) + SikiY
 
-        If WorkStyle = 35 Then '　図面クリア
+        If WorkStyle = 35 And drawFlag And (eventArgs.KeyCode = System.Windows.Forms.Keys.PageUp Or eventArgs.KeyCode = System.Windows.Forms.Keys.PageDown Or eventArgs.KeyCode = System.Windows.Forms.Keys.Home) Then '　図面クリア
             ' Divided by the old factor here, before any key changes scaleFactor. The Page Up,
             ' Page Down and Home branches multiply by the new factor, so after a zoom these points
             ' end up scaled by new/old. Example: 300 at 0.03 becomes 10000, then 350 at 0.035.
@@ -166,10 +166,10 @@ Partial Public Class maincad
                     ' HyojiBaiSave and exits without a redraw. Example: 0.01 cannot go lower,
                     ' since 0.005 is below the limit.
                     scaleFactor = scaleFactor - 0.005! '倍率を下げる
-                    If scaleFactor < 0.01 Then scaleFactor = HyojiBaiSave : Exit Sub
+                    If scaleFactor < 0.01 Then scaleFactor = HyojiBaiSave : SakuzuModosu() : Exit Sub
                 Else
                     scaleFactor = scaleFactor + 0.005! '倍率を上げる
-                    If scaleFactor > 0.08 Then scaleFactor = HyojiBaiSave : Exit Sub
+                    If scaleFactor > 0.08 Then scaleFactor = HyojiBaiSave : SakuzuModosu() : Exit Sub
                 End If
                 ' w, h, SikiX and SikiY are recomputed for the new factor before any point is
                 ' re-placed, because every conversion below depends on them.
@@ -281,10 +281,10 @@ Partial Public Class maincad
             Case System.Windows.Forms.Keys.PageUp ' PAGE UPキーが押されたとき
                 If IdoKakuninCHK Then
                     scaleFactor = scaleFactor + 0.005! '倍率を上げる
-                    If scaleFactor > 0.08 Then scaleFactor = HyojiBaiSave : Exit Sub
+                    If scaleFactor > 0.08 Then scaleFactor = HyojiBaiSave : SakuzuModosu() : Exit Sub
                 Else
                     scaleFactor = scaleFactor - 0.005! '倍率を下げる
-                    If scaleFactor < 0.01 Then scaleFactor = HyojiBaiSave : Exit Sub
+                    If scaleFactor < 0.01 Then scaleFactor = HyojiBaiSave : SakuzuModosu() : Exit Sub
                 End If
                 If drawFlag Then
                     w = main_bord.Width
@@ -515,6 +515,23 @@ Partial Public Class maincad
         End If
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+    End Sub
+
+    ' Multiplies the clear-drawing points back by the current factor when a zoom step is not taken.
+    Private Sub SakuzuModosu()
+        If WorkStyle <> 35 Or Not drawFlag Then Exit Sub
+        ptSakuzu(0).X = ptSakuzu(0).X * scaleFactor
+        ptSakuzu(0).Y = ptSakuzu(0).Y * scaleFactor
+        ptSakuzu(1).X = ptSakuzu(1).X * scaleFactor
+        ptSakuzu(1).Y = ptSakuzu(1).Y * scaleFactor
+        If SutiNyurokuDataCount <> 2 Then
+            ptSakuzu(2).X = ptSakuzu(2).X * scaleFactor
+            ptSakuzu(2).Y = ptSakuzu(2).Y * scaleFactor
+            If SutiNyurokuDataCount <> 3 Then
+                ptSakuzu(3).X = ptSakuzu(3).X * scaleFactor
+                ptSakuzu(3).Y = ptSakuzu(3).Y * scaleFactor
+            End If
+        End If
     End Sub
 
 End Class

@@ -25,7 +25,7 @@ Partial Public Class maincad
         zb = (-ptStart.Y / scaleFactor) + tmp2
 
 
-        If WorkStyle = 35 Then
+        If WorkStyle = 35 And drawFlag And Control.ModifierKeys <> Keys.Shift And Control.ModifierKeys <> Keys.Control Then
 
             ' The points are brought back to unscaled units with the old scaleFactor here, then
             ' multiplied by the new one after a zoom. This division must stay before any change to
@@ -101,6 +101,7 @@ Partial Public Class maincad
                 scaleFactor = scaleFactor - 0.005F  '0.005ずつズーム
                 If scaleFactor < 0.01 Then
                     scaleFactor = tmp
+                    SakuzuModosu()
                     Exit Sub
                 End If
 
@@ -266,6 +267,7 @@ Partial Public Class maincad
                 scaleFactor = scaleFactor + 0.005F  '0.005ずつズーム
                 If scaleFactor > 0.08 Then
                     scaleFactor = tmp
+                    SakuzuModosu()
                     Exit Sub
                 End If
 
