@@ -36,6 +36,8 @@ Partial Public Class maincad
         ' there are no axes.
         TorisinHenNasiChk = False
         If SinCount = 0 Then
+            fText.Dispose()
+            Drawstring_Format.Dispose()
             Exit Sub
         End If
 
@@ -138,6 +140,8 @@ Partial Public Class maincad
                 End If
             End If
         Next ban
+        fText.Dispose()
+        Drawstring_Format.Dispose()
 
         ' A label hit wins, and the axis lines are not tested.
         If TorisinHenNasiChk = True Then
