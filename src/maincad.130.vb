@@ -370,6 +370,8 @@ Partial Public Class maincad
         Label筋かい数２.Width = 68
         Label筋かい数３.Width = 68
         Label筋かい数４.Width = 68
+        Label筋かい数３.Visible = True
+        Label筋かい数４.Visible = True
         GroupBox54.Visible = True
     End Sub
 
@@ -413,8 +415,6 @@ Partial Public Class maincad
         Label筋かい数２.Width = 68
         Label筋かい数３.Width = 68
         Label筋かい数４.Width = 68
-        ' Labels 3 and 4 are made visible here only; KabeSiyo1 leaves their visibility as it finds
-        ' it.
         Label筋かい数３.Visible = True
         Label筋かい数４.Visible = True
         GroupBox54.Visible = True

@@ -347,6 +347,8 @@ Partial Public Class maincad
         Me.Label筋かい数２.Text = KataSujiHonsu(1)
         Me.Label筋かい数３.Text = KataSujiHonsu(2)
         Me.Label筋かい数４.Text = KataSujiHonsu(3)
+        Me.Label筋かい数３.Visible = True
+        Me.Label筋かい数４.Visible = True
         ' Left 46 leaves the strip left of the labels free for the line-shape marks drawn between
         ' x 21 and 33.
         Me.Label筋かい数１.Left = 46
@@ -425,6 +427,8 @@ Partial Public Class maincad
         Me.Label筋かい数２.BackColor = Color.White
         Me.Label筋かい数３.BackColor = Color.White
         Me.Label筋かい数４.BackColor = Color.White
+        Me.Label筋かい数３.Visible = True
+        Me.Label筋かい数４.Visible = True
 
         ' Label texts are not set in this view. They keep whatever was last written, which may be
         ' another view's legend text, until KabeSujikaiKasyo runs.

@@ -120,4 +120,14 @@ Public Class DisplayTests
         Dim b As Bitmap = f.sub_bord.Image
         Assert.DoesNotContain(Enumerable.Range(0, 25 * b.Height), Function(k) b.GetPixel(w - 25 + k Mod 25, k \ 25).R < 160 And b.GetPixel(w - 25 + k Mod 25, k \ 25).A = 255)
     End Sub
+
+    ' 筋かい内法補正's legend hides rows 3 and 4; 標準壁表示 then shows the 1st floor's brace counts in them.
+    <Fact>
+    Public Sub BraceCountRowsComeBackAfterTheHeightLegend()
+        Dim f = BoardInputTests.Plan(1, "RadioButton壁入力")
+        f.筋かい内法補正ToolStripMenuItem.PerformClick()
+        f.標準壁表示ToolStripMenuItem.PerformClick()
+        f.Panel筋かい表.Visible = True
+        Assert.True(f.Label筋かい数３.Visible And f.Label筋かい数４.Visible)
+    End Sub
 End Class
