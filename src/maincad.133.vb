@@ -26,6 +26,7 @@ Partial Public Class maincad
 
         ' A new bitmap on every call, so earlier drawing is discarded rather than drawn over.
         picB2 = New Bitmap(Picture特殊壁.Width, Picture特殊壁.Height)
+        If Picture特殊壁.Image IsNot Nothing Then Picture特殊壁.Image.Dispose()
         Picture特殊壁.Image = picB2
         ' g is drawn into the bitmap just assigned, so the finished table is what the control
         ' shows.
@@ -52,7 +53,7 @@ Partial Public Class maincad
 
             ' The label uses 10.5 pt. The font is set back to 9 pt before the next text, so the
             ' next block's header also uses 9 pt.
-            MS_Gothic = New Font("ＭＳ ゴシック", 10.5, FontStyle.Regular)
+            MS_Gothic.Dispose() : MS_Gothic = New Font("ＭＳ ゴシック", 10.5, FontStyle.Regular)
 
             '①～⑳、Ａ～Ｔに変換する
             If i + KirikaeNO = 0 Then KonoMojiretu = "①"
@@ -109,7 +110,7 @@ Partial Public Class maincad
 
             '壁仕　表示
             If KanaKeisanCHK <> 0 And KabeYoso(i + KirikaeNO, 16) > 0 Then
-                MS_Gothic = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
+                MS_Gothic.Dispose() : MS_Gothic = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
                 KonoMojiretu = "壁倍率= " & Format(KabeYoso(i + KirikaeNO, 16), "0.00")
                 MS_Size = g.MeasureString(KonoMojiretu, MS_Gothic, 1000, SF)
                 l1 = 300
@@ -141,7 +142,7 @@ Partial Public Class maincad
                 g.DrawString(KonoMojiretu, MS_Gothic, Brushes.Blue, l1, t1)
             End If
             ' Sets the font back to 9 pt for the rest of the block, whichever branch above ran.
-            MS_Gothic = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
+            MS_Gothic.Dispose() : MS_Gothic = New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
 
             ' With TaiShindan = 1 only the strength heading is drawn. The reduction-rate and
             ' stiffness headings are left out, but stiffness values below are still drawn when
@@ -355,6 +356,7 @@ Partial Public Class maincad
         Next
         ' g is released after the loop. The bitmap stays as the control's image.
         g.Dispose()
+        MS_Gothic.Dispose()
 
     End Sub
 
