@@ -28,8 +28,11 @@ Partial Public Class maincad
             Exit Sub
         End If
         'メイン描画画面を更新する
+        Dim oldImage As Image = main_bord.Image
+        If g IsNot Nothing Then g.Dispose()
         myBitmap = New Bitmap(main_bord.Width, main_bord.Height)    'Bitmap
         main_bord.Image = myBitmap
+        If oldImage IsNot Nothing Then oldImage.Dispose()
         g = Graphics.FromImage(main_bord.Image) 'Graphics
         g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit  'AntiAlias
         If SaisyoScaleChk = False Then
@@ -127,6 +130,7 @@ GRID_1:
                 If hy1 < PaintX2 Then g.DrawLine(myPen, hy1, PaintY2, hy1, PaintY1)
                 If (0 - hy1) > x_haba Then g.DrawLine(myPen, (0 - hy1), PaintY2, (0 - hy1), PaintY1)
 GRID_2:
+                myPen.Dispose()
             Next step_Renamed
             'グリットの縦線//////////////////////////////////////////////////
             SinFlg = 1 '交互にPENの濃さ、線の種類を変える　初期値１
@@ -178,6 +182,7 @@ GRID_1A:
                 If hy1 < PaintY1 Then g.DrawLine(myPen, x_haba, hy1, PaintX2, hy1)
                 If (0 - hy1) > PaintY2 Then g.DrawLine(myPen, x_haba, (0 - hy1), PaintX2, (0 - hy1))
 GRID_2A:
+                myPen.Dispose()
             Next step_Renamed
         ElseIf GRIDBUNKATU = 3 Or GRIDBUNKATU = 6 Then
             ' This uses the same scheme at two thirds of GRID, but the counter passes through 2
@@ -237,6 +242,7 @@ GRID_1AA:
                 If hy1 < PaintX2 Then g.DrawLine(myPen, hy1, PaintY2, hy1, PaintY1)
                 If (0 - hy1) > x_haba Then g.DrawLine(myPen, (0 - hy1), PaintY2, (0 - hy1), PaintY1)
 GRID_2AA:
+                myPen.Dispose()
             Next step_Renamed
             'グリットの縦線//////////////////////////////////////////////////
             SinFlg = 1
@@ -289,6 +295,7 @@ GRID_1AB:
                 If hy1 < PaintY1 Then g.DrawLine(myPen, x_haba, hy1, PaintX2, hy1)
                 If (0 - hy1) > PaintY2 Then g.DrawLine(myPen, x_haba, (0 - hy1), PaintX2, (0 - hy1))
 GRID_2AB:
+                myPen.Dispose()
             Next step_Renamed
         End If
         'X軸Y軸を描く
