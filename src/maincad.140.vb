@@ -188,6 +188,7 @@ SEIRI:
                     ' With drawFlag off, this returns before the final redraw and before
                     ' ItijiDataCount is reset.
                     If drawFlag = False Then
+                        myPen.Dispose()
                         Return
                     End If
 
@@ -206,6 +207,7 @@ SEIRI:
                             CadTakaku(4) = Int(Val(TakakuY(d + 1)))
                             g.DrawLine(myPen, CadTakaku(1), CadTakaku(2), CadTakaku(3), CadTakaku(4))
                         Next
+                        myPen.Dispose()
                         PX1 = TakakuX(TakakuCount - 1)
                         PY1 = TakakuY(TakakuCount - 1)
                         w = main_bord.Width
@@ -239,6 +241,7 @@ SEIRI:
                         Sankaku = 0
 
                         TakakuNyurokuChk = False
+                        myPen.Dispose()
                     End If
                 Else
                     ' Type 13 rows whose column 9 equals YukaGoseiCount form the latest group. All
