@@ -38,12 +38,12 @@ Partial Public Class maincad
             Dim FilePath As String
 
             FilePath = KihonFolder + "\AUTOSAVE.ta5n"
-            ' Dir returns "" for a missing file. The jump lands at buxexit2, not at the end, so
-            ' the floor-area restore, the later checks and the panel changes after it still run.
+            ' Dir returns "" for a missing file. The jump lands at FILENASI, which only shows the
+            ' screens again.
             If Dir(FilePath) = "" Then
                 Cursor.Current = Cursors.Default
                 MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                GoTo buxexit2
+                GoTo FILENASI
             End If
             ' This happens only on the autosave path: the hidden file named by KanriPCname is
             ' removed. Its attributes are reset to Normal first, so a read-only flag cannot make
@@ -81,7 +81,7 @@ Partial Public Class maincad
             If Dir(FilePath) = "" Then
                 Cursor.Current = Cursors.Default
                 MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                GoTo buxexit2
+                GoTo FILENASI
             End If
 
             Panel進捗.BringToFront()
@@ -103,7 +103,7 @@ Partial Public Class maincad
             If Dir(FilePath) = "" Then
                 Cursor.Current = Cursors.Default
                 MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                GoTo buxexit2
+                GoTo FILENASI
             End If
 
             Panel進捗.BringToFront()
@@ -129,7 +129,7 @@ Partial Public Class maincad
             If Dir(FilePath) = "" Then
                 Cursor.Current = Cursors.Default
                 MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                GoTo buxexit2
+                GoTo FILENASI
             End If
 
             Panel進捗.BringToFront()
@@ -2344,6 +2344,12 @@ RS:
 
         Exit Sub
 
+FILENASI:
+        If TaiShindan = 1 Then Group上部構造評点一般.Visible = True
+        If TaiShindan = 2 Then Group上部構造評点精密.Visible = True
+        Label支持１階面1.Text = ""
+        Panel設計概要.Visible = True
+        Exit Sub
 
 ' This is reached on any runtime error. The message is suppressed while SaisyoYomiChk is True.
 ' FileNew is then called with GamenHyojiChk True only for its duration.

@@ -12,7 +12,7 @@ Partial Public Class maincad
     ''' Reads a saved file into two fixed-layout arrays and copies each slot into globals and
     ''' controls. From the On Error line on, any runtime error, such as a slot that cannot convert,
     ''' jumps to DATANASI. DATANASI closes the file, reports a wrong format and starts a new
-    ''' document. A missing file jumps to DANDATA with nothing restored.
+    ''' document. A missing file jumps to FILENASI, which only shows the screens again.
     ''' </summary>
     Public Sub data_read2()
         Dim a, b, c, d, KN As Integer        'ＤＯループ・カウンター用
@@ -43,7 +43,7 @@ Partial Public Class maincad
             If Dir(HozonName) = "" Then         'Fileの存在チェック
                 Cursor.Current = Cursors.Default
                 MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                GoTo DANDATA
+                GoTo FILENASI
             End If
             Panel進捗.BringToFront()
             ProgressBar進捗.Value = 0
@@ -69,7 +69,7 @@ Partial Public Class maincad
             If Dir(HozonName) = "" Then         'Fileの存在チェック
                 Cursor.Current = Cursors.Default
                 MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                GoTo DANDATA
+                GoTo FILENASI
             End If
             Panel進捗.BringToFront()
             ProgressBar進捗.Value = 0
@@ -90,7 +90,7 @@ Partial Public Class maincad
             If Dir(HozonName) = "" Then         'Fileの存在チェック
                 Cursor.Current = Cursors.Default
                 MessageBox.Show("ファイルがありません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                GoTo DANDATA
+                GoTo FILENASI
             End If
             Panel進捗.BringToFront()
             ProgressBar進捗.Value = 0
@@ -1316,8 +1316,7 @@ Partial Public Class maincad
         Checkαwy3.Enabled = False
 
 
-' Reached after a full load and also after a missing-file jump. In the missing-file case ET is
-' still 0, so none of the wall messages below appear.
+' Reached after a full load.
 DANDATA:
         ProgressBar進捗.Value = 100
         Panel進捗.Visible = False
@@ -1550,12 +1549,13 @@ DANDATA:
                 End If
             End If
         End If
-        ' Shown on every pass through DANDATA, including the missing-file path.
+        ' Shown on every pass through DANDATA.
         MsgBox("耐震ＣｈｅｃｋⅡで作成されたＤＡＴＡを、読み込みました。" & vbCrLf & vbCrLf & _
                     "２０１２年版では、壁仕様、その他部分の変更があります。" & vbCrLf & vbCrLf & _
                     "必ず、内容を確認してください。", MsgBoxStyle.Information, "情報")
 
         ' A diagnosis value other than 1 or 2 leaves both score groups hidden.
+FILENASI:
         If TaiShindan = 1 Then
             Group上部構造評点一般.Visible = True
         End If
