@@ -20,8 +20,9 @@ Partial Public Class maincad
 
         DATASET1 = ""
         ' When FileHozonChk is False, On Error Resume Next skips any failing statement and carries
-        ' on. That includes file reads, registry reads, deletes and writes, so a failed step
-        ' leaves no trace. When it is True, errors go to the caller.
+        ' on. That includes file reads, registry reads and the automatic save to AUTOSAVE.ta5n, so
+        ' a failed step there leaves no trace; a failed delete, write or copy of the save file
+        ' itself shows a message at HozonErr. When it is True, errors go to the caller.
         If FileHozonChk = True Then 'ファイル保存 ↓
         Else
             On Error Resume Next 'エラー処理
@@ -217,9 +218,9 @@ Partial Public Class maincad
         If HozonkakuninChk1 = 38 Then
         Else : Exit Sub
         End If
-        ' The header slots 0, 1, 5 and 6 are filled only for FileChk 2 and 10. An automatic save
-        ' (FileChk 3) writes them as Nothing.
-        If FileChk = 2 Then
+        ' The header slots 0, 1, 5 and 6 are filled for FileChk 2 and 10, and for an overwrite or
+        ' automatic save (FileChk 3) to the last manual location. AUTOSAVE.ta5n gets them as Nothing.
+        If FileChk = 2 Or (FileChk = 3 And Not (KidoPCdai = 1 And TimerHozonChk = True)) Then
             KazouData(0) = "耐震Check5"
             KazouData(1) = VERSION
             KazouData(5) = "tallavel_a_d_o" '暗号化チェック
@@ -1586,12 +1587,7 @@ Partial Public Class maincad
                 ' File number 1 is fixed here rather than taken from FreeFile, so this open fails
                 ' if number 1 is already in use. KazouData must be written before KazouData0, the
                 ' order in which they are read back.
-                FileOpen(1, AA, OpenMode.Binary, OpenAccess.Write)
-                FilePut(1, KazouData)
-                FilePut(1, KazouData0)
-                Dim tmparry(0) As Integer
-                tmparry(0) = 1
-                FileClose(tmparry)
+                WriteKazouFile(1, AA, KazouData, KazouData0)
                 AUTO開くToolStripMenuItem.Visible = True
                 Cursor.Current = Cursors.Default
                 Exit Sub
@@ -1615,6 +1611,7 @@ Partial Public Class maincad
             T3DATADRIVE = Strings.Left(T3DATADRIVE, Len(T3DATADRIVE) - 1)
             FileName = OPENFILE1
         End If
+        If FileHozonChk = False Then On Error GoTo HozonErr
         ' Delete before writing for the same reason as the automatic save: binary mode would leave
         ' the bytes of a longer old file.
         OPENFILE1 = Dir(AA) ' OPENFILE1がvbNullStringなら、ファイルは存在しない
@@ -1634,12 +1631,7 @@ Partial Public Class maincad
             ' The file is first written in full under the Templates folder. The target then gets
             ' it through one copy, and the temporary file is removed.
             fileNO = FreeFile()
-            FileOpen(fileNO, OPENFILE2, OpenMode.Binary, OpenAccess.Write)
-            FilePut(fileNO, KazouData)
-            FilePut(fileNO, KazouData0)
-            Dim tmparry2(0) As Integer
-            tmparry2(0) = fileNO
-            FileClose(tmparry2)
+            WriteKazouFile(fileNO, OPENFILE2, KazouData, KazouData0)
             If Not Dir(AA) = "" Then
                 System.IO.File.Delete(AA)
             End If
@@ -1655,14 +1647,25 @@ Partial Public Class maincad
             ' Without the Templates route, both arrays are written straight to the target, in the
             ' same order as above.
             fileNO = FreeFile()
-            FileOpen(fileNO, AA, OpenMode.Binary, OpenAccess.Write)
-            FilePut(fileNO, KazouData)
-            FilePut(fileNO, KazouData0)
-            Dim tmparry2(0) As Integer
-            tmparry2(0) = fileNO
-            FileClose(tmparry2)
+            WriteKazouFile(fileNO, AA, KazouData, KazouData0)
         End If
 
         Cursor.Current = Cursors.Default
+        Exit Sub
+HozonErr:
+        Cursor.Current = Cursors.Default
+        HozonTime = 0 ' restarts the auto-save count, so the timer does not retry behind the message
+        MessageBox.Show("保存操作が行えません。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+    End Sub
+
+    Private Sub WriteKazouFile(ByVal no As Integer, ByVal path As String, ByVal ParamArray data() As Array)
+        FileOpen(no, path, OpenMode.Binary, OpenAccess.Write)
+        Try
+            For Each d As Array In data
+                FilePut(no, d)
+            Next
+        Finally
+            FileClose(no)
+        End Try
     End Sub
 End Class

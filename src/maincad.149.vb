@@ -1691,15 +1691,9 @@ NextSec5:
                     File.Delete(toursen)
                 End If
                 fileNO = FreeFile()
-                FileOpen(fileNO, toursen, OpenMode.Binary, OpenAccess.Write, OpenShare.Default)
-
                 ' The order is DiskOutPut, then DiskOutPut2, then DiskOutPut3. The reader has to
                 ' take the three arrays back in this order and at these sizes.
-                FilePut(fileNO, DiskOutPut)
-                FilePut(fileNO, DiskOutPut2)
-                FilePut(fileNO, DiskOutPut3)
-
-                FileClose(fileNO)
+                WriteKazouFile(fileNO, toursen, DiskOutPut, DiskOutPut2, DiskOutPut3)
 
                 ' The target is removed again just before the copy.
                 If Dir(StrF, FileAttribute.Normal) <> "" Then
@@ -1719,11 +1713,7 @@ NextSec5:
                 fileNO = FreeFile()
                 ' This path writes the same three arrays in the same order as the Templates path,
                 ' so both produce the same file layout.
-                FileOpen(fileNO, StrF, OpenMode.Binary, OpenAccess.Write, OpenShare.Default)
-                FilePut(fileNO, DiskOutPut)
-                FilePut(fileNO, DiskOutPut2)
-                FilePut(fileNO, DiskOutPut3)
-                FileClose(fileNO)
+                WriteKazouFile(fileNO, StrF, DiskOutPut, DiskOutPut2, DiskOutPut3)
             End If
             ' The wait cursor set at 37 is put back only on this path.
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default

@@ -311,4 +311,20 @@ Public Class FilesTests
         GetType(ToolStripItem).GetMethod("On" & name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(i, {e})
     End Sub
 
+    ' 上書き保存 writes the file's header as 名前を付けて保存 does, so what the reader takes only from a
+    ' current file (here the floors' stiffness reduction) comes back when the plan is opened again.
+    <Fact>
+    Public Sub OverwriteKeepsTheHeaderOfTheFile()
+        Dim m = Floor1()
+        Clean("over.ta5n", "over.$a5n")
+        SetugoKekkaKeisanCHK = True
+        SyokiGoseiTeigen(0, 2) = 0.55
+        Registered(Sub()
+                       Save(m.名前を付けて保存ToolStripMenuItem, "over.ta5n")
+                       m.上書き保存ToolStripMenuItem.PerformClick()
+                   End Sub)
+        Open(m, Work & "over.ta5n")
+        Assert.Equal(0.55, CDbl(SyokiGoseiTeigen(0, 2)), 3)
+    End Sub
+
 End Class
