@@ -1654,8 +1654,8 @@ NextSec5:
                 WallstatDRIVE = ""
                 stry = SaveFileDialog1.FileName
                 ' Each pass moves one leading path segment, with its backslash, into
-                ' WallstatDRIVE, for at most 11 passes. The text left in stry is the file name.
-                For i = 0 To 10
+                ' WallstatDRIVE, until no backslash is left. The text left in stry is the file name.
+                For i = 0 To Len(stry)
                     If InStr(stry, "\") > 0 Then
                         WallstatDRIVE = WallstatDRIVE & Microsoft.VisualBasic.Left(stry, InStr(stry, "\"))
                         stry = Mid(stry, InStr(stry, "\") + 1)
