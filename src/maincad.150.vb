@@ -163,6 +163,12 @@ Partial Public Class maincad
                         If vbAns = DialogResult.Yes Then
                             vbAns = MessageBox.Show("選択したファイルを、強制的に読み込みますか？", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
                             If vbAns = DialogResult.Yes Then
+                                If HAYAIMONOGATI = True And KanriPCname <> YomikomiFileName Then
+                                    If Dir(KanriPCname, vbHidden) <> "" Then
+                                        SetAttr(KanriPCname, vbNormal)
+                                        File.Delete(KanriPCname)
+                                    End If
+                                End If
                                 HAYAIMONOGATI = True
                                 KanriPCname = YomikomiFileName
                             Else
@@ -181,6 +187,12 @@ Partial Public Class maincad
                         ' other PC's lock is therefore never deleted here, because deletion runs
                         ' only when HAYAIMONOGATI is True.
                         If vbAns = DialogResult.Yes Then
+                            If HAYAIMONOGATI = True And KanriPCname <> YomikomiFileName Then
+                                If Dir(KanriPCname, vbHidden) <> "" Then
+                                    SetAttr(KanriPCname, vbNormal)
+                                    File.Delete(KanriPCname)
+                                End If
+                            End If
                             HAYAIMONOGATI = False
                             KanriPCname = YomikomiFileName
                         Else
@@ -342,6 +354,10 @@ Partial Public Class maincad
                 読込履歴ToolStripMenuItem.Enabled = True
             End If
             印刷ToolStripMenuItem.Enabled = True
+            If JikuHyoji <> 4 Then
+                編集ToolStripMenuItem.Enabled = True
+                表示ToolStripMenuItem.Enabled = True
+            End If
             環境設定ToolStripMenuItem.Enabled = True
             ヘルプToolStripMenuItem.Enabled = True
             Application.DoEvents()
@@ -361,7 +377,13 @@ YOMIKOMI_SUB2:
         End If
         環境設定ToolStripMenuItem.Enabled = True
         ヘルプToolStripMenuItem.Enabled = True
+        印刷ToolStripMenuItem.Enabled = True
+        If JikuHyoji <> 4 Then
+            編集ToolStripMenuItem.Enabled = True
+            表示ToolStripMenuItem.Enabled = True
+        End If
         Application.DoEvents()
+        Panel入力状態.Enabled = True
         GroupBox1.Enabled = True
         GroupBox2.Enabled = True
         ToolStrip1.Enabled = True

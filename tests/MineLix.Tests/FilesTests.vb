@@ -327,4 +327,23 @@ Public Class FilesTests
         Assert.Equal(0.55, CDbl(SyokiGoseiTeigen(0, 2)), 3)
     End Sub
 
+    ' 開く of a plan another PC holds: declined, the floor view keeps its menus; opened read-only, the
+    ' lock this PC held on the plan open before is given up.
+    <Fact>
+    Public Sub OpenOfAPlanHeldElsewhereGivesUpTheOwnLock()
+        Dim m = Main()
+        Dim f = Sample("plan.ta5n")
+        Open(m, f)
+        File.Copy(f, Work & "held.ta5n", True)
+        File.WriteAllLines(Work & "held.$a5n", {"OTHERPC", "d", "t"})
+        m.ToolStrip１階.PerformClick()
+        Dialogs.Refusing = "読込専用"
+        Open(m, Work & "held.ta5n")
+        Dialogs.Refusing = Nothing
+        Assert.True(m.編集ToolStripMenuItem.Enabled)
+        Open(m, Work & "held.ta5n")
+        File.Delete(Work & "held.$a5n")
+        Assert.False(File.Exists(Work & "plan.$a5n"))
+    End Sub
+
 End Class
