@@ -66,6 +66,10 @@ Foldertype:
             End If
             If Avj1 > 11 Then
                 System.Windows.Forms.MessageBox.Show("フォルダの階層が深すぎて、読込できません。", "注意", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                編集ToolStripMenuItem.Enabled = True
+                表示ToolStripMenuItem.Enabled = True
+                表示２ToolStripMenuItem.Enabled = True
+                印刷ToolStripMenuItem.Enabled = True
                 GoTo Read_file_end2
             End If
             ''*********************************************************

@@ -346,4 +346,17 @@ Public Class FilesTests
         Assert.False(File.Exists(Work & "plan.$a5n"))
     End Sub
 
+    ' 新規ＤＸＦ読込 of a file too deep in folders is refused with the menus all given back.
+    <Fact>
+    Public Sub DxfImportTooDeepGivesTheMenusBack()
+        Dim m = Floor1()
+        Dim deep = Work & "a/b/c/d/e/f/g/h/i/"
+        Directory.CreateDirectory(deep)
+        File.Copy(Data & "plan.dxf", deep & "plan.dxf", True)
+        Dialogs.Files.Enqueue(deep & "plan.dxf")
+        m.原点左下ToolStripMenuItem.PerformClick()
+        Assert.Contains("フォルダの階層が深すぎて、読込できません。", Dialogs.Messages)
+        Assert.True(m.編集ToolStripMenuItem.Enabled And m.表示ToolStripMenuItem.Enabled)
+    End Sub
+
 End Class
