@@ -1332,7 +1332,9 @@ OWARI:
         Exit Sub
 ' Reached only through On Error.
 SUB_EXIT:
-        FileClose(fileNO)
         Cursor.Current = Cursors.Default
+        MessageBox.Show("ファイルの読込中にエラーが発生しました。" & vbCrLf & vbCrLf & Err.Description, _
+                        "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        FileClose(fileNO)
     End Sub
 End Class
