@@ -102,11 +102,13 @@ Partial Public Class maincad
         ' From here, index 0 holds the output origin and index 1 the extent measured from it, with
         ' a 2000 margin below and left of the walls. Example: walls with X from 5000 to 17000 give
         ' origin 3000 and extent 14000, and the leftmost wall is written at X 2000.
-        DxfWidthX(0) = DxfWidthX(0) - 2000
-        DxfWidthX(1) = DxfWidthX(1) - DxfWidthX(0)
+        If nZero = 1 Then
+            DxfWidthX(0) = DxfWidthX(0) - 2000
+            DxfWidthX(1) = DxfWidthX(1) - DxfWidthX(0)
 
-        DxfWidthY(0) = DxfWidthY(0) - 2000
-        DxfWidthY(1) = DxfWidthY(1) - DxfWidthY(0)
+            DxfWidthY(0) = DxfWidthY(0) - 2000
+            DxfWidthY(1) = DxfWidthY(1) - DxfWidthY(0)
+        End If
 
         saveFilePatht = SaveFileDialog1.FileName
 
@@ -299,7 +301,7 @@ Partial Public Class maincad
         PrintLine(fileNO, " 73")
         PrintLine(fileNO, "     6")
         PrintLine(fileNO, " 40")
-        PrintLine(fileNO, "10.0")
+        PrintLine(fileNO, "9.5")
         PrintLine(fileNO, " 49")
         PrintLine(fileNO, "3.25")
         PrintLine(fileNO, " 49")

@@ -359,4 +359,18 @@ Public Class FilesTests
         Assert.True(m.編集ToolStripMenuItem.Enabled And m.表示ToolStripMenuItem.Enabled)
     End Sub
 
+    ' 平面図ＤＸＦ出力 of a floor without floor edges (made auxiliary lines here) writes the same file
+    ' each time: the walls do not move on between exports.
+    <Fact>
+    Public Sub DxfOutputWithoutOutlineStaysInPlace()
+        Dim m = Floor1()
+        For i = 1 To 4 : CadData(i, 0) = 1 : Next
+        Clean("same1.dxf", "same2.dxf")
+        Registered(Sub()
+                       Save(m.ＤＸＦ出力当階ToolStripMenuItem, "same1.dxf")
+                       Save(m.ＤＸＦ出力当階ToolStripMenuItem, "same2.dxf")
+                   End Sub)
+        Assert.Equal(File.ReadAllText(Work & "same1.dxf"), File.ReadAllText(Work & "same2.dxf"))
+    End Sub
+
 End Class
