@@ -479,7 +479,7 @@ TogSAKI:
             TabControl1.Enabled = True
         End If
 
-        If FileChk = 200 Then
+        If FileChk = 200 AndAlso ResultYes = DialogResult.OK Then
             MessageBox.Show("倒壊解析用データ出力が、完了しました。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         ' Keeps the normal path from falling into the error handler.
