@@ -17,6 +17,7 @@ Partial Public Class maincad
         Dim FB As String
         Dim FN As String
         Dim FE As String
+        Dim FileNameMoto As String
 
         Slash_PLACE = 0
         hoka_PLACE = 0
@@ -185,10 +186,13 @@ proceed1:
         End If
         Me.SaveFileDialog1.Filter = "耐震Ⅲﾌｧｲﾙ (*.ta3)|*.ta3"
         'ファイル名を取得
+        FileNameMoto = FileName
         If FileName = "" Then
             Me.SaveFileDialog1.FileName = ""
         Else
-            FileName = Strings.Left(FileName, InStr(FileName, ".") - 1)
+            If InStr(FileName, ".") > 0 Then
+                FileName = Strings.Left(FileName, InStr(FileName, ".") - 1)
+            End If
             Me.SaveFileDialog1.FileName = FileName
         End If
 
@@ -275,6 +279,8 @@ proceed1:
                     Me.Text = "耐震Check5" & "　　　" & FileName
                 End If
             End If
+        Else
+            FileName = FileNameMoto
         End If
 exelinkB:
 
