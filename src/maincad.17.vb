@@ -18,6 +18,7 @@ Partial Public Class maincad
         Dim NY As Integer
         Dim nw, nh As Integer
         Dim oX As Integer
+        If gMove IsNot Nothing Then gMove.Dispose()
         gMove = main_bord.CreateGraphics
         w = main_bord.Width
         h = main_bord.Height
@@ -335,6 +336,7 @@ Partial Public Class maincad
         End If
     End Sub
     Private Sub main_bord_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles main_bord.MouseDown
+        If gM IsNot Nothing Then gM.Dispose()
         gM = main_bord.CreateGraphics
 
         w = main_bord.Width

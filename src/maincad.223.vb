@@ -23,6 +23,7 @@ Partial Public Class maincad
         Dim EY(7) As Double
         Dim d, t As Double
 
+        If gM IsNot Nothing Then gM.Dispose()
         gM = main_bord.CreateGraphics
 
         w = main_bord.Width
