@@ -124,6 +124,7 @@ Butoncheck:
         Dim PX, PY, MX, MY, i, ID As Integer
         Dim DX1, DY1, DX2, DY2 As Double
 
+        If gSubS IsNot Nothing Then gSubS.Dispose()
         gSubS = sub_bord.CreateGraphics()
         wSub = sub_bord.Width
         hSub = sub_bord.Height
