@@ -237,7 +237,7 @@ Partial Public Class maincad
                     Text精１階面直１.Enabled = True
                     Text精１層面直２.Enabled = True
                     Text精１層面直３.Enabled = True
-                    Text精１層面直３.Text = ""
+                    Text精１層面直１.Enabled = True
                     Text精１層面直４.Enabled = True
 
                     Text精２層面直１.Text = ""
@@ -923,12 +923,13 @@ Partial Public Class maincad
             Label形状割2.Enabled = True
             Label形状割3.Enabled = True
 
-            ' Both upper-floor factor boxes show "1.00", but only DfTanpenWarimasi(3) is reset on
-            ' this path. DfTanpenWarimasi(2) keeps whatever value it already had.
+            ' Both upper-floor factor boxes show "1.00", and both DfTanpenWarimasi entries are
+            ' reset to 1 on this path to match.
             Text形状割増２階.Text = "1.00"
             Text形状割増３階.Text = "1.00"
             Text形状割増２階.Enabled = True
             Text形状割増３階.Enabled = True
+            DfTanpenWarimasi(2) = 1
             DfTanpenWarimasi(3) = 1
 
             If KeijoWarimasiChk = 1 Then

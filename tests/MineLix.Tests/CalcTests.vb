@@ -371,4 +371,15 @@ Public Class CalcTests
         GetType(maincad).GetMethod("TyokkaRitu", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(My.Forms.maincad, Nothing)
         Assert.Equal(0.5, CDbl(TyokaKabeRituX(1)))
     End Sub
+
+    ' 二階建てから三階建てへ：２階の形状割増は欄の 1.00 と同じく 1 に戻り、前の値で計算しない
+    <Fact>
+    Public Sub 三階建てにすると２階の形状割増が１に戻る()
+        Dim f = Plan(2)
+        f.Radio２階建.Checked = True
+        DfTanpenWarimasi(2) = 1.3
+        f.Radio３階建.Checked = True
+        Assert.Equal("1.00", f.Text形状割増２階.Text)
+        Assert.Equal(1.0, CDbl(DfTanpenWarimasi(2)))
+    End Sub
 End Class
