@@ -346,6 +346,7 @@ Partial Public Class maincad
         '--------------- 簡易重量ファイル -------------------------------------
         Dim OyaFn As String
         Dim i As Integer
+        Dim retried As Boolean = False
 
         OyaFn = "\住宅簡易重量表.txt"
         '    Dir(; パス＞[, ＜属性＞])
@@ -412,6 +413,13 @@ File_Open_Err2:
         ' the delete below can reach the file.
         FileClose(fileNO)
 
+        ' A second failure after the install copy was tried ends here, and the caller closes the form.
+        If retried Then
+            YosoUmuChk = True
+            Exit Sub
+        End If
+        retried = True
+
         Dim Mes As String
         ' Drops the leading backslash for the message. For example, "\住宅簡易重量表.txt" becomes
         ' "住宅簡易重量表.txt".
@@ -422,11 +430,18 @@ File_Open_Err2:
                                MessageBoxIcon.Warning)
         ' Deletes the damaged copy in KihonFolder so that the install copy takes its place at the
         ' label below.
-        File.Delete(KihonFolder & OyaFn)
+        簡易重量ファイル削除(KihonFolder & OyaFn)
         ' Jumps back to copy the table from the install folder. The broken copy has already been
         ' deleted, so a readable file is read in its place.
         Resume GET住宅簡易重量表
         '==================================================================================================
+    End Sub
+
+    Private Sub 簡易重量ファイル削除(ByVal path As String)
+        Try
+            File.Delete(path)
+        Catch ex As Exception
+        End Try
     End Sub
 
 End Class
