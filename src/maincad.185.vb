@@ -74,7 +74,7 @@ Partial Public Class maincad
                         For siyoushu = 0 To 17
                             KabeYoso(HaveCopyCount - copysaki_start + copysaki_offset, siyoushu) = KabeYoso(HaveCopyCount, siyoushu)
                         Next
-                        If HaveCopyCount + copysaki_offset = 39 Then
+                        If HaveCopyCount - copysaki_start + copysaki_offset = 39 Then
                             Exit For
                         End If
                     Next

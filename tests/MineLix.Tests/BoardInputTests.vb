@@ -392,6 +392,17 @@ Public Class BoardInputTests
         Assert.Equal(4, LineCount)
     End Sub
 
+    ' 壁仕様複写 of slots ⑩ to ⑳ onto 36: the copy fills 36 to 40 and stops at the last slot.
+    <Fact>
+    Public Sub WallSpecRangeCopyStopsAtTheLastSlot()
+        Dim m = Plan(1, "RadioButton壁入力")
+        For i = 0 To 39 : KabeYoso(i, 0) = "外壁" & i : Next
+        Events.Raise(m.Button仕様複写, "Click", EventArgs.Empty)
+        m.Label壁複元初.Text = "10" : m.Label壁複元後.Text = "20" : m.Label231.Text = "36"
+        Events.Raise(m.Button壁番号複写, "Click", EventArgs.Empty)
+        Assert.Equal({"外壁9", "外壁13"}, {KabeYoso(35, 0), KabeYoso(39, 0)})
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
