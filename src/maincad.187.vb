@@ -125,7 +125,9 @@ Partial Public Class maincad
 
                 ' Drops the vbCrLf added after the last line. For lines "A" and "B" the text is 6
                 ' characters, and keeping 4 leaves "A", vbCrLf, "B".
-                Text部屋名編集.Text = Strings.Left(Text部屋名編集.Text, Len(Text部屋名編集.Text) - 2)
+                If Len(Text部屋名編集.Text) >= 2 Then
+                    Text部屋名編集.Text = Strings.Left(Text部屋名編集.Text, Len(Text部屋名編集.Text) - 2)
+                End If
 
             Case 2
 
@@ -172,7 +174,9 @@ Partial Public Class maincad
 
                 FileClose(fileNO)
 
-                Text部屋名編集.Text = Strings.Left(Text部屋名編集.Text, Len(Text部屋名編集.Text) - 2)
+                If Len(Text部屋名編集.Text) >= 2 Then
+                    Text部屋名編集.Text = Strings.Left(Text部屋名編集.Text, Len(Text部屋名編集.Text) - 2)
+                End If
 
             Case 3
 
@@ -219,7 +223,9 @@ Partial Public Class maincad
 
                 FileClose(fileNO)
 
-                Text部屋名編集.Text = Strings.Left(Text部屋名編集.Text, Len(Text部屋名編集.Text) - 2)
+                If Len(Text部屋名編集.Text) >= 2 Then
+                    Text部屋名編集.Text = Strings.Left(Text部屋名編集.Text, Len(Text部屋名編集.Text) - 2)
+                End If
 
         End Select
 
@@ -254,11 +260,12 @@ Partial Public Class maincad
             End If
 
         Else
-            ' Radios 1 to 3 are unchecked before the group is disabled, so no earlier choice stays
+            ' Radios 1 to 4 are unchecked before the group is disabled, so no earlier choice stays
             ' selected.
             Radio壁仕設新１.Checked = False
             Radio壁仕設新２.Checked = False
             Radio壁仕設新３.Checked = False
+            Radio壁仕設新４.Checked = False
             Group接合仕様低減.Enabled = False
         End If
 

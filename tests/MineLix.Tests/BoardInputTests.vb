@@ -403,6 +403,18 @@ Public Class BoardInputTests
         Assert.Equal({"外壁9", "外壁13"}, {KabeYoso(35, 0), KabeYoso(39, 0)})
     End Sub
 
+    ' 壁要素編集 of an element file that is there but empty opens the editor with no lines.
+    <Fact>
+    Public Sub EmptyElementFileOpensAnEmptyEditor()
+        Dim m = Plan(1, "RadioButton壁入力")
+        KihonFolder = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())
+        IO.Directory.CreateDirectory(KihonFolder)
+        TaiShindan = 1 : TaiShindanKOHO = 1
+        FileOpen(9, KihonFolder & "\新外壁要素在来２.txt", OpenMode.Output) : FileClose(9)
+        Events.Raise(m.Button壁仕設新１１, "Click", EventArgs.Empty)
+        Assert.True(m.Panel部屋名編集.Visible)
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
