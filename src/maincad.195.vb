@@ -93,13 +93,13 @@ Partial Public Class maincad
                             DevX2 = (CadData(BuKataJ, 2) - CadData(BuKataJ, 4)) / (CadData(BuKataJ, 1) - CadData(BuKataJ, 3))
                         End If
                         If DevX1 >= DevX2 - 0.001 And DevX1 <= DevX2 + 0.001 Then
-                            If (CadData(Row, 1) >= CadData(BuKataJ, 1) - SakuzuGosa And CadData(Row, 1) <= CadData(BuKataJ, 1) + SakuzuGosa) Then
+                            If (CadData(Row, 1) >= CadData(BuKataJ, 1) - SakuzuGosa And CadData(Row, 1) <= CadData(BuKataJ, 1) + SakuzuGosa And CadData(Row, 2) >= CadData(BuKataJ, 2) - SakuzuGosa And CadData(Row, 2) <= CadData(BuKataJ, 2) + SakuzuGosa) Then
                                 GoTo ErrRetu
-                            ElseIf (CadData(Row, 3) >= CadData(BuKataJ, 1) - SakuzuGosa And CadData(Row, 3) <= CadData(BuKataJ, 1) + SakuzuGosa) Then
+                            ElseIf (CadData(Row, 3) >= CadData(BuKataJ, 1) - SakuzuGosa And CadData(Row, 3) <= CadData(BuKataJ, 1) + SakuzuGosa And CadData(Row, 4) >= CadData(BuKataJ, 2) - SakuzuGosa And CadData(Row, 4) <= CadData(BuKataJ, 2) + SakuzuGosa) Then
                                 GoTo ErrRetu
-                            ElseIf (CadData(Row, 1) >= CadData(BuKataJ, 3) - SakuzuGosa And CadData(Row, 1) <= CadData(BuKataJ, 3) + SakuzuGosa) Then
+                            ElseIf (CadData(Row, 1) >= CadData(BuKataJ, 3) - SakuzuGosa And CadData(Row, 1) <= CadData(BuKataJ, 3) + SakuzuGosa And CadData(Row, 2) >= CadData(BuKataJ, 4) - SakuzuGosa And CadData(Row, 2) <= CadData(BuKataJ, 4) + SakuzuGosa) Then
                                 GoTo ErrRetu
-                            ElseIf (CadData(Row, 3) >= CadData(BuKataJ, 3) - SakuzuGosa And CadData(Row, 3) <= CadData(BuKataJ, 3) + SakuzuGosa) Then
+                            ElseIf (CadData(Row, 3) >= CadData(BuKataJ, 3) - SakuzuGosa And CadData(Row, 3) <= CadData(BuKataJ, 3) + SakuzuGosa And CadData(Row, 4) >= CadData(BuKataJ, 4) - SakuzuGosa And CadData(Row, 4) <= CadData(BuKataJ, 4) + SakuzuGosa) Then
                                 GoTo ErrRetu
                             End If
                         End If
@@ -184,19 +184,19 @@ Partial Public Class maincad
                             DevX2 = (CadData(BuKataJ, 2) - CadData(BuKataJ, 4)) / (CadData(BuKataJ, 1) - CadData(BuKataJ, 3))
                         End If
                         If DevX1 >= DevX2 - 0.001 And DevX1 <= DevX2 + 0.001 Then
-                            If (CadData(Row, 1) >= CadData(BuKataJ, 1) - SakuzuGosa And CadData(Row, 1) <= CadData(BuKataJ, 1) + SakuzuGosa) Then
+                            If (CadData(Row, 1) >= CadData(BuKataJ, 1) - SakuzuGosa And CadData(Row, 1) <= CadData(BuKataJ, 1) + SakuzuGosa And CadData(Row, 2) >= CadData(BuKataJ, 2) - SakuzuGosa And CadData(Row, 2) <= CadData(BuKataJ, 2) + SakuzuGosa) Then
                                 RedChk1 = 3
                                 RedRoom = CadData(Row, 8)
                                 GoTo RedErr
-                            ElseIf (CadData(Row, 3) >= CadData(BuKataJ, 1) - SakuzuGosa And CadData(Row, 3) <= CadData(BuKataJ, 1) + SakuzuGosa) Then
+                            ElseIf (CadData(Row, 3) >= CadData(BuKataJ, 1) - SakuzuGosa And CadData(Row, 3) <= CadData(BuKataJ, 1) + SakuzuGosa And CadData(Row, 4) >= CadData(BuKataJ, 2) - SakuzuGosa And CadData(Row, 4) <= CadData(BuKataJ, 2) + SakuzuGosa) Then
                                 RedChk1 = 3
                                 RedRoom = CadData(Row, 8)
                                 GoTo RedErr
-                            ElseIf (CadData(Row, 1) >= CadData(BuKataJ, 3) - SakuzuGosa And CadData(Row, 1) <= CadData(BuKataJ, 3) + SakuzuGosa) Then
+                            ElseIf (CadData(Row, 1) >= CadData(BuKataJ, 3) - SakuzuGosa And CadData(Row, 1) <= CadData(BuKataJ, 3) + SakuzuGosa And CadData(Row, 2) >= CadData(BuKataJ, 4) - SakuzuGosa And CadData(Row, 2) <= CadData(BuKataJ, 4) + SakuzuGosa) Then
                                 RedChk1 = 3
                                 RedRoom = CadData(Row, 8)
                                 GoTo RedErr
-                            ElseIf (CadData(Row, 3) >= CadData(BuKataJ, 3) - SakuzuGosa And CadData(Row, 3) <= CadData(BuKataJ, 3) + SakuzuGosa) Then
+                            ElseIf (CadData(Row, 3) >= CadData(BuKataJ, 3) - SakuzuGosa And CadData(Row, 3) <= CadData(BuKataJ, 3) + SakuzuGosa And CadData(Row, 4) >= CadData(BuKataJ, 4) - SakuzuGosa And CadData(Row, 4) <= CadData(BuKataJ, 4) + SakuzuGosa) Then
                                 RedChk1 = 3
                                 RedRoom = CadData(Row, 8)
                                 GoTo RedErr
