@@ -529,6 +529,7 @@ Partial Public Class maincad
 					Next j
 				End If
 			End If
+			HozonCHK = True
 		Else
 
 			' On the first paste, the buffer is appended unshifted before the shifted copy below,

@@ -206,4 +206,18 @@ Public Class EditingTests
         Assert.Equal(New Integer() {3, 1}, {CInt(CadData(1, 12)), LineCount})
     End Sub
 
+    ' 選択: a floor right-clicked moves by the offset typed, and the change is marked unsaved.
+    <Fact>
+    Public Sub TypedMoveOfAFloorIsMarkedChanged()
+        Dim m = BoardInputTests.Plan(1, "RadioButton床入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 1820)
+        m.RadioButton選択.Checked = True
+        Board.Click(m, 910, 910, MouseButtons.Right)
+        HozonCHK = False
+        m.Text属性移動Ｘ.Text = "910"
+        Events.Raise(m.Button属性移動設定, "Click", EventArgs.Empty)
+        Assert.Equal(New Double() {910}, Board.Row(1, 1))
+        Assert.True(HozonCHK)
+    End Sub
+
 End Class
