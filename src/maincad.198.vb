@@ -96,6 +96,7 @@ Partial Public Class maincad
         ' buff(10) holds 11 elements. Only element 0 is filled.
         Dim buff(10) As Object
         Dim fname, RD As String
+        Dim opened As Boolean = False
         RD = ""
         fname = ""
 
@@ -126,6 +127,7 @@ Partial Public Class maincad
         fileNO = FreeFile()
         ' 保存
         FileOpen(fileNO, fname, OpenMode.Binary, OpenAccess.Write)
+        opened = True
         ' The whole object array is written in binary form, so any reader must expect the same
         ' 11-element layout.
         FilePut(fileNO, buff)
@@ -133,6 +135,7 @@ Partial Public Class maincad
         MessageBox.Show("登録されました。", "情報", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Exit Sub
 err_notfound:
+        If opened Then FileClose(fileNO)
         MessageBox.Show("「サンプル.DAT」のファイルが、壊れている可能性があります。" & vbCr & vbCr & _
                         "一旦終了し、フォルダから「サンプル.DAT」を削除してから、" & vbCr & _
                         "起動してください。" & vbCr & vbCr & _
@@ -242,6 +245,18 @@ err_notfound:
         Panel壁仕様変更表.Left = CInt(Int((Me.Width - Panel壁仕様変更表.Width) / 2 - 3))
     End Sub
     Private Sub Button胴縁計算_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button胴縁計算.Click
+        Label修耐1.Text = ""
+        Label修耐2.Text = ""
+        Label修耐3.Text = ""
+        Label修耐4.Text = ""
+        Label修剛1.Text = ""
+        Label修剛2.Text = ""
+        Label修剛3.Text = ""
+        Label修剛4.Text = ""
+        Button75転記1.Enabled = False
+        Button他転記1.Enabled = False
+        Button75転記2.Enabled = False
+        Button他転記2.Enabled = False
         If Val(Text壁仕変１１.Text) > 0 Then
             If Val(Text壁仕変１１.Text) <= 2 Then
                 Label修耐1.Text = Format(Val(Text壁仕変１１.Text), "0.00")
@@ -274,8 +289,8 @@ err_notfound:
             Label修剛3.Text = Fix(1 / (1 / Val(Text壁仕変３３.Text) + 0.00125))
             Label修剛4.Text = Fix(1 / (1 / Val(Text壁仕変３３.Text) + 0.002))
         End If
-        ' This handler only ever enables the buttons. They are disabled only when the panel is
-        ' opened.
+        ' The buttons were disabled above. They are enabled only when both values of the row
+        ' are positive.
         If Val(Text壁仕変１１.Text) > 0 And Val(Text壁仕変１３.Text) > 0 Then
             Button75転記1.Enabled = True
             Button他転記1.Enabled = True

@@ -116,4 +116,17 @@ Public Class FormsTests
         Return m
     End Function
 
+    ' 胴縁計算: a value cleared after a calculation takes its results and transfer buttons away.
+    <Fact>
+    Public Sub FurringCalculationDropsClearedResults()
+        Dim m As maincad = My.Forms.maincad
+        m.Text壁仕変１１.Text = "1" : m.Text壁仕変１３.Text = "1000"
+        Events.Raise(m.Button胴縁計算, "Click", EventArgs.Empty)
+        Assert.Equal("1.00", m.Label修耐1.Text)
+        m.Text壁仕変１１.Text = ""
+        Events.Raise(m.Button胴縁計算, "Click", EventArgs.Empty)
+        Assert.Equal("", m.Label修耐1.Text)
+        Assert.False(m.Button75転記1.Enabled)
+    End Sub
+
 End Class
