@@ -431,8 +431,8 @@ Kaikokaise:
 
                         Else
 
-                            SakizuAngle(1, 0) = CadData(i, 1)
-                            SakizuAngle(1, 1) = CadData(i, 3)
+                            SakizuAngle(1, 0) = CadData(i, 3)
+                            SakizuAngle(1, 1) = CadData(i, 1)
                             SakizuAngle(1, 2) = CadData(i, 4)
                             SakizuAngle(1, 3) = CadData(i, 2)
                         End If
