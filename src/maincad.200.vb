@@ -420,6 +420,7 @@ Partial Public Class maincad
             Next ctr
 
         Else
+            Combo制震壁付.Enabled = True
             Text制震壁付.Enabled = True
             Text制震壁付耐力.Enabled = True
             Combo制震壁付.BackColor = Color.FromKnownColor(KnownColor.Window)

@@ -129,4 +129,12 @@ Public Class FormsTests
         Assert.False(m.Button75転記1.Enabled)
     End Sub
 
+    ' 制震壁付: unchecked and checked again, the damper's wall type can be chosen again.
+    <Fact>
+    Public Sub WallDamperTypeIsOfferedAgain()
+        Dim m = Tool(Function(c) c.RadioButton床入力)
+        m.Check制震壁付.Checked = True : m.Check制震壁付.Checked = False : m.Check制震壁付.Checked = True
+        Assert.True(m.Combo制震壁付.Enabled)
+    End Sub
+
 End Class
