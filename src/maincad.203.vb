@@ -139,6 +139,7 @@ Partial Public Class maincad
                         If MessageBox.Show("選択したファイルを、強制的に読み込みますか？" & vbCr,
                                             "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
 
+                            Call 前回ロック解除()
                             HAYAIMONOGATI = True
                             KanriPCname = YomikomiFileName
 
@@ -155,6 +156,7 @@ Partial Public Class maincad
                     If MessageBox.Show("既に、" & ZZ(0) & "で、開いています。" & vbCr & vbCr & "読込専用で、開きますか？" & vbCr & "保存はできません。",
                         "情報", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
 
+                        Call 前回ロック解除()
                         HAYAIMONOGATI = False
                         KanriPCname = YomikomiFileName
 
@@ -281,10 +283,10 @@ Partial Public Class maincad
 
         RirekiName = ListBox1.Items(0).ToString
 
-        ' Splits the path at each "\", at most 11 times. DATADRIVE collects the folders and WORK1
+        ' Splits the path at each "\". DATADRIVE collects the folders and WORK1
         ' ends as the file name, e.g. "C:\work\house.ta5n" gives DATADRIVE "C:\work" and FileName
         ' "house.ta5n".
-        For j = 0 To 10
+        For j = 0 To Len(WORK1)
 
             If InStr(WORK1, "\") <= 0 Then
                 Exit For
@@ -443,6 +445,19 @@ Partial Public Class maincad
 
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the lock file this instance holds for a previous project, if it differs from the
+    ''' one being opened.
+    ''' </summary>
+    Private Sub 前回ロック解除()
+        If HAYAIMONOGATI AndAlso KanriPCname <> "" AndAlso KanriPCname <> YomikomiFileName Then
+            If Dir$(KanriPCname, vbHidden) <> "" Then
+                SetAttr(KanriPCname, FileAttribute.Normal)
+                File.Delete(KanriPCname)
+            End If
+        End If
     End Sub
 
     Private Sub Panelドラッグドロップ_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Panelドラッグドロップ.MouseMove

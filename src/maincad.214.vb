@@ -335,9 +335,8 @@ Partial Public Class maincad
                 ' "C:\work\house.ta5n" gives DATADRIVE "C:\work" and FileName "house.ta5n".
                 DATADRIVE = ""
                 FD = RirekiName
-                ' At most 11 folder levels are stripped. Any deeper path leaves the remaining
-                ' backslashes in FileName.
-                For kensu = 0 To 10
+                ' Every folder level is stripped, however deep the path.
+                For kensu = 0 To Len(FD)
                     If InStr(FD, "\") <= 0 Then Exit For
                     DATADRIVE = DATADRIVE & Strings.Left(FD, InStr(FD, "\"))
                     FD = Mid(FD, InStr(FD, "\") + 1)
