@@ -187,6 +187,7 @@ Partial Public Class maincad
         ' Stops the normal path from running into the handler.
         Exit Sub
 ErrorHandler:
+        FileClose(fileNO)
         ' Close does not stop the caller, which keeps running after this method returns.
         Me.Close()
     End Sub

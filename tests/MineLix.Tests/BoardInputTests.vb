@@ -415,6 +415,25 @@ Public Class BoardInputTests
         Assert.True(m.Panel部屋名編集.Visible)
     End Sub
 
+    ' 戻る after 補助線延長 whose stored drawing was cut off (the main window asks before it closes)
+    ' closes that file again: the next 補助線延長 stores under the same file number.
+    <Fact>
+    Public Sub UndoOfACutOffAuxiliaryEditClosesTheFile()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton補助線.Checked = True
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        m.補助線延長ToolStripMenuItem.PerformClick()
+        Board.Click(m, 1365, 0) : Board.Click(m, 2275, 0)
+        Dim n = Events.Field(m, "fileNO")
+        IO.File.WriteAllBytes(IO.Path.GetTempPath() & "TCadDataUndo1.DAT", {8, 0, 3})
+        Dialogs.Refusing = "終了します"
+        m.戻るToolStripMenuItem.PerformClick()
+        Dialogs.Refusing = Nothing
+        Board.Click(m, 1365, 0) : Board.Click(m, 2730, 0)
+        Board.Click(m, 0, 0, MouseButtons.Right)
+        Assert.Equal(n, Events.Field(m, "fileNO"))
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
