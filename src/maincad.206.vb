@@ -48,17 +48,17 @@ Partial Public Class maincad
                     If CadData(i, 1) = CadData(i, 3) Then  '縦を表現
                         ' The rectangle is given by its top-left corner, so X moves 75 left to
                         ' centre the 150-wide frame on the line. Height is the absolute span, and
-                        ' the frame extends downward from point 1.
+                        ' the frame extends downward from the upper point.
                         RectFrame.X = Int(Val(CadData(i, 1))) - 75
-                        RectFrame.Y = Int(Val(CadData(i, 2)))
+                        RectFrame.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                         RectFrame.Width = 150
                         RectFrame.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                         g.DrawRectangle(TyokkaPen, RectFrame)
 
                     ElseIf CadData(i, 2) = CadData(i, 4) Then  '横を表現
                         ' This is the horizontal case: Y moves 75 up to centre the 150-high frame,
-                        ' and the frame extends rightward from point 1.
-                        RectFrame.X = Int(Val(CadData(i, 1)))
+                        ' and the frame extends rightward from the left point.
+                        RectFrame.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                         RectFrame.Y = Int(Val(CadData(i, 2))) - 75
                         RectFrame.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                         RectFrame.Height = 150
@@ -206,21 +206,23 @@ P_1_exit:
                     '                          直交判定で赤に成っているかを確認　赤ならそのように表示
                     '                          赤は　TyokkaZahyo(0) =0  。
                     '''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
+                    TyokkaPen.Dispose()
                     If TyokkaZahyo(0) = 0 Then
                         TyokkaPen = New Pen(Brushes.Red)     ' 赤
                     Else
                         TyokkaPen = New Pen(Brushes.Blue)      ' 青
                     End If
+                    TyokkaPen.Width = 40
 
                     If CadData(i, 1) = CadData(i, 3) Then  '縦を表現
                         RectFrame.X = Int(Val(CadData(i, 1))) - 75
-                        RectFrame.Y = Int(Val(CadData(i, 2)))
+                        RectFrame.Y = Int(Math.Min(Val(CadData(i, 2)), Val(CadData(i, 4))))
                         RectFrame.Width = 150
                         RectFrame.Height = Int(Math.Abs(Val(CadData(i, 2)) - Val(CadData(i, 4))))
                         g.DrawRectangle(TyokkaPen, RectFrame)
 
                     ElseIf CadData(i, 2) = CadData(i, 4) Then  '横線 
-                        RectFrame.X = Int(Val(CadData(i, 1)))
+                        RectFrame.X = Int(Math.Min(Val(CadData(i, 1)), Val(CadData(i, 3))))
                         RectFrame.Y = Int(Val(CadData(i, 2))) - 75
                         RectFrame.Width = Int(Math.Abs(Val(CadData(i, 1)) - Val(CadData(i, 3))))
                         RectFrame.Height = 150
@@ -287,6 +289,7 @@ P_1_exit:
                     Call TyokkaKabeHantei()
 
 P_2_exit:
+                    TyokkaPen.Dispose()
                     If TyokkaZahyo(0) = 0 Then
                         TyokkaPen = New Pen(Brushes.Red)              ' 赤
                     Else
@@ -320,6 +323,7 @@ P_2_exit:
                 TyokkaZahyo(3) = 0
                 TyokkaZahyo(4) = 0
                 Call TyokkaHasiraHantei()
+                TyokkaBrush.Dispose()
                 If TyokkaZahyo(0) = 0 Then
                     TyokkaBrush = New SolidBrush(Color.Red)     ' 赤
                 Else
@@ -341,6 +345,7 @@ P_2_exit:
                 TyokkaZahyo(3) = 0
                 TyokkaZahyo(4) = 0
                 Call TyokkaHasiraHantei()
+                TyokkaBrush.Dispose()
                 If TyokkaZahyo(0) = 0 Then
                     TyokkaBrush = New SolidBrush(Color.Red)     ' 赤
                 Else
