@@ -188,6 +188,8 @@ gotten1:
             Next i
         End If
 
+        brushX.Dispose()
+
 
 
 
