@@ -95,18 +95,6 @@ Partial Public Class maincad
                     Exit Sub
                 End If
 
-                If HozonCHK = True Then
-                    If MessageBox.Show("保存されていないＤＡＴＡが有ります。" & vbCr & vbCr & _
-                                       "続けますか？", _
-                                       "確　認", MessageBoxButtons.YesNo, _
-                                       MessageBoxIcon.Question, _
-                                       MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.No Then
-                        Exit Sub
-                    End If
-                End If
-
-
-
                 ファイルToolStripMenuItem.Enabled = False
                 読込履歴ToolStripMenuItem.Enabled = False
                 編集ToolStripMenuItem.Enabled = False
@@ -184,6 +172,7 @@ Partial Public Class maincad
                                        "確認", MessageBoxButtons.YesNo, _
                                        MessageBoxIcon.Question, _
                                        MessageBoxDefaultButton.Button2) = System.Windows.Forms.DialogResult.Yes Then
+                                    Call 前回ロック解除()
                                     HAYAIMONOGATI = True
                                     KanriPCname = YomikomiFileName
                                 Else
@@ -223,6 +212,7 @@ Partial Public Class maincad
                                                 MessageBoxButtons.YesNo, _
                                                 MessageBoxIcon.Question, _
                                                 MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
+                                Call 前回ロック解除()
                                 HAYAIMONOGATI = False
                                 KanriPCname = YomikomiFileName
                             Else
@@ -257,6 +247,18 @@ Partial Public Class maincad
                         MessageBox.Show("読込可能なファイルではありません。", "注意", _
                                 MessageBoxButtons.OK, _
                                 MessageBoxIcon.Warning)
+                        ファイルToolStripMenuItem.Enabled = True
+                        読込履歴ToolStripMenuItem.Enabled = True
+                        編集ToolStripMenuItem.Enabled = True
+                        表示ToolStripMenuItem.Enabled = True
+                        印刷ToolStripMenuItem.Enabled = True
+                        環境設定ToolStripMenuItem.Enabled = True
+                        ヘルプToolStripMenuItem.Enabled = True
+                        GroupBox1.Enabled = True
+                        GroupBox2.Enabled = True
+                        ToolStrip1.Enabled = True
+                        main_bord.Enabled = True
+                        TabControl1.Enabled = True
                         Exit Sub
                     End If
 
@@ -527,9 +529,12 @@ JAMP1:
     Private Sub List室名一覧_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs) Handles List室名一覧.DrawItem
         e.DrawBackground()
 
-        Dim brush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(e.ForeColor)
-        e.Graphics.DrawString(Me.List室名一覧.Items(e.Index),
-            e.Font, brush, New System.Drawing.RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+        If e.Index > -1 Then
+            Dim brush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(e.ForeColor)
+            e.Graphics.DrawString(Me.List室名一覧.Items(e.Index),
+                e.Font, brush, New System.Drawing.RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+            brush.Dispose()
+        End If
 
         e.DrawFocusRectangle()
     End Sub

@@ -373,4 +373,19 @@ Public Class FilesTests
         Assert.Equal(File.ReadAllText(Work & "same1.dxf"), File.ReadAllText(Work & "same2.dxf"))
     End Sub
 
+    ' A 読込履歴 entry of a format that can't be read (a saved .ta5w): the unsaved data is asked about
+    ' once, the entry is refused and the menus come back.
+    <Fact>
+    Public Sub HistoryEntryOfAnotherFormatLeavesTheMenusOn()
+        Dim m = Main()
+        Clean("out.ta5w")
+        File.WriteAllText(Work & "out.ta5w", "")
+        KOJIFOLDA(0) = Work & "out.ta5w"
+        HozonCHK = True
+        Item(m.読込履歴01ToolStripMenuItem, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        HozonCHK = False
+        Assert.Equal(1, Dialogs.Messages.Where(Function(s) s.StartsWith("保存されていないＤＡＴＡ")).Count())
+        Assert.True(m.ファイルToolStripMenuItem.Enabled And m.main_bord.Enabled)
+    End Sub
+
 End Class
