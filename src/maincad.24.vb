@@ -307,8 +307,16 @@ DXFHYO:
         fileNO = FreeFile()
         FileOpen(fileNO, fileTitle1, OpenMode.Binary, OpenAccess.Read)
         ' The whole array is read back in one call. The header is not checked.
-        FileGet(fileNO, datas)
-        FileClose(fileNO)
+        Try
+            FileGet(fileNO, datas)
+        Catch
+            If JidoHozonChk = True Then
+                Timer2.Enabled = True
+            End If
+            Throw
+        Finally
+            FileClose(fileNO)
+        End Try
 
         DxfData1count = datas(20)
         DxfData2count = datas(21)

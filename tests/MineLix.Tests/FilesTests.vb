@@ -388,4 +388,25 @@ Public Class FilesTests
         Assert.True(m.ファイルToolStripMenuItem.Enabled And m.main_bord.Enabled)
     End Sub
 
+    ' 保存ＤＡＴＡ読込 of a cut-off WorkBack.Datn closes the file (a second try takes the same file
+    ' number) and starts the autosave again.
+    <Fact>
+    Public Sub BrokenBackDataIsClosedAndAutosaveRuns()
+        Dim m = Main()
+        File.WriteAllBytes(KihonFolder & "\WorkBack.Datn", {8, 0, 3})
+        Dim jido = JidoHozonChk, timer = m.Timer2.Enabled, n As New List(Of Object)
+        JidoHozonChk = True
+        Try
+            For k = 1 To 2
+                Assert.ThrowsAny(Of Exception)(Sub() m.保存ＤＡＴＡ読込ToolStripMenuItem.PerformClick())
+                n.Add(Events.Field(m, "fileNO"))
+            Next
+            Assert.True(m.Timer2.Enabled)
+        Finally
+            JidoHozonChk = jido : m.Timer2.Enabled = timer
+            File.Delete(KihonFolder & "\WorkBack.Datn")
+        End Try
+        Assert.Equal(n(0), n(1))
+    End Sub
+
 End Class
