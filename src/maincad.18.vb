@@ -93,7 +93,7 @@ Partial Public Class maincad
                 Exit Sub
             End If
 
-            If (TaiShindan = 1 And (TaiShindanKOHO = 1 Or TaiShindanKOHO = 3) And TabControl1.SelectedIndex = 3) Or (TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 2) Then
+            If (TaiShindan = 1 And (TaiShindanKOHO = 1 Or TaiShindanKOHO = 3) And TabControl1.SelectedIndex = 3) Or (TaiShindan = 1 And TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 2) Then
                 Panel2.Focus()
 
             ElseIf (TaiShindan = 1 And (((TaiShindanKOHO = 1 Or TaiShindanKOHO = 3) And TabControl1.SelectedIndex = 4) Or (TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 3))) Or (TaiShindan = 2 And TabControl1.SelectedIndex = 2) Then

@@ -246,15 +246,15 @@ SeimitsuKakuninEnd:
                 HozonTime = 0
                 ' Focus goes back to the input panel only when ToolStrip概要 is checked. Tab indexes
                 ' map to different panels depending on TaiShindan and TaiShindanKOHO. Some
-                ' matching branches select nothing, and the TaiShindanKOHO = 2 clauses do not test
-                ' TaiShindan.
+                ' matching branches select nothing, and the TaiShindanKOHO = 2 clauses of tabs 4 and 5
+                ' do not test TaiShindan.
                 If ToolStrip概要.Checked = True Then
                     If TabControl1.SelectedIndex = 0 Then
                         Panel設計概要.Select()
                     ElseIf TabControl1.SelectedIndex = 1 Then
                         Panel特殊壁.Select()
                     ElseIf TaiShindan = 1 And TabControl1.SelectedIndex = 2 Then
-                    ElseIf (TaiShindan = 1 And (TaiShindanKOHO = 1 Or TaiShindanKOHO = 3) And TabControl1.SelectedIndex = 3) Or (TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 2) Then
+                    ElseIf (TaiShindan = 1 And (TaiShindanKOHO = 1 Or TaiShindanKOHO = 3) And TabControl1.SelectedIndex = 3) Or (TaiShindan = 1 And TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 2) Then
                         Panel2.Select()
                     ElseIf (TaiShindan = 1 And (((TaiShindanKOHO = 1 Or TaiShindanKOHO = 3) And TabControl1.SelectedIndex = 4) Or (TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 3))) Or (TaiShindan = 2 And TabControl1.SelectedIndex = 2) Then
                         Panel3.Select()

@@ -191,7 +191,7 @@ Byer2:
                 Panel特殊壁.Select()
             ElseIf TaiShindan = 1 And TabControl1.SelectedIndex = 2 Then
             Else
-                If TaiShindan = 1 And (TaiShindanKOHO = 1 Or TaiShindanKOHO = 3) And TabControl1.SelectedIndex = 3 Or TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 2 Then
+                If TaiShindan = 1 And ((TaiShindanKOHO = 1 Or TaiShindanKOHO = 3) And TabControl1.SelectedIndex = 3 Or TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 2) Then
                     Panel2.Select()
                 Else
                     If TaiShindan = 1 And ((TaiShindanKOHO = 1 Or TaiShindanKOHO = 3) And TabControl1.SelectedIndex = 4 Or TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 3) Or TaiShindan = 2 And TabControl1.SelectedIndex = 2 Then

@@ -297,7 +297,7 @@ GoHoutei:
             ElseIf TaiShindan = 1 And TabControl1.SelectedIndex = 2 Then
                 '一般診断で壁開口の場合
             ElseIf TaiShindan = 1 And (TaiShindanKOHO = 1 Or TaiShindanKOHO = 3) And TabControl1.SelectedIndex = 3 Or _
-                TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 2 Then
+                TaiShindan = 1 And TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 2 Then
                 Panel2.Select()
             ElseIf TaiShindan = 1 And ((TaiShindanKOHO = 1 Or TaiShindanKOHO = 3) And TabControl1.SelectedIndex = 4 Or _
                 TaiShindanKOHO = 2 And TabControl1.SelectedIndex = 3) Or _
