@@ -256,7 +256,7 @@ Partial Public Class maincad
 
         SaveFileDialog1.OverwritePrompt = True
         If DXFDRIVE = "" Then
-            If Directory.Exists(Wfile1) Then
+            If Directory.Exists(KihonFolder) Then
                 SaveFileDialog1.InitialDirectory = KihonFolder
             Else
                 SaveFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
@@ -323,6 +323,7 @@ Partial Public Class maincad
         End If
 
 4:      DXF_HyojiChk = False
+        StatusStrip1.Visible = True
         ファイルToolStripMenuItem.Enabled = True
         ' The history menu comes back only when KOJIFOLDACount > 0, so it may stay disabled after
         ' an export.
