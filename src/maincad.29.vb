@@ -451,6 +451,9 @@ Partial Public Class maincad
         HozonCHK = True
         DataSeiri()
         GamenSaihyoji()
+
+        戻るToolStripMenuItem.Enabled = False
+        ToolStrip戻る.Enabled = False
     End Sub
 
     Private Sub 梁全削除ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 梁全削除ToolStripMenuItem.Click
