@@ -136,33 +136,33 @@ Partial Public Class maincad
                                 If Math.Abs(det) < EPS Then
                                     GoTo kaiuchi08
                                 End If
-                                ' The crossing is rounded toward zero to 0.1. Example: corners
+                                ' The crossing is used unrounded. Example: corners
                                 ' (0,0),(10,0),(0,10) and Y = 3 give det = 2,000,000 on edge
                                 ' (10,0)-(0,10) and a crossing at x = 7, while the vertical edge
                                 ' gives x = 0.
-                                aaaX(4) = Fix((c * f - d * e) / det * 10) / 10
-                                aaaY(4) = Fix((b * e - a * f) / det * 10) / 10
+                                aaaX(4) = (c * f - d * e) / det
+                                aaaY(4) = (b * e - a * f) / det
                                 ' The crossing is kept only if it lies within the edge's x and y
-                                ' range. Bounds are inclusive when the value rises along the edge
-                                ' and strict when it falls.
+                                ' range. A crossing at the edge's end point counts and one at its
+                                ' start point does not, so a shared corner is counted once.
                                 If aaaX(zz) = aaaX(zz + 1) Then
-                                    If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) <= aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
+                                    If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) < aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
                                         GoTo kaiuchi03
-                                    ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) > aaaY(zz + 1) Then
+                                    ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) >= aaaY(zz + 1) Then
                                         GoTo kaiuchi03
                                     End If
                                     GoTo kaiuchi08
                                 ElseIf aaaX(zz) <= aaaX(zz + 1) And aaaX(zz) <= aaaX(4) And aaaX(4) <= aaaX(zz + 1) Then
-                                    If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) <= aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
+                                    If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) < aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
                                         GoTo kaiuchi03
-                                    ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) > aaaY(zz + 1) Then
+                                    ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) >= aaaY(zz + 1) Then
                                         GoTo kaiuchi03
                                     End If
                                     GoTo kaiuchi08
                                 Else
-                                    If aaaX(zz) > aaaX(zz + 1) And aaaX(zz) > aaaX(4) And aaaX(4) > aaaX(zz + 1) Then
-                                        If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) <= aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
-                                        ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) > aaaY(zz + 1) Then
+                                    If aaaX(zz) > aaaX(zz + 1) And aaaX(zz) >= aaaX(4) And aaaX(4) >= aaaX(zz + 1) Then
+                                        If aaaY(zz) <= aaaY(zz + 1) And aaaY(zz) < aaaY(4) And aaaY(4) <= aaaY(zz + 1) Then
+                                        ElseIf aaaY(zz) > aaaY(zz + 1) And aaaY(zz) > aaaY(4) And aaaY(4) >= aaaY(zz + 1) Then
                                         Else
                                             GoTo kaiuchi08
                                         End If

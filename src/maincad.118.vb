@@ -137,36 +137,35 @@ Partial Public Class maincad
                             End If
 
                             ' 交点座標を求める
-                            aaaX(4) = Fix((w_vectorB * w_vectorF - w_vectorE * w_vectorC) / w_ret * 10) / 10
-                            aaaY(4) = Fix((w_vectorD * w_vectorC - w_vectorA * w_vectorF) / w_ret * 10) / 10
+                            aaaX(4) = (w_vectorB * w_vectorF - w_vectorE * w_vectorC) / w_ret
+                            aaaY(4) = (w_vectorD * w_vectorC - w_vectorA * w_vectorF) / w_ret
 
                             ' === 交点が線分内にあるか判定する ===
                             If (aaaX(ci2) = aaaX(ci2 + 1)) Then
-                                ' A rising edge accepts a crossing on either end point, but a
-                                ' falling edge accepts only one strictly between them. A crossing
-                                ' at a shared corner can therefore be recorded by one edge or by
-                                ' both.
-                                If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) <= aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
+                                ' A crossing at an edge's end point counts and one at its start
+                                ' point does not, so a shared corner is recorded once, by the edge
+                                ' that ends there.
+                                If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) < aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
                                     ' === 線分内にある時
                                     GoTo KousaJikanNai_Point_Henko
-                                ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) > aaaY(ci2 + 1))) Then
+                                ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) >= aaaY(ci2 + 1))) Then
                                     ' === 線分内にある時
                                     GoTo KousaJikanNai_Point_Henko
                                 End If
                             Else
                                 If ((aaaX(ci2) <= aaaX(ci2 + 1)) And (aaaX(ci2) <= aaaX(4)) And (aaaX(4) <= aaaX(ci2 + 1))) Then
-                                    If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) <= aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
+                                    If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) < aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
                                         ' === 線分内にある時
                                         GoTo KousaJikanNai_Point_Henko
-                                    ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) > aaaY(ci2 + 1))) Then
+                                    ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) >= aaaY(ci2 + 1))) Then
                                         ' === 線分内にある時
                                         GoTo KousaJikanNai_Point_Henko
                                     End If
-                                ElseIf ((aaaX(ci2) > aaaX(ci2 + 1)) And (aaaX(ci2) > aaaX(4)) And (aaaX(4) > aaaX(ci2 + 1))) Then
-                                    If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) <= aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
+                                ElseIf ((aaaX(ci2) > aaaX(ci2 + 1)) And (aaaX(ci2) >= aaaX(4)) And (aaaX(4) >= aaaX(ci2 + 1))) Then
+                                    If ((aaaY(ci2) <= aaaY(ci2 + 1)) And (aaaY(ci2) < aaaY(4)) And (aaaY(4) <= aaaY(ci2 + 1))) Then
                                         ' === 線分内にある時
                                         GoTo KousaJikanNai_Point_Henko
-                                    ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) > aaaY(ci2 + 1))) Then
+                                    ElseIf ((aaaY(ci2) > aaaY(ci2 + 1)) And (aaaY(ci2) > aaaY(4)) And (aaaY(4) >= aaaY(ci2 + 1))) Then
                                         ' === 線分内にある時
                                         GoTo KousaJikanNai_Point_Henko
                                     End If

@@ -36,6 +36,8 @@ Partial Public Class maincad
         ' there are no axes.
         TorisinHenNasiChk = False
         If SinCount = 0 Then
+            fText.Dispose()
+            Drawstring_Format.Dispose()
             Exit Sub
         End If
 
@@ -138,6 +140,8 @@ Partial Public Class maincad
                 End If
             End If
         Next ban
+        fText.Dispose()
+        Drawstring_Format.Dispose()
 
         ' A label hit wins, and the axis lines are not tested.
         If TorisinHenNasiChk = True Then
@@ -366,6 +370,8 @@ Partial Public Class maincad
         Label筋かい数２.Width = 68
         Label筋かい数３.Width = 68
         Label筋かい数４.Width = 68
+        Label筋かい数３.Visible = True
+        Label筋かい数４.Visible = True
         GroupBox54.Visible = True
     End Sub
 
@@ -409,8 +415,6 @@ Partial Public Class maincad
         Label筋かい数２.Width = 68
         Label筋かい数３.Width = 68
         Label筋かい数４.Width = 68
-        ' Labels 3 and 4 are made visible here only; KabeSiyo1 leaves their visibility as it finds
-        ' it.
         Label筋かい数３.Visible = True
         Label筋かい数４.Visible = True
         GroupBox54.Visible = True

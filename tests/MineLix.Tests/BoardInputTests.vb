@@ -349,6 +349,91 @@ Public Class BoardInputTests
         Return m
     End Function
 
+    ' 数値入力: 再表示 and a key the board ignores (Enter) leave the entered floor's outline points
+    ' where they were; the right button and 終了 end the input.
+    <Fact>
+    Public Sub NumericOutlineKeepsItsPointsOverRedisplayAndKeys()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton数値入力.Checked = True
+        My.Forms.zokuseihensyu.TextＸ方向長.Text = "3640" : My.Forms.zokuseihensyu.TextＹ方向長.Text = "2730"
+        My.Forms.zokuseihensyu.Button設定.PerformClick()
+        Dim p = ptSakuzu.Take(4).ToArray()
+        m.ToolStrip再表示.PerformClick()
+        Events.Raise(m.main_bord, "KeyDown", New KeyEventArgs(Keys.Enter))
+        Assert.Equal(p, ptSakuzu.Take(4).ToArray())
+        Board.Click(m, 910, 910, MouseButtons.Right) : My.Forms.zokuseihensyu.Button終了.PerformClick()
+    End Sub
+
+    ' 三角床 drawn inside a larger one, its centre level with the larger one's middle corner, is an
+    ' overlap: the new triangle is discarded.
+    <Fact>
+    Public Sub TriangleInsideATriangleIsAnOverlap()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton三角床.Checked = True
+        Board.Click(m, 0, 7280) : Board.Click(m, 5460, 3640) : Board.Click(m, 7280, 0)
+        Board.Click(m, 5005, 3185) : Board.Click(m, 5005, 3640) : Board.Click(m, 4095, 4095)
+        Assert.Equal(3, LineCount)
+    End Sub
+
+    ' 数値入力 with 回転: a small turned floor placed inside the one turned floor already drawn is an
+    ' overlap: the new floor is discarded.
+    <Fact>
+    Public Sub TurnedFloorInsideTheOtherIsAnOverlap()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton数値入力.Checked = True
+        Dim z As zokuseihensyu = My.Forms.zokuseihensyu
+        For Each size In {"3640", "910"}
+            z.Check回転.Checked = True : z.Text回転角度.Text = "30"
+            z.TextＸ方向長.Text = size : z.TextＹ方向長.Text = size
+            z.Button設定.PerformClick()
+            Board.Click(m, 0, 0)
+            If size = "3640" Then Board.Click(m, 0, 0, MouseButtons.Right)
+        Next
+        Assert.Equal(4, LineCount)
+    End Sub
+
+    ' 壁仕様複写 of slots ⑩ to ⑳ onto 36: the copy fills 36 to 40 and stops at the last slot.
+    <Fact>
+    Public Sub WallSpecRangeCopyStopsAtTheLastSlot()
+        Dim m = Plan(1, "RadioButton壁入力")
+        For i = 0 To 39 : KabeYoso(i, 0) = "外壁" & i : Next
+        Events.Raise(m.Button仕様複写, "Click", EventArgs.Empty)
+        m.Label壁複元初.Text = "10" : m.Label壁複元後.Text = "20" : m.Label231.Text = "36"
+        Events.Raise(m.Button壁番号複写, "Click", EventArgs.Empty)
+        Assert.Equal({"外壁9", "外壁13"}, {KabeYoso(35, 0), KabeYoso(39, 0)})
+    End Sub
+
+    ' 壁要素編集 of an element file that is there but empty opens the editor with no lines.
+    <Fact>
+    Public Sub EmptyElementFileOpensAnEmptyEditor()
+        Dim m = Plan(1, "RadioButton壁入力")
+        KihonFolder = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())
+        IO.Directory.CreateDirectory(KihonFolder)
+        TaiShindan = 1 : TaiShindanKOHO = 1
+        FileOpen(9, KihonFolder & "\新外壁要素在来２.txt", OpenMode.Output) : FileClose(9)
+        Events.Raise(m.Button壁仕設新１１, "Click", EventArgs.Empty)
+        Assert.True(m.Panel部屋名編集.Visible)
+    End Sub
+
+    ' 戻る after 補助線延長 whose stored drawing was cut off (the main window asks before it closes)
+    ' closes that file again: the next 補助線延長 stores under the same file number.
+    <Fact>
+    Public Sub UndoOfACutOffAuxiliaryEditClosesTheFile()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton補助線.Checked = True
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        m.補助線延長ToolStripMenuItem.PerformClick()
+        Board.Click(m, 1365, 0) : Board.Click(m, 2275, 0)
+        Dim n = Events.Field(m, "fileNO")
+        IO.File.WriteAllBytes(IO.Path.GetTempPath() & "TCadDataUndo1.DAT", {8, 0, 3})
+        Dialogs.Refusing = "終了します"
+        m.戻るToolStripMenuItem.PerformClick()
+        Dialogs.Refusing = Nothing
+        Board.Click(m, 1365, 0) : Board.Click(m, 2730, 0)
+        Board.Click(m, 0, 0, MouseButtons.Right)
+        Assert.Equal(n, Events.Field(m, "fileNO"))
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).

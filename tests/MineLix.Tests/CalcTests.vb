@@ -316,4 +316,70 @@ Public Class CalcTests
         My.Forms.SetugoKekka.Close()
         Assert.Equal("0 0.65 1.6", CStr(SetugoKekka1(5, 2)) & " " & CStr(SetugoKekka1(5, 3)) & " " & CStr(SetugoKekka1(5, 4)))
     End Sub
+
+    ' 計算結果で２階を見てから１階に戻す（偏心充足に開口考慮、柱負担 1.00）：偏心充足の表は７列のままで、
+    ' 壁耐力は柱負担を一度だけ引いた 7.28−1.00＝6.28
+    <Fact>
+    Public Sub 階を切り替えても列が増えず柱負担を一度だけ引く()
+        Dialogs.Answering()
+        Dim f = Plan(2)
+        f.Show() : Application.DoEvents()
+        Plan(2) : Kaisu = 1 : PTypeChk = 1
+        Tool(f.ToolStrip１階, "Click", EventArgs.Empty)
+        f.Check偏心充足計算.Checked = True
+        HozonCHK = False : stuvwxy = False : stuuwxy = False : stuvvxy = False : stuvxxy = False : sttvwxy = False : stuwwxy = False
+        Tool(f.ToolStrip計算結果, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Dim k = My.Forms.keisan_kekka
+        SumHasiraRyoXK(1) = 1
+        k.Radio２階.Checked = True : k.Radio１階.Checked = True
+        Assert.Equal(7, k.ListView8.Columns.Count)
+        Assert.Equal("6.28", k.ListView8.Items(2).SubItems(1).Text)
+        k.Close()
+    End Sub
+
+    ' Ｘ方向軸組（Ｙ0 通り）：２階の壁 (0,0)-(1820,30) は終点が作図誤差の外。１階・３階と同じく、両端が通りに載る壁として記録しない
+    <Fact>
+    Public Sub 軸組図は２階の壁も作図誤差で通りを判定する()
+        Dim f = Jiku()
+        For i = 1 To LineCount
+            If CadData(i, 0) = 4 And CadData(i, 8) = 2 And CadData(i, 3) = 1820 And CadData(i, 4) = 0 Then CadData(i, 4) = 30
+        Next
+        Tool(f.ToolStripＸ方向軸組, "Click", EventArgs.Empty)
+        Dim d As Object(,) = Events.Field(f, "ItijiData")
+        Assert.DoesNotContain(3350.0, Enumerable.Range(1, Events.Field(f, "ItijiDataCount")).Select(Function(r) CDbl(d(r, 2))))
+    End Sub
+
+    ' 斜め軸組で２階の柱位置が一つだけ：１階だけの表になり、Ｂの行も「B2」でなく「B1」と示す
+    <Fact>
+    Public Sub 斜め軸組の１階だけの表はＢの行もB1()
+        Dim f = Jiku()
+        Tool(f.ToolStrip斜め軸組, "Click", EventArgs.Empty)
+        Dim b As Bitmap = f.ShigutiSubBord.Image, s As New Bitmap(30, 14)
+        Using g = Graphics.FromImage(s), ft As New Font("ＭＳ ゴシック", 9, FontStyle.Regular)
+            g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAliasGridFit
+            g.DrawString("B1", ft, Brushes.Black, 0, 0)
+        End Using
+        Assert.Contains(Enumerable.Range(0, b.Height - 14), Function(y) Enumerable.Range(0, 30 * 14).All(Function(k) b.GetPixel(17 + k Mod 30, y + k \ 30) = s.GetPixel(k Mod 30, k \ 30)))
+    End Sub
+
+    ' 直下率：右から左へ描いた２階の壁 x 3640～0 の下に１階の壁 x 0～1820 が有り、その長さが直下に有る：Ｘ方向 0.50
+    <Fact>
+    Public Sub 逆向きに描いた上の壁の直下率()
+        Array.Clear(CadData, 0, CadData.Length)
+        Dim n = 0
+        Kabe(n, 2, 3640, 0, 0, 0) : Kabe(n, 1, 0, 0, 1820, 0) : LineCount = n : Kaidate = 1
+        GetType(maincad).GetMethod("TyokkaRitu", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(My.Forms.maincad, Nothing)
+        Assert.Equal(0.5, CDbl(TyokaKabeRituX(1)))
+    End Sub
+
+    ' 二階建てから三階建てへ：２階の形状割増は欄の 1.00 と同じく 1 に戻り、前の値で計算しない
+    <Fact>
+    Public Sub 三階建てにすると２階の形状割増が１に戻る()
+        Dim f = Plan(2)
+        f.Radio２階建.Checked = True
+        DfTanpenWarimasi(2) = 1.3
+        f.Radio３階建.Checked = True
+        Assert.Equal("1.00", f.Text形状割増２階.Text)
+        Assert.Equal(1.0, CDbl(DfTanpenWarimasi(2)))
+    End Sub
 End Class

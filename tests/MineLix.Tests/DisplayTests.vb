@@ -107,4 +107,27 @@ Public Class DisplayTests
             Return Convert.ToBase64String(ms.ToArray())
         End Using
     End Function
+
+    ' Ｘ方向軸組の目盛の数字：中心が右の白枠（枠の外）にくる数字は、負の数字と同じく描かない
+    <Fact>
+    Public Sub 軸組図の目盛の数字は枠の外に出ない()
+        Dim f = CalcTests.Jiku()
+        CalcTests.Tool(f.ToolStripＸ方向軸組, "Click", EventArgs.Empty)
+        Dim w = f.sub_bord.Width, ws = Int(w / scaleFactor)
+        GentenX = (ws / 2 - Int(2 * Val(GRID)) - 25 / scaleFactor) / ws
+        GetType(maincad).GetMethod("GamenSaiHyoji2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+        GentenX = 0
+        Dim b As Bitmap = f.sub_bord.Image
+        Assert.DoesNotContain(Enumerable.Range(0, 25 * b.Height), Function(k) b.GetPixel(w - 25 + k Mod 25, k \ 25).R < 160 And b.GetPixel(w - 25 + k Mod 25, k \ 25).A = 255)
+    End Sub
+
+    ' 筋かい内法補正's legend hides rows 3 and 4; 標準壁表示 then shows the 1st floor's brace counts in them.
+    <Fact>
+    Public Sub BraceCountRowsComeBackAfterTheHeightLegend()
+        Dim f = BoardInputTests.Plan(1, "RadioButton壁入力")
+        f.筋かい内法補正ToolStripMenuItem.PerformClick()
+        f.標準壁表示ToolStripMenuItem.PerformClick()
+        f.Panel筋かい表.Visible = True
+        Assert.True(f.Label筋かい数３.Visible And f.Label筋かい数４.Visible)
+    End Sub
 End Class

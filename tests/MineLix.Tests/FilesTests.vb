@@ -311,4 +311,102 @@ Public Class FilesTests
         GetType(ToolStripItem).GetMethod("On" & name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(i, {e})
     End Sub
 
+    ' 上書き保存 writes the file's header as 名前を付けて保存 does, so what the reader takes only from a
+    ' current file (here the floors' stiffness reduction) comes back when the plan is opened again.
+    <Fact>
+    Public Sub OverwriteKeepsTheHeaderOfTheFile()
+        Dim m = Floor1()
+        Clean("over.ta5n", "over.$a5n")
+        SetugoKekkaKeisanCHK = True
+        SyokiGoseiTeigen(0, 2) = 0.55
+        Registered(Sub()
+                       Save(m.名前を付けて保存ToolStripMenuItem, "over.ta5n")
+                       m.上書き保存ToolStripMenuItem.PerformClick()
+                   End Sub)
+        Open(m, Work & "over.ta5n")
+        Assert.Equal(0.55, CDbl(SyokiGoseiTeigen(0, 2)), 3)
+    End Sub
+
+    ' 開く of a plan another PC holds: declined, the floor view keeps its menus; opened read-only, the
+    ' lock this PC held on the plan open before is given up.
+    <Fact>
+    Public Sub OpenOfAPlanHeldElsewhereGivesUpTheOwnLock()
+        Dim m = Main()
+        Dim f = Sample("plan.ta5n")
+        Open(m, f)
+        File.Copy(f, Work & "held.ta5n", True)
+        File.WriteAllLines(Work & "held.$a5n", {"OTHERPC", "d", "t"})
+        m.ToolStrip１階.PerformClick()
+        Dialogs.Refusing = "読込専用"
+        Open(m, Work & "held.ta5n")
+        Dialogs.Refusing = Nothing
+        Assert.True(m.編集ToolStripMenuItem.Enabled)
+        Open(m, Work & "held.ta5n")
+        File.Delete(Work & "held.$a5n")
+        Assert.False(File.Exists(Work & "plan.$a5n"))
+    End Sub
+
+    ' 新規ＤＸＦ読込 of a file too deep in folders is refused with the menus all given back.
+    <Fact>
+    Public Sub DxfImportTooDeepGivesTheMenusBack()
+        Dim m = Floor1()
+        Dim deep = Work & "a/b/c/d/e/f/g/h/i/"
+        Directory.CreateDirectory(deep)
+        File.Copy(Data & "plan.dxf", deep & "plan.dxf", True)
+        Dialogs.Files.Enqueue(deep & "plan.dxf")
+        m.原点左下ToolStripMenuItem.PerformClick()
+        Assert.Contains("フォルダの階層が深すぎて、読込できません。", Dialogs.Messages)
+        Assert.True(m.編集ToolStripMenuItem.Enabled And m.表示ToolStripMenuItem.Enabled)
+    End Sub
+
+    ' 平面図ＤＸＦ出力 of a floor without floor edges (made auxiliary lines here) writes the same file
+    ' each time: the walls do not move on between exports.
+    <Fact>
+    Public Sub DxfOutputWithoutOutlineStaysInPlace()
+        Dim m = Floor1()
+        For i = 1 To 4 : CadData(i, 0) = 1 : Next
+        Clean("same1.dxf", "same2.dxf")
+        Registered(Sub()
+                       Save(m.ＤＸＦ出力当階ToolStripMenuItem, "same1.dxf")
+                       Save(m.ＤＸＦ出力当階ToolStripMenuItem, "same2.dxf")
+                   End Sub)
+        Assert.Equal(File.ReadAllText(Work & "same1.dxf"), File.ReadAllText(Work & "same2.dxf"))
+    End Sub
+
+    ' A 読込履歴 entry of a format that can't be read (a saved .ta5w): the unsaved data is asked about
+    ' once, the entry is refused and the menus come back.
+    <Fact>
+    Public Sub HistoryEntryOfAnotherFormatLeavesTheMenusOn()
+        Dim m = Main()
+        Clean("out.ta5w")
+        File.WriteAllText(Work & "out.ta5w", "")
+        KOJIFOLDA(0) = Work & "out.ta5w"
+        HozonCHK = True
+        Item(m.読込履歴01ToolStripMenuItem, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        HozonCHK = False
+        Assert.Equal(1, Dialogs.Messages.Where(Function(s) s.StartsWith("保存されていないＤＡＴＡ")).Count())
+        Assert.True(m.ファイルToolStripMenuItem.Enabled And m.main_bord.Enabled)
+    End Sub
+
+    ' 保存ＤＡＴＡ読込 of a cut-off WorkBack.Datn closes the file (a second try takes the same file
+    ' number) and starts the autosave again.
+    <Fact>
+    Public Sub BrokenBackDataIsClosedAndAutosaveRuns()
+        Dim m = Main()
+        File.WriteAllBytes(KihonFolder & "\WorkBack.Datn", {8, 0, 3})
+        Dim jido = JidoHozonChk, timer = m.Timer2.Enabled, n As New List(Of Object)
+        JidoHozonChk = True
+        Try
+            For k = 1 To 2
+                Assert.ThrowsAny(Of Exception)(Sub() m.保存ＤＡＴＡ読込ToolStripMenuItem.PerformClick())
+                n.Add(Events.Field(m, "fileNO"))
+            Next
+            Assert.True(m.Timer2.Enabled)
+        Finally
+            JidoHozonChk = jido : m.Timer2.Enabled = timer
+            File.Delete(KihonFolder & "\WorkBack.Datn")
+        End Try
+        Assert.Equal(n(0), n(1))
+    End Sub
+
 End Class

@@ -116,4 +116,25 @@ Public Class FormsTests
         Return m
     End Function
 
+    ' 胴縁計算: a value cleared after a calculation takes its results and transfer buttons away.
+    <Fact>
+    Public Sub FurringCalculationDropsClearedResults()
+        Dim m As maincad = My.Forms.maincad
+        m.Text壁仕変１１.Text = "1" : m.Text壁仕変１３.Text = "1000"
+        Events.Raise(m.Button胴縁計算, "Click", EventArgs.Empty)
+        Assert.Equal("1.00", m.Label修耐1.Text)
+        m.Text壁仕変１１.Text = ""
+        Events.Raise(m.Button胴縁計算, "Click", EventArgs.Empty)
+        Assert.Equal("", m.Label修耐1.Text)
+        Assert.False(m.Button75転記1.Enabled)
+    End Sub
+
+    ' 制震壁付: unchecked and checked again, the damper's wall type can be chosen again.
+    <Fact>
+    Public Sub WallDamperTypeIsOfferedAgain()
+        Dim m = Tool(Function(c) c.RadioButton床入力)
+        m.Check制震壁付.Checked = True : m.Check制震壁付.Checked = False : m.Check制震壁付.Checked = True
+        Assert.True(m.Combo制震壁付.Enabled)
+    End Sub
+
 End Class
