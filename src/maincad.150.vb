@@ -163,12 +163,7 @@ Partial Public Class maincad
                         If vbAns = DialogResult.Yes Then
                             vbAns = MessageBox.Show("選択したファイルを、強制的に読み込みますか？", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
                             If vbAns = DialogResult.Yes Then
-                                If HAYAIMONOGATI = True And KanriPCname <> YomikomiFileName Then
-                                    If Dir(KanriPCname, vbHidden) <> "" Then
-                                        SetAttr(KanriPCname, vbNormal)
-                                        File.Delete(KanriPCname)
-                                    End If
-                                End If
+                                Call 前回ロック解除()
                                 HAYAIMONOGATI = True
                                 KanriPCname = YomikomiFileName
                             Else
@@ -187,12 +182,7 @@ Partial Public Class maincad
                         ' other PC's lock is therefore never deleted here, because deletion runs
                         ' only when HAYAIMONOGATI is True.
                         If vbAns = DialogResult.Yes Then
-                            If HAYAIMONOGATI = True And KanriPCname <> YomikomiFileName Then
-                                If Dir(KanriPCname, vbHidden) <> "" Then
-                                    SetAttr(KanriPCname, vbNormal)
-                                    File.Delete(KanriPCname)
-                                End If
-                            End If
+                            Call 前回ロック解除()
                             HAYAIMONOGATI = False
                             KanriPCname = YomikomiFileName
                         Else
