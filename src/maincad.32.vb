@@ -427,6 +427,9 @@ Partial Public Class maincad
 
         ' Y軸（垂直方向）を元に戻す
         g.ScaleTransform(1, -1)
+        myPen.Dispose()
+        f.Dispose()
+        sf.Dispose()
 
         ' SetugoKekkaHyoji is set before SankozuSansyo opens.
         SetugoKekkaHyoji = 2
