@@ -2056,7 +2056,7 @@ Exit10:
                     Label３階申請床.Text = Format(TyokuSinseiMenseki(3), "0.00")
 
                     LabelＤＦ３階床面積.Text = Format(SumYukaMensekiB(3), "0.0000")
-                    LabelＤＦ３階小屋裏.Text = Format(SumKoyauraMenseki(3), "0.0000")
+                    LabelＤＦ３階小屋裏.Text = Format(SumKoyauraMenseki(3) + SumKoyauraSakujoMenseki(3), "0.0000")
                     LabelＤＦ３階吹抜.Text = Format(SumHukiMenseki(3), "0.0000")
                     LabelＤＦ３階考無床.Text = Format(SumKoryoMenseki(3), "0.0000")
                     LabelＤＦ３階申請床.Text = Format(SumSinseiMenseki(3), "0.0000")
