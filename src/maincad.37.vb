@@ -229,10 +229,10 @@ Partial Public Class maincad
             If YukamensekiKoryoChk = True Then
                 TyokuSinseiMenseki(3) = Val(Numeric３階床面積.Value) - Val(Numeric３階考無床.Value) - Val(Numeric３階小屋裏.Value) - Val(Numeric３階吹抜.Value)
             Else
-                ' Without the flag, storey 3 still subtracts the excluded floor area but not the
-                ' attic. This is the reverse of storeys 1 and 2, where the flag only controls the
+                ' Without the flag, storey 3 subtracts the attic but not the excluded floor
+                ' area. This is the same as storeys 1 and 2, where the flag only controls the
                 ' excluded and replacement terms.
-                TyokuSinseiMenseki(3) = Val(Numeric３階床面積.Value) - Val(Numeric３階考無床.Value) - Val(Numeric３階吹抜.Value)
+                TyokuSinseiMenseki(3) = Val(Numeric３階床面積.Value) - Val(Numeric３階小屋裏.Value) - Val(Numeric３階吹抜.Value)
             End If
             Label３階申請床.Text = Format(TyokuSinseiMenseki(3), "0.00")
         End If

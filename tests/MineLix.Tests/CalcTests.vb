@@ -382,4 +382,16 @@ Public Class CalcTests
         Assert.Equal("1.00", f.Text形状割増２階.Text)
         Assert.Equal(1.0, CDbl(DfTanpenWarimasi(2)))
     End Sub
+
+    ' ３階の申請床（床面積考慮なし）：１・２階と同じく小屋裏を引き、考慮しない床は引かない。30−2−3＝25.00
+    <Fact>
+    Public Sub 三階の申請床は小屋裏を引く()
+        Dim f = Plan(2)
+        Kaidate = 2 : UtiwakeYukaSiyoChk = True
+        For Each c In {f.Numeric３階床面積, f.Numeric３階考無床, f.Numeric３階吹抜, f.Numeric３階小屋裏} : c.Minimum = 0 : c.Maximum = 1000 : Next
+        f.Numeric３階床面積.Value = 30 : f.Numeric３階考無床.Value = 4 : f.Numeric３階吹抜.Value = 3
+        UtiwakeYukaSiyoChk = False
+        f.Numeric３階小屋裏.Value = 2
+        Assert.Equal("25.00", f.Label３階申請床.Text)
+    End Sub
 End Class
