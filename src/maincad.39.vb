@@ -75,6 +75,9 @@ Partial Public Class maincad
 ' A candidate replaces the current best only when it is strictly closer. On equal distances the
 ' endpoint found first wins.
 endfor:
+            ' With 一般バックデータ表示 the drawn lines are searched next, around the same click, and the
+            ' nearest of all candidates is taken there.
+            If 一般バックデータ表示ToolStripMenuItem.Checked = True Then GoTo p_loop
             For I = 1 To TensCount
                 If I = 1 Then
                     WX = Ten(I, 0)
@@ -91,17 +94,9 @@ endfor:
             ' Nothing in this routine clears TanTenChk, so a True value left from an earlier call
             ' survives a miss.
             TanTenChk = True
-            If 一般バックデータ表示ToolStripMenuItem.Checked = True Then
-                ' TensCount and Ten are not reset before the drawn-line stage. WX, WY now hold the
-                ' snapped background point, so the next windows are centred there. The background
-                ' candidates are compared again, with their stored distances measured from the
-                ' original click.
-                GoTo p_loop
-            Else
-                ' Without 一般バックデータ表示, a background hit ends the search, and drawn and temporary
-                ' lines are skipped.
-                Exit Sub
-            End If
+            ' Without 一般バックデータ表示, a background hit ends the search, and drawn and temporary
+            ' lines are skipped.
+            Exit Sub
         ElseIf Kaisu = 2 Then
             If DxfData2count > 0 Then
                 For I = 1 To DxfData2count
@@ -156,6 +151,7 @@ endfor:
                 End If
             End If
 endfor2:
+            If 一般バックデータ表示ToolStripMenuItem.Checked = True Then GoTo p_loop
             For I = 1 To TensCount
                 If I = 1 Then
                     WX = Ten(I, 0)
@@ -170,11 +166,7 @@ endfor2:
                 End If
             Next I
             TanTenChk = True
-            If 一般バックデータ表示ToolStripMenuItem.Checked = True Then
-                GoTo p_loop
-            Else
-                Exit Sub
-            End If
+            Exit Sub
         ElseIf Kaisu = 3 Then
             If DxfData3count > 0 Then
                 For I = 1 To DxfData3count
@@ -215,6 +207,7 @@ endfor2:
                 End If
             End If
 endfor3:
+            If 一般バックデータ表示ToolStripMenuItem.Checked = True Then GoTo p_loop
             For I = 1 To TensCount
                 If I = 1 Then
                     WX = Ten(I, 0)
@@ -229,11 +222,7 @@ endfor3:
                 End If
             Next I
             TanTenChk = True
-            If 一般バックデータ表示ToolStripMenuItem.Checked = True Then
-                GoTo p_loop
-            Else
-                Exit Sub
-            End If
+            Exit Sub
         Else
             ' A Kaisu other than 1, 2 or 3 beeps without searching drawn or temporary lines.
             GoTo m_loop
@@ -249,9 +238,8 @@ p_loop2:
         End If
 
 p_loop:
-        ' With no drawn lines the routine returns here. Temporary lines are then not searched and
-        ' no beep sounds.
-        If LineCount = 0 Then Exit Sub
+        ' With no drawn lines the search goes straight to the temporary lines.
+        If LineCount = 0 Then GoTo endTB
 
         For I = 1 To LineCount
             ' Lines of type 1 are skipped in every mode while 補助線表示 is unchecked.

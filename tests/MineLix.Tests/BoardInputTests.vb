@@ -434,6 +434,21 @@ Public Class BoardInputTests
         Assert.Equal(n, Events.Field(m, "fileNO"))
     End Sub
 
+    ' 端点 with 一般バックデータ表示: of a background end 60 mm right of the click and a drawn end 10 mm
+    ' left of it, the drawn end is taken.
+    <Fact>
+    Public Sub EndSnapTakesTheNearerOfBackgroundAndDrawnEnds()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.一般バックデータ表示ToolStripMenuItem.Checked = True
+        Gosa = 100 : DxfData1count = 1 : LineCount = 1
+        For c = 1 To 4 : DxfData1(1, c) = {60, 0, 60, 1820}(c - 1) : Next
+        For c = 0 To 8 : CadData(1, c) = {2, -10, 0, -10, 1820, 0, 0, 0, 1}(c) : Next
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(maincad).GetField("WX", f).SetValue(m, 0.0) : GetType(maincad).GetField("WY", f).SetValue(m, 0.0)
+        GetType(maincad).GetMethod("TanTen", f).Invoke(m, Nothing)
+        Assert.Equal(-10.0, CDbl(Events.Field(m, "WX")))
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
