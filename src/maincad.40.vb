@@ -104,7 +104,7 @@ errEx:
         End If
         If LineCount > 0 Then
             For KOU = 1 To LineCount
-                For KOBETU = 1 To 8
+                For KOBETU = 0 To 8
                     KouteDatas(KOU, KOBETU) = CadData(KOU, KOBETU)
                 Next
             Next
@@ -113,7 +113,7 @@ errEx:
 
         If ItijiDataCount <> 0 Then
             For KOU = 1 To ItijiDataCount
-                For KOBETU = 1 To 8
+                For KOBETU = 0 To 8
                     KouteDatas(LineCount + KOU, KOBETU) = ItijiData(KOU, KOBETU)
                 Next
             Next
