@@ -214,14 +214,17 @@ Partial Public Class maincad
                 ' Style 1 paints white over the area, while styles 4 and 5 draw on gM instead of
                 ' g.
                 If WorkStyle = 1 Then
+                    drawBrush.Dispose()
                     drawBrush = New System.Drawing.SolidBrush(Color.White)
                     'ｇ画面へ描写
                     g.FillRectangle(drawBrush, wLine1)
 
                 ElseIf WorkStyle = 6 Then
+                    drawBrush.Dispose()
                     drawBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     'ｇ画面へ描写
                     g.FillRectangle(drawBrush, wLine1)
+                    drawPen.Dispose()
                     drawPen = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     g.DrawRectangle(drawPen, wLine1)
 
@@ -230,6 +233,7 @@ Partial Public Class maincad
                         ' is negated to match. The second flip restores the transform, because
                         ' flipping twice is the identity.
                         g.ScaleTransform(1, -1)
+                        drawBrush.Dispose()
                         drawBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         SzS = g.MeasureString(Heyamei, aFont, 3000, sf)
                         ' Centres the label on the box. For example, x from 100 to 300 with a
@@ -242,6 +246,7 @@ Partial Public Class maincad
                         g.ScaleTransform(1, -1)
                     ElseIf WorkSentakuSyile = 6 Then
                         g.ScaleTransform(1, -1)
+                        drawBrush.Dispose()
                         drawBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ' The prefix is stored in the field itself, so it stays there until the
                         ' next search reloads the label.
@@ -254,14 +259,17 @@ Partial Public Class maincad
                     End If
 
                 ElseIf WorkStyle = 4 Or WorkStyle = 5 Then
+                    drawBrush.Dispose()
                     drawBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     'ｇ画面へ描写
                     gM.FillRectangle(drawBrush, wLine1)
+                    drawPen.Dispose()
                     drawPen = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     gM.DrawRectangle(drawPen, wLine1)
 
                     If WorkSentakuSyile = 0 Then
                         gM.ScaleTransform(1, -1)
+                        drawBrush.Dispose()
                         drawBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         SzS = gM.MeasureString(Heyamei, aFont, 3000, sf)
                         StringX = Int((Val(wxx1) + Val(wxx2)) / 2) - System.Math.Round(SzS.Width / 2, 0)
@@ -270,6 +278,7 @@ Partial Public Class maincad
                         gM.ScaleTransform(1, -1)
                     ElseIf WorkSentakuSyile = 6 Then
                         gM.ScaleTransform(1, -1)
+                        drawBrush.Dispose()
                         drawBrush = New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         Heyamei = "h=" & Heyamei
                         SzS = gM.MeasureString(Heyamei, aFont, 3000, sf)
@@ -283,6 +292,9 @@ Partial Public Class maincad
                 ' The first area that holds the point ends the search, and later areas are not
                 ' tested.
                 ItijiDataCount = 4
+                aFont.Dispose()
+                drawBrush.Dispose()
+                drawPen.Dispose()
                 Exit Sub
             End If
         Next
@@ -290,6 +302,9 @@ Partial Public Class maincad
         ' With no hit, both the selection and the buffer count are cleared.
         SentakuKaku4Count = 0
         ItijiDataCount = 0
+        aFont.Dispose()
+        drawBrush.Dispose()
+        drawPen.Dispose()
 
     End Sub
 
