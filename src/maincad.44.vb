@@ -134,13 +134,14 @@ Partial Public Class maincad
 a1:
                                     ' Tx and Ty hold two entries. Once KousaCount reaches 2,
                                     ' control always leaves the K loop, so no third entry is
-                                    ' written.
+                                    ' written. A vertex met by both of its edges counts once.
+                                    If KousaCount = 1 And Tx(0) = aaaX(4) And Ty(0) = aaaY(4) Then GoTo a2
                                     Tx(KousaCount) = aaaX(4)
                                     Ty(KousaCount) = aaaY(4)
                                     KousaCount = KousaCount + 1
                                     If KousaCount = 2 Then
                                         ' WX must lie strictly between the two crossings. When
-                                        ' both crossings are the same vertex, WX cannot lie
+                                        ' both crossings have the same x, WX cannot lie
                                         ' between them, so the triangle is skipped.
                                         If Tx(0) <= Tx(1) And Tx(0) < WX And WX < Tx(1) Then
                                         ElseIf Tx(0) > Tx(1) And Tx(0) > WX And WX > Tx(1) Then

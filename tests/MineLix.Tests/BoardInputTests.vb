@@ -449,6 +449,19 @@ Public Class BoardInputTests
         Assert.Equal(-10.0, CDbl(Events.Field(m, "WX")))
     End Sub
 
+    ' 選択 of a 三角床 level with its middle corner, whose two edges both rise, selects it.
+    <Fact>
+    Public Sub TriangleIsSelectedLevelWithItsMiddleCorner()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton三角床.Checked = True
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 910) : Board.Click(m, 1820, 1820)
+        m.RadioButton選択.Checked = True
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(maincad).GetField("WX", f).SetValue(m, 1365.0) : GetType(maincad).GetField("WY", f).SetValue(m, 910.0)
+        GetType(maincad).GetMethod("YukaSentaku", f).Invoke(m, Nothing)
+        Assert.Equal(New Double() {5}, Board.Row(1, 7))
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
