@@ -12,8 +12,9 @@ Partial Public Class maincad
 
         If scaleFactor > 0.04 Then
             ' Shrinks the font as the scale grows past 0.04. For example, a scale of 0.08 gives
-            ' Fix(250 * 0.04 / 0.08) = 125.
-            scaleYUKA = Fix(scaleYUKA * 0.04 / scaleFactor)
+            ' Fix(250 * 0.04 / 0.08) = 125. Above scale 10 it is held at 1, since the Font
+            ' constructor rejects a size of 0.
+            scaleYUKA = Math.Max(1, Fix(scaleYUKA * 0.04 / scaleFactor))
         End If
         Dim aFont As New Font("ＭＳ ゴシック", scaleYUKA, FontStyle.Regular)
 

@@ -31,9 +31,9 @@ Partial Public Class maincad
         MojiStyle = 250
         ' The label size is 250 units at scaleFactor 0.04 or less and shrinks in inverse
         ' proportion above that. For example, 0.08 gives Fix(10 / 0.08) = 125. Above
-        ' scaleFactor 10 this reaches 0, and the Font constructor rejects a size of 0.
+        ' scaleFactor 10 it is held at 1, since the Font constructor rejects a size of 0.
         If scaleFactor > 0.04 Then
-            MojiStyle = Fix(MojiStyle * 0.04 / scaleFactor)
+            MojiStyle = Math.Max(1, Fix(MojiStyle * 0.04 / scaleFactor))
         End If
 
         Dim fa As New System.Drawing.Font("ＭＳ ゴシック", MojiStyle, System.Drawing.FontStyle.Regular)
@@ -332,8 +332,8 @@ Partial Public Class maincad
                                             If WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6 Then
                                                 ' A selected room is filled in magenta to set it
                                                 ' apart from normal drawing.
-                                                myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
-                                                myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255)))
+                                                myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
+                                                myBrush.Dispose() : myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255)))
                                                 g.FillPolygon(myBrush, pointsAA, System.Drawing.Drawing2D.FillMode.Winding)
                                                 g.DrawPolygon(myPen, pointsAA)
                                                 '--------------------------------------------------------------------------------------
@@ -347,7 +347,7 @@ Partial Public Class maincad
                                                         ' mirrored. Because of the flip, the text y is
                                                         ' negated below.
                                                         g.ScaleTransform(1, -1)
-                                                        myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
+                                                        myBrush.Dispose() : myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                                                         sizes = gM.MeasureString(Situmei, fa, 3000, sf)
                                                         ' The label is centred on the midpoint of diagonal
                                                         ' corners 0 and 2.
@@ -414,8 +414,8 @@ Partial Public Class maincad
                                             }
 
                                             If WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6 Then
-                                                myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
-                                                myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255)))
+                                                myPen.Dispose() : myPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
+                                                myBrush.Dispose() : myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 204, 255)))
                                                 g.FillPolygon(myBrush, pointsAA, System.Drawing.Drawing2D.FillMode.Winding)
                                                 g.DrawPolygon(myPen, pointsAA)
                                             Else
@@ -442,7 +442,7 @@ Partial Public Class maincad
                                             End If
 
                                             g.ScaleTransform(1, -1)
-                                            myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
+                                            myBrush.Dispose() : myBrush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
                                             ' Situmei itself is changed, so it keeps the "h="
                                             ' prefix after this call, as in "h=2.500". The
                                             ' height label is drawn whatever the room-name menu
@@ -484,5 +484,9 @@ JiKaku:
         ItijiDataCount = 0
 
 OutMaxMini3:
+        fa.Dispose()
+        sf.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
     End Sub
 End Class

@@ -462,6 +462,20 @@ Public Class BoardInputTests
         Assert.Equal(New Double() {5}, Board.Row(1, 7))
     End Sub
 
+    ' 選択 of a 四角床 zoomed in past 20 times the standard scale: the floor is selected.
+    <Fact>
+    Public Sub FloorIsSelectedZoomedFarIn()
+        Dim m = Plan(1, "RadioButton床入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 1820)
+        m.RadioButton選択.Checked = True
+        scaleFactor = 20
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(maincad).GetField("WX", f).SetValue(m, 910.0) : GetType(maincad).GetField("WY", f).SetValue(m, 910.0)
+        GetType(maincad).GetMethod("YukaSentaku", f).Invoke(m, Nothing)
+        m.ToolStrip標準.PerformClick()
+        Assert.Equal(1, SentakuKaku4Count)
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
