@@ -85,34 +85,33 @@ Partial Public Class maincad
                         If Abs(c1) < Delta Then
 
                         Else
-                            ' Fix truncates toward zero at 0.1, so 12.37 becomes 12.3 and -12.37
-                            ' becomes -12.3. The range checks below compare these truncated
-                            ' values.
-                            aaaX(30) = Fix((c * g - d * e) / c1 * 10) / 10
-                            aaaY(30) = Fix((b * e - a * g) / c1 * 10) / 10
-                            ' Edges whose Y rises (or X rises) accept the crossing at either end
-                            ' point. Falling edges need it strictly between the ends.
+                            ' The crossing is kept at full precision, and the range checks below
+                            ' compare it with the exact end points.
+                            aaaX(30) = (c * g - d * e) / c1
+                            aaaY(30) = (b * e - a * g) / c1
+                            ' Each edge accepts the crossing from its lower end point up to, but
+                            ' not including, its upper end point, so a vertex is counted once.
                             If aaaX(n) = aaaX(n + 1) Then
-                                If aaaY(n) <= aaaY(n + 1) And aaaY(n) <= aaaY(30) And aaaY(30) <= aaaY(n + 1) Then
+                                If aaaY(n) <= aaaY(n + 1) And aaaY(n) <= WorkPGY And WorkPGY < aaaY(n + 1) Then
                                     GoTo KAZOE1
                                 End If
-                                If aaaY(n) > aaaY(n + 1) And aaaY(n) > aaaY(30) And aaaY(30) > aaaY(n + 1) Then
+                                If aaaY(n) > aaaY(n + 1) And aaaY(n) > WorkPGY And WorkPGY >= aaaY(n + 1) Then
                                     GoTo KAZOE1
                                 End If
                             Else
                                 If aaaX(n) <= aaaX(n + 1) And aaaX(n) <= aaaX(30) And aaaX(30) <= aaaX(n + 1) Then
-                                    If aaaY(n) <= aaaY(n + 1) And aaaY(n) <= aaaY(30) And aaaY(30) <= aaaY(n + 1) Then
+                                    If aaaY(n) <= aaaY(n + 1) And aaaY(n) <= WorkPGY And WorkPGY < aaaY(n + 1) Then
                                         GoTo KAZOE1
                                     End If
-                                    If aaaY(n) > aaaY(n + 1) And aaaY(n) > aaaY(30) And aaaY(30) > aaaY(n + 1) Then
+                                    If aaaY(n) > aaaY(n + 1) And aaaY(n) > WorkPGY And WorkPGY >= aaaY(n + 1) Then
                                         GoTo KAZOE1
                                     End If
                                 Else
-                                    If aaaX(n) > aaaX(n + 1) And aaaX(n) > aaaX(30) And aaaX(30) > aaaX(n + 1) Then
-                                        If aaaY(n) <= aaaY(n + 1) And aaaY(n) <= aaaY(30) And aaaY(30) <= aaaY(n + 1) Then
+                                    If aaaX(n) > aaaX(n + 1) And aaaX(n) >= aaaX(30) And aaaX(30) >= aaaX(n + 1) Then
+                                        If aaaY(n) <= aaaY(n + 1) And aaaY(n) <= WorkPGY And WorkPGY < aaaY(n + 1) Then
                                             GoTo KAZOE1
                                         End If
-                                        If aaaY(n) > aaaY(n + 1) And aaaY(n) > aaaY(30) And aaaY(30) > aaaY(n + 1) Then
+                                        If aaaY(n) > aaaY(n + 1) And aaaY(n) > WorkPGY And WorkPGY >= aaaY(n + 1) Then
                                             GoTo KAZOE1
                                         End If
                                     End If
@@ -177,29 +176,29 @@ HANTEI:
                                 If Abs(c1) < Delta Then
 
                                 Else
-                                    aaaX(30) = Fix((c * g - d * e) / c1 * 10) / 10
-                                    aaaY(30) = Fix((b * e - a * g) / c1 * 10) / 10
+                                    aaaX(30) = (c * g - d * e) / c1
+                                    aaaY(30) = (b * e - a * g) / c1
                                     If aaaX(DGCount) = aaaX(DGCount + 1) Then
-                                        If aaaY(DGCount) <= aaaY(DGCount + 1) And aaaY(DGCount) <= aaaY(30) And aaaY(30) <= aaaY(DGCount + 1) Then
+                                        If aaaY(DGCount) <= aaaY(DGCount + 1) And aaaY(DGCount) <= WorkPGY And WorkPGY < aaaY(DGCount + 1) Then
                                             GoTo KAZOE2
                                         End If
-                                        If aaaY(DGCount) > aaaY(DGCount + 1) And aaaY(DGCount) > aaaY(30) And aaaY(30) > aaaY(DGCount + 1) Then
+                                        If aaaY(DGCount) > aaaY(DGCount + 1) And aaaY(DGCount) > WorkPGY And WorkPGY >= aaaY(DGCount + 1) Then
                                             GoTo KAZOE2
                                         End If
                                     Else
                                         If aaaX(DGCount) <= aaaX(DGCount + 1) And aaaX(DGCount) <= aaaX(30) And aaaX(30) <= aaaX(DGCount + 1) Then
-                                            If aaaY(DGCount) <= aaaY(DGCount + 1) And aaaY(DGCount) <= aaaY(30) And aaaY(30) <= aaaY(DGCount + 1) Then
+                                            If aaaY(DGCount) <= aaaY(DGCount + 1) And aaaY(DGCount) <= WorkPGY And WorkPGY < aaaY(DGCount + 1) Then
                                                 GoTo KAZOE2
                                             End If
-                                            If aaaY(DGCount) > aaaY(DGCount + 1) And aaaY(DGCount) > aaaY(30) And aaaY(30) > aaaY(DGCount + 1) Then
+                                            If aaaY(DGCount) > aaaY(DGCount + 1) And aaaY(DGCount) > WorkPGY And WorkPGY >= aaaY(DGCount + 1) Then
                                                 GoTo KAZOE2
                                             End If
                                         Else
-                                            If aaaX(DGCount) > aaaX(DGCount + 1) And aaaX(DGCount) > aaaX(30) And aaaX(30) > aaaX(DGCount + 1) Then
-                                                If aaaY(DGCount) <= aaaY(DGCount + 1) And aaaY(DGCount) <= aaaY(30) And aaaY(30) <= aaaY(DGCount + 1) Then
+                                            If aaaX(DGCount) > aaaX(DGCount + 1) And aaaX(DGCount) >= aaaX(30) And aaaX(30) >= aaaX(DGCount + 1) Then
+                                                If aaaY(DGCount) <= aaaY(DGCount + 1) And aaaY(DGCount) <= WorkPGY And WorkPGY < aaaY(DGCount + 1) Then
                                                     GoTo KAZOE2
                                                 End If
-                                                If aaaY(DGCount) > aaaY(DGCount + 1) And aaaY(DGCount) > aaaY(30) And aaaY(30) > aaaY(DGCount + 1) Then
+                                                If aaaY(DGCount) > aaaY(DGCount + 1) And aaaY(DGCount) > WorkPGY And WorkPGY >= aaaY(DGCount + 1) Then
                                                     GoTo KAZOE2
                                                 End If
                                             End If

@@ -476,6 +476,19 @@ Public Class BoardInputTests
         Assert.Equal(1, SentakuKaku4Count)
     End Sub
 
+    ' 選択 of a 床剛性 outline level with a corner between two rising edges selects it.
+    <Fact>
+    Public Sub RigidityOutlineIsSelectedLevelWithACorner()
+        Dim m = Plan(1, "RadioButton床剛性")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0) : Board.Click(m, 3640, 1365) : Board.Click(m, 3640, 2730)
+        Board.Click(m, 0, 2730, MouseButtons.Right)
+        m.RadioButton選択.Checked = True
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(maincad).GetField("WX", f).SetValue(m, 910.0) : GetType(maincad).GetField("WY", f).SetValue(m, 1365.0)
+        GetType(maincad).GetMethod("TansenSentaku", f).Invoke(m, Nothing)
+        Assert.Equal(New Double() {5}, Board.Row(5, 7))
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
