@@ -101,7 +101,6 @@ Partial Public Class maincad
                         Exit Sub
                     ElseIf CadData(KabeNumber, 0) = 201 And x1 - SakuzuGosa < CadData(KabeNumber, 26) And CadData(KabeNumber, 26) < x2 + SakuzuGosa And y1 - SakuzuGosa < CadData(KabeNumber, 27) And CadData(KabeNumber, 27) < y2 + SakuzuGosa Then
                         cntY = 2
-                        Exit Sub
                     ElseIf CadData(KabeNumber, 0) = 201 And x1 - SakuzuGosa < CadData(KabeNumber, 28) And CadData(KabeNumber, 28) < x2 + SakuzuGosa And y1 - SakuzuGosa < CadData(KabeNumber, 29) And CadData(KabeNumber, 29) < y2 + SakuzuGosa Then
                         cntY = 3
                     End If
@@ -303,7 +302,9 @@ Partial Public Class maincad
                                         End If
                                         ' The first two valid crossings bound the triangle along
                                         ' the scan line. The start point is inside when its x lies
-                                        ' between them, widened by SakuzuGosa on each side.
+                                        ' between them, widened by SakuzuGosa on each side. A vertex
+                                        ' met by both of its edges counts once.
+                                        If kgo = 2 Or kgo = 1 And sxx(0) = aaaX(4) Then GoTo kkktaitt
                                         sxx(kgo) = aaaX(4)
                                         syy(kgo) = aaaY(4)
                                         kgo = kgo + 1
@@ -473,6 +474,7 @@ shutenChk:
                                     ' As in the start-point pass, the end point is inside when its
                                     ' x lies between the first two crossings, widened by
                                     ' SakuzuGosa.
+                                    If kgo = 2 Or kgo = 1 And sxx(0) = aaaX(4) Then GoTo gtaigtaigtai
                                     sxx(kgo) = aaaX(4)
                                     syy(kgo) = aaaY(4)
                                     kgo = kgo + 1

@@ -489,6 +489,22 @@ Public Class BoardInputTests
         Assert.Equal(New Double() {5}, Board.Row(5, 7))
     End Sub
 
+    ' A 1st-floor wall inside a 2nd-floor triangle, its start level with the triangle's middle
+    ' corner between two rising edges, lies under the upper floor.
+    <Fact>
+    Public Sub WallUnderATriangleLevelWithItsMiddleCorner()
+        Dim m = Plan(1, "RadioButton壁入力")
+        LineCount = 4 : Kaku3Count = 1 : Kaku4Count = 0 : SakuzuGosa = 5 : JokaiChk2 = True
+        For i = 1 To 3
+            For c = 0 To 9 : CadData(i, c) = {5, {0, 1000, 1500}(i - 1), {0, 500, 2000}(i - 1), 0, 0, 0, 0, 0, 2, 1}(c) : Next
+        Next
+        For c = 0 To 9 : CadData(4, c) = {4, 600, 500, 700, 600, 0, 0, 0, 1, 1}(c) : Next
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(maincad).GetField("KabeNumber", f).SetValue(m, 4)
+        GetType(maincad).GetMethod("JokaiEriaSerch", f).Invoke(m, Nothing)
+        Assert.False(JokaiChk2)
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
