@@ -46,6 +46,7 @@ Partial Public Class maincad
         End If
         MojiFont = New Drawing.Font("ＭＳ Ｐゴシック", MojiSize, Drawing.FontStyle.Regular)
         [PROPERTY] = New Drawing.StringFormat
+        Try
 
         CadPen.DashStyle = Drawing.Drawing2D.DashStyle.Solid
 
@@ -154,6 +155,7 @@ Partial Public Class maincad
             If scaleFactor > 0.04 Then
                 MojiSize = Fix(MojiSize * 0.04 / scaleFactor)
             End If
+            MojiFont.Dispose()
             MojiFont = New Drawing.Font("ＭＳ ゴシック", MojiSize, Drawing.FontStyle.Bold)
 
             g.ScaleTransform(1, -1)
@@ -165,6 +167,7 @@ Partial Public Class maincad
             g.DrawString(mojidisp, MojiFont, MojiBrush, xMojiHaba, yMojiHaba)
             g.ScaleTransform(1, -1)
 
+            MojiFont.Dispose()
             MojiFont = New Drawing.Font("ＭＳ ゴシック", MojiSize, Drawing.FontStyle.Regular)
         Else
             ' Column 20 is the value copied into WKaikoHaba below. At zero the element is
@@ -565,6 +568,7 @@ AAA:
                 If scaleFactor > 0.04 Then
                     MojiSize = Fix(MojiSize * 0.04 / scaleFactor)
                 End If
+                MojiFont.Dispose()
                 MojiFont = New Drawing.Font("ＭＳ Ｐゴシック", MojiSize, Drawing.FontStyle.Regular)
 BBB:
                 ' The Y flip here and the one after the label come as a pair. Every path from
@@ -634,9 +638,16 @@ BBB:
                     g.DrawString(mojidisp, MojiFont, MojiBrush, xMojiHaba, yMojiHaba)
                 End If
                 g.ScaleTransform(1, -1)
+                MojiFont.Dispose()
                 MojiFont = New Drawing.Font("ＭＳ ゴシック", MojiSize, Drawing.FontStyle.Regular)
             End If
 BBB1:
         End If
+        Finally
+            CadPen.Dispose()
+            MojiBrush.Dispose()
+            MojiFont.Dispose()
+            [PROPERTY].Dispose()
+        End Try
     End Sub
 End Class
