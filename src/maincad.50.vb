@@ -94,6 +94,8 @@ Partial Public Class maincad
                 Exit For
             End If
         Next
+        bx.Dispose()
+        objPen.Dispose()
 
 
     End Sub
@@ -114,12 +116,15 @@ Partial Public Class maincad
                 tx(1) = Int(Val(CadData(tcnt, 1)))
                 tx(2) = Int(Val(CadData(tcnt, 2)))
                 If TaiShindanKOHO = 2 Then
+                    bx.Dispose()
                     bx = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 255, 0)))
                     g.FillRectangle(bx, tx(1) - 100, tx(2) - 100, 200, 200)
+                    objPen.Dispose()
                     objPen = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
                     objPen.Width = 60
                     g.DrawRectangle(objPen, tx(1) - 100, tx(2) - 100, 200, 200)
                 Else
+                    bx.Dispose()
                     bx = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 153, 153)))
                     g.FillRectangle(bx, tx(1) - 80, tx(2) - 80, 160, 160)
 
@@ -128,10 +133,13 @@ Partial Public Class maincad
                 CadData(tcnt, 7) = 18
                 tx(1) = Int(Val(CadData(tcnt, 1)))
                 tx(2) = Int(Val(CadData(tcnt, 2)))
+                bx.Dispose()
                 bx = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 255)))
                 g.FillEllipse(bx, tx(1) - 100, tx(2) - 100, 200, 200)
             End If
         Next
+        bx.Dispose()
+        objPen.Dispose()
 
 
 
