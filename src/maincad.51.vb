@@ -164,12 +164,12 @@ Partial Public Class maincad
         For I = 1 To LineCount
 
             If Val(CadData(I, 8)) = Kaisu And Val(CadData(I, 0)) = 7 Then
-                ' The cursor is tested against endpoint 1 minus 60 and endpoint 2 plus 60, with
-                ' strict comparisons. For x1=100, x2=400 that is 40 < WX < 460.
-                wxx1 = Val(CadData(I, 1)) - 60
-                wyy1 = Val(CadData(I, 2)) - 60
-                wxx2 = Val(CadData(I, 3)) + 60
-                wyy2 = Val(CadData(I, 4)) + 60
+                ' The cursor is tested against the smaller endpoint minus 60 and the larger endpoint
+                ' plus 60, with strict comparisons. For x1=100, x2=400 that is 40 < WX < 460.
+                wxx1 = Min(Val(CadData(I, 1)), Val(CadData(I, 3))) - 60
+                wyy1 = Min(Val(CadData(I, 2)), Val(CadData(I, 4))) - 60
+                wxx2 = Max(Val(CadData(I, 1)), Val(CadData(I, 3))) + 60
+                wyy2 = Max(Val(CadData(I, 2)), Val(CadData(I, 4))) + 60
 
                 If wxx1 < WX And WX < wxx2 And wyy1 < WY And WY < wyy2 Then
 
@@ -191,10 +191,12 @@ Partial Public Class maincad
                     mg1.Width = Int(Abs(Val(CadData(I, 1)) - Val(CadData(I, 3)))) + 120
                     mg1.Height = Int(Abs(Val(CadData(I, 2)) - Val(CadData(I, 4)))) + 120
 
+                    mySolidBrush.Dispose()
                     mySolidBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
 
                     g.FillRectangle(mySolidBrush, mg1)
 
+                    myPen.Dispose()
                     myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     g.DrawRectangle(myPen, mg1)
 
@@ -213,10 +215,14 @@ Partial Public Class maincad
         Next
         ' If no beam is hit, the earlier selection stays cleared and SentakuZumiChk is left
         ' unchanged.
+        myPen.Dispose()
+        mySolidBrush.Dispose()
         Console.Beep()
         Exit Sub
 
 SentakuOK:
+        myPen.Dispose()
+        mySolidBrush.Dispose()
         属性編集ToolStripMenuItem.Enabled = True
         SentakuZumiChk = True
 

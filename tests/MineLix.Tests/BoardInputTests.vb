@@ -505,6 +505,20 @@ Public Class BoardInputTests
         Assert.False(JokaiChk2)
     End Sub
 
+    ' 選択 of a beam stored from right to left (as a plan file may hold it): the click on its
+    ' middle selects it.
+    <Fact>
+    Public Sub SelectTakesABeamStoredRightToLeft()
+        Dim m = Plan(1, "RadioButton梁入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        CadData(1, 1) = 1820 : CadData(1, 3) = 0
+        m.RadioButton選択.Checked = True
+        Board.Click(m, 910, 0)
+        Assert.Equal(New Double() {7, 1820, 0, 5}, Board.Row(1, 0, 1, 3, 7))
+        Assert.Equal(1, WWorkLine)
+        My.Forms.zokuseihensyu.Button終了.PerformClick()
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
