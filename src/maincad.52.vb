@@ -54,7 +54,7 @@ Partial Public Class maincad
                 End If
             Next c
             CS = 0
-            ItijiData = Nothing
+            Array.Clear(ItijiData, 0, ItijiData.Length)
             ' Compaction: surviving type 3 and 4 rows are copied to ItijiData starting at row 1,
             ' and every source row is zeroed. With 5 rows where rows 2 and 4 were cleared, old
             ' rows 1, 3 and 5 become rows 1, 2 and 3, and NanameSinCount becomes 3.

@@ -519,6 +519,21 @@ Public Class BoardInputTests
         My.Forms.zokuseihensyu.Button終了.PerformClick()
     End Sub
 
+    ' 通り芯 エリア削除: of two slanted grid lines the one inside the dragged area goes, the other
+    ' moves up to the first row.
+    <Fact>
+    Public Sub AxisAreaDeleteKeepsTheOtherSlantedLine()
+        Dim m = Plan(1, "RadioButton通り芯入力")
+        NanameSinCount = 2
+        For i = 1 To 2
+            NanameSinData(i, 0) = 3 : NanameSinData(i, 1) = i * 910 : NanameSinData(i, 2) = 0 : NanameSinData(i, 3) = i * 910 + 910 : NanameSinData(i, 4) = 910
+        Next
+        m.RadioButtonエリア削除.Checked = True
+        Board.Drag(m, 455, -455, 2275, 1365)
+        Assert.Equal(1, NanameSinCount)
+        Assert.Equal(New Double() {3, 1820}, {Val(NanameSinData(1, 0)), Val(NanameSinData(1, 1))})
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).
