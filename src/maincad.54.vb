@@ -268,6 +268,7 @@ pp1:
                             rect.Height = Int(Math.Abs(Val(wyy1) - Val(wyy2)))
                             If 床入力時塗床表示ToolStripMenuItem.Checked() Then
                                 ' The fill colour comes from column 15 of the fourth line only.
+                                hinkakuSolidBrush2.Dispose()
                                 If CadData(j, 15) = 1 Then
                                     hinkakuSolidBrush2 = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                                 ElseIf CadData(j, 15) = 2 Then
@@ -277,6 +278,7 @@ pp1:
                                 End If
                                 g.FillRectangle(hinkakuSolidBrush2, rect)
                             End If
+                            hinkakuPenColor1.Dispose()
                             hinkakuPenColor1 = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                             g.DrawRectangle(hinkakuPenColor1, rect)
 
@@ -302,6 +304,7 @@ pp1:
                                     layoutRect.Y = -SituName(2) - Math.Round(stringSize.Height / 2, 0)
                                     'テキストの書き込み
                                     g.DrawString(Heyamei, SituFont, hinkakuSolidBrush1, layoutRect.X, layoutRect.Y)
+                                    hinkakuSolidBrush1.Dispose()
 
                                     g.ScaleTransform(1.0F, -1.0F)
                                 End If
@@ -315,6 +318,9 @@ pp1:
 PPOO:
             Next
         End If
+        hinkakuPenColor1.Dispose()
+        hinkakuSolidBrush2.Dispose()
+        SituFont.Dispose()
     End Sub
 
     End Class
