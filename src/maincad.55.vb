@@ -44,6 +44,7 @@ Partial Public Class maincad
                         ' A 5 in column 7 marks a special area, drawn in magenta. The brush set
                         ' here also colours the group's label, so the last matching row decides
                         ' the label colour.
+                        myPen.Dispose() : ForeBrush.Dispose()
                         If Val(CadData(ij, 7)) = 5 Then
                             myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                             ForeBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
@@ -126,6 +127,7 @@ Partial Public Class maincad
                     ' Flipping y here keeps the text upright. Because y is mirrored while the text
                     ' is drawn, the centre's y is negated below.
                     g.ScaleTransform(1, -1)
+                    sf.Dispose()
                     FontSize = 500
                     If scaleFactor > 0.04 Then FontSize = Fix(FontSize * 0.04 / scaleFactor)
                     sf = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
@@ -157,6 +159,7 @@ Partial Public Class maincad
                     ' from those rows alone.
                     If Val(CadData(ij, 9)) = i And Val(CadData(ij, 8)) = Kaisu And Val(CadData(ij, 0)) = 13 And Val(CadData(ij, 7)) = 5 Then
 
+                        myPen.Dispose() : ForeBrush.Dispose()
                         myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         ForeBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
 
@@ -221,6 +224,7 @@ Partial Public Class maincad
 
                 If j Then
                     g.ScaleTransform(1, -1)
+                    sf.Dispose()
                     FontSize = 500
                     If scaleFactor > 0.04 Then FontSize = Fix(FontSize * 0.04 / scaleFactor)
                     sf = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
@@ -239,6 +243,7 @@ Partial Public Class maincad
             Next
         End If
 
+        sf.Dispose() : myPen.Dispose() : ForeBrush.Dispose()
     End Sub
 
 End Class
