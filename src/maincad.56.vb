@@ -108,6 +108,7 @@ Partial Public Class maincad
             FontSize = Fix(FontSize * 0.04 / scaleFactor)
         End If
         ItemSizeFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
+        stringFormat1.Dispose()
         stringFormat1 = New StringFormat
         If NanameSinCount > 0 Then
             For I = 1 To NanameSinCount
@@ -133,6 +134,10 @@ Partial Public Class maincad
                 g.ScaleTransform(1, -1)
             Next
         End If
+        ItemSizeFont.Dispose()
+        Syokyo.Dispose()
+        fb.Dispose()
+        stringFormat1.Dispose()
     End Sub
     ''' <summary>
     ''' Decodes four Base64 strings as UTF-8 into the RG fields that hold the settings-key names.
@@ -259,9 +264,11 @@ Partial Public Class maincad
                             ' is shown as "h=12.500".
                             Heyamei = Format(Val(CadData(I, 5)), "0.000")
                             If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
+                                fb.Dispose()
                                 fb = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                                 g.FillRectangle(fb, recRect)
                             Else
+                                Syokyo.Dispose()
                                 Syokyo = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                                 Syokyo.DashStyle = Drawing2D.DashStyle.Dash
                                 Syokyo.Width = 30
@@ -270,10 +277,12 @@ Partial Public Class maincad
 
                             End If
                             ' The outline is drawn after the fill so the fill does not cover it.
+                            Syokyo.Dispose()
                             Syokyo = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                             Syokyo.Width = 30
                             g.DrawRectangle(Syokyo, recRect)
                             g.ScaleTransform(1, -1)
+                            fb.Dispose()
                             fb = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                             '塗床面積表示
                             Heyamei = "h=" & Heyamei
@@ -288,6 +297,9 @@ Partial Public Class maincad
                 Next
             Next
         End If
+        ItemSizeFont.Dispose()
+        Syokyo.Dispose()
+        fb.Dispose()
     End Sub
     ''' <summary>
     ''' Draws type 2 and type 5 lines on the current floor.
@@ -311,6 +323,7 @@ Partial Public Class maincad
                         Kist = CadData(I, 5)
                     End If
                     If (Val(CadData(I, 0)) = 2 Or Val(CadData(I, 0)) = 5) And Kist <> "Bal" Then
+                        dsScale.Dispose()
                         dsScale = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                         dsScale.DashStyle = Drawing2D.DashStyle.Solid
                         For J = 1 To 4
@@ -318,6 +331,7 @@ Partial Public Class maincad
                         Next J
                         g.DrawLine(dsScale, FligDel(1), FligDel(2), FligDel(3), FligDel(4))
                     ElseIf (Val(CadData(I, 0)) = 2 Or Val(CadData(I, 0)) = 5) And Kist = "Bal" Then
+                        dsScale.Dispose()
                         dsScale = New Pen(ColorTranslator.FromOle(RGB(100, 100, 100)))
                         dsScale.DashStyle = Drawing2D.DashStyle.Dot
                         For J = 1 To 4
@@ -327,6 +341,7 @@ Partial Public Class maincad
                     End If
                 Else
                     If Val(CadData(I, 0)) = 2 Or Val(CadData(I, 0)) = 5 Then
+                        dsScale.Dispose()
                         dsScale = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
                         dsScale.DashStyle = Drawing2D.DashStyle.Solid
                         For J = 1 To 4
@@ -337,6 +352,7 @@ Partial Public Class maincad
                 End If
             End If
         Next I
+        dsScale.Dispose()
     End Sub
     Private Sub HeyaHiHyoji2()
         Dim FligDel(4) As Integer
