@@ -92,6 +92,7 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             mojiSIZE = Fix(mojiSIZE * 0.04 / scaleFactor)
                         End If
+                        drawFont.Dispose()
                         drawFont = New System.Drawing.Font("ＭＳ Ｐゴシック", mojiSIZE, System.Drawing.FontStyle.Regular)
                         sv = DxfData1(i, 6)
                         For j = 1 To 2
@@ -164,6 +165,7 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             mojiSIZE = Fix(mojiSIZE * 0.04 / scaleFactor)
                         End If
+                        drawFont.Dispose()
                         drawFont = New System.Drawing.Font("ＭＳ Ｐゴシック", mojiSIZE, System.Drawing.FontStyle.Regular)
                         sv = DxfData2(i, 6)
                         For j = 1 To 2
@@ -229,6 +231,7 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             mojiSIZE = Fix(mojiSIZE * 0.04 / scaleFactor)
                         End If
+                        drawFont.Dispose()
                         drawFont = New System.Drawing.Font("ＭＳ Ｐゴシック", mojiSIZE, System.Drawing.FontStyle.Regular)
                         sv = DxfData3(i, 6)
                         For j = 1 To 2
@@ -248,6 +251,10 @@ Partial Public Class maincad
                 Next
             End If
         End If
+
+        drawFont.Dispose()
+        sb.Dispose()
+        pen1.Dispose()
 
     End Sub
 
