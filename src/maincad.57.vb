@@ -86,12 +86,11 @@ Partial Public Class maincad
                     ElseIf Val(DxfData1(i, 0)) = 3 Then
                         '文字TEXT
                         g.ScaleTransform(1, -1)
-                        ' The Font constructor needs a size above zero, so column 3 must stay at
-                        ' least 1 after the scaling below.
                         mojiSIZE = Int(Val(DxfData1(i, 3)))
                         If scaleFactor > 0.04 Then
                             mojiSIZE = Fix(mojiSIZE * 0.04 / scaleFactor)
                         End If
+                        If mojiSIZE < 1 Then mojiSIZE = 1
                         drawFont.Dispose()
                         drawFont = New System.Drawing.Font("ＭＳ Ｐゴシック", mojiSIZE, System.Drawing.FontStyle.Regular)
                         sv = DxfData1(i, 6)
@@ -165,6 +164,7 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             mojiSIZE = Fix(mojiSIZE * 0.04 / scaleFactor)
                         End If
+                        If mojiSIZE < 1 Then mojiSIZE = 1
                         drawFont.Dispose()
                         drawFont = New System.Drawing.Font("ＭＳ Ｐゴシック", mojiSIZE, System.Drawing.FontStyle.Regular)
                         sv = DxfData2(i, 6)
@@ -231,6 +231,7 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             mojiSIZE = Fix(mojiSIZE * 0.04 / scaleFactor)
                         End If
+                        If mojiSIZE < 1 Then mojiSIZE = 1
                         drawFont.Dispose()
                         drawFont = New System.Drawing.Font("ＭＳ Ｐゴシック", mojiSIZE, System.Drawing.FontStyle.Regular)
                         sv = DxfData3(i, 6)

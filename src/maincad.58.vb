@@ -37,6 +37,10 @@ Partial Public Class maincad
             '下位の階を表示
         ElseIf RadioButton当階.Checked = True Then
             '当該階を表示
+            v.Dispose()
+            sf.Dispose()
+            Spen.Dispose()
+            sBrush30.Dispose()
             Exit Sub
         ElseIf RadioButton上階.Checked = True Then
             KaiNo = Kaisu + 1
@@ -91,6 +95,8 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             MojDaiSai = Fix(MojDaiSai * 0.04 / scaleFactor)
                         End If
+                        If MojDaiSai < 1 Then MojDaiSai = 1
+                        v.Dispose()
                         v = New Font("ＭＳ Ｐゴシック", MojDaiSai, FontStyle.Regular)
 
                         msg1 = DxfData1(w1, 6)
@@ -152,6 +158,8 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             MojDaiSai = Fix(MojDaiSai * 0.04 / scaleFactor)
                         End If
+                        If MojDaiSai < 1 Then MojDaiSai = 1
+                        v.Dispose()
                         v = New Font("ＭＳ Ｐゴシック", MojDaiSai, FontStyle.Regular)
 
                         msg1 = DxfData2(w1, 6)
@@ -206,6 +214,8 @@ Partial Public Class maincad
                         If scaleFactor > 0.04 Then
                             MojDaiSai = Fix(MojDaiSai * 0.04 / scaleFactor)
                         End If
+                        If MojDaiSai < 1 Then MojDaiSai = 1
+                        v.Dispose()
                         v = New Font("ＭＳ Ｐゴシック", MojDaiSai, FontStyle.Regular)
 
                         msg1 = DxfData3(w1, 6)
@@ -226,6 +236,10 @@ Partial Public Class maincad
                 Next
             End If
         End If
+        v.Dispose()
+        sf.Dispose()
+        Spen.Dispose()
+        sBrush30.Dispose()
     End Sub
 
     Private Sub KoyauraHiHyoji()
@@ -252,5 +266,6 @@ Partial Public Class maincad
                 End If
             Next
         End If
+        Spen.Dispose()
     End Sub
 End Class

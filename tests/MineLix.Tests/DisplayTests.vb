@@ -130,4 +130,25 @@ Public Class DisplayTests
         f.Panel筋かい表.Visible = True
         Assert.True(f.Label筋かい数３.Visible And f.Label筋かい数４.Visible)
     End Sub
+
+    ' 一般バックデータ表示 on the 2nd floor with 下階: a DXF text of height 0 on both floors is drawn at the
+    ' smallest size, and the 2nd floor's wall at x 3640, drawn after it, stays where it was.
+    <Fact>
+    Public Sub ZeroHeightDxfTextKeepsTheBoardInPlace()
+        Dim f = Plan()
+        f.ToolStrip２階.PerformClick()
+        f.RadioButton壁入力.Checked = True
+        f.RadioButton下階.Checked = True
+        f.一般バックデータ表示ToolStripMenuItem.PerformClick()
+        Dim c = Pixel(f, 3640, 900)
+        DxfMojiSu = 10 : DxfData1count = 1 : DxfData2count = 1
+        For Each d In {DxfData1, DxfData2}
+            d(1, 0) = 3 : d(1, 1) = 0 : d(1, 2) = 0 : d(1, 3) = 0 : d(1, 6) = "A"
+        Next
+        f.一般バックデータ表示ToolStripMenuItem.PerformClick()
+        DxfData1count = 0 : DxfData2count = 0
+        Assert.Equal(c, Pixel(f, 3640, 900))
+        f.一般表示ToolStripMenuItem.PerformClick()
+        f.RadioButton当階.Checked = True
+    End Sub
 End Class
