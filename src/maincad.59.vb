@@ -42,6 +42,8 @@ Partial Public Class maincad
         End If
 
         If 部屋名表示ToolStripMenuItem.Checked <> True Then
+            ft.Dispose()
+            HeyameiBrush.Dispose()
             Exit Sub
         End If
 
@@ -218,6 +220,9 @@ Partial Public Class maincad
             Next
         End If
 
+        ft.Dispose()
+        HeyameiBrush.Dispose()
+
     End Sub
 
     Private Sub HeyaHiHyoji1()
@@ -225,7 +230,10 @@ Partial Public Class maincad
 
         ReDim aaa(4)
 
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then
+            pen1.Dispose()
+            Exit Sub
+        End If
 
         ' Unlike the names, outlines of both types are drawn for every floor, with coordinates
         ' truncated to whole units and no y flip.
@@ -239,6 +247,8 @@ Partial Public Class maincad
             End If
 
         Next
+
+        pen1.Dispose()
 
     End Sub
 
