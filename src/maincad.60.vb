@@ -644,6 +644,9 @@ Partial Public Class maincad
                                             ElseIf Val(CadData(k, 18)) = 3 Then
                                                 PG01 = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                                             End If
+                                            If Val(CadData(k, 24)) = 1 Then
+                                                PG01 = New Pen(ColorTranslator.FromOle(RGB(128, 255, 255)))
+                                            End If
                                         Else
                                             If KabeSiyoHyoji = 5 Then
                                                 PG01 = New Pen(Brushes.White)

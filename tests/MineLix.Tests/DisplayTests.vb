@@ -151,4 +151,19 @@ Public Class DisplayTests
         f.一般表示ToolStripMenuItem.PerformClick()
         f.RadioButton当階.Checked = True
     End Sub
+
+    ' 劣化表示 in 壁入力 (not 精密診断): a wall whose column 24 is 1 (改修) is outlined in cyan, as in
+    ' the other 劣化 views.
+    <Fact>
+    Public Sub DegradationViewOutlinesRetrofittedWallsInCyan()
+        Dim f = Plan()
+        f.RadioButton壁入力.Checked = True
+        For i = 1 To LineCount
+            If CadData(i, 0) = 4 Then CadData(i, 24) = 1
+        Next
+        f.劣化表示ToolStripMenuItem.PerformClick()
+        Dim p = Board.Px(f, 7280, 900), q = Board.Px(f, 7400, 900), b As Bitmap = f.main_bord.Image
+        Assert.Contains(Enumerable.Range(p.X, q.X - p.X + 1), Function(x) b.GetPixel(x, p.Y).ToArgb() = Color.FromArgb(128, 255, 255).ToArgb())
+        f.標準壁表示ToolStripMenuItem.PerformClick()
+    End Sub
 End Class
