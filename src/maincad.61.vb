@@ -25,7 +25,7 @@ Private Sub HariSiyoHyoji()
     Dim MojiPrint As String = ""
 
     ' Labels are drawn only in work modes 1, 3 and 4.
-    If WorkSentakuSyile <> 1 And WorkSentakuSyile <> 3 And WorkSentakuSyile <> 4 Then Exit Sub
+    If WorkSentakuSyile <> 1 And WorkSentakuSyile <> 3 And WorkSentakuSyile <> 4 Then textFont1.Dispose() : textFormat1.Dispose() : SolidBrush1.Dispose() : Exit Sub
     ' Only types 71 to 75 get a label.
     If Val(CadData(KabeNumber, 0)) = 71 Then
         MojiPrint = "小壁"
@@ -101,6 +101,9 @@ Private Sub HariSiyoHyoji()
         End If
     End If
     g.ScaleTransform(1, -1)
+    textFont1.Dispose()
+    textFormat1.Dispose()
+    SolidBrush1.Dispose()
 End Sub
 
 
@@ -118,13 +121,14 @@ Private Sub KanaguHyoji()
 
     myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))  '屋根は白色
     ' Nothing is drawn unless dampers are switched on and lines exist.
-    If DanperUMUchk <> True Then Exit Sub
-    If LineCount = 0 Then Exit Sub
+    If DanperUMUchk <> True Then myBrush.Dispose() : DanJonpen.Dispose() : Exit Sub
+    If LineCount = 0 Then myBrush.Dispose() : DanJonpen.Dispose() : Exit Sub
 
     ' Records are read from index 1 up to LineCount.
     For i = 1 To LineCount
         ' Only type 200 records on the current floor (Kaisu) are marked.
         If Val(CadData(i, 8)) = Kaisu And Val(CadData(i, 0)) = 200 Then
+            myBrush.Dispose()
             ' Direction codes 0 to 3 are drawn green and 4 to 7 yellow. Code n and n+4 give the
             ' same shape, and any other code draws nothing.
             If Val(CadData(i, 10)) = 0 Or Val(CadData(i, 10)) = 4 Then
@@ -226,6 +230,8 @@ Private Sub KanaguHyoji()
             End If
         End If
     Next
+    myBrush.Dispose()
+    DanJonpen.Dispose()
 
 End Sub
 
