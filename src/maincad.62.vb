@@ -107,5 +107,7 @@ Partial Public Class maincad
 
 			Next 
 		End If
+		MyPen.Dispose()
+		MyBrush.Dispose()
 	End Sub
 End Class
