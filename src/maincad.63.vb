@@ -15,7 +15,7 @@ Partial Public Class maincad
         Dim XY(6) As Integer
         Dim RECTAREA As Rectangle
         ' With no rows there is nothing to draw.
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then MyPen.Dispose() : br.Dispose() : Exit Sub
         For i = 1 To LineCount
             If Val(CadData(i, 8)) = Kaisu And (Val(CadData(i, 0)) = 74 Or Val(CadData(i, 0)) = 75) Then
                 MyPen.Width = 4 * 5
@@ -168,6 +168,8 @@ Partial Public Class maincad
                 g.DrawRectangle(MyPen, XY(1) - 28 * 10, XY(2) - 28 * 10, 56 * 10, 56 * 10)
             End If
         Next i
+        MyPen.Dispose()
+        br.Dispose()
     End Sub
 
 #End Region
