@@ -30,6 +30,7 @@ Partial Public Class maincad
         ipen2 = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 255, 255)))
 
         ib2 = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(178, 178, 178)))
+        Try
         ' Only indices 1 to 6 are used: 1 to 4 hold the end points and 5 and 6 hold the offset.
         ReDim point(6)
 
@@ -221,5 +222,10 @@ Partial Public Class maincad
                 End If
             Next i
         End If
+        Finally
+            ipen1.Dispose()
+            ipen2.Dispose()
+            ib2.Dispose()
+        End Try
     End Sub
 End Class
