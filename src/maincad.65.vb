@@ -46,6 +46,8 @@ Partial Public Class maincad
         For i = 0 To SetugoTenX - 1
             For j = 0 To SetugoTenY - 1
 
+                myBrush.Dispose()
+                myFont.Dispose()
                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                 myFont = New Font("ＭＳ Ｐゴシック", kotei1, FontStyle.Regular)
 
@@ -136,6 +138,8 @@ Partial Public Class maincad
                 g.ScaleTransform(1, -1)
 
                 '金物文字の後ろに設定値
+                myBrush.Dispose()
+                myFont.Dispose()
                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                 myFont = New Font("ＭＳ Ｐゴシック", kotei1, FontStyle.Regular)
 
@@ -185,6 +189,8 @@ Partial Public Class maincad
 113:
                 ' The default circle is a black outline with grey fill. It is reset for each joint
                 ' because a joint with an empty mark changes these colours.
+                myPen.Dispose()
+                myBrush.Dispose()
                 myPen = New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(128, 128, 128)))
 
@@ -229,6 +235,8 @@ Partial Public Class maincad
                     ' On floor 1, a joint with no calculated mark is circled with a red outline
                     ' and pink fill.
                     If Hyo3Kekka1(i + 2, j + 2) = "" Then
+                        myPen.Dispose()
+                        myBrush.Dispose()
                         myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     End If
@@ -275,6 +283,9 @@ Partial Public Class maincad
             Next
         Next
 
+        myBrush.Dispose()
+        myPen.Dispose()
+        myFont.Dispose()
     End Sub
     ''' <summary>
     ''' Draws outlines for provisional columns on the current floor from the CAD line table.
@@ -311,15 +322,20 @@ Partial Public Class maincad
                 ' Type 5 in column 7 is filled pink with a magenta outline. All other types get a
                 ' purple outline only.
                 If Val(CadData(i, 7)) = 5 Then
+                    myBrush.Dispose()
                     myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
                     g.FillRectangle(myBrush, shape)
+                    myPen.Dispose()
                     myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
                     g.DrawRectangle(myPen, shape)
                 Else
+                    myPen.Dispose()
                     myPen = New Pen(ColorTranslator.FromOle(RGB(204, 0, 255)))
                     g.DrawRectangle(myPen, shape)
                 End If
             End If
         Next
+        myBrush.Dispose()
+        myPen.Dispose()
     End Sub
 End Class
