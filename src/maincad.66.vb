@@ -13,6 +13,7 @@ Partial Public Class maincad
             For i = 1 To LineCount
                 ' Only kind-12 rows of the current step are drawn.
                 If Val(CadData(i, 8)) = Kaisu And Val(CadData(i, 0)) = 12 Then
+                    PPenX.Dispose()
                     If Val(CadData(i, 7)) = 25 Then
                         PPenX = New Pen(ColorTranslator.FromOle(RGB(&HFF, &H99, &H0)))
                     Else
@@ -46,5 +47,6 @@ Partial Public Class maincad
                 End If
             Next
         End If
+        PPenX.Dispose()
     End Sub
 End Class
