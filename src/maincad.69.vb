@@ -377,6 +377,11 @@ SKIPLOOP1:
                 End If
                 If CadData(a, 0) = 4 Then
                     c += 1
+                    If CadData(a, 11) <> c Then
+                        For b = 1 To LineCount
+                            If CadData(b, 0) = 201 And CadData(b, 25) = CadData(a, 11) Then CadData(b, 25) = c
+                        Next b
+                    End If
                     ' Walls are renumbered 1..n in column 11 in table order after compaction, and
                     ' KabeCount takes n.
                     CadData(a, 11) = c
@@ -448,7 +453,7 @@ SKIPLOOP1:
         End If
         KabeCount = c
 
-        If WorkSentakuSyile = 0 And WorkSentakuSyile = 6 AndAlso (WorkStyle = 4 _
+        If (WorkSentakuSyile = 0 Or WorkSentakuSyile = 6) AndAlso (WorkStyle = 4 _
            Or WorkStyle = 5) Then
             GoTo 1000
         End If

@@ -546,6 +546,45 @@ Friend Module Board
     Friend Sub Click(m As maincad, x As Double, y As Double, Optional b As MouseButtons = MouseButtons.Left)
         Drag(m, x, y, x, y, b)
     End Sub
+    ' 選択 of a beam stored from right to left (as a plan file may hold it): the click on its
+    ' middle selects it.
+    <Fact>
+    Public Sub SelectTakesABeamStoredRightToLeft()
+        Dim m = Plan(1, "RadioButton梁入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        CadData(1, 1) = 1820 : CadData(1, 3) = 0
+        m.RadioButton選択.Checked = True
+        Board.Click(m, 910, 0)
+        Assert.Equal(New Double() {7, 1820, 0, 5}, Board.Row(1, 0, 1, 3, 7))
+        Assert.Equal(1, WWorkLine)
+        My.Forms.zokuseihensyu.Button終了.PerformClick()
+    End Sub
+
+    ' 単線削除 of the first of two walls: the damper on the second keeps to it under its new number.
+    <Fact>
+    Public Sub DamperFollowsItsWallAfterAnEarlierWallGoes()
+        Dim m = Plan(1, "RadioButton壁入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        Board.Click(m, 0, 910) : Board.Click(m, 1820, 910)
+        m.RadioButton制震壁.Checked = True
+        Board.Click(m, 910, 910)
+        m.RadioButton単線削除.Checked = True
+        Board.Click(m, 910, 0)
+        Assert.Equal(New Double() {4, 1, 201, 1}, Board.Row(1, 0, 11).Concat(Board.Row(2, 0, 25)))
+    End Sub
+
+End Class
+
+' Mouse actions on the drawing board at plan points (mm).
+Friend Module Board
+    Friend Function Px(m As maincad, x As Double, y As Double) As Point
+        Dim w = Int(m.main_bord.Width / scaleFactor), h = Int(m.main_bord.Height / scaleFactor)
+        Return New Point(CInt((x - Int(-w / 2 - w * GentenX)) * scaleFactor), CInt((Int(h / 2 + h * GentenY) - y) * scaleFactor))
+    End Function
+
+    Friend Sub Click(m As maincad, x As Double, y As Double, Optional b As MouseButtons = MouseButtons.Left)
+        Drag(m, x, y, x, y, b)
+    End Sub
 
     ' Presses at one point and lets go at another, moving over the board between.
     Friend Sub Drag(m As maincad, x1 As Double, y1 As Double, x2 As Double, y2 As Double, Optional b As MouseButtons = MouseButtons.Left)
