@@ -21,12 +21,13 @@ Partial Public Class maincad
         Dim TotaiCald As Object
 
         Dim ChrZ(4) As Integer
+        Try
         ' Work modes other than 0, 1, 3 and 4 keep the pale brush created above for the endpoint
         ' marks.
         If WorkSentakuSyile = 1 Or WorkSentakuSyile = 3 Or WorkSentakuSyile = 4 Then
-            BlushSyoji = New SolidBrush(Color.Black)
+            BlushSyoji.Dispose() : BlushSyoji = New SolidBrush(Color.Black)
         ElseIf WorkSentakuSyile = 0 Then
-            BlushSyoji = New SolidBrush(ColorTranslator.FromOle(RGB(100, 100, 100)))
+            BlushSyoji.Dispose() : BlushSyoji = New SolidBrush(ColorTranslator.FromOle(RGB(100, 100, 100)))
         End If
         If TaiShindanKOHO < 3 Then
             For ChrI As Integer = 1 To 4
@@ -92,22 +93,22 @@ Partial Public Class maincad
                             ' differs from KisoBunRui is drawn in red. A value of 0 in column 23
                             ' means the default class and stays black.
                             If Val(Val(CadData(KabeNumber, 23))) = 0 Or Val(CadData(KabeNumber, 23)) = KisoBunRui Then
-                                BlushSyoji = New SolidBrush(Color.Black)
+                                BlushSyoji.Dispose() : BlushSyoji = New SolidBrush(Color.Black)
                             Else
-                                BlushSyoji = New SolidBrush(Color.Red)
+                                BlushSyoji.Dispose() : BlushSyoji = New SolidBrush(Color.Red)
                             End If
                         Else
-                            BlushSyoji = New SolidBrush(Color.Black)
+                            BlushSyoji.Dispose() : BlushSyoji = New SolidBrush(Color.Black)
                         End If
                     Else
-                        BlushSyoji = New SolidBrush(Color.Black)
+                        BlushSyoji.Dispose() : BlushSyoji = New SolidBrush(Color.Black)
                     End If
 
                 Else
-                    BlushSyoji = New SolidBrush(ColorTranslator.FromOle(RGB(128, 128, 128)))
+                    BlushSyoji.Dispose() : BlushSyoji = New SolidBrush(ColorTranslator.FromOle(RGB(128, 128, 128)))
                 End If
             Else
-                BlushSyoji = New SolidBrush(ColorTranslator.FromOle(RGB(128, 128, 128)))
+                BlushSyoji.Dispose() : BlushSyoji = New SolidBrush(ColorTranslator.FromOle(RGB(128, 128, 128)))
             End If
             ' Menu items are checked in a fixed order: spec, base strength, computed strength,
             ' wall factor. If none is checked, an empty string is measured and drawn.
@@ -457,7 +458,12 @@ skipKabeBairituHyoji:
             End If
             g.ScaleTransform(1.0F, -1.0F)
         End If
-        KabeBairituFont.Dispose()
+        Finally
+            KabeBairituFont.Dispose()
+            BlushSyoji.Dispose()
+            PenAoMD.Dispose()
+            KabeString.Dispose()
+        End Try
     End Sub
 
 End Class
