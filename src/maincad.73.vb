@@ -31,6 +31,7 @@ Partial Public Class maincad
 
         Pen1 = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
         sb = New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 255)))
+        Try
 
 
         '窓開口の場合中央赤
@@ -457,6 +458,12 @@ Partial Public Class maincad
             gM.ScaleTransform(1, -1)  '座標を元に戻す
         End If
 
+        Finally
+            sf.Dispose()
+            sb.Dispose()
+            Pen1.Dispose()
+            f.Dispose()
+        End Try
 
     End Sub
 
