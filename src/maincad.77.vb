@@ -19,6 +19,8 @@ Partial Public Class maincad
         For i = 0 To 6
             HituyoTK(i) = 0
         Next i
+        Rf1 = 0
+        Rf2 = 0
 
 
         For i = 0 To 3
@@ -469,8 +471,8 @@ Partial Public Class maincad
             Label必１階Qr.Text = "診断外"
         End If
 
-        ' For a single storey, HituyoTK stays at 0 from the reset. Rf1 and Rf2 are not assigned on
-        ' that path, so their labels show whatever they last held.
+        ' For a single storey, HituyoTK, Rf1 and Rf2 stay at 0 from the reset. Rf2 also stays at 0
+        ' for two storeys.
         Label必Rf1数値.Text = Format(Rf1, "0.00")
         Label必Rf2数値.Text = Format(Rf2, "0.00")
         Label必K1数値.Text = Format(HituyoTK(1), "0.00")

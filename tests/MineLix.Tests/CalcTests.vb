@@ -394,4 +394,17 @@ Public Class CalcTests
         f.Numeric３階小屋裏.Value = 2
         Assert.Equal("25.00", f.Label３階申請床.Text)
     End Sub
+
+    ' 三階建て（３階 3640×2730、Rf2 0.50）を計算した後に二階建てを計算する：Rf2 は前の 0.50 を残さず 0.00
+    <Fact>
+    Public Sub 二階建てに戻すとRf2は前の値を残さない()
+        Dim f = Plan(2)
+        Dim n As Integer = LineCount
+        Yuka(n, 3, 3, 3640, 2730) : LineCount = n : Kaidate = 2
+        Santei(f)
+        Assert.Equal("0.50", f.Label必Rf2数値.Text)
+        Plan(2)
+        Santei(f)
+        Assert.Equal("0.00", f.Label必Rf2数値.Text)
+    End Sub
 End Class
