@@ -257,8 +257,8 @@ Partial Public Class maincad
                                 KabeSyuturyokuData1X(KabeMaisuDataX(1), 19) = 1
                                 KabeSyuturyokuData1X(KabeMaisuDataX(1), 20) = KanaguKazu * DanperBairitu
                                 KabeSyuturyokuData1X(KabeMaisuDataX(1), 21) = KanaguKazu * DanperBairitu1
-                                KabeSyuturyokuData1X(KabeMaisuDataX(1), 23) = Fix(KabeSyuturyokuData1X(KabeMaisuDataX(1), 20) * CadData(jj, 1)) / 1000 '壁自重長さ
-                                KabeSyuturyokuData1X(KabeMaisuDataX(1), 26) = Fix(KabeSyuturyokuData1X(KabeMaisuDataX(1), 21) * CadData(jj, 1)) / 1000 '壁水平力負担長さ
+                                KabeSyuturyokuData1X(KabeMaisuDataX(1), 23) = Fix(KabeSyuturyokuData1X(KabeMaisuDataX(1), 20) * CadData(jj, 2)) / 1000 '壁自重長さ
+                                KabeSyuturyokuData1X(KabeMaisuDataX(1), 26) = Fix(KabeSyuturyokuData1X(KabeMaisuDataX(1), 21) * CadData(jj, 2)) / 1000 '壁水平力負担長さ
 
                                 If TaiShindan = 2 Then
                                     ' X-direction walls are weighted by CadData column 2, and
@@ -304,8 +304,8 @@ Partial Public Class maincad
                                 KabeSyuturyokuData2X(KabeMaisuDataX(2), 19) = 1
                                 KabeSyuturyokuData2X(KabeMaisuDataX(2), 20) = KanaguKazu * DanperBairitu
                                 KabeSyuturyokuData2X(KabeMaisuDataX(2), 21) = KanaguKazu * DanperBairitu1
-                                KabeSyuturyokuData2X(KabeMaisuDataX(2), 23) = Fix(KabeSyuturyokuData2X(KabeMaisuDataX(2), 20) * CadData(jj, 1)) / 1000 '壁自重長さ
-                                KabeSyuturyokuData2X(KabeMaisuDataX(2), 26) = Fix(KabeSyuturyokuData2X(KabeMaisuDataX(2), 21) * CadData(jj, 1)) / 1000 '壁水平力負担長さ
+                                KabeSyuturyokuData2X(KabeMaisuDataX(2), 23) = Fix(KabeSyuturyokuData2X(KabeMaisuDataX(2), 20) * CadData(jj, 2)) / 1000 '壁自重長さ
+                                KabeSyuturyokuData2X(KabeMaisuDataX(2), 26) = Fix(KabeSyuturyokuData2X(KabeMaisuDataX(2), 21) * CadData(jj, 2)) / 1000 '壁水平力負担長さ
 
                                 If TaiShindan = 2 Then
                                     WGosinX(2) = WGosinX(2) + Fix(KabeSyuturyokuData2X(KabeMaisuDataX(2), 21) * CadData(jj, 2))
@@ -348,8 +348,8 @@ Partial Public Class maincad
                                 KabeSyuturyokuData3X(KabeMaisuDataX(3), 19) = 1
                                 KabeSyuturyokuData3X(KabeMaisuDataX(3), 20) = KanaguKazu * DanperBairitu
                                 KabeSyuturyokuData3X(KabeMaisuDataX(3), 21) = KanaguKazu * DanperBairitu1
-                                KabeSyuturyokuData3X(KabeMaisuDataX(3), 23) = Fix(KabeSyuturyokuData3X(KabeMaisuDataX(3), 20) * CadData(jj, 1)) / 1000 '壁自重長さ
-                                KabeSyuturyokuData3X(KabeMaisuDataX(3), 26) = Fix(KabeSyuturyokuData3X(KabeMaisuDataX(3), 21) * CadData(jj, 1)) / 1000 '壁水平力負担長さ
+                                KabeSyuturyokuData3X(KabeMaisuDataX(3), 23) = Fix(KabeSyuturyokuData3X(KabeMaisuDataX(3), 20) * CadData(jj, 2)) / 1000 '壁自重長さ
+                                KabeSyuturyokuData3X(KabeMaisuDataX(3), 26) = Fix(KabeSyuturyokuData3X(KabeMaisuDataX(3), 21) * CadData(jj, 2)) / 1000 '壁水平力負担長さ
 
                                 If TaiShindan = 2 Then
                                     WGosinX(3) = WGosinX(3) + Fix(KabeSyuturyokuData3X(KabeMaisuDataX(3), 21) * CadData(jj, 2))

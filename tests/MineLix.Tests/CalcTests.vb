@@ -407,4 +407,15 @@ Public Class CalcTests
         Santei(f)
         Assert.Equal("0.00", f.Label必Rf2数値.Text)
     End Sub
+    ' ダンパー（Ｘ方向、１階、１基、倍率 1.5）を (1820, 3640) に置く：壁の表の列 23 は 1.5×Ｙ座標 3640 の 5.46
+    <Fact>
+    Public Sub Ｘ方向ダンパーの列23はＹ座標で求める()
+        Dim f = Plan(2)
+        Dim n As Integer = LineCount + 1
+        CadData(n, 0) = 200 : CadData(n, 1) = 1820 : CadData(n, 2) = 3640 : CadData(n, 3) = 1820 : CadData(n, 4) = 3640
+        CadData(n, 8) = 1 : CadData(n, 10) = 1 : LineCount = n
+        DanperUMUchk = True : DanperBairitu = 1.5 : DanperBairitu1 = 1.5
+        Santei(f) : DanperUMUchk = False
+        Assert.Equal(5.46, CDbl(KabeSyuturyokuData1X(KabeMaisuDataX(1), 23)), 3)
+    End Sub
 End Class
