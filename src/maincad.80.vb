@@ -86,6 +86,10 @@ Partial Public Class maincad
                                 ' stored as 3567.
                                 KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20) = Fix(KabeSyuturyokuData1Y(KabeMaisuDataY(1), 10) * KabeSyuturyokuData1Y(KabeMaisuDataY(1), 15) * 100) / 100
                                 KabeSyuturyokuData1Y(KabeMaisuDataY(1), 21) = Fix(KabeSyuturyokuData1Y(KabeMaisuDataY(1), 11) * KabeSyuturyokuData1Y(KabeMaisuDataY(1), 15))
+                                If WKaikoTeigen > 0 And WKaikoTeigen < 1 Then
+                                    KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20) = Fix(KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20) * WKaikoTeigen * 100) / 100
+                                    KabeSyuturyokuData1Y(KabeMaisuDataY(1), 21) = Fix(KabeSyuturyokuData1Y(KabeMaisuDataY(1), 21) * WKaikoTeigen)
+                                End If
                                 ' This overwrites the shared field WRekaTeigen itself, not a local
                                 ' copy. Code that reads WRekaTeigen before it is next set sees 1.
                                 If TaiShindan = 1 Then '中地震・小地震
@@ -166,6 +170,10 @@ Partial Public Class maincad
                                 KabeSyuturyokuData2Y(KabeMaisuDataY(2), 19) = WRekaTeigen
                                 KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20) = Fix(KabeSyuturyokuData2Y(KabeMaisuDataY(2), 10) * KabeSyuturyokuData2Y(KabeMaisuDataY(2), 15) * 100) / 100
                                 KabeSyuturyokuData2Y(KabeMaisuDataY(2), 21) = Fix(KabeSyuturyokuData2Y(KabeMaisuDataY(2), 11) * KabeSyuturyokuData2Y(KabeMaisuDataY(2), 15))
+                                If WKaikoTeigen > 0 And WKaikoTeigen < 1 Then
+                                    KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20) = Fix(KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20) * WKaikoTeigen * 100) / 100
+                                    KabeSyuturyokuData2Y(KabeMaisuDataY(2), 21) = Fix(KabeSyuturyokuData2Y(KabeMaisuDataY(2), 21) * WKaikoTeigen)
+                                End If
                                 If TaiShindan = 1 Then '中地震・小地震
                                     WRekaTeigen = 1
                                 End If
