@@ -69,7 +69,7 @@ Partial Public Class maincad
 
         '式(3-2)
         GoseiTeigenX(0, 1) = 0
-        ' The row 0 totals are reset because the loop below adds each storey into them. Without
+        ' The row 0 totals are reset because the loop below adds each present storey into them. Without
         ' the reset, totals from an earlier run would carry over.
         GoseiTeigenY(0, 1) = 0
         For Kai = 1 To 3
@@ -89,7 +89,9 @@ Partial Public Class maincad
             Else
                 GoseiTeigenX(Kai, 1) = 0
             End If
-            GoseiTeigenX(0, 1) = GoseiTeigenX(0, 1) + GoseiTeigenX(Kai, 1)
+            If Kai <= Kaidate + 1 Then
+                GoseiTeigenX(0, 1) = GoseiTeigenX(0, 1) + GoseiTeigenX(Kai, 1)
+            End If
 
 
             If SumKabeRyoY(Kai) > 0 Then
@@ -103,7 +105,9 @@ Partial Public Class maincad
             Else
                 GoseiTeigenY(Kai, 1) = 0
             End If
-            GoseiTeigenY(0, 1) = GoseiTeigenY(0, 1) + GoseiTeigenY(Kai, 1)
+            If Kai <= Kaidate + 1 Then
+                GoseiTeigenY(0, 1) = GoseiTeigenY(0, 1) + GoseiTeigenY(Kai, 1)
+            End If
 
         Next Kai
 
@@ -111,10 +115,9 @@ Partial Public Class maincad
         For Kai = 1 To 3
             If GoseiTeigenX(0, 1) > 0 Then
                 ' Column 2 divides the storey's column 1 by the mean over Kaidate + 1 storeys,
-                ' truncated to 2 decimals. All three storeys are summed, and a storey with no wall
-                ' amount still adds 1, since column 0 is then 1. Example: columns 3, 2, 1 with
-                ' Kaidate 1 give a total of 6 and a mean of 3, so storey 1 gets 1.00 and storey 2
-                ' gets 0.66.
+                ' truncated to 2 decimals. Only the first Kaidate + 1 storeys are summed. Example:
+                ' columns 3, 2, 1 with Kaidate 1 give a total of 5 and a mean of 2.5, so storey 1
+                ' gets 1.20 and storey 2 gets 0.80.
                 GoseiTeigenX(Kai, 2) = Fix((GoseiTeigenX(Kai, 1) * 100) / (GoseiTeigenX(0, 1) / (Kaidate + 1))) / 100
             Else
                 GoseiTeigenX(Kai, 2) = 1

@@ -418,4 +418,15 @@ Public Class CalcTests
         Santei(f) : DanperUMUchk = False
         Assert.Equal(5.46, CDbl(KabeSyuturyokuData1X(KabeMaisuDataX(1), 23)), 3)
     End Sub
+
+    ' 精密診断の式(3-2)：二階建てで列 1 が１階 3、２階 1 なら平均は (3＋1)/2＝2。無い３階の 1 を足さない：２階 0.5→0.857
+    <Fact>
+    Public Sub 二階建ての平均に無い３階を足さない()
+        Dim f = Plan(2)
+        TaiShindan = 2
+        Santei(f)
+        HituyoTairyoku(1) = 1 : SumKabeRyoX(1) = 3 : HituyoTairyoku(2) = 1 : SumKabeRyoX(2) = 1
+        GetType(maincad).GetMethod("SeimituHensinrituSantei", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        Assert.Equal(0.857, CDbl(GoseiTeigenX(2, 3)), 3)
+    End Sub
 End Class
