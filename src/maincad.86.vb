@@ -115,12 +115,12 @@ Partial Public Class maincad
             Next j
 
         End If
-        ' If the storey's SumYukaMenseki is zero, column 4 keeps the 0 set by the reset, so there
-        ' is no division by zero.
+        ' If the storey's divisor area (TyokuYukaMenseki or SumYukaMenseki) is zero, column 4 keeps
+        ' the 0 set by the reset, so there is no division by zero.
         For i = 1 To 3
             Yukabairitu(i, 3) = Yukabairitu(i, 0)
             If TyokuYukaMensekiChk = True Then
-                If SumYukaMenseki(i) > 0 Then
+                If TyokuYukaMenseki(i) > 0 Then
                     Yukabairitu(i, 4) = Yukabairitu(i, 3) / TyokuYukaMenseki(i)
                 End If
             Else

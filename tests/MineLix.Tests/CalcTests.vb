@@ -429,4 +429,13 @@ Public Class CalcTests
         GetType(maincad).GetMethod("SeimituHensinrituSantei", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
         Assert.Equal(0.857, CDbl(GoseiTeigenX(2, 3)), 3)
     End Sub
+
+    ' 床倍率を直下床面積で割る設定で、２階の床面積 19.87 ㎡・直下床面積 0：２階の床倍率は 0 のままで、0 で割らない
+    <Fact>
+    Public Sub 直下床面積が０の階は床倍率を割らない()
+        Dim f = Plan(2)
+        TyokuYukaMensekiChk = True : SumYukaMenseki(2) = 19.87 : TyokuYukaMenseki(2) = 0
+        GetType(maincad).GetMethod("YukaBairituSantei", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing) : TyokuYukaMensekiChk = False
+        Assert.Equal(0.0, CDbl(Yukabairitu(2, 4)))
+    End Sub
 End Class
