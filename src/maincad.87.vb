@@ -37,10 +37,10 @@ Partial Public Class maincad
                     Select Case CadData(i, 8)
                         Case 1
                             ' Each table holds at most 200 rows, indexed from 1. When it is full,
-                            ' Continue For skips the rest of this entry, including its X-direction
-                            ' block.
+                            ' Exit Select skips this Y row only, and the X-direction block still
+                            ' runs.
                             If KabeMaisuDataY(1) = 200 Then
-                                Continue For
+                                Exit Select
                             End If
                             ' The count is raised before writing, so it doubles as the index of
                             ' the new row.
@@ -107,7 +107,7 @@ Partial Public Class maincad
                         ' totals.
                         Case 2
                             If KabeMaisuDataY(2) = 200 Then
-                                Continue For
+                                Exit Select
                             End If
                             KabeMaisuDataY(2) = KabeMaisuDataY(2) + 1
                             KabeSyuturyokuData2Y(KabeMaisuDataY(2), 0) = CadData(i, 1)
@@ -149,7 +149,7 @@ Partial Public Class maincad
                         ' totals.
                         Case 3
                             If KabeMaisuDataY(3) = 200 Then
-                                Continue For
+                                Exit Select
                             End If
                             KabeMaisuDataY(3) = KabeMaisuDataY(3) + 1
                             KabeSyuturyokuData3Y(KabeMaisuDataY(3), 0) = CadData(i, 1)
