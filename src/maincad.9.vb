@@ -738,6 +738,7 @@ Partial Public Class maincad
                 Cursor.Current = Cursors.WaitCursor
                 ToolStrip斜め軸組.Checked = True
                 ToolStrip斜め軸組.Image = My.Resources.Njiku2
+                DfJiku = 3
                 JikuHyoji = 3
                 Panel筋かい表.Visible = False
                 サブパネルButton.Enabled = False

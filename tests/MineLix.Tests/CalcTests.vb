@@ -438,4 +438,15 @@ Public Class CalcTests
         GetType(maincad).GetMethod("YukaBairituSantei", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing) : TyokuYukaMensekiChk = False
         Assert.Equal(0.0, CDbl(Yukabairitu(2, 4)))
     End Sub
+
+    ' 斜め軸組を見ている時に、通り芯の無いＸ方向軸組を押す：斜め軸組のままで、平面図の表示に戻さない
+    <Fact>
+    Public Sub 通り芯が無ければ斜め軸組のまま()
+        Dim f = Jiku()
+        Tool(f.ToolStrip斜め軸組, "Click", EventArgs.Empty)
+        SinCount = 0
+        Tool(f.ToolStripＸ方向軸組, "Click", EventArgs.Empty)
+        Assert.True(f.ToolStrip斜め軸組.Checked)
+        Assert.Equal(3, JikuHyoji)
+    End Sub
 End Class
