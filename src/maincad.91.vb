@@ -102,6 +102,8 @@ Partial Public Class maincad
         ' WorkStyle 4, 5, 6 and 110 draw in magenta. This branch ignores the fill menu option.
         If WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6 Or WorkStyle = 110 Then
             '窓の場合
+            myPen.Dispose()
+            myBrush.Dispose()
             myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
             myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 204, 255)))
             g.FillPolygon(myBrush, Lpoint, Drawing2D.FillMode.Winding)
@@ -114,6 +116,7 @@ Partial Public Class maincad
                     ' drawn is Situmei2, not Heyamei.
                     If Heyamei <> "0" Then
                         g.ScaleTransform(1, -1)
+                        myBrush.Dispose()
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
                         gx(0) = Int((Val(gx(0)) + Val(gx(1)) + Val(gx(2))) / 3)
                         GY(0) = Int((Val(GY(0)) + Val(GY(1)) + Val(GY(2))) / 3)
@@ -133,6 +136,7 @@ Partial Public Class maincad
                 ' When WorkSentakuSyile is not 0, the fill keeps the light brush created before
                 ' this point.
                 If WorkSentakuSyile = 0 Then    '単体の場合
+                    myBrush.Dispose()
                     If YukaZokuSei = 1 Then
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                     ElseIf YukaZokuSei = 2 Then
@@ -145,6 +149,7 @@ Partial Public Class maincad
                 g.FillPolygon(myBrush, Lpoint, Drawing2D.FillMode.Winding)
             End If
 
+            myPen.Dispose()
             myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
 
             g.DrawPolygon(myPen, Lpoint)
@@ -154,6 +159,7 @@ Partial Public Class maincad
                 Else
                     If Heyamei <> "0" Then
                         g.ScaleTransform(1, -1)
+                        myBrush.Dispose()
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                         gx(0) = Int((Val(gx(0)) + Val(gx(1)) + Val(gx(2))) / 3)
                         GY(0) = Int((Val(GY(0)) + Val(GY(1)) + Val(GY(2))) / 3)
@@ -168,6 +174,7 @@ Partial Public Class maincad
 
 
         End If
+        ReleaseDrawTools(Fint, sf, myPen, myBrush)
     End Sub
 
     Private Sub SitanoKaiHyoji()
@@ -179,7 +186,7 @@ Partial Public Class maincad
         Dim NLS As Integer
         ReDim GX(4)
         KaraKai = ""
-        If LineCount = 0 Then Exit Sub
+        If LineCount = 0 Then Pen1.Dispose() : Exit Sub
 
         For NLS = 1 To LineCount
             ' Lines from the floor below are shown only on floors 2 and 3, and only for line types
@@ -219,6 +226,7 @@ Partial Public Class maincad
                 End If
             End If
         Next NLS
+        Pen1.Dispose()
     End Sub
     Private Sub SankakuPaint2()
         Dim i, j, K, N As Integer
@@ -244,8 +252,8 @@ Partial Public Class maincad
         myPen = New Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
 
-        If LineCount = 0 Then Exit Sub
-        If Kaku3Count = 0 Then Exit Sub '三角が無い場合
+        If LineCount = 0 Then ReleaseDrawTools(Fint, sf, myPen, myBrush) : Exit Sub
+        If Kaku3Count = 0 Then ReleaseDrawTools(Fint, sf, myPen, myBrush) : Exit Sub '三角が無い場合
         '三角の座標の取得　寸法の後にしないと寸法を取得してしまう
 
         For i = 1 To Kaku3Count
@@ -302,6 +310,7 @@ Partial Public Class maincad
                         If 床入力時塗床表示ToolStripMenuItem.Checked = True Then
                             ' The fill colour comes from column 15 of the third line: 1, 2 or
                             ' anything else.
+                            myBrush.Dispose()
                             If CadData(K, 15) = 1 Then
                                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                             ElseIf CadData(K, 15) = 2 Then
@@ -326,6 +335,7 @@ Partial Public Class maincad
                                     ' why the label's y is negated. The second flip restores the
                                     ' transform, because flipping twice is the identity.
                                     g.ScaleTransform(1, -1)
+                                    myBrush.Dispose()
                                     myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                                     ' The centroid is taken from the raw vertex values. For
                                     ' example, (0,0), (300,0) and (0,300) give (100,100).
@@ -346,5 +356,13 @@ Partial Public Class maincad
                 End If
             Next K
         Next i
+        ReleaseDrawTools(Fint, sf, myPen, myBrush)
+    End Sub
+
+    Private Sub ReleaseDrawTools(ByVal f As Font, ByVal s As System.Drawing.StringFormat, ByVal p As Pen, ByVal b As SolidBrush)
+        f.Dispose()
+        s.Dispose()
+        p.Dispose()
+        b.Dispose()
     End Sub
 End Class
