@@ -51,6 +51,7 @@ Partial Public Class maincad
         Dim myPoints() As Point
         myPoints = myPoints2
         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
+        Try
 
         ReDim KosuY(3)
         ReDim KosuX(3)
@@ -129,6 +130,7 @@ Partial Public Class maincad
                         Else
                             ' Column 15 of the fourth corner row picks the fill colour: 1 for
                             ' blue, 2 for grey, anything else for the default pale tint.
+                            myBrush.Dispose()
                             If Val(CadData(i, 15)) = 1 Then
                                 myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(215, 215, 255)))
                             ElseIf Val(CadData(i, 15)) = 2 Then
@@ -162,6 +164,7 @@ Partial Public Class maincad
                         g.ScaleTransform(1, -1)
 
 
+                        myBrush.Dispose()
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(51, 0, 204)))
                         ' The label is centred on the midpoint of the diagonal from corner 0 to
                         ' corner 2. For example, corners (0,0) and (4000,3000) give a centre of
@@ -184,6 +187,12 @@ S2:
 
             Next i
         Next k
+        Finally
+            myBrush.Dispose()
+            myPen.Dispose()
+            fnt.Dispose()
+            sf.Dispose()
+        End Try
     End Sub
     ''' <summary>
     ''' Draws each roof-frame section of the current floor as a red outline, filled only when the
@@ -227,6 +236,7 @@ S2:
         Dim myPoints() As Point
         myPoints = myPoints2
         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
+        Try
 
         ReDim KosuY(4)
         ReDim KosuX(4)
@@ -293,14 +303,17 @@ S2:
 
                         If 床入力時塗床表示ToolStripMenuItem.Checked = False Then
                         Else
+                            myBrush.Dispose()
                             myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
                             g.FillPolygon(myBrush, myPoints, FillMode.Winding)
                         End If
+                        myPen.Dispose()
                         myPen = New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         g.DrawPolygon(myPen, myPoints)
 
 
                         g.ScaleTransform(1, -1)
+                        myBrush.Dispose()
                         myBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
                         KosuX(0) = Int((Val(YukaZahyo(0, 0)) + Val(YukaZahyo(2, 0))) / 2)
                         KosuY(0) = Int((Val(YukaZahyo(0, 1)) + Val(YukaZahyo(2, 1))) / 2)
@@ -319,6 +332,12 @@ S2:
 
             Next i
         Next k
+        Finally
+            myBrush.Dispose()
+            myPen.Dispose()
+            fnt.Dispose()
+            sf.Dispose()
+        End Try
     End Sub
     '-----------------------------------------------------------------------------------
     '   機能      : 平行複写処理を行う関数
