@@ -38,9 +38,15 @@ Partial Public Class maincad
         ScalePen = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(51, 0, 204)))
         ScaleBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
 
-        ' The font, pen and brush are already built at this point, so an empty list returns after
-        ' creating them.
-        If SinCount = 0 Then Exit Sub
+        ' The font, pen and brush are already built at this point, so an empty list releases them
+        ' before it returns.
+        If SinCount = 0 Then
+            Gen.Dispose()
+            sfmt.Dispose()
+            ScalePen.Dispose()
+            ScaleBrush.Dispose()
+            Exit Sub
+        End If
         '枠内の指定座標のPxを得る
         NameJiku = Int(main_bord.Width / scaleFactor)
         h = Int(main_bord.Height / scaleFactor)
@@ -80,10 +86,14 @@ Scaleskip:
             ' nor 2 takes the colour of the last such line before it, or the starting blue and
             ' pale cyan.
             If Val(SinData(i, 7)) = 9 Then
+                ScalePen.Dispose()
+                ScaleBrush.Dispose()
                 ScalePen = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 125, 0)))
                 ScaleBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
             End If
             If Val(SinData(i, 7)) = 2 Then
+                ScalePen.Dispose()
+                ScaleBrush.Dispose()
                 ScalePen = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
                 ScaleBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
             End If
@@ -202,6 +212,8 @@ Scaleskip:
         ' SinWorkLine must be a valid row of SinData.
         If WorkSentakuSyile = 2 And WorkStyle = 6 And SinWorkLine > 0 Then
 
+            ScalePen.Dispose()
+            ScaleBrush.Dispose()
             ScalePen = New System.Drawing.Pen(ColorTranslator.FromOle(RGB(255, 0, 255)))
             ScaleBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 255)))
             ScalePen.DashStyle = Drawing.Drawing2D.DashStyle.Dash
@@ -298,6 +310,10 @@ Scaleskip:
             End If
 
         End If
+        Gen.Dispose()
+        sfmt.Dispose()
+        ScalePen.Dispose()
+        ScaleBrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -329,7 +345,12 @@ Scaleskip:
         Gen = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Bold)
         sfmt = New StringFormat
         ScaleBrush = New SolidBrush(ColorTranslator.FromOle(RGB(245, 255, 255)))
-        If SinCount = 0 Then Exit Sub
+        If SinCount = 0 Then
+            Gen.Dispose()
+            sfmt.Dispose()
+            ScaleBrush.Dispose()
+            Exit Sub
+        End If
 
         '枠内の指定座標のPxを得る
         NameJiku = Int(main_bord.Width / scaleFactor)
@@ -364,9 +385,11 @@ scaleskip2:
             ' As with the lines, the brush carries over from the last row with type 9 or 2, or
             ' stays pale cyan.
             If Val(SinData(i, 7)) = 9 Then
+                ScaleBrush.Dispose()
                 ScaleBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 125, 0)))
             End If
             If Val(SinData(i, 7)) = 2 Then
+                ScaleBrush.Dispose()
                 ScaleBrush = New SolidBrush(ColorTranslator.FromOle(RGB(255, 0, 0)))
             End If
 
@@ -444,6 +467,9 @@ scaleskip2:
             End If
 
         Next i
+        Gen.Dispose()
+        sfmt.Dispose()
+        ScaleBrush.Dispose()
     End Sub
 
 
