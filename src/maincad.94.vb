@@ -68,6 +68,8 @@ Partial Public Class maincad
                 ' Type 1 is an X line (vertical, placed by column 1); type 2 is a Y line
                 ' (horizontal, placed by column 2).
                 If Val(SinData(rr, 0)) = 1 Then
+                    bpen.Dispose()
+                    brush.Dispose()
 
                     ' Column 8 equal to 5 matches every floor. Lines of other floors are green. A
                     ' line selected for the current floor (column 10 for floor 1, 11 for floor 2)
@@ -203,6 +205,7 @@ Partial Public Class maincad
                         g.ScaleTransform(1, -1)
                         ' The red brush stays only until the next row, which always sets its own
                         ' brush.
+                        brush.Dispose()
                         brush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                         sz = g.MeasureString(JikuName, fnt, 4000, cen)
                         XX = Int(Val(SinData(rr, 1))) - Math.Round(sz.Width / 2, 0)
@@ -213,6 +216,8 @@ Partial Public Class maincad
 NEXTXFor:
 
                 ElseIf Val(SinData(rr, 0)) = 2 Then
+                    bpen.Dispose()
+                    brush.Dispose()
                     If Val(SinData(rr, 8)) = Kaisu Or Val(SinData(rr, 8)) = 5 Then
                         If Kaisu = 1 And Val(SinData(rr, 10)) = 1 Then
                             bpen = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
@@ -330,6 +335,7 @@ NEXTXFor:
                         End If
 
                         g.ScaleTransform(1, -1)
+                        brush.Dispose()
                         brush = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(255, 0, 0)))
                         sz = g.MeasureString(JikuName, fnt, 4000, cen)
                         XX = JikuX1 + 600
@@ -341,6 +347,10 @@ NEXTYFor:
                 End If
             Next rr
         End If
+        bpen.Dispose()
+        brush.Dispose()
+        cen.Dispose()
+        fnt.Dispose()
         ' Runs even when there are no grid lines.
         If PointStyle = 2 Then KohTenSerch()
     End Sub
