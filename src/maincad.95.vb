@@ -58,11 +58,11 @@ Partial Public Class maincad 'フォームコードのファイル表示では�
                     ' span, so points beyond the ends never match.
                     If (x1 <= x2 And x1 < x3 And x2 > x3) OrElse (x1 >= x2 And x1 > x3 And x2 < x3) Then
                     Else
-                        GoTo TUGI
+                        Continue For
                     End If
                     If (y1 <= y2 And y1 < y3 And y2 > y3) OrElse (y1 >= y2 And y1 > y3 And y2 < y3) Then
                     Else
-                        GoTo TUGI
+                        Continue For
                     End If
                     WorkLine = i
                     Exit For
@@ -125,21 +125,21 @@ TUGI:
                 If y1 = y2 Then
                     If (x1 <= x2 And x1 < x3 And x2 > x3) OrElse (x1 >= x2 And x1 > x3 And x2 < x3) Then
                     Else
-                        GoTo Normal
+                        Continue For
                     End If
                 ElseIf x1 = x2 Then
                     If (y1 <= y2 And y1 < y3 And y2 > y3) OrElse (y1 >= y2 And y1 > y3 And y2 < y3) Then
                     Else
-                        GoTo Normal
+                        Continue For
                     End If
                 Else
                     If (x1 <= x2 And x1 < x3 And x2 > x3) OrElse (x1 >= x2 And x1 > x3 And x2 < x3) Then
                     Else
-                        GoTo Normal
+                        Continue For
                     End If
                     If (y1 <= y2 And y1 < y3 And y2 > y3) OrElse (y1 >= y2 And y1 > y3 And y2 < y3) Then
                     Else
-                        GoTo Normal
+                        Continue For
                     End If
                 End If
                 WorkLine = i
@@ -235,21 +235,21 @@ Normal:
                 If y1 = y2 Then
                     If (x1 <= x2 And x1 < x3 And x2 > x3) OrElse (x1 >= x2 And x1 > x3 And x2 < x3) Then
                     Else
-                        GoTo Normal
+                        Continue For
                     End If
                 ElseIf x1 = x2 Then
                     If (y1 <= y2 And y1 < y3 And y2 > y3) OrElse (y1 >= y2 And y1 > y3 And y2 < y3) Then
                     Else
-                        GoTo Normal
+                        Continue For
                     End If
                 Else
                     If (x1 <= x2 And x1 < x3 And x2 > x3) OrElse (x1 >= x2 And x1 > x3 And x2 < x3) Then
                     Else
-                        GoTo Normal
+                        Continue For
                     End If
                     If (y1 <= y2 And y1 < y3 And y2 > y3) OrElse (y1 >= y2 And y1 > y3 And y2 < y3) Then
                     Else
-                        GoTo Normal
+                        Continue For
                     End If
                 End If
                 SinWorkLine = i
@@ -264,7 +264,8 @@ Normal:
                 GoTo Kettei
             End If
         Next i
-        ' Reached only when no line lies within Gosa, so the beep signals a missed click.
+        ' Reached only when no line holds the click within Gosa and its span, so the beep signals
+        ' a missed click.
         SentakuZumiChk = False
         Console.Beep()
 Kettei:
@@ -377,7 +378,7 @@ Normal:
         Dim jusoku3(4) As Integer
         Dim upY, downy As Integer
         Dim LeftX, RightX As Integer
-        Dim pen As New Pen(ColorTranslator.FromOle(RGB(105, 51, 0)))
+        Using pen As New Pen(ColorTranslator.FromOle(RGB(105, 51, 0)))
         pen.DashStyle = DashStyle.Dot '破線
         ' w and h are the board size in drawing units. LeftX to RightX and downy to upY span the
         ' visible area shifted by the origin offsets, so the dotted lines always cross the whole
@@ -419,5 +420,6 @@ Normal:
         jusoku3(2) = Int(jusoku2)
         g.DrawLine(pen, LeftX, jusoku3(1), RightX, jusoku3(1))
         g.DrawLine(pen, LeftX, jusoku3(2), RightX, jusoku3(2))
+        End Using
     End Sub
 End Class

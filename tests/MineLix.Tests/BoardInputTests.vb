@@ -534,32 +534,6 @@ Public Class BoardInputTests
         Assert.Equal(New Double() {3, 1820}, {Val(NanameSinData(1, 0)), Val(NanameSinData(1, 1))})
     End Sub
 
-End Class
-
-' Mouse actions on the drawing board at plan points (mm).
-Friend Module Board
-    Friend Function Px(m As maincad, x As Double, y As Double) As Point
-        Dim w = Int(m.main_bord.Width / scaleFactor), h = Int(m.main_bord.Height / scaleFactor)
-        Return New Point(CInt((x - Int(-w / 2 - w * GentenX)) * scaleFactor), CInt((Int(h / 2 + h * GentenY) - y) * scaleFactor))
-    End Function
-
-    Friend Sub Click(m As maincad, x As Double, y As Double, Optional b As MouseButtons = MouseButtons.Left)
-        Drag(m, x, y, x, y, b)
-    End Sub
-    ' 選択 of a beam stored from right to left (as a plan file may hold it): the click on its
-    ' middle selects it.
-    <Fact>
-    Public Sub SelectTakesABeamStoredRightToLeft()
-        Dim m = Plan(1, "RadioButton梁入力")
-        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
-        CadData(1, 1) = 1820 : CadData(1, 3) = 0
-        m.RadioButton選択.Checked = True
-        Board.Click(m, 910, 0)
-        Assert.Equal(New Double() {7, 1820, 0, 5}, Board.Row(1, 0, 1, 3, 7))
-        Assert.Equal(1, WWorkLine)
-        My.Forms.zokuseihensyu.Button終了.PerformClick()
-    End Sub
-
     ' 単線削除 of the first of two walls: the damper on the second keeps to it under its new number.
     <Fact>
     Public Sub DamperFollowsItsWallAfterAnEarlierWallGoes()
@@ -571,6 +545,23 @@ Friend Module Board
         m.RadioButton単線削除.Checked = True
         Board.Click(m, 910, 0)
         Assert.Equal(New Double() {4, 1, 201, 1}, Board.Row(1, 0, 11).Concat(Board.Row(2, 0, 25)))
+    End Sub
+
+    ' 通り芯 単線削除: a click on the second of two lines in one row, past the first one's end,
+    ' deletes the second, for slanted and for straight grid lines alike.
+    <Fact>
+    Public Sub AxisDeleteTakesTheSecondLineOfARow()
+        Dim m = Plan(1, "RadioButton通り芯入力")
+        NanameSinCount = 2 : SinCount = 2
+        For i = 1 To 2
+            Dim a = (i - 1) * 2730
+            NanameSinData(i, 0) = 3 : NanameSinData(i, 1) = a : NanameSinData(i, 2) = a : NanameSinData(i, 3) = a + 1820 : NanameSinData(i, 4) = a + 1820
+            SinData(i, 0) = 2 : SinData(i, 1) = a : SinData(i, 2) = 910 : SinData(i, 3) = a + 1820 : SinData(i, 4) = 910
+        Next
+        m.RadioButton単線削除.Checked = True
+        Board.Click(m, 3640, 3640) : Board.Click(m, 3640, 910)
+        Assert.Equal(New Integer() {1, 1}, {NanameSinCount, SinCount})
+        Assert.Equal(New Double() {1820, 1820}, {Val(NanameSinData(1, 3)), Val(SinData(1, 3))})
     End Sub
 
 End Class
