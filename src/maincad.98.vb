@@ -147,6 +147,7 @@ Partial Public Class maincad
                                     ' This mirrors the low side, using the vertices strictly above
                                     ' jusoku2 and adding into column 1.
                                     JPNumber = 2
+                                    Jusokutenhani = 0
                                     JusokuKAIBETU3Menseki()
                                     If JusokuKotenY(0) < JusokuKotenY(1) Then
                                         Rx(0) = JusokuKotenX(0)
@@ -282,6 +283,7 @@ Partial Public Class maincad
                                     JusikuBalMenseki(ii, 3) = JusikuBalMenseki(ii, 3) + Fix((0.4 * Jusokutenhani * 10000)) / 10000
                                 ElseIf jusoku2 < aaaY(0) Or jusoku2 < aaaY(1) Or jusoku2 < aaaY(2) Then
                                     JPNumber = 4
+                                    Jusokutenhani = 0
                                     JusokuKAIBETU3Menseki()
                                     If JusokuKotenX(0) < JusokuKotenX(1) Then
                                         Rx(0) = JusokuKotenX(0)

@@ -449,4 +449,19 @@ Public Class CalcTests
         Assert.True(f.ToolStrip斜め軸組.Checked)
         Assert.Equal(3, JikuHyoji)
     End Sub
+    ' バルコニーの三角 (0,0)、(8000,0)、(4000,4000)（区画 x 0～8000、帯の端 2000・6000）は両端の帯に掛かる。
+    ' 上側の切れ端 (6000,0)、(6000,2000)、(8000,0) は 2 ㎡：下側の和を持ち越さず 0.4×2＝0.8
+    <Fact>
+    Public Sub 両端の帯に掛かる三角の上側の面積()
+        Array.Clear(CadData, 0, CadData.Length) : Array.Clear(JusikuBalMenseki, 0, JusikuBalMenseki.Length)
+        For i = 0 To 3 : MaxWidthX1(i) = 0 : MaxWidthX2(i) = 0 : MaxWidthY1(i) = 0 : MaxWidthY2(i) = 0 : Next
+        MaxWidthX2(1) = 8000
+        Dim p(,) As Integer = {{0, 0}, {8000, 0}, {4000, 4000}}
+        For n = 1 To 3
+            CadData(n, 0) = 5 : CadData(n, 5) = "Bal" : CadData(n, 8) = 1 : CadData(n, 9) = 1 : CadData(n, 1) = p(n - 1, 0) : CadData(n, 2) = p(n - 1, 1)
+        Next
+        LineCount = 3 : Kaku3Count = 1
+        GetType(maincad).GetMethod("JusokuBal3Menseki", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(My.Forms.maincad, Nothing)
+        Assert.Equal(0.8, CDbl(JusikuBalMenseki(1, 1)), 4)
+    End Sub
 End Class
