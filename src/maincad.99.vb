@@ -121,9 +121,11 @@ Partial Public Class maincad
                                 aaaY(2) = CadData(j, 2)
                             Else
                                 ' This branch runs for the fourth matching line and for every
-                                ' later one, but only the fourth fills corner 3. A unit with fewer
-                                ' than four matching lines never reaches the area checks and adds
-                                ' nothing.
+                                ' later one, but a later one leaves this unit's line loop, so only
+                                ' the fourth fills corner 3 and reaches the area checks. A unit
+                                ' with fewer than four matching lines never reaches the area
+                                ' checks and adds nothing.
+                                If k > 4 Then Exit For
                                 If k = 4 Then
                                     If CadData(j, 1) <= CadData(j, 3) Then
                                         If MinValue > CadData(j, 1) Then MinValue = CadData(j, 1)
@@ -470,6 +472,7 @@ Partial Public Class maincad
                                 aaaX(2) = CadData(j, 1)
                                 aaaY(2) = CadData(j, 2)
                             Else
+                                If k > 4 Then Exit For
                                 If k = 4 Then
                                     If CadData(j, 1) <= CadData(j, 3) Then
                                         If MinValue > CadData(j, 1) Then MinValue = CadData(j, 1)

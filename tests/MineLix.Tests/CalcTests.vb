@@ -464,4 +464,21 @@ Public Class CalcTests
         GetType(maincad).GetMethod("JusokuBal3Menseki", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(My.Forms.maincad, Nothing)
         Assert.Equal(0.8, CDbl(JusikuBalMenseki(1, 1)), 4)
     End Sub
+
+    ' 回転バルコニー 1000×2000（区画 x 0～8000 の下側の帯、端 2000 の内）を、一辺を二つに分けた５本の線で描く：
+    ' 面積は５本目で二度目を足さず 0.4×2＝0.8
+    <Fact>
+    Public Sub 五本の線のバルコニーの面積を一度だけ足す()
+        Array.Clear(CadData, 0, CadData.Length) : Array.Clear(JusikuBalMenseki, 0, JusikuBalMenseki.Length)
+        For i = 0 To 3 : MaxWidthX1(i) = 0 : MaxWidthX2(i) = 0 : MaxWidthY1(i) = 0 : MaxWidthY2(i) = 0 : Next
+        MaxWidthX2(1) = 8000
+        Dim h(,) As Integer = {{0, 0, 1000, 0}, {1000, 0, 1000, 2000}, {1000, 2000, 0, 2000}, {0, 2000, 0, 1000}, {0, 1000, 0, 0}}
+        For n = 1 To 5
+            CadData(n, 0) = 2 : CadData(n, 5) = "Bal" : CadData(n, 8) = 1 : CadData(n, 9) = 1 : CadData(n, 11) = 1 : CadData(n, 12) = 1000 : CadData(n, 13) = 2000
+            For c = 0 To 3 : CadData(n, c + 1) = h(n - 1, c) : Next
+        Next
+        LineCount = 5 : Kaku4Count = 1
+        GetType(maincad).GetMethod("JusokuKaitenBalconyMenseki", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(My.Forms.maincad, Nothing)
+        Assert.Equal(0.8, CDbl(JusikuBalMenseki(1, 0)), 4)
+    End Sub
 End Class
