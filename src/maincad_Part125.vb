@@ -120,7 +120,7 @@ Partial Public Class maincad
                     If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoXK(1) = SumZatuKabeRyoXK(1) + KabeSyuturyokuData1X(KabeMaisuDataX(1), 20)
                     ' The centre is recomputed from the running sums on every wall, the same way
                     ' as GosinY above.
-                    GosinYK(1) = Fix(WGosinXK(1) / KabeRyoXK(1))        'Ｘ方向の仮想剛心Ｙ座標
+                    If KabeRyoXK(1) > 0 Then GosinYK(1) = Fix(WGosinXK(1) / KabeRyoXK(1)) 'Ｘ方向の仮想剛心Ｙ座標
                     SumKabeRyoXK(1) = KabeRyoXK(1)                      'Ｘ方向の仮想建物重量
 
                 End If
@@ -194,7 +194,7 @@ Partial Public Class maincad
                     WGosinYK(1) = WGosinYK(1) + Fix(KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20) * CadData(CadNoChk, 1))             'Ｙ方向の軸組仮想剛心座標
                     KabeRyoYK(1) = KabeRyoYK(1) + KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20)                                   'Ｙ方向の軸組仮想重量
                     If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoYK(1) = SumZatuKabeRyoYK(1) + KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20)
-                    GosinXK(1) = Fix(WGosinYK(1) / KabeRyoYK(1))        'Ｙ方向の仮想剛心X座標
+                    If KabeRyoYK(1) > 0 Then GosinXK(1) = Fix(WGosinYK(1) / KabeRyoYK(1)) 'Ｙ方向の仮想剛心X座標
                     SumKabeRyoYK(1) = KabeRyoYK(1)                      'Ｙ方向の仮想建物重量
                 End If
 
@@ -262,7 +262,7 @@ Partial Public Class maincad
                     WGosinXK(2) = WGosinXK(2) + Fix(KabeSyuturyokuData2X(KabeMaisuDataX(2), 20) * CadData(CadNoChk, 2))           'Ｘ方向の軸組仮想剛心座標
                     KabeRyoXK(2) = KabeRyoXK(2) + KabeSyuturyokuData2X(KabeMaisuDataX(2), 20)                                   'Ｘ方向の軸組仮想重量
                     If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoXK(2) = SumZatuKabeRyoXK(2) + KabeSyuturyokuData2X(KabeMaisuDataX(2), 20)
-                    GosinYK(2) = Fix(WGosinXK(2) / KabeRyoXK(2))        'Ｘ方向の仮想剛心Ｙ座標
+                    If KabeRyoXK(2) > 0 Then GosinYK(2) = Fix(WGosinXK(2) / KabeRyoXK(2)) 'Ｘ方向の仮想剛心Ｙ座標
                     SumKabeRyoXK(2) = KabeRyoXK(2)                      'Ｘ方向の仮想建物重量
                 End If
 
@@ -324,7 +324,7 @@ Partial Public Class maincad
                     WGosinYK(2) = WGosinYK(2) + Fix(KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20) * CadData(CadNoChk, 1))             'Ｙ方向の軸組仮想剛心座標
                     KabeRyoYK(2) = KabeRyoYK(2) + KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20)                                   'Ｙ方向の軸組仮想重量
                     If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoYK(2) = SumZatuKabeRyoYK(2) + KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20)
-                    GosinXK(2) = Fix(WGosinYK(2) / KabeRyoYK(2))        'Ｙ方向の仮想剛心X座標
+                    If KabeRyoYK(2) > 0 Then GosinXK(2) = Fix(WGosinYK(2) / KabeRyoYK(2)) 'Ｙ方向の仮想剛心X座標
                     SumKabeRyoYK(2) = KabeRyoYK(2)                      'Ｙ方向の仮想建物重量
                 End If
 
@@ -392,7 +392,7 @@ Partial Public Class maincad
                     WGosinXK(3) = WGosinXK(3) + Fix(KabeSyuturyokuData3X(KabeMaisuDataX(3), 20) * CadData(CadNoChk, 2))           'Ｘ方向の軸組仮想剛心座標
                     KabeRyoXK(3) = KabeRyoXK(3) + KabeSyuturyokuData3X(KabeMaisuDataX(3), 20)                                   'Ｘ方向の軸組仮想重量
                     If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoXK(3) = SumZatuKabeRyoXK(3) + KabeSyuturyokuData3X(KabeMaisuDataX(3), 20)
-                    GosinYK(3) = Fix(WGosinXK(3) / KabeRyoXK(3))        'Ｘ方向の仮想剛心Ｙ座標
+                    If KabeRyoXK(3) > 0 Then GosinYK(3) = Fix(WGosinXK(3) / KabeRyoXK(3)) 'Ｘ方向の仮想剛心Ｙ座標
                     SumKabeRyoXK(3) = KabeRyoXK(3)                      'Ｘ方向の仮想建物重量
                 End If
 
@@ -454,7 +454,7 @@ Partial Public Class maincad
                     WGosinYK(3) = WGosinYK(3) + Fix(KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20) * CadData(CadNoChk, 1))             'Ｙ方向の軸組仮想剛心座標
                     KabeRyoYK(3) = KabeRyoYK(3) + KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20)                                   'Ｙ方向の軸組仮想重量
                     If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoYK(3) = SumZatuKabeRyoYK(3) + KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20)
-                    GosinXK(3) = Fix(WGosinYK(3) / KabeRyoYK(3))        'Ｙ方向の仮想剛心X座標
+                    If KabeRyoYK(3) > 0 Then GosinXK(3) = Fix(WGosinYK(3) / KabeRyoYK(3)) 'Ｙ方向の仮想剛心X座標
                     SumKabeRyoYK(3) = KabeRyoYK(3)                      'Ｙ方向の仮想建物重量
                 End If
 
