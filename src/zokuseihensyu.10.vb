@@ -937,7 +937,7 @@ Partial Public Class zokuseihensyu
 											SutiNyurokuDataCount = 3
 											'中心線
 											ptSakuzu(0).X = Int(WWxx2 * scaleFactor * Kaiten)
-											ptSakuzu(0).Y = -(Int((WWyy2 - Val(TextＹ座標基準.Text) * 2) * scaleFactor * Kaiten))
+											ptSakuzu(0).Y = -(Int(WWyy2 * scaleFactor * Kaiten))
 											ptSakuzu(1).X = Int(WWxx2 * scaleFactor * Kaiten)
 											ptSakuzu(1).Y = Int((WWyy1 - Val(TextＹ座標基準.Text) * 2) * scaleFactor * Kaiten)
 											ptSakuzu(2).X = Int(WWxx1 * scaleFactor * Kaiten)
