@@ -73,7 +73,7 @@ Partial Public Class zokuseihensyu
                 aaa(Y) = LineInput(fileNO)
                 Y = Y + 1
                 ' Stop at 101 lines to match slots 0 to 100. A longer file is treated as damaged.
-                If Y >= 101 Then GoTo L1        '最大件数の101件チェック
+                If Y >= 101 And EOF(fileNO) = False Then GoTo L1        '最大件数の101件チェック
             Loop
             FileClose(fileNO)
         End If
@@ -204,6 +204,7 @@ L0:
         End If
         Exit Sub
 L1:
+        FileClose(fileNO)
         Dim message As String
         message = "「室名一覧.DAT」のファイルが、壊れている可能性があります。" & Chr(13) & Chr(13) & "一旦フォルダから削除し、新しい「室名一覧.DAT」を、入れて下さい。"
         Dim caption As String = "読込不能"

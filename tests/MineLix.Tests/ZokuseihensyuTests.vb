@@ -88,4 +88,21 @@ Public Class ZokuseihensyuTests
         f.Button終了.PerformClick()
     End Sub
 
+    ' 削除 with a full list of 101 room names (what 追加 can fill): the name goes, no "damaged" report.
+    <Fact>
+    Public Sub FullRoomListStillDeletes()
+        PickWall()
+        KihonFolder = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString())
+        IO.Directory.CreateDirectory(KihonFolder)
+        IO.File.WriteAllLines(KihonFolder & "/室名一覧.DAT", Enumerable.Range(0, 101).Select(Function(i) "室" & i))
+        Dim f = OpenEditor(1)
+        Dialogs.Answering()
+        Dialogs.Captions.Clear()
+        f.Combo部屋名.Text = "室5"
+        Events.Raise(f.Button部屋名削除, "Click", EventArgs.Empty)
+        Assert.DoesNotContain("読込不能", Dialogs.Captions)
+        Assert.Equal(100, IO.File.ReadAllLines(KihonFolder & "/室名一覧.DAT").Length)
+        f.Button終了.PerformClick()
+    End Sub
+
 End Class
