@@ -614,9 +614,13 @@ Partial Public Class zokuseihensyu
                     End If
                 End If
                 If Kijunten = 1 Then Radio基準ＣＵ.Checked = True
+                If Kijunten = 2 Then Radio基準ＣＤ.Checked = True
                 If Kijunten = 3 Then Radio基準ＬＭ.Checked = True
+                If Kijunten = 4 Then Radio基準ＲＭ.Checked = True
                 If Kijunten = 5 Then Radio基準ＲＵ.Checked = True
                 If Kijunten = 6 Then Radio基準ＲＤ.Checked = True
+                If Kijunten = 7 Then Radio基準ＬＤ.Checked = True
+                If Kijunten = 8 Then Radio基準ＬＵ.Checked = True
                 '2020/01/29
                 If CadData(WWorkLine, 0) = 4 Then
                     Group壁番号.Visible = True
@@ -952,12 +956,16 @@ Partial Public Class zokuseihensyu
 
             Else
                 fileNO = FreeFile()
+                Err.Clear()
                 FileOpen(fileNO, KihonFolder & "\" & "室名一覧.DAT", OpenMode.Input)
-                Do Until EOF(fileNO)
-                    ' Each line of the file becomes one combo item, in file order. Blank lines
-                    ' become blank items.
-                    Combo部屋名.Items.Add(LineInput(fileNO)) 'リストを読込む
-                Loop
+                If Err.Number = 0 Then
+                    Do Until EOF(fileNO)
+                        ' Each line of the file becomes one combo item, in file order. Blank lines
+                        ' become blank items.
+                        Combo部屋名.Items.Add(LineInput(fileNO)) 'リストを読込む
+                        If Err.Number <> 0 Then Exit Do
+                    Loop
+                End If
                 FileClose(fileNO)
             End If
             Combo部屋名.Text = Situmei
