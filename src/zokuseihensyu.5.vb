@@ -1261,6 +1261,7 @@ JYUNANABE1:
                         Group垂壁Ｙ.Enabled = True
                     End If
                 Else
+                    Group垂壁Ｙ.Enabled = True
                     If Val(CadData(WWorkLine, 24)) = 1 Then
                         Radio垂壁厚Y1.Checked = True
                     End If
@@ -1732,6 +1733,8 @@ JYUNANABE1:
             If KaitenChk = False Then
                 gZO.DrawEllipse(pn, XDimPoint(1) - 50, XDimPoint(2) - 50, 100, 100)
             End If
+            pn.Dispose()
+            gZO.Dispose()
 
         End If
 
