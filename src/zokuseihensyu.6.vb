@@ -43,7 +43,7 @@ Partial Public Class zokuseihensyu
             ElseIf Me.TextＸ座標基準.Text <> Format((WWxx1 + WWxx2) / 2, "0.0") Or Me.TextＹ座標基準.Text <> Format((WWyy1 + WWyy2) / 2, "0.0") Then
                 ' A white 50-wide circle in the same 100 by 100 box covers the old marker centred
                 ' on the point.
-                wPenColor = New Pen(ColorTranslator.FromOle(RGB(255, 255, 255)))
+                wPenColor.Color = ColorTranslator.FromOle(RGB(255, 255, 255))
                 wPenColor.Width = 50
                 gZO.DrawEllipse(wPenColor, SentakuZahyo(1) - 50, SentakuZahyo(2) - 50, 100, 100)  '黄色以外のマークを消去
             End If
@@ -57,7 +57,7 @@ Partial Public Class zokuseihensyu
                 SentakuYukaZahyo(3) = WWyy1
                 SentakuYukaZahyo(4) = WWyy2
             Else
-                wPenColor = New Pen(ColorTranslator.FromOle(RGB(255, 255, 255)))
+                wPenColor.Color = ColorTranslator.FromOle(RGB(255, 255, 255))
                 wPenColor.Width = 50
                 gZO.DrawEllipse(wPenColor, SentakuZahyo(1) - 50, SentakuZahyo(2) - 50, 100, 100)  '黄色以外のマークを消去
             End If
@@ -168,7 +168,7 @@ Partial Public Class zokuseihensyu
         Me.TextＹ方向増減.Text = "0.0"
         Me.Text斜め軸増減.Text = "0.0"
 
-        wPenColor = New Pen(ColorTranslator.FromOle(RGB(0, 0, 255)))
+        wPenColor.Color = ColorTranslator.FromOle(RGB(0, 0, 255))
 
         ' The new marker is placed from the text just written, so it matches the value shown,
         ' truncated to whole units.
@@ -184,10 +184,13 @@ Partial Public Class zokuseihensyu
                 If KaitenChk = False Then gZO.DrawEllipse(wPenColor, SentakuZahyo(1) - 50, SentakuZahyo(2) - 50, 100, 100)
             End If
         ElseIf WorkSentakuSyile = 0 Or WorkSentakuSyile = 6 Then
-            If SentakuYukaZahyo(1) <> WWxx1 Or SentakuYukaZahyo(2) <> WWxx2 Or SentakuYukaZahyo(3) <> WWyy1 Or SentakuYukaZahyo(4) <> WWyy2 Then
+            If Me.TextＸ座標基準.Text <> Format((WWxx1 + WWxx2) / 2, "0.0") Or Me.TextＹ座標基準.Text <> Format((WWyy1 + WWyy2) / 2, "0.0") Then
                 If KaitenChk = False Then gZO.DrawEllipse(wPenColor, SentakuZahyo(1) - 50, SentakuZahyo(2) - 50, 100, 100)
             End If
         End If
+
+        wPenColor.Dispose()
+        gZO.Dispose()
 
     End Sub
 
