@@ -434,6 +434,136 @@ Public Class BoardInputTests
         Assert.Equal(n, Events.Field(m, "fileNO"))
     End Sub
 
+    ' 端点 with 一般バックデータ表示: of a background end 60 mm right of the click and a drawn end 10 mm
+    ' left of it, the drawn end is taken.
+    <Fact>
+    Public Sub EndSnapTakesTheNearerOfBackgroundAndDrawnEnds()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.一般バックデータ表示ToolStripMenuItem.Checked = True
+        Gosa = 100 : DxfData1count = 1 : LineCount = 1
+        For c = 1 To 4 : DxfData1(1, c) = {60, 0, 60, 1820}(c - 1) : Next
+        For c = 0 To 8 : CadData(1, c) = {2, -10, 0, -10, 1820, 0, 0, 0, 1}(c) : Next
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(maincad).GetField("WX", f).SetValue(m, 0.0) : GetType(maincad).GetField("WY", f).SetValue(m, 0.0)
+        GetType(maincad).GetMethod("TanTen", f).Invoke(m, Nothing)
+        Assert.Equal(-10.0, CDbl(Events.Field(m, "WX")))
+    End Sub
+
+    ' 選択 of a 三角床 level with its middle corner, whose two edges both rise, selects it.
+    <Fact>
+    Public Sub TriangleIsSelectedLevelWithItsMiddleCorner()
+        Dim m = Plan(1, "RadioButton床入力")
+        m.RadioButton三角床.Checked = True
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 910) : Board.Click(m, 1820, 1820)
+        m.RadioButton選択.Checked = True
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(maincad).GetField("WX", f).SetValue(m, 1365.0) : GetType(maincad).GetField("WY", f).SetValue(m, 910.0)
+        GetType(maincad).GetMethod("YukaSentaku", f).Invoke(m, Nothing)
+        Assert.Equal(New Double() {5}, Board.Row(1, 7))
+    End Sub
+
+    ' 選択 of a 四角床 zoomed in past 20 times the standard scale: the floor is selected.
+    <Fact>
+    Public Sub FloorIsSelectedZoomedFarIn()
+        Dim m = Plan(1, "RadioButton床入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 1820)
+        m.RadioButton選択.Checked = True
+        scaleFactor = 20
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(maincad).GetField("WX", f).SetValue(m, 910.0) : GetType(maincad).GetField("WY", f).SetValue(m, 910.0)
+        GetType(maincad).GetMethod("YukaSentaku", f).Invoke(m, Nothing)
+        m.ToolStrip標準.PerformClick()
+        Assert.Equal(1, SentakuKaku4Count)
+    End Sub
+
+    ' 選択 of a 床剛性 outline level with a corner between two rising edges selects it.
+    <Fact>
+    Public Sub RigidityOutlineIsSelectedLevelWithACorner()
+        Dim m = Plan(1, "RadioButton床剛性")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0) : Board.Click(m, 3640, 1365) : Board.Click(m, 3640, 2730)
+        Board.Click(m, 0, 2730, MouseButtons.Right)
+        m.RadioButton選択.Checked = True
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(maincad).GetField("WX", f).SetValue(m, 910.0) : GetType(maincad).GetField("WY", f).SetValue(m, 1365.0)
+        GetType(maincad).GetMethod("TansenSentaku", f).Invoke(m, Nothing)
+        Assert.Equal(New Double() {5}, Board.Row(5, 7))
+    End Sub
+
+    ' A 1st-floor wall inside a 2nd-floor triangle, its start level with the triangle's middle
+    ' corner between two rising edges, lies under the upper floor.
+    <Fact>
+    Public Sub WallUnderATriangleLevelWithItsMiddleCorner()
+        Dim m = Plan(1, "RadioButton壁入力")
+        LineCount = 4 : Kaku3Count = 1 : Kaku4Count = 0 : SakuzuGosa = 5 : JokaiChk2 = True
+        For i = 1 To 3
+            For c = 0 To 9 : CadData(i, c) = {5, {0, 1000, 1500}(i - 1), {0, 500, 2000}(i - 1), 0, 0, 0, 0, 0, 2, 1}(c) : Next
+        Next
+        For c = 0 To 9 : CadData(4, c) = {4, 600, 500, 700, 600, 0, 0, 0, 1, 1}(c) : Next
+        Dim f = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        GetType(maincad).GetField("KabeNumber", f).SetValue(m, 4)
+        GetType(maincad).GetMethod("JokaiEriaSerch", f).Invoke(m, Nothing)
+        Assert.False(JokaiChk2)
+    End Sub
+
+    ' 選択 of a beam stored from right to left (as a plan file may hold it): the click on its
+    ' middle selects it.
+    <Fact>
+    Public Sub SelectTakesABeamStoredRightToLeft()
+        Dim m = Plan(1, "RadioButton梁入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        CadData(1, 1) = 1820 : CadData(1, 3) = 0
+        m.RadioButton選択.Checked = True
+        Board.Click(m, 910, 0)
+        Assert.Equal(New Double() {7, 1820, 0, 5}, Board.Row(1, 0, 1, 3, 7))
+        Assert.Equal(1, WWorkLine)
+        My.Forms.zokuseihensyu.Button終了.PerformClick()
+    End Sub
+
+    ' 通り芯 エリア削除: of two slanted grid lines the one inside the dragged area goes, the other
+    ' moves up to the first row.
+    <Fact>
+    Public Sub AxisAreaDeleteKeepsTheOtherSlantedLine()
+        Dim m = Plan(1, "RadioButton通り芯入力")
+        NanameSinCount = 2
+        For i = 1 To 2
+            NanameSinData(i, 0) = 3 : NanameSinData(i, 1) = i * 910 : NanameSinData(i, 2) = 0 : NanameSinData(i, 3) = i * 910 + 910 : NanameSinData(i, 4) = 910
+        Next
+        m.RadioButtonエリア削除.Checked = True
+        Board.Drag(m, 455, -455, 2275, 1365)
+        Assert.Equal(1, NanameSinCount)
+        Assert.Equal(New Double() {3, 1820}, {Val(NanameSinData(1, 0)), Val(NanameSinData(1, 1))})
+    End Sub
+
+    ' 単線削除 of the first of two walls: the damper on the second keeps to it under its new number.
+    <Fact>
+    Public Sub DamperFollowsItsWallAfterAnEarlierWallGoes()
+        Dim m = Plan(1, "RadioButton壁入力")
+        Board.Click(m, 0, 0) : Board.Click(m, 1820, 0)
+        Board.Click(m, 0, 910) : Board.Click(m, 1820, 910)
+        m.RadioButton制震壁.Checked = True
+        Board.Click(m, 910, 910)
+        m.RadioButton単線削除.Checked = True
+        Board.Click(m, 910, 0)
+        Assert.Equal(New Double() {4, 1, 201, 1}, Board.Row(1, 0, 11).Concat(Board.Row(2, 0, 25)))
+    End Sub
+
+    ' 通り芯 単線削除: a click on the second of two lines in one row, past the first one's end,
+    ' deletes the second, for slanted and for straight grid lines alike.
+    <Fact>
+    Public Sub AxisDeleteTakesTheSecondLineOfARow()
+        Dim m = Plan(1, "RadioButton通り芯入力")
+        NanameSinCount = 2 : SinCount = 2
+        For i = 1 To 2
+            Dim a = (i - 1) * 2730
+            NanameSinData(i, 0) = 3 : NanameSinData(i, 1) = a : NanameSinData(i, 2) = a : NanameSinData(i, 3) = a + 1820 : NanameSinData(i, 4) = a + 1820
+            SinData(i, 0) = 2 : SinData(i, 1) = a : SinData(i, 2) = 910 : SinData(i, 3) = a + 1820 : SinData(i, 4) = 910
+        Next
+        m.RadioButton単線削除.Checked = True
+        Board.Click(m, 3640, 3640) : Board.Click(m, 3640, 910)
+        Assert.Equal(New Integer() {1, 1}, {NanameSinCount, SinCount})
+        Assert.Equal(New Double() {1820, 1820}, {Val(NanameSinData(1, 3)), Val(SinData(1, 3))})
+    End Sub
+
 End Class
 
 ' Mouse actions on the drawing board at plan points (mm).

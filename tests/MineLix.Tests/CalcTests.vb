@@ -382,4 +382,103 @@ Public Class CalcTests
         Assert.Equal("1.00", f.Text形状割増２階.Text)
         Assert.Equal(1.0, CDbl(DfTanpenWarimasi(2)))
     End Sub
+
+    ' ３階の申請床（床面積考慮なし）：１・２階と同じく小屋裏を引き、考慮しない床は引かない。30−2−3＝25.00
+    <Fact>
+    Public Sub 三階の申請床は小屋裏を引く()
+        Dim f = Plan(2)
+        Kaidate = 2 : UtiwakeYukaSiyoChk = True
+        For Each c In {f.Numeric３階床面積, f.Numeric３階考無床, f.Numeric３階吹抜, f.Numeric３階小屋裏} : c.Minimum = 0 : c.Maximum = 1000 : Next
+        f.Numeric３階床面積.Value = 30 : f.Numeric３階考無床.Value = 4 : f.Numeric３階吹抜.Value = 3
+        UtiwakeYukaSiyoChk = False
+        f.Numeric３階小屋裏.Value = 2
+        Assert.Equal("25.00", f.Label３階申請床.Text)
+    End Sub
+
+    ' 三階建て（３階 3640×2730、Rf2 0.50）を計算した後に二階建てを計算する：Rf2 は前の 0.50 を残さず 0.00
+    <Fact>
+    Public Sub 二階建てに戻すとRf2は前の値を残さない()
+        Dim f = Plan(2)
+        Dim n As Integer = LineCount
+        Yuka(n, 3, 3, 3640, 2730) : LineCount = n : Kaidate = 2
+        Santei(f)
+        Assert.Equal("0.50", f.Label必Rf2数値.Text)
+        Plan(2)
+        Santei(f)
+        Assert.Equal("0.00", f.Label必Rf2数値.Text)
+    End Sub
+    ' ダンパー（Ｘ方向、１階、１基、倍率 1.5）を (1820, 3640) に置く：壁の表の列 23 は 1.5×Ｙ座標 3640 の 5.46
+    <Fact>
+    Public Sub Ｘ方向ダンパーの列23はＹ座標で求める()
+        Dim f = Plan(2)
+        Dim n As Integer = LineCount + 1
+        CadData(n, 0) = 200 : CadData(n, 1) = 1820 : CadData(n, 2) = 3640 : CadData(n, 3) = 1820 : CadData(n, 4) = 3640
+        CadData(n, 8) = 1 : CadData(n, 10) = 1 : LineCount = n
+        DanperUMUchk = True : DanperBairitu = 1.5 : DanperBairitu1 = 1.5
+        Santei(f) : DanperUMUchk = False
+        Assert.Equal(5.46, CDbl(KabeSyuturyokuData1X(KabeMaisuDataX(1), 23)), 3)
+    End Sub
+
+    ' 精密診断の式(3-2)：二階建てで列 1 が１階 3、２階 1 なら平均は (3＋1)/2＝2。無い３階の 1 を足さない：２階 0.5→0.857
+    <Fact>
+    Public Sub 二階建ての平均に無い３階を足さない()
+        Dim f = Plan(2)
+        TaiShindan = 2
+        Santei(f)
+        HituyoTairyoku(1) = 1 : SumKabeRyoX(1) = 3 : HituyoTairyoku(2) = 1 : SumKabeRyoX(2) = 1
+        GetType(maincad).GetMethod("SeimituHensinrituSantei", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing)
+        Assert.Equal(0.857, CDbl(GoseiTeigenX(2, 3)), 3)
+    End Sub
+
+    ' 床倍率を直下床面積で割る設定で、２階の床面積 19.87 ㎡・直下床面積 0：２階の床倍率は 0 のままで、0 で割らない
+    <Fact>
+    Public Sub 直下床面積が０の階は床倍率を割らない()
+        Dim f = Plan(2)
+        TyokuYukaMensekiChk = True : SumYukaMenseki(2) = 19.87 : TyokuYukaMenseki(2) = 0
+        GetType(maincad).GetMethod("YukaBairituSantei", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, Nothing) : TyokuYukaMensekiChk = False
+        Assert.Equal(0.0, CDbl(Yukabairitu(2, 4)))
+    End Sub
+
+    ' 斜め軸組を見ている時に、通り芯の無いＸ方向軸組を押す：斜め軸組のままで、平面図の表示に戻さない
+    <Fact>
+    Public Sub 通り芯が無ければ斜め軸組のまま()
+        Dim f = Jiku()
+        Tool(f.ToolStrip斜め軸組, "Click", EventArgs.Empty)
+        SinCount = 0
+        Tool(f.ToolStripＸ方向軸組, "Click", EventArgs.Empty)
+        Assert.True(f.ToolStrip斜め軸組.Checked)
+        Assert.Equal(3, JikuHyoji)
+    End Sub
+    ' バルコニーの三角 (0,0)、(8000,0)、(4000,4000)（区画 x 0～8000、帯の端 2000・6000）は両端の帯に掛かる。
+    ' 上側の切れ端 (6000,0)、(6000,2000)、(8000,0) は 2 ㎡：下側の和を持ち越さず 0.4×2＝0.8
+    <Fact>
+    Public Sub 両端の帯に掛かる三角の上側の面積()
+        Array.Clear(CadData, 0, CadData.Length) : Array.Clear(JusikuBalMenseki, 0, JusikuBalMenseki.Length)
+        For i = 0 To 3 : MaxWidthX1(i) = 0 : MaxWidthX2(i) = 0 : MaxWidthY1(i) = 0 : MaxWidthY2(i) = 0 : Next
+        MaxWidthX2(1) = 8000
+        Dim p(,) As Integer = {{0, 0}, {8000, 0}, {4000, 4000}}
+        For n = 1 To 3
+            CadData(n, 0) = 5 : CadData(n, 5) = "Bal" : CadData(n, 8) = 1 : CadData(n, 9) = 1 : CadData(n, 1) = p(n - 1, 0) : CadData(n, 2) = p(n - 1, 1)
+        Next
+        LineCount = 3 : Kaku3Count = 1
+        GetType(maincad).GetMethod("JusokuBal3Menseki", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(My.Forms.maincad, Nothing)
+        Assert.Equal(0.8, CDbl(JusikuBalMenseki(1, 1)), 4)
+    End Sub
+
+    ' 回転バルコニー 1000×2000（区画 x 0～8000 の下側の帯、端 2000 の内）を、一辺を二つに分けた５本の線で描く：
+    ' 面積は５本目で二度目を足さず 0.4×2＝0.8
+    <Fact>
+    Public Sub 五本の線のバルコニーの面積を一度だけ足す()
+        Array.Clear(CadData, 0, CadData.Length) : Array.Clear(JusikuBalMenseki, 0, JusikuBalMenseki.Length)
+        For i = 0 To 3 : MaxWidthX1(i) = 0 : MaxWidthX2(i) = 0 : MaxWidthY1(i) = 0 : MaxWidthY2(i) = 0 : Next
+        MaxWidthX2(1) = 8000
+        Dim h(,) As Integer = {{0, 0, 1000, 0}, {1000, 0, 1000, 2000}, {1000, 2000, 0, 2000}, {0, 2000, 0, 1000}, {0, 1000, 0, 0}}
+        For n = 1 To 5
+            CadData(n, 0) = 2 : CadData(n, 5) = "Bal" : CadData(n, 8) = 1 : CadData(n, 9) = 1 : CadData(n, 11) = 1 : CadData(n, 12) = 1000 : CadData(n, 13) = 2000
+            For c = 0 To 3 : CadData(n, c + 1) = h(n - 1, c) : Next
+        Next
+        LineCount = 5 : Kaku4Count = 1
+        GetType(maincad).GetMethod("JusokuKaitenBalconyMenseki", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(My.Forms.maincad, Nothing)
+        Assert.Equal(0.8, CDbl(JusikuBalMenseki(1, 0)), 4)
+    End Sub
 End Class
