@@ -419,29 +419,25 @@ KabeKaku2:
             Check金物数量.Checked = False
         End If
 
-        Dim iTest401 As Double = Val(KankyoSettei(410))
-        If iTest401 = 1.0 Then
+        If Val(KankyoSettei(410)) = 1.0 Then
             Check壁倍率表示.Checked = True
         Else
             Check壁倍率表示.Checked = False
         End If
 
-        Dim iTest4011 As Double = Val(KankyoSettei(411))
-        If iTest4011 = 1.0 Then
+        If Val(KankyoSettei(411)) = 1.0 Then
             CheckＮ値表示.Checked = True
         Else
             CheckＮ値表示.Checked = False
         End If
 
-        Dim iTest4012 As Double = Val(KankyoSettei(412))
-        If iTest4012 = 1.0 Then
+        If Val(KankyoSettei(412)) = 1.0 Then
             Check室名表示.Checked = True
         Else
             Check室名表示.Checked = False
         End If
 
-        Dim iTest4013 As Double = Val(KankyoSettei(413))
-        If iTest4013 = 1.0 Then
+        If Val(KankyoSettei(413)) = 1.0 Then
             Check頁印刷中央下.Checked = True
         Else
             Check頁印刷中央下.Checked = False
