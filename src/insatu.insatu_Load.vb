@@ -486,8 +486,7 @@ KabeKaku2:
         Dim iScan As Integer
 
         For iScan = 0 To プリンター列挙List.Items.Count - 1
-            Dim PrinterININ As Object = プリンター列挙List.Items(iScan).ToString()
-            Comboプリンター.Items.Add(PrinterININ)
+            Comboプリンター.Items.Add(プリンター列挙List.Items(iScan).ToString())
         Next
         プリンター列挙List.Items.Clear()
 
