@@ -10,9 +10,9 @@ Partial Public Class insatu
         Dim PenW1 As New System.Drawing.Pen( _
              System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim pb As New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
-        Dim q3 As Single
-        q3 = 9
-        Dim P1 As New Font(InsatuFont, q3, FontStyle.Regular)
+        Dim FontSize As Single
+        FontSize = 9
+        Dim P1 As New Font(InsatuFont, FontSize, FontStyle.Regular)
         Dim Wx, Wy As Single
         Dim Xf As New StringFormat
         Dim Fsize As SizeF
@@ -171,8 +171,8 @@ pass_tyu31:
         End If
 
         '文字指定
-        q3 = 9
-        P1 = New Font(InsatuFont, q3, FontStyle.Regular)
+        FontSize = 9
+        P1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         ' Fsize from this one glyph gives the half-height used to centre every row until it is
         ' next measured.
@@ -785,9 +785,9 @@ Seki_syu:
         ' Switches to the proportional variant of the print font only for the numeral glyph. The
         ' base font must be restored afterwards, as the next rows assume it.
         If InsatuFont = "ＭＳ ゴシック" Then
-            P1 = New Font("ＭＳ Ｐゴシック", q3, FontStyle.Regular)
+            P1 = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
         Else
-            P1 = New Font("ＭＳ Ｐ明朝", q3, FontStyle.Regular)
+            P1 = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
         End If
         ' Only the last character of the label is printed.
         W = Strings.Right(maincad.Label基礎仕様.Text, 1)
@@ -795,7 +795,7 @@ Seki_syu:
         Wy = InjiTop - Fsize.Height / 2
         g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
 
-        P1 = New Font(InsatuFont, q3, FontStyle.Regular)
+        P1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         ' The radio groups are tested in order; the last checked one sets W.
         If maincad.Radio基礎鉄筋１.Checked = True Or maincad.Radio基礎鉄筋２.Checked = True Then
@@ -836,9 +836,9 @@ Seki_syu:
 
             ' Proportional font for the numeral only, restored after the numeral is drawn.
             If InsatuFont = "ＭＳ ゴシック" Then
-                P1 = New Font("ＭＳ Ｐゴシック", q3, FontStyle.Regular)
+                P1 = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
             Else
-                P1 = New Font("ＭＳ Ｐ明朝", q3, FontStyle.Regular)
+                P1 = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
             End If
 
             If WYukaSiyo = 1 Then
@@ -854,7 +854,7 @@ Seki_syu:
             Wy = InjiTop - Fsize.Height / 2
             g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
 
-            P1 = New Font(InsatuFont, q3, FontStyle.Regular)
+            P1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
             If WYukaSiyo = 1 Then
                 W = "合板"
@@ -901,9 +901,9 @@ Seki_syu:
         ' The joint text is drawn in the proportional font. The base font is restored only after
         ' the whole TaiShindan block.
         If InsatuFont = "ＭＳ ゴシック" Then
-            P1 = New Font("ＭＳ Ｐゴシック", q3, FontStyle.Regular)
+            P1 = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
         Else
-            P1 = New Font("ＭＳ Ｐ明朝", q3, FontStyle.Regular)
+            P1 = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
         End If
 
         If TaiShindan = 1 Then
@@ -991,7 +991,7 @@ kari_syu1:
             g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
         End If
 
-        P1 = New Font(InsatuFont, q3, FontStyle.Regular)
+        P1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -1076,8 +1076,8 @@ kari_syu1:
         InjiWW1 = InjiTop
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
-        q3 = 9
-        P1 = New Font(InsatuFont, q3, FontStyle.Regular)
+        FontSize = 9
+        P1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         InjiTop = InjiTop + 3
         W = "１階"
@@ -1812,8 +1812,8 @@ Kara_ha_Syuu9:
         Exit Sub
 
 PrintError:
-        q3 = 72
-        P1 = New Font("ＭＳ ゴシック", q3, FontStyle.Bold)
+        FontSize = 72
+        P1 = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
         W = "Print Error"
         Fsize = g.MeasureString(W, P1, 5000, Xf)
         ' The error mark uses a fixed x of 105 rather than PLeft, and a y relative to PTop.
