@@ -12,7 +12,7 @@ Partial Public Class insatu
         Dim pb As New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim FontSize As Single
         FontSize = 9
-        Dim P1 As New Font(InsatuFont, FontSize, FontStyle.Regular)
+        Dim PrintFont As New Font(InsatuFont, FontSize, FontStyle.Regular)
         Dim Wx, Wy As Single
         Dim Xf As New StringFormat
         Dim Fsize As SizeF
@@ -172,12 +172,12 @@ pass_tyu31:
 
         '文字指定
         FontSize = 9
-        P1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
+        PrintFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         ' Fsize from this one glyph gives the half-height used to centre every row until it is
         ' next measured.
         W = "＊"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
 
         ' Report number 2 adds a reference-number row with dividers at 90 and 135 spanning only
         ' that row. InjiWW1 marks the table top either way, so the outer border drawn later starts
@@ -192,22 +192,22 @@ pass_tyu31:
             W = "整理番号"
             Wx = PLeft + 10
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "市町村名： " & EhimeSyosiki(454)
             Wx = PLeft + 50
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "受付年度： " & EhimeSyosiki(459)
             Wx = PLeft + 95
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "受付番号： " & EhimeSyosiki(455)
             Wx = PLeft + 140
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             PenW1.Width = 0.1
             InjiTop = InjiTop + 3
             g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -229,12 +229,12 @@ pass_tyu31:
         W = "建物名称(建築主名)"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = EhimeSyosiki(7)
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         PenW1.Width = 0.1
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -243,12 +243,12 @@ pass_tyu31:
         W = "建築場所"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = EhimeSyosiki(8)
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -257,12 +257,12 @@ pass_tyu31:
         W = "申込者名"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = EhimeSyosiki(3)
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -280,12 +280,12 @@ pass_tyu31:
         W = "住　　所"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = EhimeSyosiki(4)
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -294,7 +294,7 @@ pass_tyu31:
         W = "竣 工 年"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = ""
         ' Later era flags override earlier ones when more than one is "True".
@@ -318,17 +318,17 @@ pass_tyu31:
 
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "西暦 " & EhimeSyosiki(71)
         Wx = PLeft + 100
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "築 " & EhimeSyosiki(12) & " 年"
         Wx = PLeft + 140
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -342,7 +342,7 @@ pass_tyu31:
         W = "構造階数"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' Kaidate 0, 1 and 2 mean one, two and three storeys. Every storey-dependent row and
         ' column below follows this.
@@ -357,7 +357,7 @@ pass_tyu31:
         End If
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If TaiShindanKOHO = 1 Then
             W = "在来軸組構法"
@@ -369,7 +369,7 @@ pass_tyu31:
 
         Wx = PLeft + 100
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -388,7 +388,7 @@ pass_tyu31:
         W = "建物仕様"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If YaneSyurui = 0 Then
             W = "軽い建物"
@@ -399,18 +399,18 @@ pass_tyu31:
         End If
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "屋根：" & Komoku(14)
         Wx = PLeft + 100
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 4
         W = "外壁：" & Komoku(15)
         Wx = PLeft + 100
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If TaiShindan = 1 Then
 
@@ -433,12 +433,12 @@ pass_tyu31:
                     W = "必要耐力の算定法"
                     Wx = PLeft + 10
                     Wy = InjiTop - Fsize.Height / 2
-                    g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                    g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
                     W = "各階床面積を考慮した精算法で算定"
                     Wx = PLeft + 55
                     Wy = InjiTop - Fsize.Height / 2
-                    g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                    g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
                 Else
                     InjiTop = InjiTop + 3
                     g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -447,7 +447,7 @@ pass_tyu31:
                     W = "必要耐力の算定法"
                     Wx = PLeft + 10
                     Wy = InjiTop - Fsize.Height / 2
-                    g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                    g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
                     If Kaidate = 1 Then
                         W = "総２階と想定して床面積より算定"
@@ -457,7 +457,7 @@ pass_tyu31:
                     End If
                     Wx = PLeft + 55
                     Wy = InjiTop - Fsize.Height / 2
-                    g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                    g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
                 End If
             Else
                 InjiTop = InjiTop + 3
@@ -467,12 +467,12 @@ pass_tyu31:
                 W = "必要耐力の算定法"
                 Wx = PLeft + 10
                 Wy = InjiTop - Fsize.Height / 2
-                g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
                 W = "床面積より算定"
                 Wx = PLeft + 55
                 Wy = InjiTop - Fsize.Height / 2
-                g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             End If
 
             InjiTop = InjiTop + 3
@@ -482,7 +482,7 @@ pass_tyu31:
             W = "その他耐力の算定法"
             Wx = PLeft + 10
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             If TaiShindanKOHO = 2 Then
                 W = "垂れ壁付独立柱または垂れ壁・腰壁付独立柱として耐力を算定する"
@@ -493,7 +493,7 @@ pass_tyu31:
             End If
             Wx = PLeft + 55
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 3
             g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -502,7 +502,7 @@ pass_tyu31:
             W = "耐力要素配置の検討"
             Wx = PLeft + 10
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             If TairyokuKeisan = 2 Then
                 W = "壁耐力から剛心を求めた偏心率による"
@@ -512,7 +512,7 @@ pass_tyu31:
             End If
             Wx = PLeft + 55
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         ElseIf TaiShindan = 2 Then
 
             ' This gate is stricter than the others. Only 859746225 and 759746315 bypass the
@@ -529,7 +529,7 @@ pass_tyu31:
             W = "必要耐力の算定法"
             Wx = PLeft + 10
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             If TairyokuKeisan = 1 Then
                 W = "建築基準法に準じて求める方法"
             ElseIf TairyokuKeisan = 2 Then
@@ -537,7 +537,7 @@ pass_tyu31:
             End If
             Wx = PLeft + 55
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         End If
 
 
@@ -553,7 +553,7 @@ pass_tyu31:
             W = "官庁施設耐震安全性"
             Wx = PLeft + 10
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             If Kouzoutai = 1.5 Then
                 W = "Ⅰ類　　係数 : 1.5"
@@ -563,7 +563,7 @@ pass_tyu31:
             End If
             Wx = PLeft + 55
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 3
             g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -574,7 +574,7 @@ pass_tyu31:
         W = "地域係数 Ｚ"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If JisinTiikiKeisu = 1.2 Then
             W = "1.2"
@@ -593,7 +593,7 @@ pass_tyu31:
         End If
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -612,7 +612,7 @@ pass_tyu31:
         W = "軟弱地盤割増"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' Reads the live checkbox on maincad, so the printout reflects the form's current state,
         ' not a stored value.
@@ -623,7 +623,7 @@ pass_tyu31:
         End If
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -632,7 +632,7 @@ pass_tyu31:
         W = "形状割増係数"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' With the shape check off, the larger of the computed and default factor is printed. For
         ' example, 1.15 against 1.00 prints "1.15". With the check on, the default is always
@@ -680,7 +680,7 @@ pass_tyu31:
 Seki_syu:
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -694,7 +694,7 @@ Seki_syu:
         W = "積　　雪"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If TasetuTiku = 1 Then
             W = "一般地域"
@@ -704,7 +704,7 @@ Seki_syu:
         End If
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If TasetuTiku = 2 Then
             ' With the extra snow columns the depth moves left to 90 so the unit weight fits at
@@ -713,17 +713,17 @@ Seki_syu:
                 W = "最深積雪量 = " & Format(SekisetuHukasa, "0.00") & " m"
                 Wx = PLeft + 90
                 Wy = InjiTop - Fsize.Height / 2
-                g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
                 W = "単位積雪重量 = " & Format(SekisetuTaniJ, "0.00") & " kN/m･㎡"
                 Wx = PLeft + 125
                 Wy = InjiTop - Fsize.Height / 2
-                g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             Else
                 W = "最深積雪量 = " & Format(SekisetuHukasa, "0.00") & " m"
                 Wx = PLeft + 100
                 Wy = InjiTop - Fsize.Height / 2
-                g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             End If
         End If
 
@@ -747,17 +747,17 @@ Seki_syu:
             W = "屋根勾配 = " & Format(SekisetuYane * 10, "0.00") & " 寸"
             Wx = PLeft + 55
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "軒の出 = " & Format(SekisetuNoki, "0.000") & " m"
             Wx = PLeft + 90
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "積雪割増荷重 = " & Format(SekisetuTuika, "0.00") & " kN/㎡"
             Wx = PLeft + 125
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 3
             g.DrawLine(PenW1, PLeft + 45, InjiTop, PLeft + 180, InjiTop)
@@ -765,7 +765,7 @@ Seki_syu:
             W = "地震力と同時に作用する場合の低減係数 : " & Format(SekisetuJisin, "0.00")
             Wx = PLeft + 55
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         End If
 
         InjiTop = InjiTop + 3
@@ -780,22 +780,22 @@ Seki_syu:
         W = "基礎形式"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' Switches to the proportional variant of the print font only for the numeral glyph. The
         ' base font must be restored afterwards, as the next rows assume it.
         If InsatuFont = "ＭＳ ゴシック" Then
-            P1 = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
+            PrintFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
         Else
-            P1 = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
+            PrintFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
         End If
         ' Only the last character of the label is printed.
         W = Strings.Right(maincad.Label基礎仕様.Text, 1)
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
-        P1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
+        PrintFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         ' The radio groups are tested in order; the last checked one sets W.
         If maincad.Radio基礎鉄筋１.Checked = True Or maincad.Radio基礎鉄筋２.Checked = True Then
@@ -814,7 +814,7 @@ Seki_syu:
         End If
         Wx = PLeft + 100
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -832,13 +832,13 @@ Seki_syu:
             W = "床 仕 様"
             Wx = PLeft + 10
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             ' Proportional font for the numeral only, restored after the numeral is drawn.
             If InsatuFont = "ＭＳ ゴシック" Then
-                P1 = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
+                PrintFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
             Else
-                P1 = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
+                PrintFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
             End If
 
             If WYukaSiyo = 1 Then
@@ -852,9 +852,9 @@ Seki_syu:
             End If
             Wx = PLeft + 55
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
-            P1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
+            PrintFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
             If WYukaSiyo = 1 Then
                 W = "合板"
@@ -870,7 +870,7 @@ Seki_syu:
             End If
             Wx = PLeft + 100
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 3
             g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -881,12 +881,12 @@ Seki_syu:
             W = "柱 仕 様"
             Wx = PLeft + 10
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "主要な柱径 = " & EhimeSyosiki(53) & " cm 以上"
             Wx = PLeft + 55
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 3
             g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -896,14 +896,14 @@ Seki_syu:
         W = "接合部仕様"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' The joint text is drawn in the proportional font. The base font is restored only after
         ' the whole TaiShindan block.
         If InsatuFont = "ＭＳ ゴシック" Then
-            P1 = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
+            PrintFont = New Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
         Else
-            P1 = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
+            PrintFont = New Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
         End If
 
         If TaiShindan = 1 Then
@@ -921,7 +921,7 @@ Seki_syu:
             End If
             Wx = PLeft + 55
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         Else
             ' Same stricter gate, reusing PrintkakuninChk7 and its expected 57 from the floor-spec
             ' gate.
@@ -951,7 +951,7 @@ Seki_syu:
                 End If
                 Wx = PLeft + 55
                 Wy = InjiTop - Fsize.Height / 2
-                g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
                 InjiTop = InjiTop + 4
             End If
@@ -969,7 +969,7 @@ Seki_syu:
             End If
             Wx = PLeft + 55
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 4
             W = "１階　"
@@ -988,10 +988,10 @@ kari_syu1:
             End If
             Wx = PLeft + 55
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         End If
 
-        P1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
+        PrintFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -1000,7 +1000,7 @@ kari_syu1:
         W = "１階非木造割増"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If KonKozoWarimasi = 1 Then
             W = "１階が鉄骨造または鉄筋コンクリート造ではない　割増係数 = 1.0"
@@ -1010,7 +1010,7 @@ kari_syu1:
         End If
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -1024,7 +1024,7 @@ kari_syu1:
         W = "壁耐力低減係数"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
 
         If JokaiChk1 = True Then
@@ -1035,7 +1035,7 @@ kari_syu1:
         End If
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -1044,7 +1044,7 @@ kari_syu1:
         W = "壁長900mm未満の対応"
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Miman900Chk = True Then
             W = "全ての長さで、耐力を計算する。"
@@ -1057,7 +1057,7 @@ kari_syu1:
         End If
         Wx = PLeft + 55
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' Closes the settings table: thick bottom and outer sides from InjiWW1 down, and a thin
         ' divider at 45 between labels and values.
@@ -1077,32 +1077,32 @@ kari_syu1:
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
         FontSize = 9
-        P1 = New Font(InsatuFont, FontSize, FontStyle.Regular)
+        PrintFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         InjiTop = InjiTop + 3
         W = "１階"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 67.5 - Fsize.Width / 2
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 0 Then
             GoTo Kara_ha_Syuu
         End If
         W = "２階"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 112.5 - Fsize.Width / 2
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             GoTo Kara_ha_Syuu
         End If
         W = "３階"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 157.5 - Fsize.Width / 2
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
 Kara_ha_Syuu:
         InjiTop = InjiTop + 3
@@ -1113,42 +1113,42 @@ Kara_ha_Syuu:
         W = "必要耐力用床面積"
         Wx = PLeft + 5
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         W = "(㎡)"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 42 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = Format(TyokuYukaMenseki(1), "0.00") & " "
         ' Right-aligns the value. The text is padded to 10 characters and its right edge placed at
         ' the column edge. For example, "12.50 " (6 chars) gets 4 leading spaces. Text longer than
         ' 10 characters makes Space raise an error and ends in PrintError.
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 75 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 0 Then
             GoTo Kara_ha_Syuu2
         End If
         W = Format(TyokuYukaMenseki(2), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 120 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             GoTo Kara_ha_Syuu2
         End If
         W = Format(TyokuYukaMenseki(3), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 165 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
 Kara_ha_Syuu2:
         InjiTop = InjiTop + 3
@@ -1159,20 +1159,20 @@ Kara_ha_Syuu2:
 
         InjiTop = InjiTop + 3
         W = "小屋裏物置面積"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 5
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 42 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = Format(TyokuKoyaMenseki(1), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 75 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
         ' The bracketed figure is appended after Wx was measured from the number alone. The number
@@ -1180,33 +1180,33 @@ Kara_ha_Syuu2:
         If TairyokuKeisan = 1 And TyokuKoyaMenseki(1) > 0 Then
             W = W & "(" & Format(HituyoQD(1, 18), "0.00") & ")"
         End If
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 0 Then
             GoTo Kara_ha_Syuu3
         End If
         W = Format(TyokuKoyaMenseki(2), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 120 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
         If TairyokuKeisan = 1 And TyokuKoyaMenseki(2) > 0 Then
             W = W & "(" & Format(HituyoQD(2, 18), "0.00") & ")"
         End If
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             GoTo Kara_ha_Syuu3
         End If
         W = Format(TyokuKoyaMenseki(3), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 165 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
         If TairyokuKeisan = 1 And TyokuKoyaMenseki(3) > 0 Then
             W = W & "(" & Format(HituyoQD(3, 18), "0.00") & ")"
         End If
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
 Kara_ha_Syuu3:
         If Kaidate = 0 Then
@@ -1218,64 +1218,64 @@ Kara_ha_Syuu3:
         W = "バルコニー面積"
         Wx = PLeft + 5
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 42 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 0 Then
             W = "---- "
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 75 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 1 Then
             W = Format(TyokuBalMenseki(1), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 75 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
             If TairyokuKeisan = 1 And TyokuBalMenseki(1) > 0 Then
                 W = W & "(" & Format(HituyoQD(1, 17), "0.00") & ")"
             End If
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 120 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 2 Then
             W = Format(TyokuBalMenseki(1), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 75 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
             If TairyokuKeisan = 1 And TyokuBalMenseki(1) > 0 Then
                 W = W & "(" & Format(HituyoQD(1, 17), "0.00") & ")"
             End If
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = Format(TyokuBalMenseki(2), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 120 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
             If TairyokuKeisan = 1 And TyokuBalMenseki(2) > 0 Then
                 W = W & "(" & Format(HituyoQD(2, 17), "0.00") & ")"
             End If
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 165 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         End If
 
@@ -1288,48 +1288,48 @@ Kara_ha_Syuu3:
         W = "オーバーハング面積"
         Wx = PLeft + 5
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 42 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             W = Format(TyokuOHMenseki(1), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 75 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 120 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 2 Then
             W = Format(TyokuOHMenseki(1), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 75 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = Format(TyokuOHMenseki(2), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 120 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 165 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         End If
 
@@ -1340,39 +1340,39 @@ Kara_ha_Syuu4:
         W = "ポーチ面積"
         Wx = PLeft + 5
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 42 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = Format(TyokuPochMenseki(1), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 75 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 0 Then
             GoTo Kara_ha_Syuu6
         End If
         W = "---- "
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 120 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             GoTo Kara_ha_Syuu6
         End If
 
         W = "---- "
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 165 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
 Kara_ha_Syuu6:
         If Kaidate = 0 Then
@@ -1384,48 +1384,48 @@ Kara_ha_Syuu6:
         W = "吹抜面積"
         Wx = PLeft + 5
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 42 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             W = "---- "
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 75 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = Format(TyokuHukiMenseki(2), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 120 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 2 Then
             W = "---- "
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 75 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = Format(TyokuHukiMenseki(2), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 120 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = Format(TyokuHukiMenseki(3), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 165 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         End If
 
@@ -1440,20 +1440,20 @@ Kara_ha_Syuu7:
         W = "考慮無面積"
         Wx = PLeft + 5
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 42 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             W = "---- "
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 75 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             ' The figure is bracketed unless area consideration is on and TairyokuKeisan is above
             ' 1. The substitution row below uses the same two conditions.
@@ -1463,17 +1463,17 @@ Kara_ha_Syuu7:
                 W = "(" & Format(TyokuKoryoMenseki(2), "0.00") & ")"
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 120 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 2 Then
             W = "---- "
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 75 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             If YukamensekiKoryoChk = True And TairyokuKeisan > 1 Then
                 W = Format(TyokuKoryoMenseki(2), "0.00") & " "
@@ -1481,10 +1481,10 @@ Kara_ha_Syuu7:
                 W = "(" & Format(TyokuKoryoMenseki(2), "0.00") & ")"
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 120 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             If YukamensekiKoryoChk = True And TairyokuKeisan > 1 Then
                 W = Format(TyokuKoryoMenseki(3), "0.00") & " "
@@ -1492,10 +1492,10 @@ Kara_ha_Syuu7:
                 W = "(" & Format(TyokuKoryoMenseki(3), "0.00") & ")"
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 165 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         End If
         ' The substitution row is drawn only when YukamensekiKoryoChk is True and TairyokuKeisan
@@ -1513,13 +1513,13 @@ Kara_ha_Syuu7:
         W = "考慮無置換面積"
         Wx = PLeft + 5
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 42 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             W = Format(TyokuKoryoHoseiMenseki(1), "0.00") & " "
@@ -1529,16 +1529,16 @@ Kara_ha_Syuu7:
                 W = "-" & W
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 75 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 120 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 2 Then
             W = Format(TyokuKoryoHoseiMenseki(1), "0.00") & " "
@@ -1546,27 +1546,27 @@ Kara_ha_Syuu7:
                 W = "-" & W
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 75 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = Format(TyokuKoryoHoseiMenseki(2), "0.00") & " "
             If TyokuKoryoHoseiMenseki(2) > 0 Then
                 W = "-" & W
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 120 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
 
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, P1, 5000, Xf)
+            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
             Wx = PLeft + 165 - Fsize.Width
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         End If
 
@@ -1585,41 +1585,41 @@ Kara_ha_Syuu8:
         W = "診断床面積"
         Wx = PLeft + 5
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 42 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = Format(TyokuSinseiMenseki(1), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 75 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 0 Then
             GoTo Kara_ha_Syuu9
         End If
         W = Format(TyokuSinseiMenseki(2), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 120 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
 
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             GoTo Kara_ha_Syuu9
         End If
         W = Format(TyokuSinseiMenseki(3), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 165 - Fsize.Width
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
 Kara_ha_Syuu9:
         PenW1.Width = 0.3
@@ -1642,7 +1642,7 @@ Kara_ha_Syuu9:
             W = "※()内面積は、補正していない実面積で、支持重量の計算時に使用します。"
             Wx = PLeft + 45
             Wy = InjiTop - Fsize.Height / 2
-            g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+            g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             InjiTop = InjiTop + 2
         End If
 
@@ -1653,7 +1653,7 @@ Kara_ha_Syuu9:
                 W = "※考慮無置換面積とは、上階の考慮無面積から各階必要耐力係数の比率により算定します。"
                 Wx = PLeft + 5
                 Wy = InjiTop - Fsize.Height / 2
-                g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
                 InjiTop = InjiTop + 3.5
                 ' Worked example: SumKoryoMenseki(2) = 10, HituyoTAK(2) = 0.3, HituyoTAK(1) = 0.5
                 ' gives 10 * (1 - 0.3/0.5) = 4.0000. HituyoTAK values are concatenated
@@ -1661,26 +1661,26 @@ Kara_ha_Syuu9:
                 W = "　考慮無置換面積(吹抜等の開口部) ： " & Format((SumKoryoMenseki(2)), "0.0000") & " * (1-" & HituyoTAK(2) & "/" & HituyoTAK(1) & ") = " & Format((SumKoryoMenseki(2) * (1 - (HituyoTAK(2) / HituyoTAK(1)))), "0.0000")
                 Wx = PLeft + 5
                 Wy = InjiTop - Fsize.Height / 2
-                g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             ElseIf Kaidate = 2 Then
                 InjiTop = InjiTop + 3
                 W = "※考慮無置換面積とは、上階の考慮無面積から各階必要耐力係数の比率により算定します。"
                 Wx = PLeft + 5
                 Wy = InjiTop - Fsize.Height / 2
-                g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
                 InjiTop = InjiTop + 3.5
                 W = "　１階考慮無置換面積(吹抜等の開口部) ： " & Format((SumKoryoMenseki(2)), "0.0000") & " * (1-" & HituyoTAK(2) & "/" & HituyoTAK(1) & ") = " & Format((SumKoryoMenseki(2) * (1 - (HituyoTAK(2) / HituyoTAK(1)))), "0.0000")
                 Wx = PLeft + 5
                 Wy = InjiTop - Fsize.Height / 2
-                g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
                 InjiTop = InjiTop + 3.5
                 ' Same formula one storey up. It uses storey 3 over storey 2 coefficients and the
                 ' storey-3 total.
                 W = "　２階考慮無置換面積(吹抜等の開口部) ： " & Format((SumKoryoMenseki(3)), "0.0000") & " * (1-" & HituyoTAK(3) & "/" & HituyoTAK(2) & ") = " & Format((SumKoryoMenseki(3) * (1 - (HituyoTAK(3) / HituyoTAK(2)))), "0.0000")
                 Wx = PLeft + 5
                 Wy = InjiTop - Fsize.Height / 2
-                g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+                g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             End If
             InjiTop = InjiTop + 2
@@ -1694,10 +1694,10 @@ Kara_ha_Syuu9:
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
         InjiTop = InjiTop + 3
         W = "地　盤　の　説　明"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + ((180 - Fsize.Width) / 2)
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         PenW1.Width = 0.1
         InjiTop = InjiTop + 3
@@ -1706,10 +1706,10 @@ Kara_ha_Syuu9:
 
         InjiTop = InjiTop + 3
         W = "第 １ 種 地 盤"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' JibanSyurui 0, 1 and 2 box the class 1, 2 and 3 label. Other values box none.
         If JibanSyurui = 0 Then
@@ -1724,27 +1724,27 @@ Kara_ha_Syuu9:
         W = "岩盤、硬質砂れき層その他主として第三紀以前の地層によって構成されているもの又は"
         Wx = PLeft + 49
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "地盤周期等についての調査若しくは研究の結果に基づき、これと同程度の地盤周期を有"
         Wx = PLeft + 49
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "すると認められるもの "
         Wx = PLeft + 49
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)    '線結合部
 
         InjiTop = InjiTop + 3
         W = "第 ２ 種 地 盤"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If JibanSyurui = 1 Then
             R.X = PLeft + 9.5
@@ -1756,17 +1756,17 @@ Kara_ha_Syuu9:
         W = "第１種地盤及び第３種地盤以外のもの"
         Wx = PLeft + 49
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)    '線結合部
 
         InjiTop = InjiTop + 3
         W = "第 ３ 種 地 盤"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 10
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If JibanSyurui = 2 Then
             R.X = PLeft + 9.5
@@ -1778,27 +1778,27 @@ Kara_ha_Syuu9:
         W = "腐植土、泥土その他これらに類するもので大部分が構成されている沖積層（盛土がある"
         Wx = PLeft + 49
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "場合においてはこれを含む。）で、その深さがおおむね３０ｍ以上のもの、沼沢、泥海"
         Wx = PLeft + 49
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "等を埋め立てた地盤の深さがおおむね３ｍ以上であり、かつ、これらで埋め立てられて"
         Wx = PLeft + 49
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "からおおむね３０年経過していないもの又は地盤周期等についての調査若しくは研究の"
         Wx = PLeft + 49
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "結果に基づき、これらと同程度の地盤周期を有すると認められるもの "
         Wx = PLeft + 49
         Wy = InjiTop - Fsize.Height / 2
-        g.DrawString(W, P1, System.Drawing.Brushes.Black, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         PenW1.Width = 0.3
         InjiTop = InjiTop + 3
@@ -1813,12 +1813,12 @@ Kara_ha_Syuu9:
 
 PrintError:
         FontSize = 72
-        P1 = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
+        PrintFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
         W = "Print Error"
-        Fsize = g.MeasureString(W, P1, 5000, Xf)
+        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
         ' The error mark uses a fixed x of 105 rather than PLeft, and a y relative to PTop.
         Wx = 105 - (Fsize.Width / 2)
         Wy = PTop + 140 - (Fsize.Height / 2)
-        g.DrawString(W, P1, System.Drawing.Brushes.Silver, Wx, Wy)
+        g.DrawString(W, PrintFont, System.Drawing.Brushes.Silver, Wx, Wy)
     End Sub
 End Class
