@@ -15,7 +15,7 @@ Partial Public Class insatu
         Dim PrintFont As New Font(InsatuFont, FontSize, FontStyle.Regular)
         Dim Wx, Wy As Single
         Dim Xf As New StringFormat
-        Dim Fsize As SizeF
+        Dim TextSize As SizeF
         Dim R As RectangleF
 
         ' Any runtime error from here on jumps to PrintError. The rest of the page is then
@@ -174,10 +174,10 @@ pass_tyu31:
         FontSize = 9
         PrintFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
-        ' Fsize from this one glyph gives the half-height used to centre every row until it is
+        ' TextSize from this one glyph gives the half-height used to centre every row until it is
         ' next measured.
         W = "＊"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
 
         ' Report number 2 adds a reference-number row with dividers at 90 and 135 spanning only
         ' that row. InjiWW1 marks the table top either way, so the outer border drawn later starts
@@ -191,22 +191,22 @@ pass_tyu31:
             InjiTop = InjiTop + 3
             W = "整理番号"
             Wx = PLeft + 10
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "市町村名： " & EhimeSyosiki(454)
             Wx = PLeft + 50
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "受付年度： " & EhimeSyosiki(459)
             Wx = PLeft + 95
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "受付番号： " & EhimeSyosiki(455)
             Wx = PLeft + 140
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             PenW1.Width = 0.1
             InjiTop = InjiTop + 3
@@ -228,12 +228,12 @@ pass_tyu31:
         InjiTop = InjiTop + 3
         W = "建物名称(建築主名)"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = EhimeSyosiki(7)
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         PenW1.Width = 0.1
         InjiTop = InjiTop + 3
@@ -242,12 +242,12 @@ pass_tyu31:
         InjiTop = InjiTop + 3
         W = "建築場所"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = EhimeSyosiki(8)
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -256,12 +256,12 @@ pass_tyu31:
         InjiTop = InjiTop + 3
         W = "申込者名"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = EhimeSyosiki(3)
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -279,12 +279,12 @@ pass_tyu31:
         InjiTop = InjiTop + 3
         W = "住　　所"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = EhimeSyosiki(4)
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -293,7 +293,7 @@ pass_tyu31:
         InjiTop = InjiTop + 3
         W = "竣 工 年"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = ""
@@ -317,17 +317,17 @@ pass_tyu31:
         W = W & EhimeSyosiki(11) & " 年"
 
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "西暦 " & EhimeSyosiki(71)
         Wx = PLeft + 100
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "築 " & EhimeSyosiki(12) & " 年"
         Wx = PLeft + 140
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -341,7 +341,7 @@ pass_tyu31:
         InjiTop = InjiTop + 3
         W = "構造階数"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' Kaidate 0, 1 and 2 mean one, two and three storeys. Every storey-dependent row and
@@ -356,7 +356,7 @@ pass_tyu31:
             W = "木造　３階建"
         End If
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If TaiShindanKOHO = 1 Then
@@ -368,7 +368,7 @@ pass_tyu31:
         End If
 
         Wx = PLeft + 100
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -387,7 +387,7 @@ pass_tyu31:
         InjiTop = InjiTop + 3
         W = "建物仕様"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If YaneSyurui = 0 Then
@@ -398,18 +398,18 @@ pass_tyu31:
             W = "非常に重い建物"
         End If
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "屋根：" & Komoku(14)
         Wx = PLeft + 100
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 4
         W = "外壁：" & Komoku(15)
         Wx = PLeft + 100
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If TaiShindan = 1 Then
@@ -432,12 +432,12 @@ pass_tyu31:
                     InjiTop = InjiTop + 3
                     W = "必要耐力の算定法"
                     Wx = PLeft + 10
-                    Wy = InjiTop - Fsize.Height / 2
+                    Wy = InjiTop - TextSize.Height / 2
                     g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
                     W = "各階床面積を考慮した精算法で算定"
                     Wx = PLeft + 55
-                    Wy = InjiTop - Fsize.Height / 2
+                    Wy = InjiTop - TextSize.Height / 2
                     g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
                 Else
                     InjiTop = InjiTop + 3
@@ -446,7 +446,7 @@ pass_tyu31:
                     InjiTop = InjiTop + 3
                     W = "必要耐力の算定法"
                     Wx = PLeft + 10
-                    Wy = InjiTop - Fsize.Height / 2
+                    Wy = InjiTop - TextSize.Height / 2
                     g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
                     If Kaidate = 1 Then
@@ -456,7 +456,7 @@ pass_tyu31:
                         W = "総３階と想定して床面積より算定"
                     End If
                     Wx = PLeft + 55
-                    Wy = InjiTop - Fsize.Height / 2
+                    Wy = InjiTop - TextSize.Height / 2
                     g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
                 End If
             Else
@@ -466,12 +466,12 @@ pass_tyu31:
                 InjiTop = InjiTop + 3
                 W = "必要耐力の算定法"
                 Wx = PLeft + 10
-                Wy = InjiTop - Fsize.Height / 2
+                Wy = InjiTop - TextSize.Height / 2
                 g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
                 W = "床面積より算定"
                 Wx = PLeft + 55
-                Wy = InjiTop - Fsize.Height / 2
+                Wy = InjiTop - TextSize.Height / 2
                 g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             End If
 
@@ -481,7 +481,7 @@ pass_tyu31:
             InjiTop = InjiTop + 3
             W = "その他耐力の算定法"
             Wx = PLeft + 10
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             If TaiShindanKOHO = 2 Then
@@ -492,7 +492,7 @@ pass_tyu31:
                 W = "無開口壁率より耐力として算定する"
             End If
             Wx = PLeft + 55
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 3
@@ -501,7 +501,7 @@ pass_tyu31:
             InjiTop = InjiTop + 3
             W = "耐力要素配置の検討"
             Wx = PLeft + 10
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             If TairyokuKeisan = 2 Then
@@ -511,7 +511,7 @@ pass_tyu31:
                 W = "４分割法における充足率による"
             End If
             Wx = PLeft + 55
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         ElseIf TaiShindan = 2 Then
 
@@ -528,7 +528,7 @@ pass_tyu31:
             InjiTop = InjiTop + 3
             W = "必要耐力の算定法"
             Wx = PLeft + 10
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             If TairyokuKeisan = 1 Then
                 W = "建築基準法に準じて求める方法"
@@ -536,7 +536,7 @@ pass_tyu31:
                 W = "略算による必要耐力表を用いる方法"
             End If
             Wx = PLeft + 55
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         End If
 
@@ -552,7 +552,7 @@ pass_tyu31:
             InjiTop = InjiTop + 3
             W = "官庁施設耐震安全性"
             Wx = PLeft + 10
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             If Kouzoutai = 1.5 Then
@@ -562,7 +562,7 @@ pass_tyu31:
                 W = "Ⅱ類　　係数 : 1.25"
             End If
             Wx = PLeft + 55
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 3
@@ -573,7 +573,7 @@ pass_tyu31:
         InjiTop = InjiTop + 3
         W = "地域係数 Ｚ"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If JisinTiikiKeisu = 1.2 Then
@@ -592,7 +592,7 @@ pass_tyu31:
             W = "0.7"
         End If
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -611,7 +611,7 @@ pass_tyu31:
         InjiTop = InjiTop + 3
         W = "軟弱地盤割増"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' Reads the live checkbox on maincad, so the printout reflects the form's current state,
@@ -622,7 +622,7 @@ pass_tyu31:
             W = "1.00"
         End If
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -631,7 +631,7 @@ pass_tyu31:
         InjiTop = InjiTop + 3
         W = "形状割増係数"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' With the shape check off, the larger of the computed and default factor is printed. For
@@ -679,7 +679,7 @@ pass_tyu31:
         End If
 Seki_syu:
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -693,7 +693,7 @@ Seki_syu:
         InjiTop = InjiTop + 3
         W = "積　　雪"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If TasetuTiku = 1 Then
@@ -703,7 +703,7 @@ Seki_syu:
             W = "多雪地域"
         End If
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If TasetuTiku = 2 Then
@@ -712,17 +712,17 @@ Seki_syu:
             If TaiShindan = 2 And TairyokuKeisan = 1 Then
                 W = "最深積雪量 = " & Format(SekisetuHukasa, "0.00") & " m"
                 Wx = PLeft + 90
-                Wy = InjiTop - Fsize.Height / 2
+                Wy = InjiTop - TextSize.Height / 2
                 g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
                 W = "単位積雪重量 = " & Format(SekisetuTaniJ, "0.00") & " kN/m･㎡"
                 Wx = PLeft + 125
-                Wy = InjiTop - Fsize.Height / 2
+                Wy = InjiTop - TextSize.Height / 2
                 g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             Else
                 W = "最深積雪量 = " & Format(SekisetuHukasa, "0.00") & " m"
                 Wx = PLeft + 100
-                Wy = InjiTop - Fsize.Height / 2
+                Wy = InjiTop - TextSize.Height / 2
                 g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             End If
         End If
@@ -746,17 +746,17 @@ Seki_syu:
             ' prints "4.00 寸".
             W = "屋根勾配 = " & Format(SekisetuYane * 10, "0.00") & " 寸"
             Wx = PLeft + 55
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "軒の出 = " & Format(SekisetuNoki, "0.000") & " m"
             Wx = PLeft + 90
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "積雪割増荷重 = " & Format(SekisetuTuika, "0.00") & " kN/㎡"
             Wx = PLeft + 125
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 3
@@ -764,7 +764,7 @@ Seki_syu:
             InjiTop = InjiTop + 3
             W = "地震力と同時に作用する場合の低減係数 : " & Format(SekisetuJisin, "0.00")
             Wx = PLeft + 55
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         End If
 
@@ -779,7 +779,7 @@ Seki_syu:
         InjiTop = InjiTop + 3
         W = "基礎形式"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' Switches to the proportional variant of the print font only for the numeral glyph. The
@@ -792,7 +792,7 @@ Seki_syu:
         ' Only the last character of the label is printed.
         W = Strings.Right(maincad.Label基礎仕様.Text, 1)
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         PrintFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
@@ -813,7 +813,7 @@ Seki_syu:
             W = "その他の基礎"
         End If
         Wx = PLeft + 100
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -831,7 +831,7 @@ Seki_syu:
             InjiTop = InjiTop + 3
             W = "床 仕 様"
             Wx = PLeft + 10
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             ' Proportional font for the numeral only, restored after the numeral is drawn.
@@ -851,7 +851,7 @@ Seki_syu:
                 W = "Ⅲ"
             End If
             Wx = PLeft + 55
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             PrintFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
@@ -869,7 +869,7 @@ Seki_syu:
                 W = W & "（4m以上の吹抜有り）"
             End If
             Wx = PLeft + 100
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 3
@@ -880,12 +880,12 @@ Seki_syu:
             InjiTop = InjiTop + 3
             W = "柱 仕 様"
             Wx = PLeft + 10
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "主要な柱径 = " & EhimeSyosiki(53) & " cm 以上"
             Wx = PLeft + 55
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 3
@@ -895,7 +895,7 @@ Seki_syu:
         InjiTop = InjiTop + 3
         W = "接合部仕様"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' The joint text is drawn in the proportional font. The base font is restored only after
@@ -920,7 +920,7 @@ Seki_syu:
                 W = "Ⅳ：ほぞ差し、釘打ち、かすがい等"
             End If
             Wx = PLeft + 55
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         Else
             ' Same stricter gate, reusing PrintkakuninChk7 and its expected 57 from the floor-spec
@@ -950,7 +950,7 @@ Seki_syu:
                     W = "３階　Ⅳ：ほぞ差し、釘打ち、かすがい等"
                 End If
                 Wx = PLeft + 55
-                Wy = InjiTop - Fsize.Height / 2
+                Wy = InjiTop - TextSize.Height / 2
                 g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
                 InjiTop = InjiTop + 4
@@ -968,7 +968,7 @@ Seki_syu:
                 W = "２階　Ⅳ：ほぞ差し、釘打ち、かすがい等"
             End If
             Wx = PLeft + 55
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             InjiTop = InjiTop + 4
@@ -987,7 +987,7 @@ kari_syu1:
                 W = W & "Ⅳ：ほぞ差し、釘打ち、かすがい等"
             End If
             Wx = PLeft + 55
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         End If
 
@@ -999,7 +999,7 @@ kari_syu1:
         InjiTop = InjiTop + 3
         W = "１階非木造割増"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If KonKozoWarimasi = 1 Then
@@ -1009,7 +1009,7 @@ kari_syu1:
             W = "１階が鉄骨造または鉄筋コンクリート造である　割増係数 = 1.2"
         End If
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -1023,7 +1023,7 @@ kari_syu1:
         InjiTop = InjiTop + 3
         W = "壁耐力低減係数"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
 
@@ -1034,7 +1034,7 @@ kari_syu1:
             W = "どの位置の壁でも、階数に応じた耐力低減係数とする。"
         End If
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -1043,7 +1043,7 @@ kari_syu1:
         InjiTop = InjiTop + 3
         W = "壁長900mm未満の対応"
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Miman900Chk = True Then
@@ -1056,7 +1056,7 @@ kari_syu1:
             End If
         End If
         Wx = PLeft + 55
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' Closes the settings table: thick bottom and outer sides from InjiWW1 down, and a thin
@@ -1081,27 +1081,27 @@ kari_syu1:
 
         InjiTop = InjiTop + 3
         W = "１階"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 67.5 - Fsize.Width / 2
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 67.5 - TextSize.Width / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 0 Then
             GoTo Kara_ha_Syuu
         End If
         W = "２階"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 112.5 - Fsize.Width / 2
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 112.5 - TextSize.Width / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             GoTo Kara_ha_Syuu
         End If
         W = "３階"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 157.5 - Fsize.Width / 2
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 157.5 - TextSize.Width / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
 Kara_ha_Syuu:
@@ -1112,12 +1112,12 @@ Kara_ha_Syuu:
         InjiTop = InjiTop + 3
         W = "必要耐力用床面積"
         Wx = PLeft + 5
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         W = "(㎡)"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 42 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 42 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = Format(TyokuYukaMenseki(1), "0.00") & " "
@@ -1125,9 +1125,9 @@ Kara_ha_Syuu:
         ' the column edge. For example, "12.50 " (6 chars) gets 4 leading spaces. Text longer than
         ' 10 characters makes Space raise an error and ends in PrintError.
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 75 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 75 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 0 Then
@@ -1135,9 +1135,9 @@ Kara_ha_Syuu:
         End If
         W = Format(TyokuYukaMenseki(2), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 120 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 120 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
@@ -1145,9 +1145,9 @@ Kara_ha_Syuu:
         End If
         W = Format(TyokuYukaMenseki(3), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 165 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 165 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
 Kara_ha_Syuu2:
@@ -1159,22 +1159,22 @@ Kara_ha_Syuu2:
 
         InjiTop = InjiTop + 3
         W = "小屋裏物置面積"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 5
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 42 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 42 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = Format(TyokuKoyaMenseki(1), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 75 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 75 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         ' The bracketed figure is appended after Wx was measured from the number alone. The number
         ' stays right-aligned and the bracket runs past the column edge.
         If TairyokuKeisan = 1 And TyokuKoyaMenseki(1) > 0 Then
@@ -1187,9 +1187,9 @@ Kara_ha_Syuu2:
         End If
         W = Format(TyokuKoyaMenseki(2), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 120 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 120 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         If TairyokuKeisan = 1 And TyokuKoyaMenseki(2) > 0 Then
             W = W & "(" & Format(HituyoQD(2, 18), "0.00") & ")"
         End If
@@ -1200,9 +1200,9 @@ Kara_ha_Syuu2:
         End If
         W = Format(TyokuKoyaMenseki(3), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 165 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 165 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         If TairyokuKeisan = 1 And TyokuKoyaMenseki(3) > 0 Then
             W = W & "(" & Format(HituyoQD(3, 18), "0.00") & ")"
         End If
@@ -1217,45 +1217,45 @@ Kara_ha_Syuu3:
         InjiTop = InjiTop + 3
         W = "バルコニー面積"
         Wx = PLeft + 5
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 42 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 42 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 0 Then
             W = "---- "
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 75 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 75 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 1 Then
             W = Format(TyokuBalMenseki(1), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 75 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 75 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             If TairyokuKeisan = 1 And TyokuBalMenseki(1) > 0 Then
                 W = W & "(" & Format(HituyoQD(1, 17), "0.00") & ")"
             End If
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 120 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 120 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 2 Then
             W = Format(TyokuBalMenseki(1), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 75 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 75 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             If TairyokuKeisan = 1 And TyokuBalMenseki(1) > 0 Then
                 W = W & "(" & Format(HituyoQD(1, 17), "0.00") & ")"
             End If
@@ -1263,18 +1263,18 @@ Kara_ha_Syuu3:
 
             W = Format(TyokuBalMenseki(2), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 120 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 120 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             If TairyokuKeisan = 1 And TyokuBalMenseki(2) > 0 Then
                 W = W & "(" & Format(HituyoQD(2, 17), "0.00") & ")"
             End If
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 165 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 165 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         End If
@@ -1287,48 +1287,48 @@ Kara_ha_Syuu3:
         InjiTop = InjiTop + 3
         W = "オーバーハング面積"
         Wx = PLeft + 5
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 42 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 42 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             W = Format(TyokuOHMenseki(1), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 75 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 75 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 120 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 120 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 2 Then
             W = Format(TyokuOHMenseki(1), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 75 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 75 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = Format(TyokuOHMenseki(2), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 120 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 120 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 165 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 165 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         End If
@@ -1339,29 +1339,29 @@ Kara_ha_Syuu4:
         InjiTop = InjiTop + 3
         W = "ポーチ面積"
         Wx = PLeft + 5
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 42 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 42 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = Format(TyokuPochMenseki(1), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 75 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 75 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 0 Then
             GoTo Kara_ha_Syuu6
         End If
         W = "---- "
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 120 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 120 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
@@ -1369,9 +1369,9 @@ Kara_ha_Syuu4:
         End If
 
         W = "---- "
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 165 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 165 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
 Kara_ha_Syuu6:
@@ -1383,48 +1383,48 @@ Kara_ha_Syuu6:
         InjiTop = InjiTop + 3
         W = "吹抜面積"
         Wx = PLeft + 5
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 42 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 42 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             W = "---- "
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 75 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 75 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = Format(TyokuHukiMenseki(2), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 120 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 120 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 2 Then
             W = "---- "
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 75 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 75 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = Format(TyokuHukiMenseki(2), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 120 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 120 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = Format(TyokuHukiMenseki(3), "0.00") & " "
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 165 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 165 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         End If
@@ -1439,20 +1439,20 @@ Kara_ha_Syuu7:
         InjiTop = InjiTop + 3
         W = "考慮無面積"
         Wx = PLeft + 5
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 42 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 42 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
             W = "---- "
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 75 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 75 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             ' The figure is bracketed unless area consideration is on and TairyokuKeisan is above
@@ -1463,16 +1463,16 @@ Kara_ha_Syuu7:
                 W = "(" & Format(TyokuKoryoMenseki(2), "0.00") & ")"
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 120 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 120 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 2 Then
             W = "---- "
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 75 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 75 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             If YukamensekiKoryoChk = True And TairyokuKeisan > 1 Then
@@ -1481,9 +1481,9 @@ Kara_ha_Syuu7:
                 W = "(" & Format(TyokuKoryoMenseki(2), "0.00") & ")"
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 120 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 120 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             If YukamensekiKoryoChk = True And TairyokuKeisan > 1 Then
@@ -1492,9 +1492,9 @@ Kara_ha_Syuu7:
                 W = "(" & Format(TyokuKoryoMenseki(3), "0.00") & ")"
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 165 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 165 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         End If
@@ -1512,13 +1512,13 @@ Kara_ha_Syuu7:
         InjiTop = InjiTop + 3
         W = "考慮無置換面積"
         Wx = PLeft + 5
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 42 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 42 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 1 Then
@@ -1529,15 +1529,15 @@ Kara_ha_Syuu7:
                 W = "-" & W
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 75 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 75 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 120 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 120 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ElseIf Kaidate = 2 Then
@@ -1546,9 +1546,9 @@ Kara_ha_Syuu7:
                 W = "-" & W
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 75 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 75 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = Format(TyokuKoryoHoseiMenseki(2), "0.00") & " "
@@ -1556,16 +1556,16 @@ Kara_ha_Syuu7:
                 W = "-" & W
             End If
             W = Space(10 - Len(W)) & W
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 120 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 120 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
 
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             W = "---- "
-            Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-            Wx = PLeft + 165 - Fsize.Width
-            Wy = InjiTop - Fsize.Height / 2
+            TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+            Wx = PLeft + 165 - TextSize.Width
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         End If
@@ -1584,20 +1584,20 @@ Kara_ha_Syuu8:
         InjiTop = InjiTop + 3
         W = "診断床面積"
         Wx = PLeft + 5
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = "(㎡)"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 42 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 42 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         W = Format(TyokuSinseiMenseki(1), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 75 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 75 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If Kaidate = 0 Then
@@ -1605,9 +1605,9 @@ Kara_ha_Syuu8:
         End If
         W = Format(TyokuSinseiMenseki(2), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 120 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 120 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
 
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
@@ -1616,9 +1616,9 @@ Kara_ha_Syuu8:
         End If
         W = Format(TyokuSinseiMenseki(3), "0.00") & " "
         W = Space(10 - Len(W)) & W
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + 165 - Fsize.Width
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + 165 - TextSize.Width
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
 Kara_ha_Syuu9:
@@ -1641,7 +1641,7 @@ Kara_ha_Syuu9:
             InjiTop = InjiTop + 3
             W = "※()内面積は、補正していない実面積で、支持重量の計算時に使用します。"
             Wx = PLeft + 45
-            Wy = InjiTop - Fsize.Height / 2
+            Wy = InjiTop - TextSize.Height / 2
             g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
             InjiTop = InjiTop + 2
         End If
@@ -1652,7 +1652,7 @@ Kara_ha_Syuu9:
                 InjiTop = InjiTop + 3
                 W = "※考慮無置換面積とは、上階の考慮無面積から各階必要耐力係数の比率により算定します。"
                 Wx = PLeft + 5
-                Wy = InjiTop - Fsize.Height / 2
+                Wy = InjiTop - TextSize.Height / 2
                 g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
                 InjiTop = InjiTop + 3.5
                 ' Worked example: SumKoryoMenseki(2) = 10, HituyoTAK(2) = 0.3, HituyoTAK(1) = 0.5
@@ -1660,26 +1660,26 @@ Kara_ha_Syuu9:
                 ' unformatted, so they print with whatever digits they hold.
                 W = "　考慮無置換面積(吹抜等の開口部) ： " & Format((SumKoryoMenseki(2)), "0.0000") & " * (1-" & HituyoTAK(2) & "/" & HituyoTAK(1) & ") = " & Format((SumKoryoMenseki(2) * (1 - (HituyoTAK(2) / HituyoTAK(1)))), "0.0000")
                 Wx = PLeft + 5
-                Wy = InjiTop - Fsize.Height / 2
+                Wy = InjiTop - TextSize.Height / 2
                 g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             ElseIf Kaidate = 2 Then
                 InjiTop = InjiTop + 3
                 W = "※考慮無置換面積とは、上階の考慮無面積から各階必要耐力係数の比率により算定します。"
                 Wx = PLeft + 5
-                Wy = InjiTop - Fsize.Height / 2
+                Wy = InjiTop - TextSize.Height / 2
                 g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
                 InjiTop = InjiTop + 3.5
                 W = "　１階考慮無置換面積(吹抜等の開口部) ： " & Format((SumKoryoMenseki(2)), "0.0000") & " * (1-" & HituyoTAK(2) & "/" & HituyoTAK(1) & ") = " & Format((SumKoryoMenseki(2) * (1 - (HituyoTAK(2) / HituyoTAK(1)))), "0.0000")
                 Wx = PLeft + 5
-                Wy = InjiTop - Fsize.Height / 2
+                Wy = InjiTop - TextSize.Height / 2
                 g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
                 InjiTop = InjiTop + 3.5
                 ' Same formula one storey up. It uses storey 3 over storey 2 coefficients and the
                 ' storey-3 total.
                 W = "　２階考慮無置換面積(吹抜等の開口部) ： " & Format((SumKoryoMenseki(3)), "0.0000") & " * (1-" & HituyoTAK(3) & "/" & HituyoTAK(2) & ") = " & Format((SumKoryoMenseki(3) * (1 - (HituyoTAK(3) / HituyoTAK(2)))), "0.0000")
                 Wx = PLeft + 5
-                Wy = InjiTop - Fsize.Height / 2
+                Wy = InjiTop - TextSize.Height / 2
                 g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
             End If
@@ -1694,9 +1694,9 @@ Kara_ha_Syuu9:
         g.DrawLine(PenW1, PLeft, InjiTop, PLeft + 180, InjiTop)
         InjiTop = InjiTop + 3
         W = "地　盤　の　説　明"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
-        Wx = PLeft + ((180 - Fsize.Width) / 2)
-        Wy = InjiTop - Fsize.Height / 2
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
+        Wx = PLeft + ((180 - TextSize.Width) / 2)
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         PenW1.Width = 0.1
@@ -1706,9 +1706,9 @@ Kara_ha_Syuu9:
 
         InjiTop = InjiTop + 3
         W = "第 １ 種 地 盤"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         ' JibanSyurui 0, 1 and 2 box the class 1, 2 and 3 label. Other values box none.
@@ -1716,24 +1716,24 @@ Kara_ha_Syuu9:
             ' RectangleF keeps these Single values, so the 0.5 and 0.3 offsets are drawn as
             ' given.
             R.X = PLeft + 9.5
-            R.Y = InjiTop - 0.3 - Fsize.Height / 2
-            R.Width = 1 + Fsize.Width
-            R.Height = 0.6 + Fsize.Height
+            R.Y = InjiTop - 0.3 - TextSize.Height / 2
+            R.Width = 1 + TextSize.Width
+            R.Height = 0.6 + TextSize.Height
             g.DrawRectangle(PenW1, R.X, R.Y, R.Width, R.Height)
         End If
         W = "岩盤、硬質砂れき層その他主として第三紀以前の地層によって構成されているもの又は"
         Wx = PLeft + 49
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "地盤周期等についての調査若しくは研究の結果に基づき、これと同程度の地盤周期を有"
         Wx = PLeft + 49
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "すると認められるもの "
         Wx = PLeft + 49
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -1741,21 +1741,21 @@ Kara_ha_Syuu9:
 
         InjiTop = InjiTop + 3
         W = "第 ２ 種 地 盤"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If JibanSyurui = 1 Then
             R.X = PLeft + 9.5
-            R.Y = InjiTop - 0.3 - Fsize.Height / 2
-            R.Width = 1 + Fsize.Width
-            R.Height = 0.6 + Fsize.Height
+            R.Y = InjiTop - 0.3 - TextSize.Height / 2
+            R.Width = 1 + TextSize.Width
+            R.Height = 0.6 + TextSize.Height
             g.DrawRectangle(PenW1, R.X, R.Y, R.Width, R.Height)
         End If
         W = "第１種地盤及び第３種地盤以外のもの"
         Wx = PLeft + 49
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         InjiTop = InjiTop + 3
@@ -1763,41 +1763,41 @@ Kara_ha_Syuu9:
 
         InjiTop = InjiTop + 3
         W = "第 ３ 種 地 盤"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
         Wx = PLeft + 10
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         If JibanSyurui = 2 Then
             R.X = PLeft + 9.5
-            R.Y = InjiTop - 0.3 - Fsize.Height / 2
-            R.Width = 1 + Fsize.Width
-            R.Height = 0.6 + Fsize.Height
+            R.Y = InjiTop - 0.3 - TextSize.Height / 2
+            R.Width = 1 + TextSize.Width
+            R.Height = 0.6 + TextSize.Height
             g.DrawRectangle(PenW1, R.X, R.Y, R.Width, R.Height)
         End If
         W = "腐植土、泥土その他これらに類するもので大部分が構成されている沖積層（盛土がある"
         Wx = PLeft + 49
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "場合においてはこれを含む。）で、その深さがおおむね３０ｍ以上のもの、沼沢、泥海"
         Wx = PLeft + 49
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "等を埋め立てた地盤の深さがおおむね３ｍ以上であり、かつ、これらで埋め立てられて"
         Wx = PLeft + 49
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "からおおむね３０年経過していないもの又は地盤周期等についての調査若しくは研究の"
         Wx = PLeft + 49
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
         InjiTop = InjiTop + 3.5
         W = "結果に基づき、これらと同程度の地盤周期を有すると認められるもの "
         Wx = PLeft + 49
-        Wy = InjiTop - Fsize.Height / 2
+        Wy = InjiTop - TextSize.Height / 2
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Black, Wx, Wy)
 
         PenW1.Width = 0.3
@@ -1815,10 +1815,10 @@ PrintError:
         FontSize = 72
         PrintFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
         W = "Print Error"
-        Fsize = g.MeasureString(W, PrintFont, 5000, Xf)
+        TextSize = g.MeasureString(W, PrintFont, 5000, Xf)
         ' The error mark uses a fixed x of 105 rather than PLeft, and a y relative to PTop.
-        Wx = 105 - (Fsize.Width / 2)
-        Wy = PTop + 140 - (Fsize.Height / 2)
+        Wx = 105 - (TextSize.Width / 2)
+        Wy = PTop + 140 - (TextSize.Height / 2)
         g.DrawString(W, PrintFont, System.Drawing.Brushes.Silver, Wx, Wy)
     End Sub
 End Class
