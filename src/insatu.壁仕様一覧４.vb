@@ -20,11 +20,11 @@ Partial Public Class insatu
         Dim pos() As Single
 
         Dim fntSTR As Font
-        Dim FontTop As Single
+        Dim FontSize As Single
         Dim b As New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim bbs As New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
-        FontTop = 9
-        fntSTR = New Font(InsatuFont, FontTop, Drawing.FontStyle.Regular)
+        FontSize = 9
+        fntSTR = New Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
 
         Dim drawFormat As New System.Drawing.StringFormat()
         ReDim pos(4)
@@ -213,9 +213,9 @@ Partial Public Class insatu
 
 
         ' Restores the 9-point font. The loop swaps in a 7-point font for joint details.
-        FontTop = 9
+        FontSize = 9
         fntSTR.Dispose()
-        fntSTR = New Font(InsatuFont, FontTop, Drawing.FontStyle.Regular)
+        fntSTR = New Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
         b.Width = 0.3
         InjiTop = InjiTop + 8
         ' InjiWW1 keeps the table's top edge. The vertical rules drawn after the loop start from
@@ -368,10 +368,10 @@ Partial Public Class insatu
                 ElseIf KabeYoso(i + 30, 12) = 1 Or KabeYoso(i + 30, 12) = 2 Or KabeYoso(i + 30, 12) = 3 Then
 
 
-                    FontTop = 7
+                    FontSize = 7
                     fntSTR.Dispose()
 
-                    fntSTR = New Font(InsatuFont, FontTop, Drawing.FontStyle.Regular)
+                    fntSTR = New Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
                     If KabeYoso(i + 30, 12) = 1 Then W = "2.0倍用金物以上"
                     If KabeYoso(i + 30, 12) = 2 Then W = "1.5倍用金物"
                     If KabeYoso(i + 30, 12) = 3 Then W = "釘打ち(2-N75程度)以下"
@@ -460,17 +460,17 @@ Partial Public Class insatu
                         g.DrawString(W, fntSTR, System.Drawing.Brushes.Black, j, k)
                     End If
                     ' Restores 9 point so the inner and total lines print at normal size.
-                    FontTop = 9
+                    FontSize = 9
                     fntSTR.Dispose()
 
 
-                    fntSTR = New Font(InsatuFont, FontTop, Drawing.FontStyle.Regular)
+                    fntSTR = New Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
 
                 Else
-                    FontTop = 9
+                    FontSize = 9
                     fntSTR.Dispose()
 
-                    fntSTR = New Font(InsatuFont, FontTop, Drawing.FontStyle.Regular)
+                    fntSTR = New Font(InsatuFont, FontSize, Drawing.FontStyle.Regular)
 
                     If Val(KabeYoso(i + 30, 4)) > 0 Then
                         W = Format(KabeYoso(i + 30, 4), "0.00")
@@ -655,8 +655,8 @@ Partial Public Class insatu
         ' Reached only through On Error. A large silver "Print Error" is centred on x = 105, and
         ' the method ends without Resume.
         fntSTR.Dispose()
-        FontTop = 72
-        fntSTR = New Font("ＭＳ ゴシック", FontTop, Drawing.FontStyle.Bold)
+        FontSize = 72
+        fntSTR = New Font("ＭＳ ゴシック", FontSize, Drawing.FontStyle.Bold)
         W = "Print Error"
         sizee = g.MeasureString(W, fntSTR, 5000, drawFormat)
         j = 210 / 2 - (sizee.Width / 2)
