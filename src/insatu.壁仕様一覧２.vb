@@ -10,7 +10,7 @@ Partial Public Class insatu
         Font = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
 
         Dim PointX, PointY As Single
-        Dim p As New StringFormat
+        Dim sf As New StringFormat
         Dim p125(4) As Single
 
         On Error GoTo LABELerror
@@ -100,31 +100,31 @@ LABEL8001:
         g.DrawLine(pn, PLeft, InjiTop, PLeft + 180, InjiTop) : InjiTop = InjiTop + 3
 
         W = "番号"
-        size = g.MeasureString(W, Font, 5000, p)
+        size = g.MeasureString(W, Font, 5000, sf)
         PointX = PLeft + 7.5 - size.Width / 2
         PointY = InjiTop + 1.5 - size.Height / 2
         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
 
         W = "位置"
-        size = g.MeasureString(W, Font, 5000, p)
+        size = g.MeasureString(W, Font, 5000, sf)
         PointX = PLeft + 22.5 - size.Width / 2
         PointY = InjiTop + 1.5 - size.Height / 2
         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
 
         W = "工　　　　法"
-        size = g.MeasureString(W, Font, 5000, p)
+        size = g.MeasureString(W, Font, 5000, sf)
         PointX = PLeft + 80 - size.Width / 2
         PointY = InjiTop + 1.5 - size.Height / 2
         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
 
         W = "基準耐力"
-        size = g.MeasureString(W, Font, 5000, p)
+        size = g.MeasureString(W, Font, 5000, sf)
         PointX = PLeft + 150 - size.Width / 2
         PointY = InjiTop - size.Height / 2
         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
         If TaiShindan = 2 Then
             W = "基準剛性"
-            size = g.MeasureString(W, Font, 5000, p)
+            size = g.MeasureString(W, Font, 5000, sf)
             PointX = PLeft + 170 - size.Width / 2
             PointY = InjiTop - size.Height / 2
             g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -132,13 +132,13 @@ LABEL8001:
 
         InjiTop = InjiTop + 3
         W = "kN/m"
-        size = g.MeasureString(W, Font, 5000, p)
+        size = g.MeasureString(W, Font, 5000, sf)
         PointX = PLeft + 150 - size.Width / 2
         PointY = InjiTop - size.Height / 2
         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
         If TaiShindan = 2 Then
             W = "kN/rad/m"
-            size = g.MeasureString(W, Font, 5000, p)
+            size = g.MeasureString(W, Font, 5000, sf)
             PointX = PLeft + 170 - size.Width / 2
             PointY = InjiTop - size.Height / 2
             g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -150,7 +150,7 @@ LABEL8001:
             g.DrawLine(pn, PLeft, InjiTop, PLeft + 180, InjiTop) : InjiTop = InjiTop + 2.8
             If Val(KabeYoso(j + 10, 6)) > 0 Then
                 W = "外"
-                size = g.MeasureString(W, Font, 5000, p)
+                size = g.MeasureString(W, Font, 5000, sf)
                 PointX = PLeft + 22.5 - size.Width / 2
                 PointY = InjiTop - size.Height / 2
                 g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -160,7 +160,7 @@ LABEL8001:
                 g.DrawString(W, Font, Brushes.Black, PointX, PointY)
                 If Val(KabeYoso(j + 10, 3)) > 0 Then
                     W = Format(KabeYoso(j + 10, 3), "0.00") : W = Space(10 - Len(W)) & W
-                    size = g.MeasureString(W, Font, 5000, p)
+                    size = g.MeasureString(W, Font, 5000, sf)
                     PointX = PLeft + 153 - size.Width
                     PointY = InjiTop - size.Height / 2
                     g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -168,7 +168,7 @@ LABEL8001:
                 If TaiShindan = 2 Then
                     If Val(KabeYoso(j + 10, 8)) > 0 Then
                         W = KabeYoso(j + 10, 8) : W = Space(10 - Len(W)) & W
-                        size = g.MeasureString(W, Font, 5000, p)
+                        size = g.MeasureString(W, Font, 5000, sf)
                         PointX = PLeft + 173 - size.Width
                         PointY = InjiTop - size.Height / 2
                         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -189,13 +189,13 @@ LABEL8001:
                 If j = 7 Then W = "⑱"
                 If j = 8 Then W = "⑲"
                 If j = 9 Then W = "⑳"
-                size = g.MeasureString(W, Font, 5000, p)
+                size = g.MeasureString(W, Font, 5000, sf)
                 PointX = PLeft + 7.5 - size.Width / 2
                 PointY = InjiTop - size.Height / 2
                 g.DrawString(W, Font, Brushes.Black, PointX, PointY)
 
                 W = "中"
-                size = g.MeasureString(W, Font, 5000, p)
+                size = g.MeasureString(W, Font, 5000, sf)
                 PointX = PLeft + 22.5 - size.Width / 2
                 PointY = InjiTop - size.Height / 2
                 g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -208,7 +208,7 @@ LABEL8001:
                 If TaiShindan = 1 Then
                     If Val(KabeYoso(j + 10, 4)) > 0 Then
                         W = Format(KabeYoso(j + 10, 4), "0.00") : W = Space(10 - Len(W)) & W
-                        size = g.MeasureString(W, Font, 5000, p)
+                        size = g.MeasureString(W, Font, 5000, sf)
                         PointX = PLeft + 153 - size.Width
                         PointY = InjiTop - size.Height / 2
                         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -220,18 +220,18 @@ LABEL8001:
                     If KabeYoso(j + 10, 12) = 1 Then W = "2.0倍用金物以上"
                     If KabeYoso(j + 10, 12) = 2 Then W = "1.5倍用金物"
                     If KabeYoso(j + 10, 12) = 3 Then W = "釘打ち(2-N75程度)以下"
-                    size = g.MeasureString(W, Font, 5000, p)
+                    size = g.MeasureString(W, Font, 5000, sf)
                     PointX = PLeft + 138 - size.Width
                     PointY = InjiTop - 1.3 - size.Height / 2
                     g.DrawString(W, Font, Brushes.Black, PointX, PointY)
                     W = "接合仕様低減係数：" & Format(KabeYoso(j + 10, 7), "0.0")
-                    size = g.MeasureString(W, Font, 5000, p)
+                    size = g.MeasureString(W, Font, 5000, sf)
                     PointX = PLeft + 138 - size.Width
                     PointY = InjiTop + 1.3 - size.Height / 2
                     g.DrawString(W, Font, Brushes.Black, PointX, PointY)
                     If Val(KabeYoso(j + 10, 4)) > 0 Then
                         W = "(" & Format(KabeYoso(j + 10, 4), "0.00") : W = Space(10 - Len(W)) & W
-                        size = g.MeasureString(W, Font, 5000, p) : W = W & ")"
+                        size = g.MeasureString(W, Font, 5000, sf) : W = W & ")"
                         PointX = PLeft + 153 - size.Width
                         PointY = InjiTop - 1.3 - size.Height / 2
                         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -246,14 +246,14 @@ LABEL8001:
                         Else
                             W = Format(Fix(((Val(KabeYoso(j + 10, 4)) * Val(KabeYoso(j + 10, 7)))) * 100 + 0.01) / 100, "0.00")
                         End If : W = Space(10 - Len(W)) & W
-                        size = g.MeasureString(W, Font, 5000, p)
+                        size = g.MeasureString(W, Font, 5000, sf)
                         PointX = PLeft + 153 - size.Width
                         PointY = InjiTop + 1.3 - size.Height / 2
                         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
                     End If
                     If Val(KabeYoso(j + 10, 9)) > 0 Then
                         W = "(" & KabeYoso(j + 10, 9) : W = Space(10 - Len(W)) & W
-                        size = g.MeasureString(W, Font, 5000, p) : W = W & ")"
+                        size = g.MeasureString(W, Font, 5000, sf) : W = W & ")"
                         PointX = PLeft + 173 - size.Width
                         PointY = InjiTop - 1.3 - size.Height / 2
                         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -268,7 +268,7 @@ LABEL8001:
                         Else
                             W = Fix(Val(KabeYoso(j + 10, 9)) * Val(KabeYoso(j + 10, 7)) + 0.01)
                         End If : W = Space(10 - Len(W)) & W
-                        size = g.MeasureString(W, Font, 5000, p)
+                        size = g.MeasureString(W, Font, 5000, sf)
                         PointX = PLeft + 173 - size.Width
                         PointY = InjiTop + 1.3 - size.Height / 2
                         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -282,14 +282,14 @@ LABEL8001:
                     Font = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
                     If Val(KabeYoso(j + 10, 4)) > 0 Then
                         W = Format(KabeYoso(j + 10, 4), "0.00") : W = Space(10 - Len(W)) & W
-                        size = g.MeasureString(W, Font, 5000, p)
+                        size = g.MeasureString(W, Font, 5000, sf)
                         PointX = PLeft + 153 - size.Width
                         PointY = InjiTop - size.Height / 2
                         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
                     End If
                     If Val(KabeYoso(j + 10, 9)) > 0 Then
                         W = KabeYoso(j + 10, 9) : W = Space(10 - Len(W)) & W
-                        size = g.MeasureString(W, Font, 5000, p)
+                        size = g.MeasureString(W, Font, 5000, sf)
                         PointX = PLeft + 173 - size.Width
                         PointY = InjiTop - size.Height / 2
                         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -300,7 +300,7 @@ LABEL8001:
             g.DrawLine(pn, PLeft + 15, InjiTop, PLeft + 180, InjiTop) : InjiTop = InjiTop + 2.8
             If Val(KabeYoso(j + 10, 6)) > 0 Then
                 W = "内"
-                size = g.MeasureString(W, Font, 5000, p)
+                size = g.MeasureString(W, Font, 5000, sf)
                 PointX = PLeft + 22.5 - size.Width / 2
                 PointY = InjiTop - size.Height / 2
                 g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -310,7 +310,7 @@ LABEL8001:
                 g.DrawString(W, Font, Brushes.Black, PointX, PointY)
                 If Val(KabeYoso(j + 10, 5)) > 0 Then
                     W = Format(KabeYoso(j + 10, 5), "0.00") : W = Space(10 - Len(W)) & W
-                    size = g.MeasureString(W, Font, 5000, p)
+                    size = g.MeasureString(W, Font, 5000, sf)
                     PointX = PLeft + 153 - size.Width
                     PointY = InjiTop - size.Height / 2
                     g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -318,7 +318,7 @@ LABEL8001:
                 If TaiShindan = 2 Then
                     If Val(KabeYoso(j + 10, 10)) > 0 Then
                         W = KabeYoso(j + 10, 10) : W = Space(10 - Len(W)) & W
-                        size = g.MeasureString(W, Font, 5000, p)
+                        size = g.MeasureString(W, Font, 5000, sf)
                         PointX = PLeft + 173 - size.Width
                         PointY = InjiTop - size.Height / 2
                         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -330,7 +330,7 @@ LABEL8001:
             InjiTop = InjiTop + 2.8
             If Val(KabeYoso(j + 10, 6)) > 0 Then
                 W = "合計"
-                size = g.MeasureString(W, Font, 5000, p)
+                size = g.MeasureString(W, Font, 5000, sf)
                 If KanaKeisanCHK = 0 Then
                     PointX = PLeft + 22.5 - size.Width / 2
                     PointY = InjiTop - size.Height / 2
@@ -370,7 +370,7 @@ LABEL8001:
                 g.FillRectangle(myBrush, p125(1), p125(2), p125(3), p125(4))
                 If Val(KabeYoso(j + 10, 6)) > 0 Then
                     W = Format(KabeYoso(j + 10, 6), "0.00") : W = Space(10 - Len(W)) & W
-                    size = g.MeasureString(W, Font, 5000, p)
+                    size = g.MeasureString(W, Font, 5000, sf)
                     PointX = PLeft + 153 - size.Width
                     PointY = InjiTop - size.Height / 2
                     g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -381,7 +381,7 @@ LABEL8001:
                     g.FillRectangle(myBrush, p125(1), p125(2), p125(3), p125(4))
                     If Val(KabeYoso(j + 10, 11)) > 0 Then
                         W = KabeYoso(j + 10, 11) : W = Space(10 - Len(W)) & W
-                        size = g.MeasureString(W, Font, 5000, p)
+                        size = g.MeasureString(W, Font, 5000, sf)
                         PointX = PLeft + 173 - size.Width
                         PointY = InjiTop - size.Height / 2
                         g.DrawString(W, Font, Brushes.Black, PointX, PointY)
@@ -417,7 +417,7 @@ LABELerror:
         Font = New System.Drawing.Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
 
         W = "Print Error"
-        size = g.MeasureString(W, Font, 5000, p)
+        size = g.MeasureString(W, Font, 5000, sf)
         PointX = 105 - size.Width / 2
         PointY = PTop + 140 - size.Height / 2
         g.DrawString(W, Font, Brushes.Silver, PointX, PointY)
