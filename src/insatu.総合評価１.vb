@@ -15,7 +15,7 @@ Partial Public Class insatu
         Dim PbX() As Single
         Dim myfont As Font
         Dim i As Integer
-        Dim pw As Single
+        Dim FontSize As Single
 
         Dim gb As SolidBrush
         Dim wide As Single
@@ -26,8 +26,8 @@ Partial Public Class insatu
         gb = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
 
         Dim a As Single, b As Single
-        pw = 9
-        myfont = New Font(InsatuFont, pw, FontStyle.Regular)
+        FontSize = 9
+        myfont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         Dim sf As New StringFormat
 
         ReDim PbX(4)
@@ -205,9 +205,9 @@ ProcChk2:
             InjiTop = PTop
             InjiWW1 = InjiTop
             g.DrawLine(pen1, PLeft, InjiTop, PLeft + 180, InjiTop)
-            pw = 12
+            FontSize = 12
             myfont.Dispose()
-            myfont = New Font(InsatuFont, pw, FontStyle.Regular)
+            myfont = New Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "□　耐震精密診断法１による総合評価　□"
             high = g.MeasureString(W, myfont, 5000, sf).Height
             wide = g.MeasureString(W, myfont, 5000, sf).Width
@@ -217,9 +217,9 @@ ProcChk2:
             b = InjiTop + 5 - high / 2
             g.DrawString(W, myfont, Brushes.Black, a, b)
 
-            pw = 9
+            FontSize = 9
             myfont.Dispose()
-            myfont = New Font(InsatuFont, pw, FontStyle.Regular)
+            myfont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
             W = "市町村名"
             high = g.MeasureString(W, myfont, 5000, sf).Height
@@ -273,9 +273,9 @@ ProcChk2:
             ' The grey band is filled before the border lines so the fill does not cover them.
             g.FillRectangle(gb, PbX(1), PbX(2), PbX(3), PbX(4))
             g.DrawLine(pen1, PLeft, InjiTop, PLeft + 180, InjiTop)
-            pw = 16
+            FontSize = 16
             myfont.Dispose()
-            myfont = New Font(InsatuFont, pw, FontStyle.Regular)
+            myfont = New Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "耐震精密診断法１による総合評価"
             high = g.MeasureString(W, myfont, 5000, sf).Height
             wide = g.MeasureString(W, myfont, 5000, sf).Width
@@ -349,10 +349,10 @@ ProcChk2:
             Data1(1) = maincad.Label精評3階Y判定.Text
         End If
 syosikigo2:
-        pw = 10.5
+        FontSize = 10.5
         ' This line uses a fixed font name rather than InsatuFont.
         myfont.Dispose()
-        myfont = New Font("ＭＳ ゴシック", pw, FontStyle.Regular)
+        myfont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Regular)
         ' The sentence carries the judgment text of the weakest direction found above.
         W = "この住宅は、建築基準法の想定する大地震で、" & Data1(1) & "。"
         high = g.MeasureString(W, myfont, 5000, sf).Height
@@ -371,9 +371,9 @@ syosikigo2:
 
         InjiTop = InjiTop + 10
 
-        pw = 10.5
+        FontSize = 10.5
         myfont.Dispose()
-        myfont = New Font(InsatuFont, pw, FontStyle.Regular)
+        myfont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "各階の上部構造"
         high = g.MeasureString(W, myfont, 5000, sf).Height
         wide = g.MeasureString(W, myfont, 5000, sf).Width
@@ -404,9 +404,9 @@ syosikigo2:
             End If
         End If
 
-        pw = 9
+        FontSize = 9
         myfont.Dispose()
-        myfont = New Font(InsatuFont, pw, FontStyle.Regular)
+        myfont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         pen1.Width = 0.3
 
         InjiTop = InjiTop + 3.5
@@ -1125,9 +1125,9 @@ syosikigo5_1:
 
         InjiTop = InjiTop + 10
 
-        pw = 10.5
+        FontSize = 10.5
         myfont.Dispose()
-        myfont = New Font(InsatuFont, pw, FontStyle.Regular)
+        myfont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         ' This section is drawn whenever all earlier gates have passed. It has no gate of its own.
         W = "その他に、以下の部位が大きく壊れる可能性があります。"
         high = g.MeasureString(W, myfont, 5000, sf).Height
@@ -1136,9 +1136,9 @@ syosikigo5_1:
         b = InjiTop - high / 2 - 0
         g.DrawString(W, myfont, Brushes.Black, a, b)
 
-        pw = 9
+        FontSize = 9
         myfont.Dispose()
-        myfont = New Font(InsatuFont, pw, FontStyle.Regular)
+        myfont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         pen1.Width = 0.3
 
         InjiTop = InjiTop + 3.5
@@ -1432,9 +1432,9 @@ syosikigo5_1:
         ' Keeps the normal path from falling into the error drawing below.
         GoTo Kaiho
 PrintError:
-        pw = 72
+        FontSize = 72
         myfont.Dispose()
-        myfont = New Font("ＭＳ ゴシック", pw, FontStyle.Bold)
+        myfont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
         W = "Print Error"
         high = g.MeasureString(W, myfont, 5000, sf).Height
         wide = g.MeasureString(W, myfont, 5000, sf).Width
