@@ -12,8 +12,8 @@ Partial Public Class insatu
         Dim Datetmp As Date
         Dim myPen As New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim myBrush As New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
-        Dim FFF As Single = 9
-        Dim FONT_N As Font = New Font(InsatuFont, FFF, FontStyle.Regular)
+        Dim FontSize As Single = 9
+        Dim FONT_N As Font = New Font(InsatuFont, FontSize, FontStyle.Regular)
         Dim j, k As Single
         Dim string_format As New StringFormat()
         Dim size As SizeF
@@ -177,9 +177,9 @@ chk1:
             InjiWW1 = InjiTop
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
-            FFF = 12
+            FontSize = 12
             FONT_N.Dispose()
-            FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
+            FONT_N = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
             W = "□　各部の検討－２　□"
 
@@ -189,9 +189,9 @@ chk1:
             ' height.
             k = InjiTop + 5 - size.Height / 2
             g.DrawString(W, FONT_N, Brushes.Black, j, k)
-            FFF = 9
+            FontSize = 9
             FONT_N.Dispose()
-            FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
+            FONT_N = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
 
             W = "市町村名"
@@ -244,9 +244,9 @@ chk1:
             g.FillRectangle(myBrush, box(1), box(2), box(3), box(4))
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
-            FFF = 16
+            FontSize = 16
             FONT_N.Dispose()
-            FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
+            FONT_N = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
             W = "各 部 の 検 討 － ２"
             size = g.MeasureString(W, FONT_N, 5000, string_format)
@@ -272,18 +272,18 @@ chk1:
             Exit Sub
         End If
         InjiTop = InjiTop + 6
-        FFF = 10.5
+        FontSize = 10.5
         FONT_N.Dispose()
-        FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
+        FONT_N = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         W = "４．横架材接合部の外れ"
         size = g.MeasureString(W, FONT_N, 5000, string_format)
         j = PLeft
         k = InjiTop - size.Height / 2
         g.DrawString(W, FONT_N, Brushes.Black, j, k)
-        FFF = 9
+        FontSize = 9
         FONT_N.Dispose()
-        FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
+        FONT_N = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "＊"
         ' The height of "＊" serves as the line height for the following rows. The row texts
         ' themselves are never measured.
@@ -418,18 +418,18 @@ chk1:
             Exit Sub
         End If
         InjiTop = InjiTop + 6
-        FFF = 10.5
+        FontSize = 10.5
         FONT_N.Dispose()
-        FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
+        FONT_N = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         W = "５．屋根葺き材落下の可能性"
         size = g.MeasureString(W, FONT_N, 5000, string_format)
         j = PLeft
         k = InjiTop - size.Height / 2
         g.DrawString(W, FONT_N, Brushes.Black, j, k)
-        FFF = 9
+        FontSize = 9
         FONT_N.Dispose()
-        FONT_N = New Font(InsatuFont, FFF, FontStyle.Regular)
+        FONT_N = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "＊"
         size = g.MeasureString(W, FONT_N, 5000, string_format)
         InjiTop = InjiTop + 4
@@ -670,9 +670,9 @@ chk1:
         Exit Sub
 
 PrintError:
-        FFF = 72
+        FontSize = 72
         FONT_N.Dispose()
-        FONT_N = New Font("ＭＳ ゴシック", FFF, FontStyle.Bold)
+        FONT_N = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
         W = "Print Error"
         size = g.MeasureString(W, FONT_N, 5000, string_format)
         ' Centred on a fixed x of 105, independent of PLeft; the height is measured from PTop.
