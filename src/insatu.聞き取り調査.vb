@@ -14,12 +14,12 @@ Partial Public Class insatu
         Dim DatePR As Date
         Dim PrintV() As Single    ' 座標２
         Dim Fnt As System.Drawing.Font '追加
-        Dim FntRM19 As Single
+        Dim FontSize As Single
         Dim BlackBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
 
 
-        FntRM19 = 9
-        Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
+        FontSize = 9
+        Fnt = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
 
         Dim InjiX As Single
         Dim InjiY As Single
@@ -194,9 +194,9 @@ exit1_2:
             InjiWW1 = InjiTop
             g.DrawLine(penTaiRM1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
-            FntRM19 = 12
+            FontSize = 12
             Fnt.Dispose()
-            Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
+            Fnt = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "□　聞き取り調査チェックリスト　□"
             ' The 5000 layout width keeps the title on one line. InjiTop + 5 - height / 2 centres
             ' it vertically in the 10-unit band.
@@ -205,9 +205,9 @@ exit1_2:
             InjiY = InjiTop + 5 - (sz.Height / 2)
             g.DrawString(W, Fnt, Brushes.Black, InjiX, InjiY)
 
-            FntRM19 = 9
+            FontSize = 9
             Fnt.Dispose()
-            Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
+            Fnt = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "市町村名"
             sz = g.MeasureString(W, Fnt, 5000, sf)
 
@@ -269,9 +269,9 @@ exit1_2:
 
             g.DrawLine(penTaiRM1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
-            FntRM19 = 16
+            FontSize = 16
             Fnt.Dispose()
-            Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
+            Fnt = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "聞き取り調査チェックリスト"
             sz = g.MeasureString(W, Fnt, 5000, sf)
             ' Centred across the 180-unit width: a title 60 units wide starts at PLeft + 60.
@@ -288,9 +288,9 @@ exit1_2:
         End If
 
 
-        FntRM19 = 9
+        FontSize = 9
         Fnt.Dispose()
-        Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
+        Fnt = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
         penTaiRM1.Width = 0.3
 
         ' InjiWW1 keeps the top of the table so the vertical rules can be drawn once the bottom is
@@ -1125,18 +1125,18 @@ exit1_2:
             InjiWW1 = InjiTop
             g.DrawLine(penTaiRM1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
-            FntRM19 = 12
+            FontSize = 12
             Fnt.Dispose()
-            Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
+            Fnt = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "□　地盤・地形状況の特定　□"
             sz = g.MeasureString(W, Fnt, 5000, sf)
             InjiX = PLeft + 5
             InjiY = InjiTop + 5 - (sz.Height / 2)
             g.DrawString(W, Fnt, Brushes.Black, InjiX, InjiY)
 
-            FntRM19 = 9
+            FontSize = 9
             Fnt.Dispose()
-            Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
+            Fnt = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "聞き取り調査、付近の地盤図を参考にして診断技術者が判断する"
             sz = g.MeasureString(W, Fnt, 5000, sf)
 
@@ -1161,9 +1161,9 @@ exit1_2:
 
             g.DrawLine(penTaiRM1, PLeft, InjiTop, PLeft + 180, InjiTop)
 
-            FntRM19 = 16
+            FontSize = 16
             Fnt.Dispose()
-            Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
+            Fnt = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "地盤・地形状況の特定"
             sz = g.MeasureString(W, Fnt, 5000, sf)
             InjiX = PLeft + ((180 - sz.Width) / 2)
@@ -1178,9 +1178,9 @@ exit1_2:
             g.DrawLine(penTaiRM1, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
         End If
 
-        FntRM19 = 9
+        FontSize = 9
         Fnt.Dispose()
-        Fnt = New System.Drawing.Font(InsatuFont, FntRM19, FontStyle.Regular)
+        Fnt = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
         penTaiRM1.Width = 0.3
 
         InjiTop = InjiTop + 4  'D4
@@ -1605,9 +1605,9 @@ exit1_2:
         Exit Sub
 
 L2:
-        FntRM19 = 72
+        FontSize = 72
         Fnt.Dispose()
-        Fnt = New System.Drawing.Font("ＭＳ ゴシック", FntRM19, FontStyle.Bold)
+        Fnt = New System.Drawing.Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
         W = "Print Error"
 
         sz = g.MeasureString(W, Fnt, 5000, sf)
