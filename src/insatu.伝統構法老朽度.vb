@@ -28,8 +28,8 @@ Partial Public Class insatu
 
             Dim i As Integer
             Dim Brs2 As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
-            Dim myFont12 As Single = 9
-        drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+            Dim FontSize As Single = 9
+        drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         Dim X, Y As Single
         Dim drawFormat As New StringFormat()
@@ -171,9 +171,9 @@ ProcChk2End:
             InjiTop = PTop
             InjiWW1 = InjiTop
             g.DrawLine(p, PLeft, InjiTop, PLeft + 180, InjiTop)
-            myFont12 = 12
+            FontSize = 12
             drawFont.Dispose()
-            drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+            drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "□　伝統構法チェックリスト　□"
             strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
             X = PLeft + 5
@@ -193,9 +193,9 @@ ProcChk2End:
 
             g.FillRectangle(Brs2, P3(1), P3(2), P3(3), P3(4))
             g.DrawLine(p, PLeft, InjiTop, PLeft + 180, InjiTop)
-            myFont12 = 16
+            FontSize = 16
             drawFont.Dispose()
-            drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+            drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "伝統構法チェックリスト"
             strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
             X = PLeft + ((180 - strSize.Width) / 2)
@@ -209,9 +209,9 @@ ProcChk2End:
         End If
 
 
-        myFont12 = 9
+        FontSize = 9
         drawFont.Dispose()
-        drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+        drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
 
         p.Width = 0.3
         InjiTop = InjiTop + 4
@@ -317,9 +317,9 @@ ProcChk2End:
             InjiTop = InjiTop + 10
             InjiWW1 = InjiTop
             g.DrawLine(p, PLeft, InjiTop, PLeft + 180, InjiTop)
-            myFont12 = 12
+            FontSize = 12
             drawFont.Dispose()
-            drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+            drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "□　老朽度のチェックリスト　□"
             strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
             X = PLeft + 5
@@ -339,9 +339,9 @@ ProcChk2End:
 
             g.FillRectangle(Brs2, P3(1), P3(2), P3(3), P3(4))
             g.DrawLine(p, PLeft, InjiTop, PLeft + 180, InjiTop)
-            myFont12 = 16
+            FontSize = 16
             drawFont.Dispose()
-            drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+            drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
             W = "老朽度のチェックリスト"
             strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
             X = PLeft + ((180 - strSize.Width) / 2)
@@ -358,9 +358,9 @@ ProcChk2End:
         ElseIf Siyoban5 = "" Or PrintkakuninChk1 <> 98 Then
             Exit Sub
         End If
-        myFont12 = 9
+        FontSize = 9
         drawFont.Dispose()
-        drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+        drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         InjiTop = InjiTop + 7
         W = "（１）　外部"
         strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
@@ -378,9 +378,9 @@ ProcChk2End:
         End If
 
         InjiTop = InjiTop + 2.5
-        myFont12 = 8
+        FontSize = 8
         drawFont.Dispose()
-        drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+        drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "部　位"
         strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
         X = PLeft + 12.5 - (strSize.Width / 2)
@@ -1067,9 +1067,9 @@ ProcChk2End:
 
 
         '2015/06/05 加工
-        myFont12 = 9
+        FontSize = 9
         drawFont.Dispose()
-        drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+        drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         InjiTop = InjiTop + 7
         W = "（２）　バルコニー"
         strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
@@ -1082,9 +1082,9 @@ ProcChk2End:
         g.DrawLine(p, PLeft, InjiTop, PLeft + 180, InjiTop)
 
         InjiTop = InjiTop + 2.5
-        myFont12 = 8
+        FontSize = 8
         drawFont.Dispose()
-        drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+        drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "部　位"
         strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
         X = PLeft + 12.5 - (strSize.Width / 2)
@@ -1475,9 +1475,9 @@ ProcChk2End:
         '2015/06/05 加工
 
 
-        myFont12 = 9
+        FontSize = 9
         drawFont.Dispose()
-        drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+        drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         InjiTop = InjiTop + 7
         W = "（３）　内部"
         strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
@@ -1491,9 +1491,9 @@ ProcChk2End:
 
 
         InjiTop = InjiTop + 2.5
-        myFont12 = 8
+        FontSize = 8
         drawFont.Dispose()
-        drawFont = New Font(InsatuFont, myFont12, FontStyle.Regular)
+        drawFont = New Font(InsatuFont, FontSize, FontStyle.Regular)
         W = "部　位"
         strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
         X = PLeft + 12.5 - (strSize.Width / 2)
@@ -1944,9 +1944,9 @@ Fin:
         Exit Sub
 
 Pend:
-        myFont12 = 72
+        FontSize = 72
         drawFont.Dispose()
-        drawFont = New Font("ＭＳ ゴシック", myFont12, FontStyle.Bold)
+        drawFont = New Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
         W = "Print Error"
         strSize = g.MeasureString(W, drawFont, 5000, drawFormat)
         X = 105 - (strSize.Width / 2)
