@@ -10,7 +10,7 @@ Partial Public Class insatu
         InjiTop = PTop
         Dim f_size As Single = 9
         Dim insatuFont2 As New Font(InsatuFont, f_size, FontStyle.Regular)  '印刷用フォント
-        Dim MojiPos As SizeF
+        Dim MojiSize As SizeF
         Dim MojiPosX As Single, MojiPosY As Single
         Dim sf As New StringFormat
         Dim recF(4) As Single
@@ -133,9 +133,9 @@ Partial Public Class insatu
             insatuFont2.Dispose()
             insatuFont2 = New Font(InsatuFont, f_size, FontStyle.Regular)
             W = "□　建物概要調査表 Ａ　□"
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
             MojiPosX = PLeft + 5
-            MojiPosY = InjiTop + 5 - (MojiPos.Height / 2)
+            MojiPosY = InjiTop + 5 - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY) 'フォーム名称枠
 
             f_size = 9
@@ -143,27 +143,27 @@ Partial Public Class insatu
             insatuFont2 = New Font(InsatuFont, f_size, FontStyle.Regular)
 
             W = "市町村名"
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-            MojiPosX = PLeft + 116.5 - (MojiPos.Width / 2)
-            MojiPosY = InjiTop + 5 - (MojiPos.Height / 2)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiPosX = PLeft + 116.5 - (MojiSize.Width / 2)
+            MojiPosY = InjiTop + 5 - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
             W = EhimeSyosiki(454)
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
             MojiPosX = PLeft + 125
-            MojiPosY = InjiTop + 5 - (MojiPos.Height / 2)
+            MojiPosY = InjiTop + 5 - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
             W = "受付番号"
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-            MojiPosX = PLeft + 151.5 - (MojiPos.Width / 2)
-            MojiPosY = InjiTop + 5 - (MojiPos.Height / 2)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiPosX = PLeft + 151.5 - (MojiSize.Width / 2)
+            MojiPosY = InjiTop + 5 - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
             W = EhimeSyosiki(455)
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
             MojiPosX = PLeft + 160
-            MojiPosY = InjiTop + 5 - (MojiPos.Height / 2)
+            MojiPosY = InjiTop + 5 - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
             InjiTop = InjiTop + 10
@@ -190,9 +190,9 @@ Partial Public Class insatu
             insatuFont2.Dispose()
             insatuFont2 = New Font(InsatuFont, f_size, FontStyle.Regular)
             W = "建物概要調査表 Ａ"
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-            MojiPosX = PLeft + (180 - MojiPos.Width) / 2
-            MojiPosY = InjiTop + 5 - (MojiPos.Height / 2)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiPosX = PLeft + (180 - MojiSize.Width) / 2
+            MojiPosY = InjiTop + 5 - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY) 'フォーム名称枠
             InjiTop = InjiTop + 10
             g.DrawLine(Pen1, PLeft, InjiTop, PLeft + 180, InjiTop) '上
@@ -204,7 +204,7 @@ Partial Public Class insatu
         insatuFont2.Dispose()
         insatuFont2 = New Font(InsatuFont, f_size, FontStyle.Regular)
         W = "＊"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         Pen1.Width = 0.3 '太い罫線
         InjiTop = InjiTop + 4
         InjiWW1 = InjiTop
@@ -218,54 +218,54 @@ Partial Public Class insatu
 
         W = "調査年月日"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(72)
         MojiPosX = PLeft + 27
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(0)
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 41.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 41.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "年"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 49
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(1)
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 60.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 60.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "月"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 68
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(2)
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 79.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 79.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "日"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 87
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "西暦 " & EhimeSyosiki(70)
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 100
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -275,14 +275,14 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = "申込者氏名"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(3)
         MojiPosX = PLeft + 27
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(282) = "True" Then
@@ -290,15 +290,15 @@ Partial Public Class insatu
         Else
             W = "○ 1"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 145 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 145 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "専用住宅"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 152
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         Pen1.Width = 0.1
@@ -313,20 +313,20 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = "申込者住所"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(4)
         MojiPosX = PLeft + 27
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "用　途"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 127.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 127.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(283) = "True" Then
@@ -334,15 +334,15 @@ Partial Public Class insatu
         Else
             W = "○ 2"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 145 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 145 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "併用住宅"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 152
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -351,14 +351,14 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = "郵便番号"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(5)
         MojiPosX = PLeft + 27
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(284) = "True" Then
@@ -366,15 +366,15 @@ Partial Public Class insatu
         Else
             W = "○ 3"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 145 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 145 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "その他"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 152
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -390,12 +390,12 @@ Partial Public Class insatu
         InjiTop = InjiTop + 2.5
         W = "電話番号"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(6)
         MojiPosX = PLeft + 27
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -408,7 +408,7 @@ Partial Public Class insatu
         InjiTop = InjiTop + 2.5
         W = "所有区分"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(280) = "True" Then
@@ -416,14 +416,14 @@ Partial Public Class insatu
         Else
             W = "○ 1"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "持家"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(281) = "True" Then
@@ -431,20 +431,20 @@ Partial Public Class insatu
         Else
             W = "○ 2"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 75 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 75 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "借家"
         MojiPosX = PLeft + 82
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "柱半間スパン・柱小径"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 147.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 147.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -457,29 +457,29 @@ Partial Public Class insatu
         InjiTop = InjiTop + 2.5
         W = "建物名称"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(7)
         MojiPosX = PLeft + 27
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "半間スパン"
         MojiPosX = PLeft + 117
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(9)
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 165 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 165 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "cm"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 170
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -493,32 +493,32 @@ Partial Public Class insatu
             If Siyoban5 = "" Or PrintkakuninChk7 <> &H39 Then Exit Sub
         End If
         W = "建物所在地"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(8)
         MojiPosX = PLeft + 27
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "柱小径"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 117
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(10)
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 165 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 165 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "cm"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 170
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -533,9 +533,9 @@ Partial Public Class insatu
         Else
             W = "竣工年"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = ""
@@ -559,41 +559,41 @@ Partial Public Class insatu
         If HokokusyoBango = 4 And Val(EhimeSyosiki(482)) <> 0 Then
             W = W & EhimeSyosiki(11) & " 年 " & EhimeSyosiki(482) & " 月"
             MojiPosX = PLeft + 27
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         Else
             W = W & EhimeSyosiki(11) & " 年"
             MojiPosX = PLeft + 27
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         End If
 
         W = "西暦 " & EhimeSyosiki(71)
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
         MojiPosX = PLeft + 70
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "屋"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         W = "根"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 3.5 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 3.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         W = "材"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 7 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 7 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         W = "料"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 10.5 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 10.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(84) = "1" Then
@@ -601,14 +601,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "瓦葺き"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -624,12 +624,12 @@ Partial Public Class insatu
         InjiTop = InjiTop + 2.5
         W = "築年数"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(12) & " 年"
         MojiPosX = PLeft + 27
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(85) = "1" Then
@@ -637,14 +637,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "スレート瓦"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -655,7 +655,7 @@ Partial Public Class insatu
         InjiTop = InjiTop + 2.5
         W = "階数"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If Val(EhimeSyosiki(14)) = 0 Then
@@ -665,7 +665,7 @@ Partial Public Class insatu
         End If
 
         MojiPosX = PLeft + 27
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         If Val(EhimeSyosiki(13)) = 0 Then
             W = "地上   階"
@@ -674,7 +674,7 @@ Partial Public Class insatu
         End If
 
         MojiPosX = PLeft + 55
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(86) = "1" Then
@@ -682,14 +682,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "鉄板葺き"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -705,9 +705,9 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If TaiShindanKOHO = 1 Then
@@ -723,7 +723,7 @@ Partial Public Class insatu
             End If
         End If
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(87) = "1" Then
@@ -731,14 +731,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "シングル葺き"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -755,7 +755,7 @@ Partial Public Class insatu
         InjiTop = InjiTop + 2.5
         W = "構造"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(81) = "1" Then
@@ -763,14 +763,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "一部RC、ブロック造（浴室のみ)"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(107) = "1" Then
@@ -778,15 +778,15 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(107) = "1" Then
             W = EhimeSyosiki(480)
             MojiPosX = PLeft + 142
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
 
@@ -803,35 +803,35 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "地下室と見なされる車庫を有す"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "外"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         W = "壁"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 3.5 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 3.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         W = "材"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 7 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 7 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         W = "料"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 10.5 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 10.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(88) = "1" Then
@@ -839,14 +839,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "角波鉄板"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -866,18 +866,18 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 1.75 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 1.75 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "平面的、断面的に異種構造部分を有するが、"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         W = "木造部分で独立している"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop + 3.5 - (MojiPos.Height / 2)
+        MojiPosY = InjiTop + 3.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(89) = "1" Then
@@ -885,14 +885,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "板張り、合板張り"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -905,14 +905,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "ラスモルタル"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -925,12 +925,12 @@ Partial Public Class insatu
         InjiTop = InjiTop + 2.5
         W = "構造的"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "特記事項"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop + 3.5 - (MojiPos.Height / 2)
+        MojiPosY = InjiTop + 3.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(15)
@@ -940,7 +940,7 @@ Partial Public Class insatu
 
         For i = 1 To SyokenPrintCount
             MojiPosX = PLeft + 27
-            MojiPosY = InjiTop + 3.5 * (i - 1) - (MojiPos.Height / 2)
+            MojiPosY = InjiTop + 3.5 * (i - 1) - (MojiSize.Height / 2)
             g.DrawString(SyokenPrint(i - 1), insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         Next i
 
@@ -950,14 +950,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "窯業系サイディング"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -970,14 +970,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "金属サイディング"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -990,14 +990,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "土塗壁"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1016,15 +1016,15 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(108) = "1" Then
             W = EhimeSyosiki(481)
             MojiPosX = PLeft + 142
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
 
@@ -1034,15 +1034,15 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = "樋の"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "種類"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 3.5 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 3.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(94) = "1" Then
@@ -1050,14 +1050,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "塩ビ"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1076,14 +1076,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "鉄板"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1096,15 +1096,15 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(109) = "1" Then
             W = EhimeSyosiki(110)
             MojiPosX = PLeft + 142
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
 
@@ -1114,14 +1114,14 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = "露出し"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         W = "た躯体"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 122.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 3.5 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 122.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 3.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(96) = "1" Then
@@ -1129,14 +1129,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "梁"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1149,14 +1149,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "柱"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1169,14 +1169,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "土台"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1195,7 +1195,7 @@ Partial Public Class insatu
         InjiTop = InjiTop + 2.5
         W = "異種構造部分は、本診断対象外であり、木造部分のみ検討します"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1205,15 +1205,15 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = "面　積"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 90 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 90 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "小屋物置等補正"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 117.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 117.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(45) = "" Then
@@ -1232,9 +1232,9 @@ Partial Public Class insatu
                 End If
             End If
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 155 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 155 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1244,7 +1244,7 @@ Partial Public Class insatu
         InjiTop = InjiTop + 2.5
         W = "小屋裏利用"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(289) = "True" Then
@@ -1252,55 +1252,55 @@ Partial Public Class insatu
         Else
             W = "○ 1"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "有り"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "３階床面積"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 62.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 62.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If Val(EhimeSyosiki(485)) > 0 Then
             W = Format(Val(EhimeSyosiki(485)), "0.00")
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-            MojiPosX = PLeft + 92 - MojiPos.Width
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiPosX = PLeft + 92 - MojiSize.Width
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
         W = "m2"
         MojiPosX = PLeft + 95
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If Val(EhimeSyosiki(486)) > 0 Then
             W = Format(Val(EhimeSyosiki(486)), "0.00")
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-            MojiPosX = PLeft + 119 - MojiPos.Width
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiPosX = PLeft + 119 - MojiSize.Width
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
         W = "m2"
         MojiPosX = PLeft + 122
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         W = "スパン"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If Val(EhimeSyosiki(20)) > 0 Then
             W = EhimeSyosiki(20) & " m"
             MojiPosX = PLeft + 142
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
 
@@ -1314,44 +1314,44 @@ Partial Public Class insatu
         Else
             W = "○ 2"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "無し"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "２階床面積"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 62.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 62.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If Val(EhimeSyosiki(16)) > 0 Then
             W = Format(Val(EhimeSyosiki(16)), "0.00")
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-            MojiPosX = PLeft + 92 - MojiPos.Width
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiPosX = PLeft + 92 - MojiSize.Width
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
         W = "m2"
         MojiPosX = PLeft + 95
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If Val(EhimeSyosiki(37)) > 0 Then
             W = Format(Val(EhimeSyosiki(37)), "0.00")
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-            MojiPosX = PLeft + 119 - MojiPos.Width
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiPosX = PLeft + 119 - MojiSize.Width
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
         W = "m2"
         MojiPosX = PLeft + 122
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(291) = "True" Then
@@ -1359,14 +1359,14 @@ Partial Public Class insatu
         Else
             W = "○ 1"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "６ｍ以上"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1377,33 +1377,33 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = "１階床面積"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 62.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 62.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If Val(EhimeSyosiki(17)) > 0 Then
             W = Format(Val(EhimeSyosiki(17)), "0.00")
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-            MojiPosX = PLeft + 92 - MojiPos.Width
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiPosX = PLeft + 92 - MojiSize.Width
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
         W = "m2"
         MojiPosX = PLeft + 95
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If Val(EhimeSyosiki(38)) > 0 Then
             W = Format(Val(EhimeSyosiki(38)), "0.00")
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-            MojiPosX = PLeft + 119 - MojiPos.Width
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiPosX = PLeft + 119 - MojiSize.Width
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
         W = "m2"
         MojiPosX = PLeft + 122
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(292) = "True" Then
@@ -1411,14 +1411,14 @@ Partial Public Class insatu
         Else
             W = "○ 2"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "４ｍ以上６ｍ未満"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1427,21 +1427,21 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = "地階床面積"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 62.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 62.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If Val(EhimeSyosiki(18)) > 0 Then
             W = Format(Val(EhimeSyosiki(18)), "0.00")
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-            MojiPosX = PLeft + 92 - MojiPos.Width
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiPosX = PLeft + 92 - MojiSize.Width
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
         W = "m2"
         MojiPosX = PLeft + 95
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(293) = "True" Then
@@ -1449,14 +1449,14 @@ Partial Public Class insatu
         Else
             W = "○ 3"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 135 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 135 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "４ｍ未満"
         MojiPosX = PLeft + 142
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1465,21 +1465,21 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = "延べ床面積"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 62.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 62.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If Val(EhimeSyosiki(19)) > 0 Then
             W = Format(Val(EhimeSyosiki(19)), "0.00")
-            MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-            MojiPosX = PLeft + 92 - MojiPos.Width
-            MojiPosY = InjiTop - (MojiPos.Height / 2)
+            MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+            MojiPosX = PLeft + 92 - MojiSize.Width
+            MojiPosY = InjiTop - (MojiSize.Height / 2)
             g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         End If
         W = "m2"
         MojiPosX = PLeft + 95
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         Pen1.Width = 0.3
@@ -1504,75 +1504,75 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = "増"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "築"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 3.5 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 3.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "・"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 7 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 7 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "改"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 10.5 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 10.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "造"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 14 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 14 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "等"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 17.5 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 17.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "工"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 21 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 21 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "事"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop + 24.5 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop + 24.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "工事種別"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 22.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 22.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "工事の有無"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 62.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 62.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "施工年"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 102.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 102.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "工事内容"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 147.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 147.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         InjiTop = InjiTop + 2.5
         InjiWW2 = InjiTop '増改工事線理用
@@ -1581,9 +1581,9 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = EhimeSyosiki(21)
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 22.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 22.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(294) = "True" Then
@@ -1591,14 +1591,14 @@ Partial Public Class insatu
         Else
             W = "○ 1"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 40 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 40 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "有"
         MojiPosX = PLeft + 53
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(295) = "True" Then
@@ -1606,25 +1606,25 @@ Partial Public Class insatu
         Else
             W = "○ 2"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 70 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 70 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "無"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 82.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 82.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(22)
         MojiPosX = PLeft + 93
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(23)
         MojiPosX = PLeft + 117
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1632,9 +1632,9 @@ Partial Public Class insatu
         InjiTop = InjiTop + 2.5
         W = EhimeSyosiki(24)
 
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 22.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 22.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(296) = "True" Then
@@ -1642,14 +1642,14 @@ Partial Public Class insatu
         Else
             W = "○ 1"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 40 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 40 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "有"
         MojiPosX = PLeft + 53
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(297) = "True" Then
@@ -1657,25 +1657,25 @@ Partial Public Class insatu
         Else
             W = "○ 2"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 70 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 70 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "無"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 82.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 82.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(25)
         MojiPosX = PLeft + 93
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(26)
         MojiPosX = PLeft + 117
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1683,9 +1683,9 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = EhimeSyosiki(27)
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 22.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 22.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(298) = "True" Then
@@ -1693,14 +1693,14 @@ Partial Public Class insatu
         Else
             W = "○ 1"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 40 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 40 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "有"
         MojiPosX = PLeft + 53
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(299) = "True" Then
@@ -1708,25 +1708,25 @@ Partial Public Class insatu
         Else
             W = "○ 2"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 70 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 70 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "無"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 82.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 82.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(28)
         MojiPosX = PLeft + 93
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(29)
         MojiPosX = PLeft + 117
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1734,9 +1734,9 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = EhimeSyosiki(30)
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 22.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 22.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(300) = "True" Then
@@ -1744,14 +1744,14 @@ Partial Public Class insatu
         Else
             W = "○ 1"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 40 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 40 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "有"
         MojiPosX = PLeft + 53
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(301) = "True" Then
@@ -1759,25 +1759,25 @@ Partial Public Class insatu
         Else
             W = "○ 2"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 70 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 70 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "無"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 82.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 82.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(31)
         MojiPosX = PLeft + 93
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(32)
         MojiPosX = PLeft + 117
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1792,9 +1792,9 @@ Partial Public Class insatu
 
         InjiTop = InjiTop + 2.5
         W = "特記事項"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 22.5 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 22.5 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = EhimeSyosiki(33)
@@ -1804,7 +1804,7 @@ Partial Public Class insatu
 
         For i = 1 To SyokenPrintCount
             MojiPosX = PLeft + 37
-            MojiPosY = InjiTop + 3.5 * (i - 1) - (MojiPos.Height / 2)
+            MojiPosY = InjiTop + 3.5 * (i - 1) - (MojiSize.Height / 2)
             g.DrawString(SyokenPrint(i - 1), insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         Next i
 
@@ -1820,7 +1820,7 @@ Partial Public Class insatu
 
         W = "災害履歴"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(99) = "1" Then
@@ -1828,24 +1828,24 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "床下浸水、床上浸水"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "住宅金融公庫"
         MojiPosX = PLeft + 92
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "融資有無"
         MojiPosX = PLeft + 92
-        MojiPosY = InjiTop + 3.5 - (MojiPos.Height / 2)
+        MojiPosY = InjiTop + 3.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(302) = "True" Then
@@ -1853,14 +1853,14 @@ Partial Public Class insatu
         Else
             W = "○ 1"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 120 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 120 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "金融公庫融資有り"
         MojiPosX = PLeft + 127
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1874,14 +1874,14 @@ Partial Public Class insatu
         Else
             W = "□"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "火災、ボヤ"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(303) = "True" Then
@@ -1889,14 +1889,14 @@ Partial Public Class insatu
         Else
             W = "○ 2"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 120 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 120 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "金融公庫融資無し"
         MojiPosX = PLeft + 127
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1911,12 +1911,12 @@ Partial Public Class insatu
         InjiTop = InjiTop + 2.5
         W = "設計図書の"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "有無"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop + 3.5 - (MojiPos.Height / 2)
+        MojiPosY = InjiTop + 3.5 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(304) = "True" Then
@@ -1924,14 +1924,14 @@ Partial Public Class insatu
         Else
             W = "○ 1"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "図面有り、筋かい・接合金物の配置記入有り（平面図内に記入有り）"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1943,14 +1943,14 @@ Partial Public Class insatu
         Else
             W = "○ 2"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "図面有り、筋かい・接合金物の配置記入無し（立面のみ記入含む）"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1962,14 +1962,14 @@ Partial Public Class insatu
         Else
             W = "○ 3"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "図面無し"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -1981,14 +1981,14 @@ Partial Public Class insatu
         Else
             W = "○ 4"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "図面有り、筋かいの配置記入有り"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -2000,14 +2000,14 @@ Partial Public Class insatu
         Else
             W = "○ 5"
         End If
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = PLeft + 30 - (MojiPos.Width / 2)
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = PLeft + 30 - (MojiSize.Width / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         W = "図面有り、筋かいの配置記入無し"
         MojiPosX = PLeft + 37
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         InjiTop = InjiTop + 2.5
@@ -2020,7 +2020,7 @@ Partial Public Class insatu
 
         W = "整備図面"
         MojiPosX = PLeft + 2
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(101) = "1" Then
@@ -2029,7 +2029,7 @@ Partial Public Class insatu
             W = "□平面図"
         End If
         MojiPosX = PLeft + 27
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(102) = "1" Then
@@ -2038,7 +2038,7 @@ Partial Public Class insatu
             W = "□立面図"
         End If
         MojiPosX = PLeft + 47
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(103) = "1" Then
@@ -2047,7 +2047,7 @@ Partial Public Class insatu
             W = "□矩計図"
         End If
         MojiPosX = PLeft + 67
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         If EhimeSyosiki(104) = "1" Then
             W = "■梁伏図"
@@ -2055,7 +2055,7 @@ Partial Public Class insatu
             W = "□梁伏図"
         End If
         MojiPosX = PLeft + 87
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         If EhimeSyosiki(105) = "1" Then
             W = "■基礎伏図"
@@ -2063,7 +2063,7 @@ Partial Public Class insatu
             W = "□基礎伏図"
         End If
         MojiPosX = PLeft + 107
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
 
         If EhimeSyosiki(106) = "1" Then
@@ -2072,7 +2072,7 @@ Partial Public Class insatu
             W = "□軸組図"
         End If
         MojiPosX = PLeft + 130
-        MojiPosY = InjiTop - (MojiPos.Height / 2)
+        MojiPosY = InjiTop - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Black, MojiPosX, MojiPosY)
         Pen1.Width = 0.3
         InjiTop = InjiTop + 2.5
@@ -2092,9 +2092,9 @@ ErrorInsatuHandler:
         insatuFont2.Dispose()
         insatuFont2 = New Font("ＭＳ ゴシック", f_size, FontStyle.Bold)
         W = "Print Error"
-        MojiPos = g.MeasureString(W, insatuFont2, 5000, sf)
-        MojiPosX = 105 - (MojiPos.Width / 2)
-        MojiPosY = PTop + 140 - (MojiPos.Height / 2)
+        MojiSize = g.MeasureString(W, insatuFont2, 5000, sf)
+        MojiPosX = 105 - (MojiSize.Width / 2)
+        MojiPosY = PTop + 140 - (MojiSize.Height / 2)
         g.DrawString(W, insatuFont2, Brushes.Silver, MojiPosX, MojiPosY) 'タイトル用フォント
         insatuFont2.Dispose()
         Pen1.Dispose()
