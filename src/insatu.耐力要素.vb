@@ -9,11 +9,11 @@ Partial Public Class insatu
         Dim StartDanC, EndDanC As Integer
         Dim DanC As Integer
 
-        Dim Warikomi As Single
-        Warikomi = 9
+        Dim FontSize As Single
+        FontSize = 9
         Dim pn As New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim brB = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
-        f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        f = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
 
         Dim sf As New StringFormat
         Dim x1, y1 As Single
@@ -153,8 +153,8 @@ ProcChkEnd2:
         InjiWW1 = InjiTop
         g.DrawLine(pn, PLeft, InjiTop, PLeft + 181, InjiTop)
 
-        Warikomi = 9
-        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        FontSize = 9
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
 
         InjiTop = InjiTop + 3
         ' 階数
@@ -273,8 +273,8 @@ ProcChkEnd2:
             g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
 
 
-            Warikomi = 7
-            f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+            FontSize = 7
+            f.Dispose() : f = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
             '２
             W = "2"
             mSize = g.MeasureString(W, f, 5000, sf)
@@ -283,8 +283,8 @@ ProcChkEnd2:
             g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
 
         End If
-        Warikomi = 9
-        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        FontSize = 9
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
         InjiTop = InjiTop + 4
         ' 壁長[m]
         W = "m"
@@ -350,8 +350,8 @@ ProcChkEnd2:
 
 
         ' 壁
-        Warikomi = 8
-        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        FontSize = 8
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
         InjiTop = InjiTop - 1.5
         If HokoChk = True Then
             If TairyokuKeisan = 3 Then '強制入力
@@ -1422,8 +1422,8 @@ Skip1Y:
             If Siyoban5 = "" Or PrintkakuninChk8 <> 19 Then Exit Sub
         End If
 
-        Warikomi = 9
-        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        FontSize = 9
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
         InjiTop = InjiTop + 3
 
         W = "合計"
@@ -1486,8 +1486,8 @@ Skip1Y:
             y1 = InjiTop - mSize.Height - 1.5
             g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
 
-            Warikomi = 7
-            f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+            FontSize = 7
+            f.Dispose() : f = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
             '２
             W = "2"
             mSize = g.MeasureString(W, f, 5000, sf)
@@ -1506,8 +1506,8 @@ Skip1Y:
             If Siyoban5 = "" Or PrintkakuninChk9 <> 42 Then Exit Sub
         End If
 
-        Warikomi = 9
-        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        FontSize = 9
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
         InjiTop = InjiTop + 4
 
         ' Ｑ　耐力
@@ -1619,16 +1619,16 @@ SkipPrintKenTotal:
         y1 = InjiTop - mSize.Height / 2
         g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
         If InsatuFont = "ＭＳ ゴシック" Then
-            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐゴシック", Warikomi, FontStyle.Regular)
+            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
 
         Else
-            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐ明朝", Warikomi, FontStyle.Regular)
+            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
         End If
         If MMkai = 1 Then W = Strings.Right(maincad.Label基礎仕様.Text, 1) Else W = ""
         x1 = PLeft + 40
         y1 = InjiTop - mSize.Height / 2
         g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
-        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
 
         '接合部仕様
         W = "接合部仕様"
@@ -1637,9 +1637,9 @@ SkipPrintKenTotal:
         y1 = InjiTop - mSize.Height / 2
         g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
         If InsatuFont = "ＭＳ ゴシック" Then
-            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐゴシック", Warikomi, FontStyle.Regular)
+            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐゴシック", FontSize, FontStyle.Regular)
         Else
-            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐ明朝", Warikomi, FontStyle.Regular)
+            f.Dispose() : f = New System.Drawing.Font("ＭＳ Ｐ明朝", FontSize, FontStyle.Regular)
         End If
         If WWSetugoNo(MMkai) = 1 Then W = "Ⅰ"
         If WWSetugoNo(MMkai) = 2 Then W = "Ⅱ"
@@ -1648,7 +1648,7 @@ SkipPrintKenTotal:
         x1 = PLeft + 130
         y1 = InjiTop - mSize.Height / 2
         g.DrawString(W, f, System.Drawing.Brushes.Black, x1, y1)
-        f.Dispose() : f = New System.Drawing.Font(InsatuFont, Warikomi, FontStyle.Regular)
+        f.Dispose() : f = New System.Drawing.Font(InsatuFont, FontSize, FontStyle.Regular)
 
 
         InjiTop = InjiTop + 3
@@ -1687,8 +1687,8 @@ SkipPrintLine:
 
 PError:
 
-        Warikomi = 72
-        f.Dispose() : f = New System.Drawing.Font("ＭＳ ゴシック", Warikomi, FontStyle.Bold)
+        FontSize = 72
+        f.Dispose() : f = New System.Drawing.Font("ＭＳ ゴシック", FontSize, FontStyle.Bold)
 
         W = "Print Error"
         mSize = g.MeasureString(W, f, 5000, sf)
