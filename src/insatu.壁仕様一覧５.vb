@@ -444,10 +444,10 @@ Partial Public Class insatu
                 g.DrawLine(Pen, PLeft + 6, InjiTop, PLeft + 8, InjiTop + 2)
 
                 For i = 1 To 10
-                    Point(1) = PLeft + 6 + CDbl(2 * i) / 10
-                    Point(2) = InjiTop - CDbl(2 * i) / 10
-                    Point(3) = PLeft + 6 + CDbl(2 * i) / 10
-                    Point(4) = InjiTop + CDbl(2 * i) / 10
+                    Point(1) = PLeft + 6 + 2 * i / 10
+                    Point(2) = InjiTop - 2 * i / 10
+                    Point(3) = PLeft + 6 + 2 * i / 10
+                    Point(4) = InjiTop + 2 * i / 10
                     g.DrawLine(Pen, Point(1), Point(2), Point(3), Point(4))
                 Next i
 
