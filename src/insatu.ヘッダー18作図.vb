@@ -2,13 +2,13 @@ Partial Class insatu
     Inherits System.Windows.Forms.Form
 
     Private Sub ヘッダー18作図(ByVal g As Graphics)
-        Dim Brush6 As New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))											'###224
-        Dim Pen2 As New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))													'###224
+        Dim Brush6 As New System.Drawing.SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        Dim Pen2 As New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim PointF2 As Single = 9
-        Dim F1 As New Font(InsatuFont, PointF2, FontStyle.Regular)                                                                      '###224
+        Dim F1 As New Font(InsatuFont, PointF2, FontStyle.Regular)
         Dim sf As New StringFormat
         Dim proc As System.Diagnostics.Process
-        Dim xpos, ypos As Single 'X、Y座標 '###134
+        Dim xpos, ypos As Single 'X、Y座標
         Dim WSize As SizeF
         Dim sWork As String
         Dim sDATEchk As Date
@@ -41,28 +41,28 @@ Partial Class insatu
             Else
                 PTop = 10
             End If
-            If Check頁印刷中央下.Checked = True Then                               '###218
-                PLeft = PLeft - 4                                                  '###218
-            End If                                                                 '###218
+            If Check頁印刷中央下.Checked = True Then
+                PLeft = PLeft - 4
+            End If
 
             If Val(DATEprint) = 0 Then
                 W = "/耐震Check5 " & VERSION & "/"
             Else
-                W = DATEprint & "  /耐震Check5 " & VERSION & "/"                   '###213
+                W = DATEprint & "  /耐震Check5 " & VERSION & "/"
             End If
             PointF2 = 8
             F1.Dispose()
             If InsatuFont = "ＭＳ ゴシック" Then
-                F1 = New Font("ＭＳ Ｐゴシック", PointF2, FontStyle.Regular)        '###224
+                F1 = New Font("ＭＳ Ｐゴシック", PointF2, FontStyle.Regular)
             Else
-                F1 = New Font("ＭＳ Ｐ明朝", PointF2, FontStyle.Regular)            '###224
+                F1 = New Font("ＭＳ Ｐ明朝", PointF2, FontStyle.Regular)
             End If
             xpos = PLeft
             ypos = PTop - 10
-            g.DrawString(W, F1, Brushes.Black, xpos, ypos)														'###105
+            g.DrawString(W, F1, Brushes.Black, xpos, ypos)
 
             F1.Dispose()
-            F1 = New Font(InsatuFont, PointF2, FontStyle.Regular)                                               '###224
+            F1 = New Font(InsatuFont, PointF2, FontStyle.Regular)
             If SindanNaiyoChk = 0 Then
                 W = "診断申込者：" & EhimeSyosiki(3) & "様"
             ElseIf SindanNaiyoChk = 1 Then
@@ -78,7 +78,7 @@ Partial Class insatu
             End If
             xpos = PLeft
             ypos = PTop - 7
-            g.DrawString(W, F1, Brushes.Black, xpos, ypos)                      '###105
+            g.DrawString(W, F1, Brushes.Black, xpos, ypos)
             F1.Dispose()
             '	ADOロック解除
             If PTypeChk <> 1 Then
@@ -464,7 +464,7 @@ JPT2:
 
             PointF2 = 10.5
             F1.Dispose()
-            F1 = New Font(InsatuFont, PointF2, FontStyle.Regular)      '###613
+            F1 = New Font(InsatuFont, PointF2, FontStyle.Regular)
             If Checkページ印刷.Checked = True Then
                 If INSATUNO = 31 And Check平面図.Checked = True And PageKiroku(5) + 1 > 0 And PageKiroku(5) + 1 > PrintMaisu Then
                     W = "- " & PageKiroku(5) + 1
@@ -476,7 +476,7 @@ JPT2:
                     W = "- " & PageKiroku(17) + 1
                     PrintMaisu = PageKiroku(17) + 1
                 Else
-                    If Check表紙.Checked = True Then            '###200
+                    If Check表紙.Checked = True Then
                         W = "- " & PrintMaisu
                     Else
                         If Fix(Val(Text印刷開始番号.Text)) <= 0 Then
@@ -487,22 +487,22 @@ JPT2:
                     End If
                 End If
                 PrintMaisu = PrintMaisu + 1
-                If Check頁印刷中央下.Checked = True Then                               '###218
-                    W = W & " -"                                                       '###218
+                If Check頁印刷中央下.Checked = True Then
+                    W = W & " -"
                     WSize = g.MeasureString(W, F1, 1000, sf)
                     If HeimenBairitu = 1 Then
-                        xpos = PLeft + 90 - (WSize.Width / 2)                              '###218
+                        xpos = PLeft + 90 - (WSize.Width / 2)
                     Else
-                        xpos = PLeft + 180 - (WSize.Width / 2)                             '###218
+                        xpos = PLeft + 180 - (WSize.Width / 2)
                     End If
-                    ypos = PTop + 275 - (WSize.Height)                                 '###218
-                    g.DrawString(W, F1, Brushes.Black, xpos, ypos)                     '###218
+                    ypos = PTop + 275 - (WSize.Height)
+                    g.DrawString(W, F1, Brushes.Black, xpos, ypos)
                 Else
                     WSize = g.MeasureString(W, F1, 1000, sf)
                     If HeimenBairitu = 1 Then
-                        xpos = PLeft + 175 - (WSize.Width)                                 '###218
+                        xpos = PLeft + 175 - (WSize.Width)
                     Else
-                        xpos = PLeft + 385 - (WSize.Width)                                 '###218
+                        xpos = PLeft + 385 - (WSize.Width)
                     End If
                     ypos = PTop - 10
                     g.DrawString(W, F1, Brushes.Black, xpos, ypos)
