@@ -178,7 +178,7 @@ TEGT01:
             Xx1 = PLeft + 5
             ' Centres the text vertically in the 10 mm band: the top of the text is InjiTop + 5
             ' minus half its height.
-            Yy1 = InjiTop + 5 - (CSng(length.Height) / 2)
+            Yy1 = InjiTop + 5 - (length.Height / 2)
             g.DrawString(W, MyFont, Brushes.Black, Xx1, Yy1)
 
             InjiTop += 10
@@ -207,7 +207,7 @@ TEGT01:
 
             ' Centres the text horizontally. For example, text 60 wide gives PLeft + 60.
             Xx1 = PLeft + ((180 - length.Width) / 2)
-            Yy1 = InjiTop + 5 - (CSng(length.Height) / 2)
+            Yy1 = InjiTop + 5 - (length.Height / 2)
             g.DrawString(W, MyFont, Brushes.Black, Xx1, Yy1)
 
             InjiTop += 10
@@ -227,7 +227,7 @@ TEGT01:
         length = g.MeasureString(W, MyFont, 5000, sf)
         ' Right-aligns the note so that it ends at PLeft + 165.
         Xx = (PLeft + 165) - length.Width
-        Yy = InjiTop - (CSng(length.Height) / 2)
+        Yy = InjiTop - (length.Height / 2)
         g.DrawString(W, MyFont, Brushes.Black, Xx, Yy)
 
         FontPoint = 9
@@ -274,19 +274,19 @@ TEGT01:
             InjiTop = Y1 + 3.5
             W = "壁接：壁仕様及び接合金物の改修"
             X2 = X1 + 10
-            Y2 = InjiTop - (CSng(length.Height) / 2)
+            Y2 = InjiTop - (length.Height / 2)
             g.DrawString(W, MyFont, Brushes.Black, X2, Y2)
 
             InjiTop += 3.5
             W = "壁　：壁仕様の改修"
             X2 = X1 + 10
-            Y2 = InjiTop - (CSng(length.Height) / 2)
+            Y2 = InjiTop - (length.Height / 2)
             g.DrawString(W, MyFont, Brushes.Black, X2, Y2)
 
             InjiTop += 3.5
             W = "接　：接合金物の改修"
             X2 = X1 + 10
-            Y2 = InjiTop - (CSng(length.Height) / 2)
+            Y2 = InjiTop - (length.Height / 2)
             g.DrawString(W, MyFont, Brushes.Black, X2, Y2)
 
         End If
