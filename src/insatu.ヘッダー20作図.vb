@@ -14,7 +14,7 @@ Partial Public Class insatu
     Private Sub ヘッダー20作図(ByVal g As Graphics)
         Dim pen As New System.Drawing.Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim FontColor As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
-        Dim FontPoint As Single = CSng(9)
+        Dim FontPoint As Single = 9
         Dim fPrint As New Font(InsatuFont, FontPoint, FontStyle.Regular)
 
         Dim strFORMAT As New System.Drawing.StringFormat() ' FORMAT設定
@@ -24,14 +24,14 @@ Partial Public Class insatu
         g.PageUnit = GraphicsUnit.Millimeter
 
         If PrOffsetX <= 5 Then
-            PLeft = CInt(20 - PrOffsetX)
+            PLeft = 20 - PrOffsetX
         Else
-            PLeft = CInt(15)
+            PLeft = 15
         End If
         If PrOffsetY <= 5 Then
-            PTop = CInt(15 - PrOffsetY)
+            PTop = 15 - PrOffsetY
         Else
-            PTop = CInt(10)
+            PTop = 10
         End If
         If Check頁印刷中央下.Checked = True Then
             PLeft = PLeft - 4
@@ -515,7 +515,7 @@ ProcChk6:
         End If
 
 insatu1:
-        FontPoint = CSng(10.5)
+        FontPoint = 10.5
         fPrint.Dispose()
         fPrint = New Font(InsatuFont, FontPoint, FontStyle.Regular)
 
