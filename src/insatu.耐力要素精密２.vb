@@ -5,7 +5,7 @@ Partial Public Class insatu
 #Region "耐力要素印刷２"
     Private Sub 耐力要素精密２(ByVal g As Graphics)
 
-        Dim KANASIIRO As Integer
+        Dim StartNo As Integer
         Dim max As Integer
         Dim NO As Integer
         Dim KeyStr As String
@@ -343,17 +343,17 @@ Partial Public Class insatu
 
         If HokoChk = True Then
             If (PageKento = 1) Or (PageKento = 2) Then
-                KANASIIRO = 1
+                StartNo = 1
                 max = KabeMaisuDataX(MMkai)
             ElseIf PageKento = 3 Then
-                KANASIIRO = 1
+                StartNo = 1
                 max = 67
             ElseIf PageKento = 4 Then
                 PageKento = 1
-                KANASIIRO = 68
+                StartNo = 68
                 max = KabeMaisuDataX(MMkai)
             End If
-            For NO = KANASIIRO To max
+            For NO = StartNo To max
                 If MMkai = 1 Then
                     W = Format$(KabeSyuturyokuData1X(NO, 0) / 1000, "0.000")
                 End If
@@ -368,7 +368,7 @@ Partial Public Class insatu
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 13 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -385,7 +385,7 @@ Partial Public Class insatu
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 26 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 '===================================================
@@ -904,7 +904,7 @@ Partial Public Class insatu
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 30
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                 '===================================================
 
@@ -920,7 +920,7 @@ Partial Public Class insatu
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 80 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -937,7 +937,7 @@ Partial Public Class insatu
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 98 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -955,7 +955,7 @@ Partial Public Class insatu
                     End If
                     fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                     Xx1 = PLeft + 62 - fontSize1.Width
-                    Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                    Yy2 = InjiTop + (NO - StartNo + 1) * 3
                     g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                 ElseIf MMkai = 2 Then
                     If TaiShindanKOHO = 2 And KabeSyuturyokuData2X(NO, 1) = 100 Then
@@ -972,7 +972,7 @@ Partial Public Class insatu
                     End If
                     fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                     Xx1 = PLeft + 62 - fontSize1.Width
-                    Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                    Yy2 = InjiTop + (NO - StartNo + 1) * 3
                     g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                 ElseIf MMkai = 3 Then
                     If TaiShindanKOHO = 2 And KabeSyuturyokuData3X(NO, 1) = 100 Then
@@ -989,7 +989,7 @@ Partial Public Class insatu
                     End If
                     fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                     Xx1 = PLeft + 62 - fontSize1.Width
-                    Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                    Yy2 = InjiTop + (NO - StartNo + 1) * 3
                     g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                 End If
 KANSSEN1:
@@ -1006,7 +1006,7 @@ KANSSEN1:
                 W = Space$(15 - Len(W)) & W
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 118 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -1023,7 +1023,7 @@ KANSSEN1:
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 138 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -1038,7 +1038,7 @@ KANSSEN1:
                 W = Space$(15 - Len(W)) & W
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 158 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -1054,7 +1054,7 @@ KANSSEN1:
                         End If
                         fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                         Xx1 = PLeft + 171 - (fontSize1.Width / 2)
-                        Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                        Yy2 = InjiTop + (NO - StartNo + 1) * 3
                         g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                     End If
                 ElseIf MMkai = 2 Then
@@ -1070,7 +1070,7 @@ KANSSEN1:
                         End If
                         fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                         Xx1 = PLeft + 171 - (fontSize1.Width / 2)
-                        Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                        Yy2 = InjiTop + (NO - StartNo + 1) * 3
                         g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                     End If
                 ElseIf MMkai = 3 Then
@@ -1086,7 +1086,7 @@ KANSSEN1:
                         End If
                         fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                         Xx1 = PLeft + 171 - (fontSize1.Width / 2)
-                        Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                        Yy2 = InjiTop + (NO - StartNo + 1) * 3
                         g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                     End If
                 End If
@@ -1094,17 +1094,17 @@ NEXT_NO:
             Next NO
         Else
             If (PageKento = 1) Or (PageKento = 2) Then
-                KANASIIRO = 1
+                StartNo = 1
                 max = KabeMaisuDataY(MMkai)
             ElseIf PageKento = 3 Then
-                KANASIIRO = 1
+                StartNo = 1
                 max = 67
             ElseIf PageKento = 4 Then
                 PageKento = 1
-                KANASIIRO = 68
+                StartNo = 68
                 max = KabeMaisuDataY(MMkai)
             End If
-            For NO = KANASIIRO To max
+            For NO = StartNo To max
                 If MMkai = 1 Then
                     W = Format$(KabeSyuturyokuData1Y(NO, 0) / 1000, "0.000")
                 End If
@@ -1119,7 +1119,7 @@ NEXT_NO:
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 13 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -1136,7 +1136,7 @@ NEXT_NO:
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 26 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 '===================================================
@@ -1655,7 +1655,7 @@ NEXT_NO:
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 30
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                 '===================================================
 
@@ -1671,7 +1671,7 @@ NEXT_NO:
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 80 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -1688,7 +1688,7 @@ NEXT_NO:
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 98 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -1706,7 +1706,7 @@ NEXT_NO:
                     End If
                     fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                     Xx1 = PLeft + 62 - fontSize1.Width
-                    Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                    Yy2 = InjiTop + (NO - StartNo + 1) * 3
                     g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                 ElseIf MMkai = 2 Then
                     If TaiShindanKOHO = 2 And KabeSyuturyokuData2Y(NO, 1) = 100 Then
@@ -1723,7 +1723,7 @@ NEXT_NO:
                     End If
                     fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                     Xx1 = PLeft + 62 - fontSize1.Width
-                    Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                    Yy2 = InjiTop + (NO - StartNo + 1) * 3
                     g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                 ElseIf MMkai = 3 Then
                     If TaiShindanKOHO = 2 And KabeSyuturyokuData3Y(NO, 1) = 100 Then
@@ -1740,7 +1740,7 @@ NEXT_NO:
                     End If
                     fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                     Xx1 = PLeft + 62 - fontSize1.Width
-                    Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                    Yy2 = InjiTop + (NO - StartNo + 1) * 3
                     g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                 End If
 KANSSEN2:
@@ -1759,7 +1759,7 @@ KANSSEN2:
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 118 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -1776,7 +1776,7 @@ KANSSEN2:
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 138 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -1793,7 +1793,7 @@ KANSSEN2:
                 End If
                 fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                 Xx1 = PLeft + 158 - fontSize1.Width
-                Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                Yy2 = InjiTop + (NO - StartNo + 1) * 3
                 g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
 
                 If MMkai = 1 Then
@@ -1809,7 +1809,7 @@ KANSSEN2:
                         End If
                         fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                         Xx1 = PLeft + 171 - (fontSize1.Width / 2)
-                        Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                        Yy2 = InjiTop + (NO - StartNo + 1) * 3
                         g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                     End If
                 ElseIf MMkai = 2 Then
@@ -1825,7 +1825,7 @@ KANSSEN2:
                         End If
                         fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                         Xx1 = PLeft + 171 - (fontSize1.Width / 2)
-                        Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                        Yy2 = InjiTop + (NO - StartNo + 1) * 3
                         g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                     End If
                 ElseIf MMkai = 3 Then
@@ -1841,7 +1841,7 @@ KANSSEN2:
                         End If
                         fontSize1 = g.MeasureString(W, INJI_FONT, 5000, stdFmt)
                         Xx1 = PLeft + 171 - (fontSize1.Width / 2)
-                        Yy2 = InjiTop + (NO - KANASIIRO + 1) * 3
+                        Yy2 = InjiTop + (NO - StartNo + 1) * 3
                         g.DrawString(W, INJI_FONT, Brushes.Black, Xx1, Yy2)
                     End If
                 End If
@@ -1849,7 +1849,7 @@ NEXT_NO1:
             Next NO
         End If
 
-        InjiTop = InjiTop + 3 + ((NO - KANASIIRO + 1) * 3)
+        InjiTop = InjiTop + 3 + ((NO - StartNo + 1) * 3)
         InjiWW3 = InjiTop
         If PageKento <> 3 Then
             If (PTypeChk = 859746225) Or (PTypeChk = 759746315) Or ((Siyoban5 <> "") And (PrintkakuninChk4 = 88)) Then
