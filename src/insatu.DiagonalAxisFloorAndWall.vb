@@ -17,8 +17,8 @@ Partial Public Class insatu
         myPoints(1) = New Point(-1000, -3000)
         myPoints(2) = New Point(-2500, -500)
 
-        Dim bazu(3) As Single
-        Dim bazv(3) As Single
+        Dim sx(3) As Single
+        Dim sy(3) As Single
         Dim N As Integer
 
         If LineCount <> 0 And Kaku4Count <> 0 Then
@@ -177,8 +177,8 @@ Partial Public Class insatu
                             ' Do...Loop Until runs the body before testing, so indices 0 through 3
                             ' are copied.
                             Do
-                                bazu(N) = Int(Val(aaaX(N)))
-                                bazv(N) = Int(Val(aaaY(N)))
+                                sx(N) = Int(Val(aaaX(N)))
+                                sy(N) = Int(Val(aaaY(N)))
                                 N = N + 1
                             Loop Until N >= 3 + 1
 
@@ -194,10 +194,10 @@ Partial Public Class insatu
                             myPen5.Width = 20
                             myPen5.DashStyle = Drawing2D.DashStyle.Solid
                             myPoints = New Point(3) {}
-                            myPoints(0) = New Point(CInt(bazu(0)), CInt(bazv(0)))
-                            myPoints(1) = New Point(CInt(bazu(1)), CInt(bazv(1)))
-                            myPoints(2) = New Point(CInt(bazu(2)), CInt(bazv(2)))
-                            myPoints(3) = New Point(CInt(bazu(3)), CInt(bazv(3)))
+                            myPoints(0) = New Point(CInt(sx(0)), CInt(sy(0)))
+                            myPoints(1) = New Point(CInt(sx(1)), CInt(sy(1)))
+                            myPoints(2) = New Point(CInt(sx(2)), CInt(sy(2)))
+                            myPoints(3) = New Point(CInt(sx(3)), CInt(sy(3)))
 
 
                             If GRIDinsatuCHK = False Then
@@ -253,8 +253,8 @@ Partial Public Class insatu
 
                             N = 0
                             Do
-                                bazu(N) = Int(Val(aaaX(N)))
-                                bazv(N) = Int(Val(aaaY(N)))
+                                sx(N) = Int(Val(aaaX(N)))
+                                sy(N) = Int(Val(aaaY(N)))
                                 N = N + 1
                             Loop Until N >= 2 + 1
 
@@ -270,9 +270,9 @@ Partial Public Class insatu
                             myPen5.Width = 20
                             myPen5.DashStyle = Drawing2D.DashStyle.Solid
                             myPoints = New Point(2) {}
-                            myPoints(0) = New Point(CInt(bazu(0)), CInt(bazv(0)))
-                            myPoints(1) = New Point(CInt(bazu(1)), CInt(bazv(1)))
-                            myPoints(2) = New Point(CInt(bazu(2)), CInt(bazv(2)))
+                            myPoints(0) = New Point(CInt(sx(0)), CInt(sy(0)))
+                            myPoints(1) = New Point(CInt(sx(1)), CInt(sy(1)))
+                            myPoints(2) = New Point(CInt(sx(2)), CInt(sy(2)))
 
                             If GRIDinsatuCHK = False Then
                                 g.FillPolygon(myBrush, myPoints)
