@@ -25,13 +25,13 @@ Partial Public Class insatu
             ' Each group number rescans every CadData row. Rows join a group through column 9, and
             ' type 2 with column 11 equal to 0 marks a rectangular floor.
             For Kaku4Ban = 1 To Kaku4Count
-                Dim baa As Integer = 0
+                Dim EdgeCount As Integer = 0
                 For J = 1 To LineCount
                     ' Edges may run in either direction, so each end is ordered before it widens
                     ' the box.
                     If CadData(J, 9) = Kaku4Ban And CadData(J, 0) = 2 And CadData(J, 11) = 0 Then
-                        baa = baa + 1
-                        If baa = 1 Then
+                        EdgeCount = EdgeCount + 1
+                        If EdgeCount = 1 Then
                             If CadData(J, 1) <= CadData(J, 3) Then
                                 wxx1 = CadData(J, 1)
                                 wxx2 = CadData(J, 3)
@@ -46,7 +46,7 @@ Partial Public Class insatu
                                 wyy2 = CadData(J, 2)
                                 wyy1 = CadData(J, 4)
                             End If
-                        ElseIf baa = 2 Or baa = 3 Or baa = 4 Then
+                        ElseIf EdgeCount = 2 Or EdgeCount = 3 Or EdgeCount = 4 Then
                             If CadData(J, 1) <= CadData(J, 3) Then
                                 If wxx1 > CadData(J, 1) Then
                                     wxx1 = CadData(J, 1)
@@ -82,7 +82,7 @@ Partial Public Class insatu
                             ' edges draws nothing and rows after the fourth are ignored. The
                             ' rectangle is the min/max box of the four edges: edges through (0,0),
                             ' (3000,0) and (3000,2000) give X 0, Y 0, width 3000, height 2000.
-                            If baa = 4 Then
+                            If EdgeCount = 4 Then
                                 Dim myRectangle As New Rectangle
 
                                 ' Int rounds down rather than toward zero, so a coordinate of -2.5
@@ -132,13 +132,13 @@ Partial Public Class insatu
                 Next
             Next
             For Kaku4Ban = 1 To Kaku4Count
-                Dim baa As Integer = 0
+                Dim EdgeCount As Integer = 0
                 For J = 1 To LineCount
                     ' A nonzero column 11 marks a sloped four-sided floor. Its rows supply the
                     ' corners in table order, one start point per row.
                     If CadData(J, 9) = Kaku4Ban And CadData(J, 0) = 2 And CadData(J, 11) <> 0 Then
-                        baa = baa + 1
-                        If baa = 1 Then
+                        EdgeCount = EdgeCount + 1
+                        If EdgeCount = 1 Then
                             ' Index 4 repeats the first corner. The polygon below takes only
                             ' indices 0 to 3.
                             aaaX(1 - 1) = CadData(J, 1)
@@ -150,13 +150,13 @@ Partial Public Class insatu
                             ' column 1.
                             YukaZahyo(1 - 1, 1 - 1) = CadData(J, 1)
                             YukaZahyo(1 - 1, 2 - 1) = CadData(J, 2)
-                        ElseIf baa = 2 Then
+                        ElseIf EdgeCount = 2 Then
                             aaaX(2 - 1) = CadData(J, 1)
                             aaaY(2 - 1) = CadData(J, 2)
 
                             YukaZahyo(2 - 1, 1 - 1) = CadData(J, 1)
                             YukaZahyo(2 - 1, 2 - 1) = CadData(J, 2)
-                        ElseIf baa = 3 Then
+                        ElseIf EdgeCount = 3 Then
                             aaaX(3 - 1) = CadData(J, 1)
                             aaaY(3 - 1) = CadData(J, 2)
 
@@ -165,7 +165,7 @@ Partial Public Class insatu
                         Else
                             ' This branch runs for the fourth row and every row after it. Only the
                             ' fourth stores a corner.
-                            If baa = 4 Then
+                            If EdgeCount = 4 Then
                                 aaaX(4 - 1) = CadData(J, 1)
                                 aaaY(4 - 1) = CadData(J, 2)
 
@@ -216,13 +216,13 @@ Partial Public Class insatu
 
         If LineCount > 0 And Kaku3Count > 0 Then
             For Kaku3Ban = 1 To Kaku3Count
-                Dim baa As Integer = 0
+                Dim EdgeCount As Integer = 0
                 For J = 1 To LineCount
                     ' Triangles are type 5 and are grouped by column 9, just as the four-sided
                     ' floors are.
                     If CadData(J, 9) = Kaku3Ban And CadData(J, 0) = 5 Then  '5:三角形
-                        baa = baa + 1
-                        If baa = 1 Then
+                        EdgeCount = EdgeCount + 1
+                        If EdgeCount = 1 Then
                             aaaX(1 - 1) = CadData(J, 1)
                             aaaY(1 - 1) = CadData(J, 2)
                             aaaX(4 - 1) = CadData(J, 1)
@@ -233,14 +233,14 @@ Partial Public Class insatu
                             CadData(J, 7) = 7
                             CadData(J, 10) = 8
 
-                        ElseIf baa = 2 Then
+                        ElseIf EdgeCount = 2 Then
                             aaaX(2 - 1) = CadData(J, 1)
                             aaaY(2 - 1) = CadData(J, 2)
 
                             CadData(J, 7) = 7
                             CadData(J, 10) = 8
                         Else
-                            If baa = 3 Then
+                            If EdgeCount = 3 Then
                                 aaaX(3 - 1) = CadData(J, 1)
                                 aaaY(3 - 1) = CadData(J, 2)
                             End If
