@@ -13,7 +13,7 @@ Partial Public Class insatu
     Private Sub グリッド作図Ａ３(ByVal g As Graphics) '軸を作図する
 
         Dim myPen As New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
-        Dim myPen2 As New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
+        Dim myBrush As New SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim GridNumber As Single
         Dim Fontsaiz As Single = 9
         Dim MyFont As New Font(Module1.InsatuFont, Fontsaiz, FontStyle.Regular)
@@ -123,11 +123,11 @@ Partial Public Class insatu
             g.DrawLine(myPen, -p(1), 0, p(1), 0)
         End If
 
-        myPen2.Dispose()
+        myBrush.Dispose()
         If Checkカラー印刷.Checked = True Then
-            myPen2 = New SolidBrush(Color.Red)
+            myBrush = New SolidBrush(Color.Red)
         Else
-            myPen2 = New SolidBrush(Color.Black)
+            myBrush = New SolidBrush(Color.Black)
         End If
 
         ' Flip Y back so the text is not mirrored. The flip after the labels restores the Y-up
@@ -151,20 +151,20 @@ Partial Public Class insatu
         str_saiz = g.MeasureString(W, MyFont, 2000, Fmt)
         StrWidth = PLeft - str_saiz.Width / 2
         StrHeight = ww_height + str_saiz.Height / 2
-        g.DrawString(W, MyFont, myPen2, StrWidth, StrHeight)
+        g.DrawString(W, MyFont, myBrush, StrWidth, StrHeight)
 
         'X1
         W = "Y0"
         str_saiz = g.MeasureString(W, MyFont, 2000, Fmt)
         StrWidth = PLeft + ww_width + 100
         StrHeight = -str_saiz.Height / 2
-        g.DrawString(W, MyFont, myPen2, StrWidth, StrHeight)
+        g.DrawString(W, MyFont, myBrush, StrWidth, StrHeight)
 
         '=====================================
         g.ScaleTransform(1.0#, -1.0)
 
-        myPen2.Dispose()
-        myPen2 = New SolidBrush(Color.Black)
+        myBrush.Dispose()
+        myBrush = New SolidBrush(Color.Black)
 
 
         Fontsaiz = 600 / (1 + GridBairitu)
@@ -195,13 +195,13 @@ Partial Public Class insatu
                 ' flipped text space +ww_height is the bottom edge.
                 Moji_X = PLeft + GridNumber - str_saiz.Width / 2
                 Moji_Y = ww_height + str_saiz.Height / 2
-                g.DrawString(W, MyFont, myPen2, Moji_X, Moji_Y)
+                g.DrawString(W, MyFont, myBrush, Moji_X, Moji_Y)
                 '-のX方向文字を作図
                 W = -GridNumber
                 str_saiz = g.MeasureString(W, MyFont, 2000, Fmt)
                 Moji_X = PLeft - GridNumber - str_saiz.Width / 2
                 Moji_Y = ww_height + str_saiz.Height / 2
-                g.DrawString(W, MyFont, myPen2, Moji_X, Moji_Y)
+                g.DrawString(W, MyFont, myBrush, Moji_X, Moji_Y)
                 g.ScaleTransform(1.0#, -1.0)
             Else
                 i = 0
@@ -239,13 +239,13 @@ jump1:
                 Moji_X = PLeft + ww_width + 100
                 ' In the flipped text space, the positive Y value sits at -GridNumber.
                 Moji_Y = -GridNumber - Math.Round(str_saiz.Height / 2, 1) '少数点
-                g.DrawString(W, MyFont, myPen2, Moji_X, Moji_Y)
+                g.DrawString(W, MyFont, myBrush, Moji_X, Moji_Y)
                 '-のY方向文字を作図
                 W = -GridNumber
                 str_saiz = g.MeasureString(W, MyFont, 2000, Fmt)
                 Moji_X = PLeft + ww_width + 100
                 Moji_Y = GridNumber - Math.Round(str_saiz.Height / 2, 1) '少数点
-                g.DrawString(W, MyFont, myPen2, Moji_X, Moji_Y)
+                g.DrawString(W, MyFont, myBrush, Moji_X, Moji_Y)
                 g.ScaleTransform(1.0#, -1.0)
             Else
                 i = 0
