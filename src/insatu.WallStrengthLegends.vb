@@ -5,7 +5,7 @@ Partial Public Class insatu
     Private Sub 耐力要素凡例(ByVal g As Graphics)
         'Penオブジェクトの作成
         Dim myPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
-        Dim bPen As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        Dim myBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim myFontSize As Single = 9
         Dim myFont As New Font(InsatuFont, myFontSize, FontStyle.Regular)
 
@@ -46,13 +46,13 @@ Partial Public Class insatu
             myPen.Width = 0.3
             InjiTop = PTop
             InjiWW1 = InjiTop
-            bPen.Color = ColorTranslator.FromOle(RGB(208, 208, 208))
+            myBrush.Color = ColorTranslator.FromOle(RGB(208, 208, 208))
             Pointchk(1) = PLeft
             Pointchk(2) = InjiTop
             Pointchk(3) = 181
             Pointchk(4) = 10
 
-            g.FillRectangle(bPen, Pointchk(1), Pointchk(2), Pointchk(3), Pointchk(4))
+            g.FillRectangle(myBrush, Pointchk(1), Pointchk(2), Pointchk(3), Pointchk(4))
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 181, InjiTop)
 
             myFontSize = 16
@@ -105,7 +105,7 @@ Partial Public Class insatu
             HutatabiChk = False
         End If
         myFont.Dispose()
-        bPen.Dispose()
+        myBrush.Dispose()
         myPen.Dispose()
     End Sub
 
@@ -113,7 +113,7 @@ Partial Public Class insatu
     Private Sub 筋かい面材高さ補正凡例(ByVal g As Graphics)
         'Penオブジェクトの作成
         Dim myPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
-        Dim bPen As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        Dim myBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim myFontSize As Single = 9
         Dim myFont As New Font(InsatuFont, myFontSize, FontStyle.Regular)
 
@@ -288,13 +288,13 @@ Partial Public Class insatu
             myPen.Width = 0.3
             InjiTop = PTop
             InjiWW1 = InjiTop
-            bPen.Color = ColorTranslator.FromOle(RGB(208, 208, 208))
+            myBrush.Color = ColorTranslator.FromOle(RGB(208, 208, 208))
             Pointchk(1) = PLeft
             Pointchk(2) = InjiTop
             Pointchk(3) = 181
             Pointchk(4) = 10
 
-            g.FillRectangle(bPen, Pointchk(1), Pointchk(2), Pointchk(3), Pointchk(4))
+            g.FillRectangle(myBrush, Pointchk(1), Pointchk(2), Pointchk(3), Pointchk(4))
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 181, InjiTop)
 
             myFontSize = 16
@@ -354,7 +354,7 @@ Partial Public Class insatu
 
         g.DrawString(W, myFont, Brushes.Black, x1, y1)
         myFont.Dispose()
-        bPen.Dispose()
+        myBrush.Dispose()
         myPen.Dispose()
 
     End Sub
@@ -363,7 +363,7 @@ Partial Public Class insatu
     Private Sub 充足率凡例(ByVal g As Graphics)
         'Penオブジェクトの作成
         Dim myPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
-        Dim bPen As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
+        Dim myBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim myFontSize As Single = 9
         Dim myFont As New Font(InsatuFont, myFontSize, FontStyle.Regular)
         Dim myPoints(2) As Point
@@ -411,13 +411,13 @@ Partial Public Class insatu
             myPen.Width = 0.3
             InjiTop = PTop
             InjiWW1 = InjiTop
-            bPen.Color = ColorTranslator.FromOle(RGB(208, 208, 208))
+            myBrush.Color = ColorTranslator.FromOle(RGB(208, 208, 208))
             Pointchk(1) = PLeft
             Pointchk(2) = InjiTop
             Pointchk(3) = 181
             Pointchk(4) = 10
 
-            g.FillRectangle(bPen, Pointchk(1), Pointchk(2), Pointchk(3), Pointchk(4))
+            g.FillRectangle(myBrush, Pointchk(1), Pointchk(2), Pointchk(3), Pointchk(4))
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 181, InjiTop)
 
             myFontSize = 16
@@ -450,7 +450,7 @@ Partial Public Class insatu
 
         End If
         myFont.Dispose()
-        bPen.Dispose()
+        myBrush.Dispose()
         myPen.Dispose()
     End Sub
 
