@@ -17,8 +17,8 @@ Partial Public Class insatu
         SelectPoint(2) = New Point(-2500, -500)
 
         Dim kei1(4) As Single
-        Dim fillSJis21 As Drawing.SolidBrush
-        Dim ColorSJis1 As System.Drawing.Color
+        Dim fillBrush As Drawing.SolidBrush
+        Dim fillColor As System.Drawing.Color
         Dim sf As New StringFormat
         Dim szf As SizeF
 
@@ -28,7 +28,7 @@ Partial Public Class insatu
         Dim PENINJI As Pen
         PENINJI = New Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
 
-        fillSJis21 = New Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
+        fillBrush = New Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
         FontSizeA = 9
         Fontsys = New System.Drawing.Font(InsatuFont, FontSizeA, FontStyle.Regular)
         Dim DirC As String
@@ -179,13 +179,13 @@ DepartPCOK:
             InjiTop = PTop
             InjiWW1 = InjiTop
             ' The grey fill is drawn before the lines so the borders stay on top.
-            ColorSJis1 = System.Drawing.ColorTranslator.FromOle(RGB(208, 208, 208))
-            fillSJis21.Color = ColorSJis1
+            fillColor = System.Drawing.ColorTranslator.FromOle(RGB(208, 208, 208))
+            fillBrush.Color = fillColor
             kei1(1) = PLeft
             kei1(2) = InjiTop
             kei1(3) = 180
             kei1(4) = 10
-            g.FillRectangle(fillSJis21, kei1(1), kei1(2), kei1(3), kei1(4))
+            g.FillRectangle(fillBrush, kei1(1), kei1(2), kei1(3), kei1(4))
             g.DrawLine(PENINJI, PLeft, InjiTop, PLeft + 180, InjiTop)
             FontSizeA = 16
             fontinsatu = New Font(InsatuFont, FontSizeA, FontStyle.Regular)
@@ -248,7 +248,7 @@ KaishuOK809:
         fontinsatu.Dispose()
         Fontsys.Dispose()
         PENINJI.Dispose()
-        fillSJis21.Dispose()
+        fillBrush.Dispose()
         HeimenNo = 4
     End Sub
 
