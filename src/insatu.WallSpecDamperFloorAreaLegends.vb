@@ -8,9 +8,9 @@ Partial Public Class insatu
         Dim myPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim myBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim InsatuFontSize As Single
-        Dim InsatuFont As Font
+        Dim myFont As Font
         InsatuFontSize = 9
-        InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
+        myFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
 
         Dim dPoint(2) As Point
         Dim InjiLeft, MojiTop As Single
@@ -35,17 +35,17 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             InsatuFontSize = 12
-            InsatuFont.Dispose()
-            InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
+            myFont.Dispose()
+            myFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "□　壁仕様一覧　□"
             ' The 5000 layout width only keeps the title on one line. The measured size is used
             ' for centring.
-            sz = g.MeasureString(W, InsatuFont, 5000, sf)
+            sz = g.MeasureString(W, myFont, 5000, sf)
             InjiLeft = PLeft + 5
             ' Centres the text vertically in the 10 mm band. For example, a 6 mm tall string
             ' starts 2 mm below the band top.
             MojiTop = InjiTop + 5 - sz.Height / 2
-            g.DrawString(W, InsatuFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
+            g.DrawString(W, myFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
 
             InjiTop = InjiTop + 10
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -65,15 +65,15 @@ Partial Public Class insatu
             '① 塗りつぶしあり終わり
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             InsatuFontSize = 16
-            InsatuFont.Dispose()
-            InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
+            myFont.Dispose()
+            myFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "壁　仕　様　一　覧"
-            sz = g.MeasureString(W, InsatuFont, 5000, sf)
+            sz = g.MeasureString(W, myFont, 5000, sf)
             ' Centres the title across the 180 mm band. For example, a 60 mm wide string starts at
             ' PLeft + 60.
             InjiLeft = PLeft + (180 - sz.Width) / 2
             MojiTop = InjiTop + 5 - sz.Height / 2
-            g.DrawString(W, InsatuFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
+            g.DrawString(W, myFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
 
 
             InjiTop = InjiTop + 10
@@ -84,8 +84,8 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
         End If
         InsatuFontSize = 8
-        InsatuFont.Dispose()
-        InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
+        myFont.Dispose()
+        myFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
         ' TaiShindan picks the cap: 1 gives 10 kN and 2 gives 14 kN. Only these two values replace
         ' the title text held in W.
         If TaiShindan = 1 Then
@@ -94,13 +94,13 @@ Partial Public Class insatu
         If TaiShindan = 2 Then
             W = "※基準耐力の合計が、14kNを超える場合は、14kNとする"
         End If
-        sz = g.MeasureString(W, InsatuFont, 5000, sf)
+        sz = g.MeasureString(W, myFont, 5000, sf)
         ' Ends the note 2 mm inside the band's right edge.
         InjiLeft = PLeft + 178 - sz.Width
         ' Centres the note in the row below the band, 15 mm under PTop.
         MojiTop = InjiTop + 5 - sz.Height / 2
-        g.DrawString(W, InsatuFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
-        InsatuFont.Dispose()
+        g.DrawString(W, myFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
+        myFont.Dispose()
         myPen.Dispose()
         myBrush.Dispose()
         sf.Dispose()
@@ -115,9 +115,9 @@ Partial Public Class insatu
         Dim myPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim myBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim InsatuFontSize As Single
-        Dim InsatuFont As Font
+        Dim myFont As Font
         InsatuFontSize = 9
-        InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
+        myFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
 
         Dim dPoint(2) As Point
         Dim InjiLeft, MojiTop As Single
@@ -139,13 +139,13 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             InsatuFontSize = 12
-            InsatuFont.Dispose()
-            InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
+            myFont.Dispose()
+            myFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "□　制震金具一覧　□"
-            sz = g.MeasureString(W, InsatuFont, 5000, sf)
+            sz = g.MeasureString(W, myFont, 5000, sf)
             InjiLeft = PLeft + 5
             MojiTop = InjiTop + 5 - sz.Height / 2
-            g.DrawString(W, InsatuFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
+            g.DrawString(W, myFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
 
             InjiTop = InjiTop + 10
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -164,13 +164,13 @@ Partial Public Class insatu
             '① 塗りつぶしあり終わり
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             InsatuFontSize = 16
-            InsatuFont.Dispose()
-            InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
+            myFont.Dispose()
+            myFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "制　震　金　具　一　覧"
-            sz = g.MeasureString(W, InsatuFont, 5000, sf)
+            sz = g.MeasureString(W, myFont, 5000, sf)
             InjiLeft = PLeft + (180 - sz.Width) / 2
             MojiTop = InjiTop + 5 - sz.Height / 2
-            g.DrawString(W, InsatuFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
+            g.DrawString(W, myFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
 
 
             InjiTop = InjiTop + 10
@@ -178,7 +178,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiWW1, PLeft, InjiTop)
             g.DrawLine(myPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
         End If
-        InsatuFont.Dispose()
+        myFont.Dispose()
         myPen.Dispose()
         myBrush.Dispose()
         sf.Dispose()
@@ -192,9 +192,9 @@ Partial Public Class insatu
         Dim myPen As New Pen(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim myBrush As New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         Dim InsatuFontSize As Single
-        Dim InsatuFont As Font
+        Dim myFont As Font
         InsatuFontSize = 9
-        InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
+        myFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
 
         Dim dPoint(2) As Point
         Dim InjiLeft, MojiTop As Single
@@ -216,13 +216,13 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
 
             InsatuFontSize = 12
-            InsatuFont.Dispose()
-            InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
+            myFont.Dispose()
+            myFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "□　床　面　積　□"
-            sz = g.MeasureString(W, InsatuFont, 5000, sf)
+            sz = g.MeasureString(W, myFont, 5000, sf)
             InjiLeft = PLeft + 5
             MojiTop = InjiTop + 5 - sz.Height / 2
-            g.DrawString(W, InsatuFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
+            g.DrawString(W, myFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
 
             InjiTop = InjiTop + 10
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
@@ -241,13 +241,13 @@ Partial Public Class insatu
             '① 塗りつぶしあり終わり
             g.DrawLine(myPen, PLeft, InjiTop, PLeft + 180, InjiTop)
             InsatuFontSize = 16
-            InsatuFont.Dispose()
-            InsatuFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
+            myFont.Dispose()
+            myFont = New Font(Module1.InsatuFont, InsatuFontSize, FontStyle.Regular)
             W = "床　面　積"
-            sz = g.MeasureString(W, InsatuFont, 5000, sf)
+            sz = g.MeasureString(W, myFont, 5000, sf)
             InjiLeft = PLeft + (180 - sz.Width) / 2
             MojiTop = InjiTop + 5 - sz.Height / 2
-            g.DrawString(W, InsatuFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
+            g.DrawString(W, myFont, Brushes.Black, InjiLeft, MojiTop) '印刷実行
 
 
             InjiTop = InjiTop + 10
@@ -255,7 +255,7 @@ Partial Public Class insatu
             g.DrawLine(myPen, PLeft, InjiWW1, PLeft, InjiTop)
             g.DrawLine(myPen, PLeft + 180, InjiWW1, PLeft + 180, InjiTop)
         End If
-        InsatuFont.Dispose()
+        myFont.Dispose()
         myPen.Dispose()
         myBrush.Dispose()
         sf.Dispose()
