@@ -18,7 +18,7 @@ Partial Public Class insatu
         Dim x As Single                             '文字列の一番左上のX座標
         Dim y As Single                             '文字列の一番左上のY座標
         Dim myff As New System.Drawing.StringFormat        '文字列の書式
-        Dim btarr(1) As Object
+        Dim RowArea(1) As Object
         Dim i As Integer
 
         On Error GoTo Err_Renamed
@@ -179,15 +179,15 @@ Partial Public Class insatu
                 ' This rounds to two decimals, half up for non-negative values. A difference of
                 ' 12.345 gives 1234.5 + 0.5 = 1235, printed as 12.35. Fix truncates toward zero,
                 ' so -1.234 gives -122.9, then -122, which prints as -1.22.
-                btarr(0) = Fix((MaxTakakuMenseki(1, 0) - JusikuKoyaMenseki(1, 0) _
+                RowArea(0) = Fix((MaxTakakuMenseki(1, 0) - JusikuKoyaMenseki(1, 0) _
                     - JusikuKoyaMensekiTA1(2, 0) - JusikuKoyaMensekiTA1(3, 0)) * _
                     100 + 0.5) / 100
-                btarr(1) = Fix((MaxTakakuMenseki(1, 1) - JusikuKoyaMenseki(1, 1) _
+                RowArea(1) = Fix((MaxTakakuMenseki(1, 1) - JusikuKoyaMenseki(1, 1) _
                     - JusikuKoyaMensekiTA1(2, 1) - JusikuKoyaMensekiTA1(3, 1)) * _
                     100 + 0.5) / 100
 
                 ' The left cell is not wanted in this row, so only the right cell is drawn.
-                ' btarr(1) must be set before this jump because Pinto11 prints it.
+                ' RowArea(1) must be set before this jump because Pinto11 prints it.
                 If JusikuKaiMenseki1(0, 0) > 0 Then
                     GoTo Pinto11
                 End If
@@ -200,9 +200,9 @@ Partial Public Class insatu
             If JusikuKaiMenseki2(0, 0) > 0 And JusikuKaiMenseki2(0, 1) > 0 Then
                 GoTo Pinto924
             Else
-                btarr(0) = Fix((MaxTakakuMenseki(2, 0) - JusikuKoyaMenseki(2, 0) - _
+                RowArea(0) = Fix((MaxTakakuMenseki(2, 0) - JusikuKoyaMenseki(2, 0) - _
                     JusikuKoyaMensekiTA2(3, 0)) * 100 + 0.5) / 100
-                btarr(1) = Fix((MaxTakakuMenseki(2, 1) - JusikuKoyaMenseki(2, 1) - _
+                RowArea(1) = Fix((MaxTakakuMenseki(2, 1) - JusikuKoyaMenseki(2, 1) - _
                     JusikuKoyaMensekiTA2(3, 1)) * 100 + 0.5) / 100
 
                 If JusikuKaiMenseki2(0, 0) > 0 Then
@@ -213,8 +213,8 @@ Partial Public Class insatu
         ElseIf MMkai = 3 Then
             ' MMkai 3 has no row test, so both top-row cells are always drawn. From Pinto2 it then
             ' jumps straight to the attic row.
-            btarr(0) = Fix((MaxTakakuMenseki(3, 0) - JusikuKoyaMenseki(3, 0)) * 100 + 0.5) / 100
-            btarr(1) = Fix((MaxTakakuMenseki(3, 1) - JusikuKoyaMenseki(3, 1)) * 100 + 0.5) / 100
+            RowArea(0) = Fix((MaxTakakuMenseki(3, 0) - JusikuKoyaMenseki(3, 0)) * 100 + 0.5) / 100
+            RowArea(1) = Fix((MaxTakakuMenseki(3, 1) - JusikuKoyaMenseki(3, 1)) * 100 + 0.5) / 100
         End If
 
         If MMkai = 1 Then
@@ -229,7 +229,7 @@ Partial Public Class insatu
         y = InjiTop - oSize1.Height / 2
         g.DrawString(W, myfont, Brushes.Black, x, y)
 
-        W = Format(btarr(0), "0.00")
+        W = Format(RowArea(0), "0.00")
         ' Padding to ten characters keeps the right-aligned text a fixed length. A formatted value
         ' longer than ten characters gives Space a negative count, which raises an error and sends
         ' control to Err_Renamed.
@@ -283,19 +283,19 @@ Partial Public Class insatu
                 ' Required strength is coefficient times area, cut (not rounded) to three
                 ' decimals. Example: 0.257 × 12.35 = 3.17395; times 1000 is 3173.95; Fix gives
                 ' 3173, printed as 3.173.
-                W = Format(Fix(HoseiSonotaJisinRyoku(1, 0) * btarr(0) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku(1, 0) * RowArea(0) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku(2, 0) * btarr(0) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku(2, 0) * RowArea(0) * 1000) / 1000, "0.000")
             ElseIf MMkai = 3 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku(3, 0) * btarr(0) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku(3, 0) * RowArea(0) * 1000) / 1000, "0.000")
             End If
         Else
             If MMkai = 1 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku31(1, 0) * btarr(0) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku31(1, 0) * RowArea(0) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku31(2, 0) * btarr(0) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku31(2, 0) * RowArea(0) * 1000) / 1000, "0.000")
             ElseIf MMkai = 3 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku31(3, 0) * btarr(0) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku31(3, 0) * RowArea(0) * 1000) / 1000, "0.000")
             End If
         End If
 
@@ -337,7 +337,7 @@ Pinto11:
         y = InjiTop - oSize1.Height / 2
         g.DrawString(W, myfont, Brushes.Black, x, y)
 
-        W = Format(btarr(1), "0.00")
+        W = Format(RowArea(1), "0.00")
         W = Space(10 - Len(W)) + W
         oSize1 = g.MeasureString(W, myfont, 5000, myff)
         x = PLeft + 126 - oSize1.Width
@@ -375,19 +375,19 @@ Pinto11:
 
         If (Jusoku31Chk = False And RyakuHituyoTairyoku = False) Or RyakuHituyoTairyoku Then
             If MMkai = 1 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku(1, 0) * btarr(1) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku(1, 0) * RowArea(1) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku(2, 0) * btarr(1) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku(2, 0) * RowArea(1) * 1000) / 1000, "0.000")
             ElseIf MMkai = 3 Then '20210218
-                W = Format(Fix(HoseiSonotaJisinRyoku(3, 0) * btarr(1) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku(3, 0) * RowArea(1) * 1000) / 1000, "0.000")
             End If
         Else
             If MMkai = 1 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku31(1, 0) * btarr(1) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku31(1, 0) * RowArea(1) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku31(2, 0) * btarr(1) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku31(2, 0) * RowArea(1) * 1000) / 1000, "0.000")
             ElseIf MMkai = 3 Then '20210218
-                W = Format(Fix(HoseiSonotaJisinRyoku31(3, 0) * btarr(1) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku31(3, 0) * RowArea(1) * 1000) / 1000, "0.000")
             End If
         End If
 
@@ -423,10 +423,10 @@ Pinto924:
             If JusikuKaiMenseki1(0, 0) = 0 And JusikuKaiMenseki1(0, 1) = 0 Then
                 GoTo Pinto928
             Else
-                btarr(0) = Fix((MaxTakakuMenseki(1, 0) - JusikuKoyaMenseki(1, 0) _
+                RowArea(0) = Fix((MaxTakakuMenseki(1, 0) - JusikuKoyaMenseki(1, 0) _
                     - JusikuKoyaMensekiTA1(2, 0) - JusikuKoyaMensekiTA1(3, 0)) * _
                     100 + 0.5) / 100
-                btarr(1) = Fix((MaxTakakuMenseki(1, 1) - JusikuKoyaMenseki(1, 1) _
+                RowArea(1) = Fix((MaxTakakuMenseki(1, 1) - JusikuKoyaMenseki(1, 1) _
                     - JusikuKoyaMensekiTA1(2, 1) - JusikuKoyaMensekiTA1(3, 1)) * _
                     100 + 0.5) / 100
 
@@ -444,9 +444,9 @@ Pinto924:
             If JusikuKaiMenseki2(0, 0) = 0 And JusikuKaiMenseki2(0, 1) = 0 Then
                 GoTo Pinto928
             Else
-                btarr(0) = Fix((MaxTakakuMenseki(2, 0) - JusikuKoyaMenseki(2, 0) - _
+                RowArea(0) = Fix((MaxTakakuMenseki(2, 0) - JusikuKoyaMenseki(2, 0) - _
                     JusikuKoyaMensekiTA2(3, 0)) * 100 + 0.5) / 100
-                btarr(1) = Fix((MaxTakakuMenseki(2, 1) - JusikuKoyaMenseki(2, 1) - _
+                RowArea(1) = Fix((MaxTakakuMenseki(2, 1) - JusikuKoyaMenseki(2, 1) - _
                     JusikuKoyaMensekiTA2(3, 1)) * 100 + 0.5) / 100
 
                 If JusikuKaiMenseki2(0, 0) = 0 Then
@@ -472,7 +472,7 @@ Pinto925:
         y = InjiTop - oSize1.Height / 2
         g.DrawString(W, myfont, Brushes.Black, x, y)
 
-        W = Format(btarr(0), "0.00")
+        W = Format(RowArea(0), "0.00")
         W = Space(10 - Len(W)) + W
         oSize1 = g.MeasureString(W, myfont, 5000, myff)
         x = PLeft + 35 - oSize1.Width
@@ -506,15 +506,15 @@ Pinto925:
 
         If (Jusoku31Chk = False And RyakuHituyoTairyoku = False) Or RyakuHituyoTairyoku Then
             If MMkai = 1 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku(1, 1) * btarr(0) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku(1, 1) * RowArea(0) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku(2, 1) * btarr(0) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku(2, 1) * RowArea(0) * 1000) / 1000, "0.000")
             End If
         Else
             If MMkai = 1 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku31(1, 1) * btarr(0) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku31(1, 1) * RowArea(0) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku31(2, 1) * btarr(0) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku31(2, 1) * RowArea(0) * 1000) / 1000, "0.000")
             End If
         End If
 
@@ -543,7 +543,7 @@ Pinto926:
         y = InjiTop - oSize1.Height / 2
         g.DrawString(W, myfont, Brushes.Black, x, y)
 
-        W = Format(btarr(1), "0.00")
+        W = Format(RowArea(1), "0.00")
         W = Space(10 - Len(W)) + W
         oSize1 = g.MeasureString(W, myfont, 5000, myff)
         x = PLeft + 126 - oSize1.Width
@@ -578,15 +578,15 @@ Pinto926:
 
         If (Jusoku31Chk = False And RyakuHituyoTairyoku = False) Or RyakuHituyoTairyoku Then
             If MMkai = 1 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku(1, 1) * btarr(1) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku(1, 1) * RowArea(1) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku(2, 1) * btarr(1) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku(2, 1) * RowArea(1) * 1000) / 1000, "0.000")
             End If
         Else
             If MMkai = 1 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku31(1, 1) * btarr(1) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku31(1, 1) * RowArea(1) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix(HoseiSonotaJisinRyoku31(2, 1) * btarr(1) * 1000) / 1000, "0.000")
+                W = Format(Fix(HoseiSonotaJisinRyoku31(2, 1) * RowArea(1) * 1000) / 1000, "0.000")
             End If
         End If
 
@@ -606,8 +606,8 @@ Pinto928:
                 If JusikuKaiMenseki1(1, 0) = 0 And JusikuKaiMenseki1(1, 1) = 0 Then
                     GoTo Pinto3
                 Else
-                    btarr(0) = Fix((MaxTakakuMenseki(1, 0) - JusikuKoyaMenseki(1, 0)) * 100 + 0.5) / 100
-                    btarr(1) = Fix((MaxTakakuMenseki(1, 1) - JusikuKoyaMenseki(1, 1)) * 100 + 0.5) / 100
+                    RowArea(0) = Fix((MaxTakakuMenseki(1, 0) - JusikuKoyaMenseki(1, 0)) * 100 + 0.5) / 100
+                    RowArea(1) = Fix((MaxTakakuMenseki(1, 1) - JusikuKoyaMenseki(1, 1)) * 100 + 0.5) / 100
 
                     If JusikuKaiMenseki1(1, 0) = 0 Then
                         GoTo Pinto929
@@ -616,14 +616,14 @@ Pinto928:
             End If
 
             ' With both computed areas zero, the row is skipped along with its InjiTop advance.
-            If btarr(0) = 0 And btarr(1) = 0 Then
+            If RowArea(0) = 0 And RowArea(1) = 0 Then
                 GoTo Pinto3
             End If
 
-            ' The left cell follows btarr(0), but the right cell at Pinto929 follows
+            ' The left cell follows RowArea(0), but the right cell at Pinto929 follows
             ' JusikuKaiMenseki1(1, 1). A jump to Pinto929 still reaches the advance at the end of
             ' the block.
-            If btarr(0) = 0 Then
+            If RowArea(0) = 0 Then
             Else
                 W = "３階建１階"
                 oSize1 = g.MeasureString(W, myfont, 5000, myff)
@@ -631,7 +631,7 @@ Pinto928:
                 y = InjiTop - oSize1.Height / 2
                 g.DrawString(W, myfont, Brushes.Black, x, y)
 
-                W = Format(btarr(0), "0.00")
+                W = Format(RowArea(0), "0.00")
                 W = Space(10 - Len(W)) + W
                 oSize1 = g.MeasureString(W, myfont, 5000, myff)
                 x = PLeft + 35 - oSize1.Width
@@ -656,9 +656,9 @@ Pinto928:
                 y = InjiTop - oSize1.Height / 2
 
                 If (Jusoku31Chk = False And RyakuHituyoTairyoku = False) Or RyakuHituyoTairyoku Then
-                    W = Format(Fix(HoseiSonotaJisinRyoku(1, 2) * btarr(0) * 1000) / 1000, "0.000")
+                    W = Format(Fix(HoseiSonotaJisinRyoku(1, 2) * RowArea(0) * 1000) / 1000, "0.000")
                 Else
-                    W = Format(Fix(HoseiSonotaJisinRyoku31(1, 2) * btarr(0) * 1000) / 1000, "0.000")
+                    W = Format(Fix(HoseiSonotaJisinRyoku31(1, 2) * RowArea(0) * 1000) / 1000, "0.000")
                 End If
 
                 W = Space(11 - Len(W)) + W
@@ -674,7 +674,7 @@ Pinto929:
                 y = InjiTop - oSize1.Height / 2
                 g.DrawString(W, myfont, Brushes.Black, x, y)
 
-                W = Format(btarr(1), "0.00")
+                W = Format(RowArea(1), "0.00")
                 W = Space(10 - Len(W)) + W
                 oSize1 = g.MeasureString(W, myfont, 5000, myff)
                 x = PLeft + 126 - oSize1.Width
@@ -699,9 +699,9 @@ Pinto929:
                 y = InjiTop - oSize1.Height / 2
 
                 If (Jusoku31Chk = False And RyakuHituyoTairyoku = False) Or RyakuHituyoTairyoku Then
-                    W = Format(Fix(HoseiSonotaJisinRyoku(1, 2) * btarr(1) * 1000) / 1000, "0.000")
+                    W = Format(Fix(HoseiSonotaJisinRyoku(1, 2) * RowArea(1) * 1000) / 1000, "0.000")
                 Else
-                    W = Format(Fix(HoseiSonotaJisinRyoku31(1, 2) * btarr(1) * 1000) / 1000, "0.000")
+                    W = Format(Fix(HoseiSonotaJisinRyoku31(1, 2) * RowArea(1) * 1000) / 1000, "0.000")
                 End If
 
                 W = Space(11 - Len(W)) + W
@@ -711,29 +711,29 @@ Pinto929:
             InjiTop = InjiTop + 4
         End If
 
-' Attic row. btarr now holds exactly the attic terms subtracted from the storey areas above. So
+' Attic row. RowArea now holds exactly the attic terms subtracted from the storey areas above. So
 ' for the first two rows, storey area plus attic area equals that side's MaxTakakuMenseki, the
 ' figure printed in the total row. With both sums zero, the row and its advance are skipped.
 Pinto3:
 
         If MMkai = 1 Then
-            btarr(0) = JusikuKoyaMenseki(1, 0) + JusikuKoyaMensekiTA1(2, 0) + JusikuKoyaMensekiTA1(3, 0)
-            btarr(1) = JusikuKoyaMenseki(1, 1) + JusikuKoyaMensekiTA1(2, 1) + JusikuKoyaMensekiTA1(3, 1)
+            RowArea(0) = JusikuKoyaMenseki(1, 0) + JusikuKoyaMensekiTA1(2, 0) + JusikuKoyaMensekiTA1(3, 0)
+            RowArea(1) = JusikuKoyaMenseki(1, 1) + JusikuKoyaMensekiTA1(2, 1) + JusikuKoyaMensekiTA1(3, 1)
         ElseIf MMkai = 2 Then
-            btarr(0) = JusikuKoyaMenseki(2, 0) + JusikuKoyaMensekiTA2(3, 0)
-            btarr(1) = JusikuKoyaMenseki(2, 1) + JusikuKoyaMensekiTA2(3, 1)
+            RowArea(0) = JusikuKoyaMenseki(2, 0) + JusikuKoyaMensekiTA2(3, 0)
+            RowArea(1) = JusikuKoyaMenseki(2, 1) + JusikuKoyaMensekiTA2(3, 1)
         ElseIf MMkai = 3 Then
-            btarr(0) = JusikuKoyaMenseki(3, 0)
-            btarr(1) = JusikuKoyaMenseki(3, 1)
+            RowArea(0) = JusikuKoyaMenseki(3, 0)
+            RowArea(1) = JusikuKoyaMenseki(3, 1)
         End If
 
-        If btarr(0) = 0 And btarr(1) = 0 Then
+        If RowArea(0) = 0 And RowArea(1) = 0 Then
         Else
-            If btarr(0) = 0 Then
+            If RowArea(0) = 0 Then
             Else
 
                 ' This repeats the gate with PrintkakuninChk1 and 98, but it is evaluated only
-                ' before the left attic cell. When btarr(0) is zero, the right attic cell is drawn
+                ' before the left attic cell. When RowArea(0) is zero, the right attic cell is drawn
                 ' without it.
                 If PTypeChk = 859746225 Or _
                    PTypeChk = 759746315 Or _
@@ -749,7 +749,7 @@ Pinto3:
                 y = InjiTop - oSize1.Height / 2
                 g.DrawString(W, myfont, Brushes.Black, x, y)
 
-                W = Format(btarr(0), "0.00")
+                W = Format(RowArea(0), "0.00")
                 W = Space(10 - Len(W)) + W
                 oSize1 = g.MeasureString(W, myfont, 5000, myff)
                 x = PLeft + 35 - oSize1.Width
@@ -818,40 +818,40 @@ Pinto3:
                 If (Jusoku31Chk = False And RyakuHituyoTairyoku = False) Or RyakuHituyoTairyoku Then
                     If MMkai = 1 Then
                         If JusikuKaiMenseki1(0, 0) = 0 And JusikuKaiMenseki1(1, 0) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 0) * btarr(0) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 0) * RowArea(0) * 1000) / 1000, "0.000")
                         ElseIf JusikuKaiMenseki1(1, 0) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 1) * btarr(0) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 1) * RowArea(0) * 1000) / 1000, "0.000")
                         Else
-                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 2) * btarr(0) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 2) * RowArea(0) * 1000) / 1000, "0.000")
 
                         End If
                     ElseIf MMkai = 2 Then
                         If JusikuKaiMenseki2(0, 0) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku(2, 0) * btarr(0) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku(2, 0) * RowArea(0) * 1000) / 1000, "0.000")
                         Else
-                            W = Format(Fix(HoseiSonotaJisinRyoku(2, 1) * btarr(0) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku(2, 1) * RowArea(0) * 1000) / 1000, "0.000")
                         End If
                     ElseIf MMkai = 3 Then
-                        W = Format(Fix(HoseiSonotaJisinRyoku(3, 0) * btarr(0) * 1000) / 1000, "0.000")
+                        W = Format(Fix(HoseiSonotaJisinRyoku(3, 0) * RowArea(0) * 1000) / 1000, "0.000")
                     End If
                 Else
                     If MMkai = 1 Then
                         If JusikuKaiMenseki1(0, 0) = 0 And JusikuKaiMenseki1(1, 0) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 0) * btarr(0) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 0) * RowArea(0) * 1000) / 1000, "0.000")
                         ElseIf JusikuKaiMenseki1(1, 0) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 1) * btarr(0) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 1) * RowArea(0) * 1000) / 1000, "0.000")
                         Else
-                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 2) * btarr(0) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 2) * RowArea(0) * 1000) / 1000, "0.000")
 
                         End If
                     ElseIf MMkai = 2 Then
                         If JusikuKaiMenseki2(0, 0) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku31(2, 0) * btarr(0) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku31(2, 0) * RowArea(0) * 1000) / 1000, "0.000")
                         Else
-                            W = Format(Fix(HoseiSonotaJisinRyoku31(2, 1) * btarr(0) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku31(2, 1) * RowArea(0) * 1000) / 1000, "0.000")
                         End If
                     ElseIf MMkai = 3 Then
-                        W = Format(Fix(HoseiSonotaJisinRyoku31(3, 0) * btarr(0) * 1000) / 1000, "0.000")
+                        W = Format(Fix(HoseiSonotaJisinRyoku31(3, 0) * RowArea(0) * 1000) / 1000, "0.000")
                     End If
                 End If
 
@@ -859,7 +859,7 @@ Pinto3:
                 g.DrawString(W, myfont, Brushes.Black, x, y)
             End If
 
-            If btarr(1) = 0 Then
+            If RowArea(1) = 0 Then
             Else
 
                 W = "小屋裏"
@@ -868,7 +868,7 @@ Pinto3:
                 y = InjiTop - oSize1.Height / 2
                 g.DrawString(W, myfont, Brushes.Black, x, y)
 
-                W = Format(btarr(1), "0.00")
+                W = Format(RowArea(1), "0.00")
                 W = Space(10 - Len(W)) + W
                 oSize1 = g.MeasureString(W, myfont, 5000, myff)
                 x = PLeft + 126 - oSize1.Width
@@ -939,40 +939,40 @@ Pinto3:
                 If (Jusoku31Chk = False And RyakuHituyoTairyoku = False) Or RyakuHituyoTairyoku Then
                     If MMkai = 1 Then
                         If JusikuKaiMenseki1(0, 1) = 0 And JusikuKaiMenseki1(1, 1) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 0) * btarr(1) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 0) * RowArea(1) * 1000) / 1000, "0.000")
                         ElseIf JusikuKaiMenseki1(1, 1) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 1) * btarr(1) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 1) * RowArea(1) * 1000) / 1000, "0.000")
                         Else
-                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 2) * btarr(1) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku(1, 2) * RowArea(1) * 1000) / 1000, "0.000")
                         End If
                     ElseIf MMkai = 2 Then
                         If JusikuKaiMenseki2(0, 1) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku(2, 0) * btarr(1) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku(2, 0) * RowArea(1) * 1000) / 1000, "0.000")
                         Else
-                            W = Format(Fix(HoseiSonotaJisinRyoku(2, 1) * btarr(1) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku(2, 1) * RowArea(1) * 1000) / 1000, "0.000")
                         End If
                     ElseIf MMkai = 3 Then
-                        W = Format(Fix(HoseiSonotaJisinRyoku(3, 0) * btarr(1) * 1000) / 1000, "0.000")
+                        W = Format(Fix(HoseiSonotaJisinRyoku(3, 0) * RowArea(1) * 1000) / 1000, "0.000")
 
 
                     End If
                 Else
                     If MMkai = 1 Then
                         If JusikuKaiMenseki1(0, 1) = 0 And JusikuKaiMenseki1(1, 1) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 0) * btarr(1) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 0) * RowArea(1) * 1000) / 1000, "0.000")
                         ElseIf JusikuKaiMenseki1(1, 1) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 1) * btarr(1) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 1) * RowArea(1) * 1000) / 1000, "0.000")
                         Else
-                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 2) * btarr(1) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku31(1, 2) * RowArea(1) * 1000) / 1000, "0.000")
                         End If
                     ElseIf MMkai = 2 Then
                         If JusikuKaiMenseki2(0, 1) = 0 Then
-                            W = Format(Fix(HoseiSonotaJisinRyoku31(2, 0) * btarr(1) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku31(2, 0) * RowArea(1) * 1000) / 1000, "0.000")
                         Else
-                            W = Format(Fix(HoseiSonotaJisinRyoku31(2, 1) * btarr(1) * 1000) / 1000, "0.000")
+                            W = Format(Fix(HoseiSonotaJisinRyoku31(2, 1) * RowArea(1) * 1000) / 1000, "0.000")
                         End If
                     ElseIf MMkai = 3 Then
-                        W = Format(Fix(HoseiSonotaJisinRyoku31(3, 0) * btarr(1) * 1000) / 1000, "0.000")
+                        W = Format(Fix(HoseiSonotaJisinRyoku31(3, 0) * RowArea(1) * 1000) / 1000, "0.000")
                     End If
                 End If
 
