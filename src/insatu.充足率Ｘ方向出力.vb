@@ -18,7 +18,7 @@ Partial Public Class insatu
         Dim wL, wT As Single
         Dim wSFormat As New StringFormat
         Dim j As Integer
-        Dim wRecFB(1) As Object
+        Dim RowArea(1) As Object
         ' Any runtime error from here on jumps to Err008. Whatever was already drawn stays on the
         ' page, and InjiTop stays where it stopped.
         On Error GoTo Err008
@@ -135,8 +135,8 @@ Partial Public Class insatu
                 ' The row area is MaxTakakuMenseki less the attic portions that the 小屋裏 row shows,
                 ' rounded half up to two decimals: 23.456 gives Fix(2345.6 + 0.5) / 100 = 23.46.
                 ' For a negative difference Fix truncates toward zero, so -1.234 gives -1.22.
-                wRecFB(0) = Fix((MaxTakakuMenseki(1, 3) - JusikuKoyaMenseki(1, 3) - JusikuKoyaMensekiTA1(2, 3) - JusikuKoyaMensekiTA1(3, 3)) * 100 + 0.5) / 100
-                wRecFB(1) = Fix((MaxTakakuMenseki(1, 2) - JusikuKoyaMenseki(1, 2) - JusikuKoyaMensekiTA1(2, 2) - JusikuKoyaMensekiTA1(3, 2)) * 100 + 0.5) / 100
+                RowArea(0) = Fix((MaxTakakuMenseki(1, 3) - JusikuKoyaMenseki(1, 3) - JusikuKoyaMensekiTA1(2, 3) - JusikuKoyaMensekiTA1(3, 3)) * 100 + 0.5) / 100
+                RowArea(1) = Fix((MaxTakakuMenseki(1, 2) - JusikuKoyaMenseki(1, 2) - JusikuKoyaMensekiTA1(2, 2) - JusikuKoyaMensekiTA1(3, 2)) * 100 + 0.5) / 100
                 ' Only the left side has a row-two area, so the left half of row one is skipped
                 ' and the right half still prints.
                 If JusikuKaiMenseki1(0, 3) > 0 Then GoTo judge2
@@ -145,15 +145,15 @@ Partial Public Class insatu
             If JusikuKaiMenseki2(0, 3) > 0 And JusikuKaiMenseki2(0, 2) > 0 Then
                 GoTo judge3
             Else
-                wRecFB(0) = Fix((MaxTakakuMenseki(2, 3) - JusikuKoyaMenseki(2, 3) - JusikuKoyaMensekiTA2(3, 3)) * 100 + 0.5) / 100
-                wRecFB(1) = Fix((MaxTakakuMenseki(2, 2) - JusikuKoyaMenseki(2, 2) - JusikuKoyaMensekiTA2(3, 2)) * 100 + 0.5) / 100
+                RowArea(0) = Fix((MaxTakakuMenseki(2, 3) - JusikuKoyaMenseki(2, 3) - JusikuKoyaMensekiTA2(3, 3)) * 100 + 0.5) / 100
+                RowArea(1) = Fix((MaxTakakuMenseki(2, 2) - JusikuKoyaMenseki(2, 2) - JusikuKoyaMensekiTA2(3, 2)) * 100 + 0.5) / 100
                 If JusikuKaiMenseki2(0, 3) > 0 Then GoTo judge2
             End If
         ElseIf MMkai = 3 Then
             ' For MMkai = 3 only JusikuKoyaMenseki is subtracted, and row one is the only storey
             ' row.
-            wRecFB(0) = Fix((MaxTakakuMenseki(3, 3) - JusikuKoyaMenseki(3, 3)) * 100 + 0.5) / 100
-            wRecFB(1) = Fix((MaxTakakuMenseki(3, 2) - JusikuKoyaMenseki(3, 2)) * 100 + 0.5) / 100
+            RowArea(0) = Fix((MaxTakakuMenseki(3, 3) - JusikuKoyaMenseki(3, 3)) * 100 + 0.5) / 100
+            RowArea(1) = Fix((MaxTakakuMenseki(3, 2) - JusikuKoyaMenseki(3, 2)) * 100 + 0.5) / 100
         End If
 judge:
         If MMkai = 1 Then
@@ -166,7 +166,7 @@ judge:
         wL = PLeft + 6
         wT = InjiTop - wSZ.Height / 2
         g.DrawString(W, myFont, Brushes.Black, wL, wT)
-        W = Format(wRecFB(0), "0.00")
+        W = Format(RowArea(0), "0.00")
         ' This padding pattern recurs for every value. A formatted value longer than the pad width
         ' makes the Space argument negative, which raises an error and ends in Err008.
         W = Space(10 - Len(W)) & W
@@ -216,19 +216,19 @@ judge:
             If MMkai = 1 Then
                 ' Required strength is the coefficient times the already rounded row area,
                 ' truncated (not rounded) to three decimals: 0.46 × 12.34 = 5.6764 prints 5.676.
-                W = Format(Fix((HoseiSonotaJisinRyoku(1, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(1, 0) * RowArea(0)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku(2, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(2, 0) * RowArea(0)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 3 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku(3, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(3, 0) * RowArea(0)) * 1000) / 1000, "0.000")
             End If
         Else
             If MMkai = 1 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(1, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(1, 0) * RowArea(0)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(2, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(2, 0) * RowArea(0)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 3 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(3, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(3, 0) * RowArea(0)) * 1000) / 1000, "0.000")
             End If
         End If
         W = Space(11 - Len(W)) & W
@@ -260,7 +260,7 @@ judge2:
         wL = PLeft + 97
         wT = InjiTop - wSZ.Height / 2
         g.DrawString(W, myFont, Brushes.Black, wL, wT)
-        W = Format(wRecFB(1), "0.00")
+        W = Format(RowArea(1), "0.00")
         W = Space(10 - Len(W)) & W
         wSZ = g.MeasureString(W, myFont, 5000, wSFormat)
         wL = PLeft + 126 - wSZ.Width
@@ -300,19 +300,19 @@ judge2:
         wT = InjiTop - wSZ.Height / 2
         If Jusoku31Chk = False And RyakuHituyoTairyoku = False Or RyakuHituyoTairyoku Then
             If MMkai = 1 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku(1, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(1, 0) * RowArea(1)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku(2, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(2, 0) * RowArea(1)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 3 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku(3, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(3, 0) * RowArea(1)) * 1000) / 1000, "0.000")
             End If
         Else
             If MMkai = 1 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(1, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(1, 0) * RowArea(1)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(2, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(2, 0) * RowArea(1)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 3 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(3, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(3, 0) * RowArea(1)) * 1000) / 1000, "0.000")
             End If
         End If
         W = Space(11 - Len(W)) & W
@@ -336,8 +336,8 @@ judge3:
             If JusikuKaiMenseki1(0, 3) = 0 And JusikuKaiMenseki1(0, 2) = 0 Then
                 GoTo judge7
             Else
-                wRecFB(0) = Fix((MaxTakakuMenseki(1, 3) - JusikuKoyaMenseki(1, 3) - JusikuKoyaMensekiTA1(2, 3) - JusikuKoyaMensekiTA1(3, 3)) * 100 + 0.5) / 100
-                wRecFB(1) = Fix((MaxTakakuMenseki(1, 2) - JusikuKoyaMenseki(1, 2) - JusikuKoyaMensekiTA1(2, 2) - JusikuKoyaMensekiTA1(3, 2)) * 100 + 0.5) / 100
+                RowArea(0) = Fix((MaxTakakuMenseki(1, 3) - JusikuKoyaMenseki(1, 3) - JusikuKoyaMensekiTA1(2, 3) - JusikuKoyaMensekiTA1(3, 3)) * 100 + 0.5) / 100
+                RowArea(1) = Fix((MaxTakakuMenseki(1, 2) - JusikuKoyaMenseki(1, 2) - JusikuKoyaMensekiTA1(2, 2) - JusikuKoyaMensekiTA1(3, 2)) * 100 + 0.5) / 100
                 ' The left side has no row-two area, so only the right half prints.
                 If JusikuKaiMenseki1(0, 3) = 0 Then GoTo judge4
             End If
@@ -345,8 +345,8 @@ judge3:
             If JusikuKaiMenseki2(0, 3) = 0 And JusikuKaiMenseki2(0, 2) = 0 Then
                 GoTo judge7
             Else
-                wRecFB(0) = Fix((MaxTakakuMenseki(2, 3) - JusikuKoyaMenseki(2, 3) - JusikuKoyaMensekiTA2(3, 3)) * 100 + 0.5) / 100
-                wRecFB(1) = Fix((MaxTakakuMenseki(2, 2) - JusikuKoyaMenseki(2, 2) - JusikuKoyaMensekiTA2(3, 2)) * 100 + 0.5) / 100
+                RowArea(0) = Fix((MaxTakakuMenseki(2, 3) - JusikuKoyaMenseki(2, 3) - JusikuKoyaMensekiTA2(3, 3)) * 100 + 0.5) / 100
+                RowArea(1) = Fix((MaxTakakuMenseki(2, 2) - JusikuKoyaMenseki(2, 2) - JusikuKoyaMensekiTA2(3, 2)) * 100 + 0.5) / 100
                 If JusikuKaiMenseki2(0, 3) = 0 Then GoTo judge4
             End If
         End If
@@ -358,7 +358,7 @@ judge3:
         wL = PLeft + 6
         wT = InjiTop - wSZ.Height / 2
         g.DrawString(W, myFont, Brushes.Black, wL, wT)
-        W = Format(wRecFB(0), "0.00")
+        W = Format(RowArea(0), "0.00")
         W = Space(10 - Len(W)) & W
         wSZ = g.MeasureString(W, myFont, 5000, wSFormat)
         wL = PLeft + 35 - wSZ.Width
@@ -394,15 +394,15 @@ judge3:
         wT = InjiTop - wSZ.Height / 2
         If Jusoku31Chk = False And RyakuHituyoTairyoku = False Or RyakuHituyoTairyoku Then
             If MMkai = 1 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku(1, 1) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(1, 1) * RowArea(0)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku(2, 1) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(2, 1) * RowArea(0)) * 1000) / 1000, "0.000")
             End If
         Else
             If MMkai = 1 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(1, 1) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(1, 1) * RowArea(0)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(2, 1) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(2, 1) * RowArea(0)) * 1000) / 1000, "0.000")
             End If
         End If
         W = Space(11 - Len(W)) & W
@@ -432,7 +432,7 @@ judge4:
         wL = PLeft + 97
         wT = InjiTop - wSZ.Height / 2
         g.DrawString(W, myFont, Brushes.Black, wL, wT)
-        W = Format(wRecFB(1), "0.00")
+        W = Format(RowArea(1), "0.00")
         W = Space(10 - Len(W)) & W
         wSZ = g.MeasureString(W, myFont, 5000, wSFormat)
         wL = PLeft + 126 - wSZ.Width
@@ -468,15 +468,15 @@ judge4:
         wT = InjiTop - wSZ.Height / 2
         If Jusoku31Chk = False And RyakuHituyoTairyoku = False Or RyakuHituyoTairyoku Then
             If MMkai = 1 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku(1, 1) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(1, 1) * RowArea(1)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku(2, 1) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(2, 1) * RowArea(1)) * 1000) / 1000, "0.000")
             End If
         Else
             If MMkai = 1 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(1, 1) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(1, 1) * RowArea(1)) * 1000) / 1000, "0.000")
             ElseIf MMkai = 2 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(2, 1) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(2, 1) * RowArea(1)) * 1000) / 1000, "0.000")
             End If
         End If
         W = Space(11 - Len(W)) & W
@@ -499,8 +499,8 @@ judge7:
             Else
                 ' Row three subtracts only JusikuKoyaMenseki, not the TA1 areas that rows one and
                 ' two subtract.
-                wRecFB(0) = Fix((MaxTakakuMenseki(1, 3) - JusikuKoyaMenseki(1, 3)) * 100 + 0.5) / 100
-                wRecFB(1) = Fix((MaxTakakuMenseki(1, 2) - JusikuKoyaMenseki(1, 2)) * 100 + 0.5) / 100
+                RowArea(0) = Fix((MaxTakakuMenseki(1, 3) - JusikuKoyaMenseki(1, 3)) * 100 + 0.5) / 100
+                RowArea(1) = Fix((MaxTakakuMenseki(1, 2) - JusikuKoyaMenseki(1, 2)) * 100 + 0.5) / 100
                 ' The left side has no row-three area, so only the right half prints.
                 If JusikuKaiMenseki1(1, 3) = 0 Then GoTo judge8
             End If
@@ -510,7 +510,7 @@ judge7:
         wL = PLeft + 6
         wT = InjiTop - wSZ.Height / 2
         g.DrawString(W, myFont, Brushes.Black, wL, wT)
-        W = Format(wRecFB(0), "0.00")
+        W = Format(RowArea(0), "0.00")
         W = Space(10 - Len(W)) & W
         wSZ = g.MeasureString(W, myFont, 5000, wSFormat)
         wL = PLeft + 35 - wSZ.Width
@@ -531,9 +531,9 @@ judge7:
         wL = PLeft + 76 - wSZ.Width
         wT = InjiTop - wSZ.Height / 2
         If Jusoku31Chk = False And RyakuHituyoTairyoku = False Or RyakuHituyoTairyoku Then
-            W = Format(Fix((HoseiSonotaJisinRyoku(1, 2) * wRecFB(0)) * 1000) / 1000, "0.000")
+            W = Format(Fix((HoseiSonotaJisinRyoku(1, 2) * RowArea(0)) * 1000) / 1000, "0.000")
         Else
-            W = Format(Fix((HoseiSonotaJisinRyoku31(1, 2) * wRecFB(0)) * 1000) / 1000, "0.000")
+            W = Format(Fix((HoseiSonotaJisinRyoku31(1, 2) * RowArea(0)) * 1000) / 1000, "0.000")
         End If
         W = Space(11 - Len(W)) & W
         g.DrawString(W, myFont, Brushes.Black, wL, wT)
@@ -546,7 +546,7 @@ judge8:
         wL = PLeft + 97
         wT = InjiTop - wSZ.Height / 2
         g.DrawString(W, myFont, Brushes.Black, wL, wT)
-        W = Format(wRecFB(1), "0.00")
+        W = Format(RowArea(1), "0.00")
         W = Space(10 - Len(W)) & W
         wSZ = g.MeasureString(W, myFont, 5000, wSFormat)
         wL = PLeft + 126 - wSZ.Width
@@ -567,9 +567,9 @@ judge8:
         wL = PLeft + 166 - wSZ.Width
         wT = InjiTop - wSZ.Height / 2
         If Jusoku31Chk = False And RyakuHituyoTairyoku = False Or RyakuHituyoTairyoku Then
-            W = Format(Fix((HoseiSonotaJisinRyoku(1, 2) * wRecFB(1)) * 1000) / 1000, "0.000")
+            W = Format(Fix((HoseiSonotaJisinRyoku(1, 2) * RowArea(1)) * 1000) / 1000, "0.000")
         Else
-            W = Format(Fix((HoseiSonotaJisinRyoku31(1, 2) * wRecFB(1)) * 1000) / 1000, "0.000")
+            W = Format(Fix((HoseiSonotaJisinRyoku31(1, 2) * RowArea(1)) * 1000) / 1000, "0.000")
         End If
         W = Space(11 - Len(W)) & W
         g.DrawString(W, myFont, Brushes.Black, wL, wT)
@@ -577,26 +577,26 @@ skip3:
         InjiTop = InjiTop + 4
 judge9:
         If MMkai = 1 Then
-            ' wRecFB now holds the attic areas, summed without rounding. These are the same
+            ' RowArea now holds the attic areas, summed without rounding. These are the same
             ' portions subtracted from the row-one areas.
-            wRecFB(0) = JusikuKoyaMenseki(1, 3) + JusikuKoyaMensekiTA1(2, 3) + JusikuKoyaMensekiTA1(3, 3)
-            wRecFB(1) = JusikuKoyaMenseki(1, 2) + JusikuKoyaMensekiTA1(2, 2) + JusikuKoyaMensekiTA1(3, 2)
+            RowArea(0) = JusikuKoyaMenseki(1, 3) + JusikuKoyaMensekiTA1(2, 3) + JusikuKoyaMensekiTA1(3, 3)
+            RowArea(1) = JusikuKoyaMenseki(1, 2) + JusikuKoyaMensekiTA1(2, 2) + JusikuKoyaMensekiTA1(3, 2)
         ElseIf MMkai = 2 Then
-            wRecFB(0) = JusikuKoyaMenseki(2, 3) + JusikuKoyaMensekiTA2(3, 3)
-            wRecFB(1) = JusikuKoyaMenseki(2, 2) + JusikuKoyaMensekiTA2(3, 2)
+            RowArea(0) = JusikuKoyaMenseki(2, 3) + JusikuKoyaMensekiTA2(3, 3)
+            RowArea(1) = JusikuKoyaMenseki(2, 2) + JusikuKoyaMensekiTA2(3, 2)
         ElseIf MMkai = 3 Then
-            wRecFB(0) = JusikuKoyaMenseki(3, 3)
-            wRecFB(1) = JusikuKoyaMenseki(3, 2)
+            RowArea(0) = JusikuKoyaMenseki(3, 3)
+            RowArea(1) = JusikuKoyaMenseki(3, 2)
         End If
         ' With no attic on either side there is no 小屋裏 row and no advance.
-        If wRecFB(0) = 0 And wRecFB(1) = 0 Then GoTo skip1
-        If wRecFB(0) = 0 Then GoTo skip0
+        If RowArea(0) = 0 And RowArea(1) = 0 Then GoTo skip1
+        If RowArea(0) = 0 Then GoTo skip0
         W = "小屋裏"
         wSZ = g.MeasureString(W, myFont, 5000, wSFormat)
         wL = PLeft + 6
         wT = InjiTop - wSZ.Height / 2
         g.DrawString(W, myFont, Brushes.Black, wL, wT)
-        W = Format(wRecFB(0), "0.00")
+        W = Format(RowArea(0), "0.00")
         W = Space(10 - Len(W)) & W
         wSZ = g.MeasureString(W, myFont, 5000, wSFormat)
         wL = PLeft + 35 - wSZ.Width
@@ -656,50 +656,50 @@ judge9:
         If Jusoku31Chk = False And RyakuHituyoTairyoku = False Or RyakuHituyoTairyoku Then
             If MMkai = 1 Then
                 If JusikuKaiMenseki1(0, 3) = 0 And JusikuKaiMenseki1(1, 3) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 0) * RowArea(0)) * 1000) / 1000, "0.000")
                 ElseIf JusikuKaiMenseki1(1, 3) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 1) * wRecFB(0)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 1) * RowArea(0)) * 1000) / 1000, "0.000")
                 Else
-                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 2) * wRecFB(0)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 2) * RowArea(0)) * 1000) / 1000, "0.000")
                 End If
             ElseIf MMkai = 2 Then
                 If JusikuKaiMenseki2(0, 3) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku(2, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku(2, 0) * RowArea(0)) * 1000) / 1000, "0.000")
                 Else
-                    W = Format(Fix((HoseiSonotaJisinRyoku(2, 1) * wRecFB(0)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku(2, 1) * RowArea(0)) * 1000) / 1000, "0.000")
                 End If
             ElseIf MMkai = 3 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku(3, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(3, 0) * RowArea(0)) * 1000) / 1000, "0.000")
             End If
         Else
             If MMkai = 1 Then
                 If JusikuKaiMenseki1(0, 3) = 0 And JusikuKaiMenseki1(1, 3) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 0) * RowArea(0)) * 1000) / 1000, "0.000")
                 ElseIf JusikuKaiMenseki1(1, 3) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 1) * wRecFB(0)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 1) * RowArea(0)) * 1000) / 1000, "0.000")
                 Else
-                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 2) * wRecFB(0)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 2) * RowArea(0)) * 1000) / 1000, "0.000")
                 End If
             ElseIf MMkai = 2 Then
                 If JusikuKaiMenseki2(0, 3) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku31(2, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku31(2, 0) * RowArea(0)) * 1000) / 1000, "0.000")
                 Else
-                    W = Format(Fix((HoseiSonotaJisinRyoku31(2, 1) * wRecFB(0)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku31(2, 1) * RowArea(0)) * 1000) / 1000, "0.000")
                 End If
             ElseIf MMkai = 3 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(3, 0) * wRecFB(0)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(3, 0) * RowArea(0)) * 1000) / 1000, "0.000")
             End If
         End If
         W = Space(11 - Len(W)) & W
         g.DrawString(W, myFont, Brushes.Black, wL, wT)
 skip0:
-        If wRecFB(1) = 0 Then GoTo skip2
+        If RowArea(1) = 0 Then GoTo skip2
         W = "小屋裏"
         wSZ = g.MeasureString(W, myFont, 5000, wSFormat)
         wL = PLeft + 97
         wT = InjiTop - wSZ.Height / 2
         g.DrawString(W, myFont, Brushes.Black, wL, wT)
-        W = Format(wRecFB(1), "0.00")
+        W = Format(RowArea(1), "0.00")
         W = Space(10 - Len(W)) & W
         wSZ = g.MeasureString(W, myFont, 5000, wSFormat)
         wL = PLeft + 126 - wSZ.Width
@@ -754,38 +754,38 @@ skip0:
         If Jusoku31Chk = False And RyakuHituyoTairyoku = False Or RyakuHituyoTairyoku Then
             If MMkai = 1 Then
                 If JusikuKaiMenseki1(0, 2) = 0 And JusikuKaiMenseki1(1, 2) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 0) * RowArea(1)) * 1000) / 1000, "0.000")
                 ElseIf JusikuKaiMenseki1(1, 2) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 1) * wRecFB(1)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 1) * RowArea(1)) * 1000) / 1000, "0.000")
                 Else
-                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 2) * wRecFB(1)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku(1, 2) * RowArea(1)) * 1000) / 1000, "0.000")
                 End If
             ElseIf MMkai = 2 Then
                 If JusikuKaiMenseki2(0, 2) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku(2, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku(2, 0) * RowArea(1)) * 1000) / 1000, "0.000")
                 Else
-                    W = Format(Fix((HoseiSonotaJisinRyoku(2, 1) * wRecFB(1)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku(2, 1) * RowArea(1)) * 1000) / 1000, "0.000")
                 End If
             ElseIf MMkai = 3 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku(3, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku(3, 0) * RowArea(1)) * 1000) / 1000, "0.000")
             End If
         Else
             If MMkai = 1 Then
                 If JusikuKaiMenseki1(0, 2) = 0 And JusikuKaiMenseki1(1, 2) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 0) * RowArea(1)) * 1000) / 1000, "0.000")
                 ElseIf JusikuKaiMenseki1(1, 2) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 1) * wRecFB(1)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 1) * RowArea(1)) * 1000) / 1000, "0.000")
                 Else
-                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 2) * wRecFB(1)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku31(1, 2) * RowArea(1)) * 1000) / 1000, "0.000")
                 End If
             ElseIf MMkai = 2 Then
                 If JusikuKaiMenseki2(0, 2) = 0 Then
-                    W = Format(Fix((HoseiSonotaJisinRyoku31(2, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku31(2, 0) * RowArea(1)) * 1000) / 1000, "0.000")
                 Else
-                    W = Format(Fix((HoseiSonotaJisinRyoku31(2, 1) * wRecFB(1)) * 1000) / 1000, "0.000")
+                    W = Format(Fix((HoseiSonotaJisinRyoku31(2, 1) * RowArea(1)) * 1000) / 1000, "0.000")
                 End If
             ElseIf MMkai = 3 Then
-                W = Format(Fix((HoseiSonotaJisinRyoku31(3, 0) * wRecFB(1)) * 1000) / 1000, "0.000")
+                W = Format(Fix((HoseiSonotaJisinRyoku31(3, 0) * RowArea(1)) * 1000) / 1000, "0.000")
             End If
         End If
         W = Space(11 - Len(W)) & W
