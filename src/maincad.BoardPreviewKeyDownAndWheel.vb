@@ -14,14 +14,14 @@ Partial Public Class maincad
 
     Private Sub main_bord_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles main_bord.PreviewKeyDown
         Select Case e.KeyCode
-            Case 37, 38, 39, 40
+            Case Keys.Left, Keys.Up, Keys.Right, Keys.Down
                 '矢印
                 e.IsInputKey = True
                 Exit Sub
-            Case 9 'Tab
+            Case Keys.Tab
                 e.IsInputKey = True
                 Exit Sub
-            Case 16
+            Case Keys.ShiftKey
                 If WorkStyle = 0 Then
                     If ShiftDownChk Then
                         ShiftDownChk = False
@@ -93,10 +93,10 @@ Partial Public Class maincad
 
     Private Sub sub_bord_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles sub_bord.PreviewKeyDown
         Select Case e.KeyCode
-            Case 38, 37, 39, 40
+            Case Keys.Up, Keys.Left, Keys.Right, Keys.Down
                 '矢印
                 e.IsInputKey = True
-            Case 9 'Tab
+            Case Keys.Tab
                 e.IsInputKey = True
         End Select
     End Sub
