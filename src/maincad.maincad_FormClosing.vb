@@ -175,7 +175,7 @@ Partial Public Class maincad
                 ' The settings file is rewritten only when KankyoDataChk is set.
                 hKankyoDataPath = KihonFolder & "\" & "耐震環境設定.dat"
 
-                Kanri = CStr(Dir(hKankyoDataPath, FileAttribute.Normal))
+                Kanri = Dir(hKankyoDataPath, FileAttribute.Normal)
                 If Kanri <> "" Then
                     ' FozonHenkoChk2 only chooses between File.Delete and Kill; either way the
                     ' file is removed.
@@ -198,7 +198,7 @@ Partial Public Class maincad
             hKankyoDataPath = KihonFolder & "\" & "AUTOSAVE.ta5n"
             ' The autosave file is removed only on this last-copy path; the multi-copy path jumps
             ' past it.
-            Kanri = CStr(Dir(hKankyoDataPath, FileAttribute.Normal))
+            Kanri = Dir(hKankyoDataPath, FileAttribute.Normal)
             If Kanri <> "" Then
                 If FozonHenkoChk2 = True Then
                     System.IO.File.Delete(hKankyoDataPath)
