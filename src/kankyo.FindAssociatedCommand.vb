@@ -6,22 +6,22 @@ Partial Public Class kankyo
 #End Region
 
     Public Shared Function FindAssociatedCommand(fileNameTyosa As String, extra As String) As String
-        Dim lowExt As String = System.IO.Path.GetExtension(fileNameTyosa)
+        Dim ext As String = System.IO.Path.GetExtension(fileNameTyosa)
         ' GetExtension keeps the leading dot and returns an empty string for a name without an
         ' extension, so no registry lookup is made then.
-        If lowExt.Length = 0 OrElse Not lowExt.Chars(0) = "."c Then
+        If ext.Length = 0 OrElse Not ext.Chars(0) = "."c Then
             Return String.Empty
         End If
 
         ' A shell key directly under the extension takes precedence, so the file type named in the
         ' extension's default value is consulted only when that key is absent.
-        If ExistClassesRootKey(lowExt + "\shell") Then
-            Return GetShellCommandFromClassesRoot(lowExt, extra)
+        If ExistClassesRootKey(ext + "\shell") Then
+            Return GetShellCommandFromClassesRoot(ext, extra)
         End If
 
         ' The extension key's default value names the file type whose shell verbs hold the
         ' command, for example ".txt" giving "txtfile".
-        Dim fileType As String = GetDefaultValueFromClassesRoot(lowExt)
+        Dim fileType As String = GetDefaultValueFromClassesRoot(ext)
         If fileType.Length = 0 Then
             Return String.Empty
         End If
