@@ -5,7 +5,7 @@ Partial Public Class kankyo
 
 #End Region
 
-    Public Shared Function FindAssociatedCommand(fileNameTyosa As String, extra As String) As String
+    Public Shared Function FindAssociatedCommand(fileNameTyosa As String, verb As String) As String
         Dim ext As String = System.IO.Path.GetExtension(fileNameTyosa)
         ' GetExtension keeps the leading dot and returns an empty string for a name without an
         ' extension, so no registry lookup is made then.
@@ -16,7 +16,7 @@ Partial Public Class kankyo
         ' A shell key directly under the extension takes precedence, so the file type named in the
         ' extension's default value is consulted only when that key is absent.
         If ExistClassesRootKey(ext + "\shell") Then
-            Return GetShellCommandFromClassesRoot(ext, extra)
+            Return GetShellCommandFromClassesRoot(ext, verb)
         End If
 
         ' The extension key's default value names the file type whose shell verbs hold the
@@ -26,7 +26,7 @@ Partial Public Class kankyo
             Return String.Empty
         End If
 
-        Return GetShellCommandFromClassesRoot(fileType, extra)
+        Return GetShellCommandFromClassesRoot(fileType, verb)
     End Function
 
 
@@ -65,21 +65,21 @@ Partial Public Class kankyo
         Return value
     End Function
 
-    Private Shared Function GetShellCommandFromClassesRoot(fileType As String, extra As String) As String
+    Private Shared Function GetShellCommandFromClassesRoot(fileType As String, verb As String) As String
         ' An empty verb means "use the handler's own default verb" from the shell key, and "open"
         ' is used when that key names none.
-        If extra.Length = 0 Then
+        If verb.Length = 0 Then
             Dim verbAndCommand As String = GetDefaultValueFromClassesRoot(fileType + "\shell")
             ' The shell key's default value may list several verbs separated by commas, so only
             ' the first is taken; for example, "edit,open" gives "edit".
-            extra = verbAndCommand.Split(New Char() {","c})(0)
-            If extra.Length = 0 Then
-                extra = "open"
+            verb = verbAndCommand.Split(New Char() {","c})(0)
+            If verb.Length = 0 Then
+                verb = "open"
             End If
         End If
 
         ' The result is empty when the verb has no command key.
-        Return GetDefaultValueFromClassesRoot(String.Format("{0}\shell\{1}\command", fileType, extra))
+        Return GetDefaultValueFromClassesRoot(String.Format("{0}\shell\{1}\command", fileType, verb))
     End Function
 #End Region
 
