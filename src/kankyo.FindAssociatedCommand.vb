@@ -69,10 +69,9 @@ Partial Public Class kankyo
         ' An empty verb means "use the handler's own default verb" from the shell key, and "open"
         ' is used when that key names none.
         If verb.Length = 0 Then
-            Dim verbAndCommand As String = GetDefaultValueFromClassesRoot(fileType + "\shell")
             ' The shell key's default value may list several verbs separated by commas, so only
             ' the first is taken; for example, "edit,open" gives "edit".
-            verb = verbAndCommand.Split(New Char() {","c})(0)
+            verb = GetDefaultValueFromClassesRoot(fileType + "\shell").Split(New Char() {","c})(0)
             If verb.Length = 0 Then
                 verb = "open"
             End If
