@@ -10,12 +10,8 @@ Partial Public Class maincad
 
     Private Sub PointStyleSelect()
 
-        Dim PsId As Integer
-
-        PsId = PointStyle
-
         ' PointStyle values outside 1 to 6 match no case, so no snapping routine runs.
-        Select Case PsId
+        Select Case PointStyle
             Case 1
                 Call TanTen()
 
