@@ -150,10 +150,10 @@ Partial Public Class maincad
             Numeric１階壁率面積下.BackColor = System.Drawing.Color.White
             Numeric１階壁率面積左.BackColor = System.Drawing.Color.White
             Numeric１階壁率面積右.BackColor = System.Drawing.Color.White
-            Label１階壁率面積上.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-            Label１階壁率面積下.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-            Label１階壁率面積左.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-            Label１階壁率面積右.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+            Label１階壁率面積上.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
+            Label１階壁率面積下.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
+            Label１階壁率面積左.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
+            Label１階壁率面積右.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
 
             ' Kaidate 0 means a single floor, so the 2階 and 3階 groups stay disabled with the
             ' Control background set above.
@@ -163,10 +163,10 @@ Partial Public Class maincad
             Numeric２階壁率面積下.BackColor = System.Drawing.Color.White
             Numeric２階壁率面積左.BackColor = System.Drawing.Color.White
             Numeric２階壁率面積右.BackColor = System.Drawing.Color.White
-            Label２階壁率面積上.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-            Label２階壁率面積下.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-            Label２階壁率面積左.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-            Label２階壁率面積右.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+            Label２階壁率面積上.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
+            Label２階壁率面積下.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
+            Label２階壁率面積左.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
+            Label２階壁率面積右.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
 
             ' Kaidate 1 stops after the second floor, which leaves the 3階 group in its reset
             ' state.
@@ -176,10 +176,10 @@ Partial Public Class maincad
             Numeric３階壁率面積下.BackColor = System.Drawing.Color.White
             Numeric３階壁率面積左.BackColor = System.Drawing.Color.White
             Numeric３階壁率面積右.BackColor = System.Drawing.Color.White
-            Label３階壁率面積上.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-            Label３階壁率面積下.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-            Label３階壁率面積左.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-            Label３階壁率面積右.BackColor = System.Drawing.Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+            Label３階壁率面積上.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
+            Label３階壁率面積下.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
+            Label３階壁率面積左.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
+            Label３階壁率面積右.BackColor = System.Drawing.Color.FromArgb(255, 255, 192)
 KaidaiSeigen:
             ' Kaidate + 1 is the number of floors, so Kaidate must be 0, 1 or 2. A larger value
             ' would index past the bounds of takamen2.
@@ -288,19 +288,19 @@ KaidaiSeigen:
             ' decimals, not takamen2 itself. Any value that differs from that text gets the light
             ' cyan background (192, 255, 255) to mark it as changed.
             If Val(Numeric１階壁率面積上.Value) <> Val(Label１階壁率面積上.Text) Then
-                Numeric１階壁率面積上.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric１階壁率面積上.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
             If Val(Numeric１階壁率面積下.Value) <> Val(Label１階壁率面積下.Text) Then
-                Numeric１階壁率面積下.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric１階壁率面積下.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
             If Val(Numeric１階壁率面積左.Value) <> Val(Label１階壁率面積左.Text) Then
-                Numeric１階壁率面積左.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric１階壁率面積左.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
             If Val(Numeric１階壁率面積右.Value) <> Val(Label１階壁率面積右.Text) Then
-                Numeric１階壁率面積右.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric１階壁率面積右.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
             ' For a single floor, the upper floors are skipped, and the jump target still lowers
@@ -380,19 +380,19 @@ KaidaiSeigen:
             MaxKaberituMenseki(2, 1) = Numeric２階壁率面積右.Value
 
             If Val(Numeric２階壁率面積上.Value) <> Val(Label２階壁率面積上.Text) Then
-                Numeric２階壁率面積上.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric２階壁率面積上.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
             If Val(Numeric２階壁率面積下.Value) <> Val(Label２階壁率面積下.Text) Then
-                Numeric２階壁率面積下.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric２階壁率面積下.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
             If Val(Numeric２階壁率面積左.Value) <> Val(Label２階壁率面積左.Text) Then
-                Numeric２階壁率面積左.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric２階壁率面積左.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
             If Val(Numeric２階壁率面積右.Value) <> Val(Label２階壁率面積右.Text) Then
-                Numeric２階壁率面積右.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric２階壁率面積右.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
             If Kaidate = 1 Then GoTo TairyokuDF壁率比面積Move
@@ -465,19 +465,19 @@ KaidaiSeigen:
             MaxKaberituMenseki(3, 1) = Numeric３階壁率面積右.Value
 
             If Val(Numeric３階壁率面積上.Value) <> Val(Label３階壁率面積上.Text) Then
-                Numeric３階壁率面積上.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric３階壁率面積上.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
             If Val(Numeric３階壁率面積下.Value) <> Val(Label３階壁率面積下.Text) Then
-                Numeric３階壁率面積下.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric３階壁率面積下.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
             If Val(Numeric３階壁率面積左.Value) <> Val(Label３階壁率面積左.Text) Then
-                Numeric３階壁率面積左.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric３階壁率面積左.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
             If Val(Numeric３階壁率面積右.Value) <> Val(Label３階壁率面積右.Text) Then
-                Numeric３階壁率面積右.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+                Numeric３階壁率面積右.BackColor = System.Drawing.Color.FromArgb(192, 255, 255)
             End If
 
 TairyokuDF壁率比面積Move:
