@@ -176,14 +176,14 @@ Partial Public Class maincad
                     g.ScaleTransform(1, -1)
                     kp(1) = Int(Val(Hyo3Kekka1(i + 2, 0)))
                     kp(2) = Int(Val(Hyo3Kekka1(0, j + 2)))
-                    KanaLen = g.MeasureString(CStr(KanaMoji), myFont, 3000, drawFormat)
+                    KanaLen = g.MeasureString(KanaMoji, myFont, 3000, drawFormat)
 
                     'DrawString("アルファベット", フォント, ブラシ, X座標, Y座標)
                     xk = kp(1) + 100
                     ' The value is placed 300 units from the mark along y so it sits on its own
                     ' line.
                     yk = -kp(2) + 100 + 300
-                    g.DrawString(CStr(KanaMoji), myFont, myBrush, xk, yk)
+                    g.DrawString(KanaMoji, myFont, myBrush, xk, yk)
                     g.ScaleTransform(1, -1)
                 End If
 113:
