@@ -65,7 +65,7 @@ Partial Public Class maincad
             For i = 1 To LineCount
                 If CadData(i, 8) = iheic AndAlso CadData(i, 0) = 11 Then
                     For iheil = 1 To 4
-                        point(iheil) = CInt(Int(Val(CadData(i, iheil))))
+                        point(iheil) = Int(Val(CadData(i, iheil)))
                     Next
 
                     g.DrawLine(ipen2, point(1), point(2), point(3), point(4))
