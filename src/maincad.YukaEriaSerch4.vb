@@ -170,9 +170,9 @@ Partial Public Class maincad
                                 ' 0.1, so 12.37 becomes 12.3 and -12.37 becomes -12.3.
                                 ' Example: for WY = 25 and the edge (0,0) to (100,50), mDet =
                                 ' 10000000, x = 50 and y = 25.
-                                MmX(5) = CDbl(Fix((B1 * C2 - B2 * C1) / mDet * 10) / 10)
+                                MmX(5) = Fix((B1 * C2 - B2 * C1) / mDet * 10) / 10
 
-                                MmY(5) = CDbl(Fix((A2 * C1 - A1 * C2) / mDet * 10) / 10)
+                                MmY(5) = Fix((A2 * C1 - A1 * C2) / mDet * 10) / 10
 
                                 ' For a vertical edge, the x test always holds, so only y is
                                 ' checked.
@@ -323,10 +323,10 @@ Partial Public Class maincad
                                         If GbnAll = 2 Then
 
                                             pointsAA = New Point() {
-                                                New Point(CDbl(MmX(0)), CDbl(MmY(0))),
-                                                New Point(CDbl(MmX(1)), CDbl(MmY(1))),
-                                                New Point(CDbl(MmX(2)), CDbl(MmY(2))),
-                                                New Point(CDbl(MmX(3)), CDbl(MmY(3)))
+                                                New Point(MmX(0), MmY(0)),
+                                                New Point(MmX(1), MmY(1)),
+                                                New Point(MmX(2), MmY(2)),
+                                                New Point(MmX(3), MmY(3))
                                             }
 
                                             If WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6 Then
@@ -407,10 +407,10 @@ Partial Public Class maincad
 
                                         ElseIf GbnAll = 10 Then
                                             pointsAA = New Point() {
-                                                New Point(CDbl(MmX(0)), CDbl(MmY(0))),
-                                                New Point(CDbl(MmX(1)), CDbl(MmY(1))),
-                                                New Point(CDbl(MmX(2)), CDbl(MmY(2))),
-                                                New Point(CDbl(MmX(3)), CDbl(MmY(3)))
+                                                New Point(MmX(0), MmY(0)),
+                                                New Point(MmX(1), MmY(1)),
+                                                New Point(MmX(2), MmY(2)),
+                                                New Point(MmX(3), MmY(3))
                                             }
 
                                             If WorkStyle = 4 Or WorkStyle = 5 Or WorkStyle = 6 Then
