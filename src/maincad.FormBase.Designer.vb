@@ -1,4 +1,0 @@
-Partial Class maincad
-    Inherits System.Windows.Forms.Form
-
-End Class
