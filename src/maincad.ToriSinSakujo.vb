@@ -16,9 +16,9 @@ Partial Public Class maincad 'フォームコードのファイル表示では�
         Dim y2 As Double = 0.0
         Dim x3 As Double
         Dim y3 As Double
-        Dim ny1 As Double
-        Dim nx2 As Double
-        Dim ny2 As Double
+        Dim dx1 As Double
+        Dim dy1 As Double
+        Dim dx2 As Double
         ToolStripStatusLabel1.Text = "　通り芯を削除します。"
         WorkLine = 0
         Dim Kei As Double = 0.000001
@@ -28,7 +28,7 @@ Partial Public Class maincad 'フォームコードのファイル表示では�
         Dim A1 As Double
         Dim ADash As Double
         Dim BDash As Double
-        Dim B1 As Double
+        Dim dy2 As Double
         Dim CDash As Double
         Dim Gosa As Double
 
@@ -39,17 +39,17 @@ Partial Public Class maincad 'フォームコードのファイル表示では�
                 y1 = NanameSinData(i, 2)
                 x2 = NanameSinData(i, 3)
                 y2 = NanameSinData(i, 4)
-                ny1 = x2 - x1
-                nx2 = y2 - y1
+                dx1 = x2 - x1
+                dy1 = y2 - y1
                 ' A1 is the squared segment length and ADash the cross product, which equals
                 ' segment length times the click's perpendicular distance. CDash > 0 therefore
                 ' means that distance is under Gosa. Example: segment (0,0)-(10,0), click (5,0.3),
                 ' Gosa 0.5 gives A1 = 100, ADash = 3, CDash = 25 - 9 = 16, a hit.
-                A1 = ny1 ^ 2 + nx2 ^ 2
-                ny2 = x3 - x1
-                B1 = y3 - y1
-                ADash = ny1 * B1 - nx2 * ny2
-                BDash = ny1 * ny2 + nx2 * B1
+                A1 = dx1 ^ 2 + dy1 ^ 2
+                dx2 = x3 - x1
+                dy2 = y3 - y1
+                ADash = dx1 * dy2 - dy1 * dx2
+                BDash = dx1 * dx2 + dy1 * dy2
                 CDash = Gosa ^ 2 * A1 - ADash ^ 2
                 ' Kei keeps a click almost exactly Gosa away from counting as a hit through
                 ' rounding.
@@ -110,13 +110,13 @@ TUGI:
             y1 = SinData(i, 2)
             x2 = SinData(i, 3)
             y2 = SinData(i, 4)
-            ny1 = x2 - x1
-            nx2 = y2 - y1
-            A1 = ny1 ^ 2 + nx2 ^ 2
-            ny2 = x3 - x1
-            B1 = y3 - y1
-            ADash = ny1 * B1 - nx2 * ny2
-            BDash = ny1 * ny2 + nx2 * B1
+            dx1 = x2 - x1
+            dy1 = y2 - y1
+            A1 = dx1 ^ 2 + dy1 ^ 2
+            dx2 = x3 - x1
+            dy2 = y3 - y1
+            ADash = dx1 * dy2 - dy1 * dx2
+            BDash = dx1 * dx2 + dy1 * dy2
             CDash = Gosa ^ 2 * A1 - ADash ^ 2
             If CDash > Kei Then
                 ' A horizontal line needs only the X span check and a vertical line only the Y
@@ -202,15 +202,15 @@ Normal:
         Dim y2 As Double = 0.0
         Dim x3 As Double
         Dim y3 As Double
-        Dim ny1 As Double
-        Dim nx2 As Double
-        Dim ny2 As Double
+        Dim dx1 As Double
+        Dim dy1 As Double
+        Dim dx2 As Double
         SinWorkLine = 0
 
         Dim A1 As Double
         Dim ADash As Double
         Dim BDash As Double
-        Dim B1 As Double
+        Dim dy2 As Double
         Dim CDash As Double
         Dim Gosa As Double
         Dim Kei As Double = 0.000001
@@ -223,13 +223,13 @@ Normal:
             y1 = SinData(i, 2)
             x2 = SinData(i, 3)
             y2 = SinData(i, 4)
-            ny1 = x2 - x1
-            nx2 = y2 - y1
-            A1 = ny1 ^ 2 + nx2 ^ 2
-            ny2 = x3 - x1
-            B1 = y3 - y1
-            ADash = ny1 * B1 - nx2 * ny2
-            BDash = ny1 * ny2 + nx2 * B1
+            dx1 = x2 - x1
+            dy1 = y2 - y1
+            A1 = dx1 ^ 2 + dy1 ^ 2
+            dx2 = x3 - x1
+            dy2 = y3 - y1
+            ADash = dx1 * dy2 - dy1 * dx2
+            BDash = dx1 * dx2 + dy1 * dy2
             CDash = Gosa ^ 2 * A1 - ADash ^ 2
             If CDash > Kei Then
                 If y1 = y2 Then
