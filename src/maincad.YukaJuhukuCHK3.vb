@@ -21,8 +21,8 @@ Partial Public Class maincad
         Dim w_ret As Double
         Dim w_Kosa As Double = 0.000001
 
-        Dim potSin() As Double = New Double(1) {}
-        Dim potCos() As Double = New Double(1) {}
+        Dim potX() As Double = New Double(1) {}
+        Dim potY() As Double = New Double(1) {}
         Dim potCnt As Integer
 
         Dim ci2 As Integer
@@ -103,10 +103,10 @@ Partial Public Class maincad
 
                         potCnt = 0
 
-                        potSin(0) = 0
-                        potCos(0) = 0
-                        potSin(1) = 0
-                        potCos(1) = 0
+                        potX(0) = 0
+                        potY(0) = 0
+                        potX(1) = 0
+                        potY(1) = 0
 
                         For ci2 = 0 To 2
                             ' ===================================================
@@ -178,8 +178,8 @@ Partial Public Class maincad
                             GoTo KousaJikanNai_Point_Naka
 KousaJikanNai_Point_Henko:
 
-                            potSin(potCnt) = aaaX(4)
-                            potCos(potCnt) = aaaY(4)
+                            potX(potCnt) = aaaX(4)
+                            potY(potCnt) = aaaY(4)
 
                             potCnt = potCnt + 1
 
@@ -190,9 +190,9 @@ KousaJikanNai_Point_Henko:
                                 ' === バルコニーの1つめか？
                                 If ci = 0 Then
                                     ' === X交点のどっちが下流か
-                                    If potSin(0) < potSin(1) Then
+                                    If potX(0) < potX(1) Then
                                         ' === 下流点より上流点が大きかったら交差無し
-                                        If (CadData(loopCount, 1) > potSin(0) + JuhukuGosa) And (CadData(loopCount, 1) < potSin(1) - JuhukuGosa) Then
+                                        If (CadData(loopCount, 1) > potX(0) + JuhukuGosa) And (CadData(loopCount, 1) < potX(1) - JuhukuGosa) Then
                                             ' The flag is only ever set True here, so clearing it
                                             ' is up to the caller.
                                             YukaJuhukuUMU = True
@@ -204,7 +204,7 @@ KousaJikanNai_Point_Henko:
                                         End If
                                     Else
                                         ' === 下流点より上流点が大きかったら交差無し
-                                        If (CadData(loopCount, 1) < potSin(0) - JuhukuGosa) And (CadData(loopCount, 1) > potSin(1) + JuhukuGosa) Then
+                                        If (CadData(loopCount, 1) < potX(0) - JuhukuGosa) And (CadData(loopCount, 1) > potX(1) + JuhukuGosa) Then
                                             YukaJuhukuUMU = True
                                             Exit Sub
                                         Else
@@ -215,9 +215,9 @@ KousaJikanNai_Point_Henko:
                                     ' === バルコニーの2つめか？
                                 ElseIf ci = 1 Then
                                     ' === X交点のどっちが下流か
-                                    If potSin(0) < potSin(1) Then
+                                    If potX(0) < potX(1) Then
                                         ' === 下流点より上流点が大きかったら交差無し
-                                        If (CadData(loopCount, 3) > potSin(0) + JuhukuGosa) And (CadData(loopCount, 3) < potSin(1) - JuhukuGosa) Then
+                                        If (CadData(loopCount, 3) > potX(0) + JuhukuGosa) And (CadData(loopCount, 3) < potX(1) - JuhukuGosa) Then
                                             YukaJuhukuUMU = True
                                             Exit Sub
                                         Else
@@ -226,7 +226,7 @@ KousaJikanNai_Point_Henko:
                                     Else
 
                                         ' === 下流点より上流点が大きかったら交差無し
-                                        If (CadData(loopCount, 3) < potSin(0) - JuhukuGosa) And (CadData(loopCount, 3) > potSin(1) + JuhukuGosa) Then
+                                        If (CadData(loopCount, 3) < potX(0) - JuhukuGosa) And (CadData(loopCount, 3) > potX(1) + JuhukuGosa) Then
                                             YukaJuhukuUMU = True
                                             Exit Sub
                                         End If
