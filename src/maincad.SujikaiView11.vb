@@ -15,29 +15,29 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub SujikaiView11()
         Dim pn1 As New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
-        Dim i, flgburi As Integer
+        Dim i, midpoint As Integer
         Dim p(4), q(4) As Object
         Dim xw1(4), yw21(3), yw22(3) As Integer
 
         ' Vertical segment: the apex sits at the midpoint, and the base, 200 wide, lies 200 above
         ' it.
         If Val(SujikaiZusi(6)) = 2 Then
-            flgburi = Int((Val(SujikaiZusi(2)) + Val(SujikaiZusi(4))) / 2)
+            midpoint = Int((Val(SujikaiZusi(2)) + Val(SujikaiZusi(4))) / 2)
             xw1(1) = Int(Val(SujikaiZusi(1)))
 
-            g.DrawLine(pn1, xw1(1), flgburi, xw1(1) - 100, flgburi - 200)
-            g.DrawLine(pn1, xw1(1), flgburi, xw1(1) + 100, flgburi - 200)
-            g.DrawLine(pn1, xw1(1) - 100, flgburi - 200, xw1(1) + 100, flgburi - 200)
+            g.DrawLine(pn1, xw1(1), midpoint, xw1(1) - 100, midpoint - 200)
+            g.DrawLine(pn1, xw1(1), midpoint, xw1(1) + 100, midpoint - 200)
+            g.DrawLine(pn1, xw1(1) - 100, midpoint - 200, xw1(1) + 100, midpoint - 200)
 
         ElseIf Val(SujikaiZusi(6)) = 1 Then
             ' Horizontal segment. For example, (100,500)-(700,500) puts the apex at (400,500) and
             ' the base at x=200, from y=400 to y=600.
-            flgburi = Int((Val(SujikaiZusi(1)) + Val(SujikaiZusi(3))) / 2)
+            midpoint = Int((Val(SujikaiZusi(1)) + Val(SujikaiZusi(3))) / 2)
             xw1(2) = Int(Val(SujikaiZusi(2)))
 
-            g.DrawLine(pn1, flgburi, xw1(2), flgburi - 200, xw1(2) + 100)
-            g.DrawLine(pn1, flgburi, xw1(2), flgburi - 200, xw1(2) - 100)
-            g.DrawLine(pn1, flgburi - 200, xw1(2) - 100, flgburi - 200, xw1(2) + 100)
+            g.DrawLine(pn1, midpoint, xw1(2), midpoint - 200, xw1(2) + 100)
+            g.DrawLine(pn1, midpoint, xw1(2), midpoint - 200, xw1(2) - 100)
+            g.DrawLine(pn1, midpoint - 200, xw1(2) - 100, midpoint - 200, xw1(2) + 100)
 
         ElseIf Val(SujikaiZusi(6)) = 4 Then
 
@@ -102,26 +102,26 @@ Partial Public Class maincad
     ''' </summary>
     Private Sub SujikaiView12()
         Dim pn1 As New Pen(ColorTranslator.FromOle(RGB(255, 0, 0)))
-        Dim i, flgburi As Integer
+        Dim i, midpoint As Integer
         Dim p(4), q(4) As Object
         Dim xw1(4), yw21(4), yw22(4) As Integer
 
 
         If Val(SujikaiZusi(6)) = 2 Then
-            flgburi = Int((Val(SujikaiZusi(2)) + Val(SujikaiZusi(4))) / 2)
+            midpoint = Int((Val(SujikaiZusi(2)) + Val(SujikaiZusi(4))) / 2)
             xw1(1) = Int(Val(SujikaiZusi(1)))
 
-            g.DrawLine(pn1, xw1(1), flgburi, xw1(1) - 100, flgburi + 200)
-            g.DrawLine(pn1, xw1(1), flgburi, xw1(1) + 100, flgburi + 200)
-            g.DrawLine(pn1, xw1(1) - 100, flgburi + 200, xw1(1) + 100, flgburi + 200)
+            g.DrawLine(pn1, xw1(1), midpoint, xw1(1) - 100, midpoint + 200)
+            g.DrawLine(pn1, xw1(1), midpoint, xw1(1) + 100, midpoint + 200)
+            g.DrawLine(pn1, xw1(1) - 100, midpoint + 200, xw1(1) + 100, midpoint + 200)
 
         ElseIf Val(SujikaiZusi(6)) = 1 Then
-            flgburi = Int((Val(SujikaiZusi(1)) + Val(SujikaiZusi(3))) / 2)
+            midpoint = Int((Val(SujikaiZusi(1)) + Val(SujikaiZusi(3))) / 2)
             xw1(2) = Int(Val(SujikaiZusi(2)))
 
-            g.DrawLine(pn1, flgburi, xw1(2), flgburi + 200, xw1(2) + 100)
-            g.DrawLine(pn1, flgburi, xw1(2), flgburi + 200, xw1(2) - 100)
-            g.DrawLine(pn1, flgburi + 200, xw1(2) - 100, flgburi + 200, xw1(2) + 100)
+            g.DrawLine(pn1, midpoint, xw1(2), midpoint + 200, xw1(2) + 100)
+            g.DrawLine(pn1, midpoint, xw1(2), midpoint + 200, xw1(2) - 100)
+            g.DrawLine(pn1, midpoint + 200, xw1(2) - 100, midpoint + 200, xw1(2) + 100)
 
         ElseIf Val(SujikaiZusi(6)) = 4 Then
 
