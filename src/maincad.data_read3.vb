@@ -227,8 +227,8 @@ Partial Public Class maincad
                 End If
                 ' Zero joint or foundation values fall back to the building-wide settings read
                 ' earlier. That is why WWSetugoNo and KisoBunRui must be loaded before this loop.
-                If Val(CadData(a, 16)) = 0 Then CadData(a, 16) = Val(WWSetugoNo(1))  ' 接合符号　Step03-U05A
-                If Val(CadData(a, 23)) = 0 Then CadData(a, 23) = Val(KisoBunRui)     ' 基礎仕様　Step03-U05A
+                If Val(CadData(a, 16)) = 0 Then CadData(a, 16) = Val(WWSetugoNo(1))  ' 接合符号
+                If Val(CadData(a, 23)) = 0 Then CadData(a, 23) = Val(KisoBunRui)     ' 基礎仕様
                 CadData(a, 7) = 59
                 CadData(a, 9) = 20
             ElseIf CadData(a, 0) = 300 Then
