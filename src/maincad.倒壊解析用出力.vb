@@ -1678,22 +1678,22 @@ NextSec5:
                 File.Delete(StrF)
             End If
 
-            Dim toursen As String
-            toursen = System.Environment.GetFolderPath(Environment.SpecialFolder.Templates)
+            Dim TemplatesPath As String
+            TemplatesPath = System.Environment.GetFolderPath(Environment.SpecialFolder.Templates)
             ' When the Templates folder exists and this condition holds, the file is first written
             ' under the same name in the Templates folder and then copied to the chosen path.
             ' Otherwise it is written straight to the chosen path.
-            If System.IO.Directory.Exists(toursen) And (FozonHenkoChk2 And Not FozonHenkoChk) Then
-                toursen = System.Environment.GetFolderPath(Environment.SpecialFolder.Templates) & "\" & Sfile
+            If System.IO.Directory.Exists(TemplatesPath) And (FozonHenkoChk2 And Not FozonHenkoChk) Then
+                TemplatesPath = System.Environment.GetFolderPath(Environment.SpecialFolder.Templates) & "\" & Sfile
                 ' Any earlier file of that name in the Templates folder is removed first, so the
                 ' binary write starts from an empty file.
-                If Dir(toursen, FileAttribute.Normal) <> "" Then
-                    File.Delete(toursen)
+                If Dir(TemplatesPath, FileAttribute.Normal) <> "" Then
+                    File.Delete(TemplatesPath)
                 End If
                 fileNO = FreeFile()
                 ' The order is DiskOutPut, then DiskOutPut2, then DiskOutPut3. The reader has to
                 ' take the three arrays back in this order and at these sizes.
-                WriteKazouFile(fileNO, toursen, DiskOutPut, DiskOutPut2, DiskOutPut3)
+                WriteKazouFile(fileNO, TemplatesPath, DiskOutPut, DiskOutPut2, DiskOutPut3)
 
                 ' The target is removed again just before the copy.
                 If Dir(StrF, FileAttribute.Normal) <> "" Then
@@ -1703,11 +1703,11 @@ NextSec5:
                 ' File.Copy with True overwrites the target, and the intermediate file is deleted
                 ' afterwards. The other branch uses FileCopy and Kill for the same steps.
                 If FozonHenkoChk2 Then
-                    File.Copy(toursen, StrF, True)
-                    File.Delete(toursen)
+                    File.Copy(TemplatesPath, StrF, True)
+                    File.Delete(TemplatesPath)
                 Else
-                    FileCopy(toursen, StrF)
-                    Kill(toursen)
+                    FileCopy(TemplatesPath, StrF)
+                    Kill(TemplatesPath)
                 End If
             Else
                 fileNO = FreeFile()
