@@ -194,7 +194,7 @@ Partial Public Class maincad
     ''' 耐力壁量算定：壁量の表と合計を空にして、CadData の壁（種別 4）を一本ずつ KabeTairyokuTeigen で
     ''' 低減係数を出してから NanameKabeSantei1 で階・方向の表に入れる。続いてダンパー（KabeRyoSantei11、
     ''' KabeRyoSantei12）と柱（HasiraTairyokuSantei）を加え、剛心からの距離とねじり剛性を求めてから、
-    ''' 偏心率・充足率と評点を maincad.189 と同じ選び方で求める。壁は KabeHoseiSantei の補正後の基準耐力・剛性で
+    ''' 偏心率・充足率と評点を Radio報告書作成_CheckedChanged と同じ選び方で求める。壁は KabeHoseiSantei の補正後の基準耐力・剛性で
     ''' 計算し、補正の値を壁表の列 9、31～43 に入れる（補正壁一覧が読む）。
     ''' </summary>
     Private Sub KabeRyoSantei()
