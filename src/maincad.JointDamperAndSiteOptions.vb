@@ -21,7 +21,7 @@ Partial Public Class maincad
 		
 		If Radio接合一般１.Checked Then					'接合部一般 No.1
 			
-			Radio接合一般１.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合一般１.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合一般２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合一般３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合一般４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
@@ -36,7 +36,7 @@ Partial Public Class maincad
 		ElseIf Radio接合一般２.Checked Then				'接合部一般 No.2
 			
 			Radio接合一般１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合一般２.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合一般２.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合一般３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合一般４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
@@ -49,7 +49,7 @@ Partial Public Class maincad
 			
 			Radio接合一般１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合一般２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合一般３.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合一般３.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合一般４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
 			WSetugoNo = 3
@@ -62,7 +62,7 @@ Partial Public Class maincad
 			Radio接合一般１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合一般２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合一般３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合一般４.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合一般４.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			
 			WSetugoNo = 4
 			WWSetugoNo(1) = 4
@@ -84,7 +84,7 @@ Partial Public Class maincad
 		
 		If Radio接合精密１階１.Checked Then					'接合部精密 No.1
 			
-			Radio接合精密１階１.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密１階１.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合精密１階２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密１階３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密１階４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
@@ -94,7 +94,7 @@ Partial Public Class maincad
 		ElseIf Radio接合精密１階２.Checked Then				'接合部精密 No.2
 			
 			Radio接合精密１階１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合精密１階２.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密１階２.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合精密１階３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密１階４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
@@ -104,7 +104,7 @@ Partial Public Class maincad
 			
 			Radio接合精密１階１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密１階２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合精密１階３.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密１階３.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合精密１階４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
 			WWSetugoNo(1) = 3
@@ -114,7 +114,7 @@ Partial Public Class maincad
 			Radio接合精密１階１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密１階２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密１階３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合精密１階４.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密１階４.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			
 			WWSetugoNo(1) = 4
 			
@@ -131,7 +131,7 @@ Partial Public Class maincad
 		
 		If Radio接合精密２階１.Checked Then					'接合部精密 No.1
 			
-			Radio接合精密２階１.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密２階１.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合精密２階２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密２階３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密２階４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
@@ -141,7 +141,7 @@ Partial Public Class maincad
 		ElseIf Radio接合精密２階２.Checked Then				'接合部精密 No.2
 			
 			Radio接合精密２階１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合精密２階２.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密２階２.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合精密２階３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密２階４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
@@ -151,7 +151,7 @@ Partial Public Class maincad
 			
 			Radio接合精密２階１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密２階２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合精密２階３.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密２階３.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合精密２階４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
 			WWSetugoNo(2) = 3
@@ -161,7 +161,7 @@ Partial Public Class maincad
 			Radio接合精密２階１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密２階２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密２階３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合精密２階４.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密２階４.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			
 			WWSetugoNo(2) = 4
 			
@@ -178,7 +178,7 @@ Partial Public Class maincad
 		
 		If Radio接合精密３階１.Checked Then					'接合部精密 No.1
 			
-			Radio接合精密３階１.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密３階１.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合精密３階２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密３階３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密３階４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
@@ -188,7 +188,7 @@ Partial Public Class maincad
 		ElseIf Radio接合精密３階２.Checked Then				'接合部精密 No.2
 			
 			Radio接合精密３階１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合精密３階２.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密３階２.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合精密３階３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密３階４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
@@ -198,7 +198,7 @@ Partial Public Class maincad
 			
 			Radio接合精密３階１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密３階２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合精密３階３.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密３階３.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio接合精密３階４.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
 			WWSetugoNo(3) = 3
@@ -208,7 +208,7 @@ Partial Public Class maincad
 			Radio接合精密３階１.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密３階２.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio接合精密３階３.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio接合精密３階４.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio接合精密３階４.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			
 			WWSetugoNo(3) = 4
 			
@@ -414,7 +414,7 @@ sikouout:
 		
 		If Radio１種地盤.Checked Then						'地盤種別 １種
 			
-			Radio１種地盤.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio１種地盤.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio２種地盤.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio３種地盤.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
@@ -430,7 +430,7 @@ sikouout:
 		ElseIf Radio２種地盤.Checked Then					'地盤種別 ２種
 			
 			Radio１種地盤.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio２種地盤.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio２種地盤.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio３種地盤.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
 			JibanSyurui = 1
@@ -443,7 +443,7 @@ sikouout:
 			
 			Radio１種地盤.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio２種地盤.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio３種地盤.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio３種地盤.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			
 			JibanSyurui = 2
 			
@@ -505,13 +505,13 @@ sikouout:
 		' This option stores no value here; only the highlight changes before the recalculation.
 		If Radio偏心３０.Checked Then							'許容偏心率 指定 0.30
 			
-			Radio偏心３０.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio偏心３０.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio偏心１５.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
 		ElseIf Radio偏心１５.Checked Then						'許容偏心率 指定 0.15
 			
 			Radio偏心３０.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio偏心１５.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio偏心１５.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			
 		End If
 		
@@ -528,14 +528,14 @@ sikouout:
 		' HituyouTairyokuChk is True for the round-up choice and False for the 40 to 45 cm choice.
 		If Radio必要耐力切上.Checked Then						'必要耐力 指定 実数以上
 			
-			Radio必要耐力切上.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio必要耐力切上.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio必要耐力４５.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			HituyouTairyokuChk = True
 			
 		ElseIf Radio必要耐力４５.Checked Then					'必要耐力 指定 45cm未満(40cm以上45cm未満)
 			
 			Radio必要耐力切上.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio必要耐力４５.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio必要耐力４５.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			HituyouTairyokuChk = False
 			
 		End If
@@ -552,7 +552,7 @@ sikouout:
 		
 		If Radio地域係数10.Checked Then
 			
-			Radio地域係数10.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio地域係数10.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio地域係数09.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio地域係数08.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio地域係数07.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
@@ -570,7 +570,7 @@ sikouout:
 		ElseIf Radio地域係数09.Checked Then
 			
 			Radio地域係数10.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio地域係数09.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio地域係数09.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio地域係数08.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio地域係数07.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio地域係数12.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
@@ -585,7 +585,7 @@ sikouout:
 			
 			Radio地域係数10.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio地域係数09.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio地域係数08.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio地域係数08.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio地域係数07.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio地域係数12.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
@@ -600,7 +600,7 @@ sikouout:
 			Radio地域係数10.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio地域係数09.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio地域係数08.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio地域係数07.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio地域係数07.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio地域係数12.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
 			JisinTiikiKeisuButton = 3
@@ -615,7 +615,7 @@ sikouout:
 			Radio地域係数09.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio地域係数08.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio地域係数07.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio地域係数12.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio地域係数12.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			
 			JisinTiikiKeisuButton = 4
 			JisinTiikiKeisu = 1.2
@@ -637,7 +637,7 @@ sikouout:
 		
 		If Radio構造体分類1.Checked Then						'構造体分類1　係数=1.5
 			
-			Radio構造体分類1.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio構造体分類1.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio構造体分類2.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio構造体分類3.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
@@ -654,7 +654,7 @@ sikouout:
 		ElseIf Radio構造体分類2.Checked Then					'構造体分類2　係数=1.25
 			
 			Radio構造体分類1.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio構造体分類2.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio構造体分類2.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio構造体分類3.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
 			Kouzoutai = 1.25
@@ -669,7 +669,7 @@ sikouout:
 			
 			Radio構造体分類1.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			Radio構造体分類2.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio構造体分類3.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio構造体分類3.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			
 			Kouzoutai = 1.0
 			
@@ -694,7 +694,7 @@ sikouout:
 		'一般地域
 		If Radio積雪一般.Checked Then
 			
-			Radio積雪一般.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio積雪一般.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			Radio積雪多雪.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
 			
 			' TasetuTiku is 1 for the general region and 2 for heavy-snow regions.
@@ -725,7 +725,7 @@ sikouout:
 		ElseIf Radio積雪多雪.Checked Then
 			
 			Radio積雪一般.BackColor = System.Drawing.Color.FromKnownColor(System.Drawing.KnownColor.Control)
-			Radio積雪多雪.BackColor = System.Drawing.Color.FromArgb((CType(&HC0, Integer)), (CType(&HFF, Integer)), (CType(&HFF, Integer)))
+			Radio積雪多雪.BackColor = System.Drawing.Color.FromArgb(&HC0, &HFF, &HFF)
 			
 			TasetuTiku = 2
 			
