@@ -14,15 +14,15 @@ Partial Module Module1
         Dim a1, b1, c1 As Double
         Dim SX1, SY1, SX2, SY2 As Double
         Dim i, j, KKK As Integer
-        Dim [cint], sint As Double
+        Dim SinX2, SinX1 As Double
         Dim NuA, NuB, NuC, NuD As Double
         Dim sx, sy, cx, cy, aa, ab As Double
         Dim gg As String
 
         Const eps As Double = 0.000001
 
-        Dim sxb As Double = 0
-        Dim cxb As Double = 0
+        Dim SinY1 As Double = 0
+        Dim SinY2 As Double = 0
         gg = ""
 
         LLL = 0
@@ -215,28 +215,28 @@ Partial Module Module1
         ' identical. It also stops at the first match.
         For i = 1 To SinCount                                               '線分の傾き、位置を求める
             If JikuHyoji = 1 And SinData(i, 0) = 2 And SinData(i, 9) = YTori Then
-                sint = Val(SinData(i, 1))
-                sxb = Val(SinData(i, 2))
-                [cint] = Val(SinData(i, 3))
-                cxb = Val(SinData(i, 4))
+                SinX1 = Val(SinData(i, 1))
+                SinY1 = Val(SinData(i, 2))
+                SinX2 = Val(SinData(i, 3))
+                SinY2 = Val(SinData(i, 4))
                 Exit For
             ElseIf JikuHyoji = 2 And SinData(i, 0) = 1 And SinData(i, 9) = XTori Then
-                sint = Val(SinData(i, 1))
-                sxb = Val(SinData(i, 2))
-                [cint] = Val(SinData(i, 3))
-                cxb = Val(SinData(i, 4))
+                SinX1 = Val(SinData(i, 1))
+                SinY1 = Val(SinData(i, 2))
+                SinX2 = Val(SinData(i, 3))
+                SinY2 = Val(SinData(i, 4))
                 Exit For
             End If
         Next
 
-        sy = [cint] - sint ' Ｙ軸（寸法線）の向き(x,y)の算出
-        sx = cxb - sxb ' Ｙ軸（寸法線）の向き(x,y)の算出
+        sy = SinX2 - SinX1 ' Ｙ軸（寸法線）の向き(x,y)の算出
+        sx = SinY2 - SinY1 ' Ｙ軸（寸法線）の向き(x,y)の算出
 
-        ' Grid line as a1*x + b1*y + c1 = 0 through (sint,sxb) and ([cint],cxb). Here sy holds the
+        ' Grid line as a1*x + b1*y + c1 = 0 through (SinX1,SinY1) and (SinX2,SinY2). Here sy holds the
         ' X difference and sx the Y difference.
         a1 = -sx
         b1 = sy
-        c1 = (sint * cxb) - ([cint] * sxb)
+        c1 = (SinX1 * SinY2) - (SinX2 * SinY1)
 
         For j = 1 To LineCount
 
