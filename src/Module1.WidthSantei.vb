@@ -229,13 +229,12 @@ Partial Module Module1
             End If
         Next
 
-        sy = SinX2 - SinX1 ' Ｙ軸（寸法線）の向き(x,y)の算出
-        sx = SinY2 - SinY1 ' Ｙ軸（寸法線）の向き(x,y)の算出
+        sx = SinX2 - SinX1 ' Ｙ軸（寸法線）の向き(x,y)の算出
+        sy = SinY2 - SinY1 ' Ｙ軸（寸法線）の向き(x,y)の算出
 
-        ' Grid line as a1*x + b1*y + c1 = 0 through (SinX1,SinY1) and (SinX2,SinY2). Here sy holds the
-        ' X difference and sx the Y difference.
-        a1 = -sx
-        b1 = sy
+        ' Grid line as a1*x + b1*y + c1 = 0 through (SinX1,SinY1) and (SinX2,SinY2).
+        a1 = -sy
+        b1 = sx
         c1 = (SinX1 * SinY2) - (SinX2 * SinY1)
 
         For j = 1 To LineCount
