@@ -222,9 +222,7 @@ L1:
         ' in ZoGenChi, and tags 4 to 6 put them back into the boxes.
         If sender.tag = 7 Then
             If Val(Text斜め軸長.Text) + Val(Text斜め軸増減.Text) <= 0 Then
-                Dim mm As String
-                mm = "長さが、０以下なので、処理できません。"
-                message = mm
+                message = "長さが、０以下なので、処理できません。"
                 Dim KESSEI As Integer
                 ' Display the MessageBox.
                 KESSEI = MessageBox.Show(message, caption, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
