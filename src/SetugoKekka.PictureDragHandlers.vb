@@ -2,8 +2,6 @@ Partial Public Class SetugoKekka
     Inherits System.Windows.Forms.Form
 
     Private Sub PictureBox1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseEnter
-        Dim Drag As Boolean = PictureBox1.Width > Panel1.Width _
-                            Or PictureBox1.Height > Panel1.Height
     End Sub
 
     Private Sub PictureBox1_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.MouseLeave
