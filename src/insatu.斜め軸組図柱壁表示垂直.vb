@@ -14,7 +14,6 @@ Partial Public Class insatu
     Private Sub 斜め軸組図柱壁表示垂直(ByVal g As Graphics)
         Dim HakabaKabe As Single
         Dim LinCad, BufSunpou As Integer
-        Dim Tmp1 As Single
         Dim BufArray(4) As Single
         Dim DrawRect As Rectangle
         Dim hantei, hantei2, TenDP As Integer
@@ -24,8 +23,7 @@ Partial Public Class insatu
         InpaHatch = New HatchBrush(HatchStyle.ForwardDiagonal, Color.Black, Color.White)
 
         '文字列の定義
-        Tmp1 = 800
-        Dim Font1 As New Font(InsatuFont, Tmp1, FontStyle.Regular)
+        Dim Font1 As New Font(InsatuFont, 800, FontStyle.Regular)
         Dim Points0() As Point = {New Point(-3000, -3000), New Point(-1000, -3000), _
          New Point(-2500, -500)}
 

@@ -34,10 +34,8 @@ Partial Public Class insatu
         Dim HB As HatchBrush
         Dim sb As SolidBrush = New SolidBrush(ColorTranslator.FromOle(RGB(0, 0, 0)))
         HB = New HatchBrush(HatchStyle.ForwardDiagonal, Color.Black, Color.White)
-        Dim 我々 As Single
         Dim Recta As Rectangle
-        我々 = 800
-        pf = New Font(Module1.InsatuFont, 我々, FontStyle.Regular)
+        pf = New Font(Module1.InsatuFont, 800, FontStyle.Regular)
 
         Dim points As Point() = {New Point(-3000, -3000), New Point(-1000, -3000), New Point(-2500, -500)}
 
