@@ -47,7 +47,7 @@ Partial Public Class insatu
         Dim PointF1 As Point
         Dim PointF2 As Point
         Dim PointF3 As Point
-        Dim NisePif As Single
+        Dim Slope As Single
         Dim NiseRb As Single
         Dim Long1 As Integer
         Dim 描点始点X As Single
@@ -66,11 +66,11 @@ Partial Public Class insatu
         If NanameSinData(NTori, 0) = 3 Then '筋交いの時
 
             ' For an axis from (1000, 2000) to (5000, 4000) the slope is 2000 / 4000 = 0.5.
-            NisePif = (NanameSinData(NTori, 4) - NanameSinData(NTori, 2)) / (NanameSinData(NTori, 3) - NanameSinData(NTori, 1)) '線の傾き
+            Slope = (NanameSinData(NTori, 4) - NanameSinData(NTori, 2)) / (NanameSinData(NTori, 3) - NanameSinData(NTori, 1)) '線の傾き
             For Count = 1 To LineCount
                 If (CadData(Count, 0) = 4 Or CadData(Count, 0) = 41 Or CadData(Count, 0) = 6) And ((CadData(Count, 1) >= NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(Count, 1) <= NanameSinData(NTori, 3) + SakuzuGosa)) Or ((CadData(Count, 3) >= NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(Count, 3) <= NanameSinData(NTori, 3) + SakuzuGosa)) Then
                     '   線分
-                    If CadData(Count, 0) = 4 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa)) And (CadData(Count, 4) >= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 4) <= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa)) Then
+                    If CadData(Count, 0) = 4 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa)) And (CadData(Count, 4) >= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 4) <= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa)) Then
 
                         ' Here a type 4 element has both ends on the axis. An end counts as on the
                         ' axis when its Y is within SakuzuGosa of (X - axis start X) * slope +
@@ -320,7 +320,7 @@ Partial Public Class insatu
                             g.DrawString(W, pf, sb, PointX, PointY)
                             g.ScaleTransform(1, -1)
                         End If
-                    ElseIf (CadData(Count, 0) = 41 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa)) And (CadData(Count, 4) >= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 4) <= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa))) Then
+                    ElseIf (CadData(Count, 0) = 41 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa)) And (CadData(Count, 4) >= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 4) <= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa))) Then
 
                         '   線分
                         p.Dispose()
@@ -355,7 +355,7 @@ Partial Public Class insatu
                             Recta.Height = 2700
                             g.DrawRectangle(p, Recta)
                         End If
-                    ElseIf ((CadData(Count, 0) = 4 Or CadData(Count, 0) = 41 Or CadData(Count, 0) = 6) And ((CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa)))) Then
+                    ElseIf ((CadData(Count, 0) = 4 Or CadData(Count, 0) = 41 Or CadData(Count, 0) = 6) And ((CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa)))) Then
                         ' Only the start end of this element is on the axis, so only the post at X
                         ' column 1 is outlined. Type 6 elements take this branch when their point
                         ' lies on the axis.
@@ -379,7 +379,7 @@ Partial Public Class insatu
                             Recta.Height = 2700
                             g.DrawRectangle(p, Recta)
                         End If
-                    ElseIf ((CadData(Count, 0) = 4 Or CadData(Count, 0) = 41) And (CadData(Count, 4) >= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 4) <= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa))) Then
+                    ElseIf ((CadData(Count, 0) = 4 Or CadData(Count, 0) = 41) And (CadData(Count, 4) >= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 4) <= ((CadData(Count, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa))) Then
                         ' Only the far end of this element is on the axis, so only the post at X
                         ' column 3 is outlined.
                         p.Dispose()
@@ -411,7 +411,7 @@ RNext1:
                 ' Each type 8 point on the axis is checked against every element. The check looks
                 ' for a post of types 4 or 41 (by either end) or type 6 at the same point on each
                 ' floor, within SakuzuGosa.
-                If (CadData(Count, 0) = 8 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa))) Then
+                If (CadData(Count, 0) = 8 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa))) Then
                     ' These flags are reset for each type 8 point, so a match found for one point
                     ' never carries over to the next.
                     Kiridasi1 = 0
@@ -475,13 +475,13 @@ RNext1:
             End If
             For Count = 1 To LineCount
                 ' The floor comes from column 8. A value other than 1 or 2 draws nothing.
-                If (CadData(Count, 0) = 9 And CadData(Count, 8) = 1 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa))) Then
+                If (CadData(Count, 0) = 9 And CadData(Count, 8) = 1 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa))) Then
                     Recta.X = Int(Val(CadData(Count, 1)) - 50)
                     Recta.Y = 500
                     Recta.Width = 100
                     Recta.Height = 2500
                     g.FillRectangle(sb, Recta)
-                ElseIf (CadData(Count, 0) = 9 And CadData(Count, 8) = 2 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * NisePif + NanameSinData(NTori, 2) + SakuzuGosa))) Then
+                ElseIf (CadData(Count, 0) = 9 And CadData(Count, 8) = 2 And (CadData(Count, 2) >= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa) And CadData(Count, 2) <= ((CadData(Count, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa))) Then
                     Recta.X = Int(Val(CadData(Count, 1)) - 50)
                     Recta.Y = 3300
                     Recta.Width = 100
