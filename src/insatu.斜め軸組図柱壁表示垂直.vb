@@ -12,7 +12,7 @@ Partial Public Class insatu
     ''' type 9 items. Later passes paint over earlier ones, so keep this order.
     ''' </summary>
     Private Sub 斜め軸組図柱壁表示垂直(ByVal g As Graphics)
-        Dim HakabaKabe As Single
+        Dim Slope As Single
         Dim LinCad, BufSunpou As Integer
         Dim BufArray(4) As Single
         Dim DrawRect As Rectangle
@@ -46,7 +46,7 @@ Partial Public Class insatu
             ' each item's horizontal drawing position is its index-2 or index-4 value. Example: a
             ' line from (0, 0) to (1000, 2000) gives 0.5. A point at 1000 is then on the line when
             ' its index-1 value is within SakuzuGosa of 500.
-            HakabaKabe = (NanameSinData(NTori, 3) - NanameSinData(NTori, 1)) / (NanameSinData(NTori, 4) - NanameSinData(NTori, 2))
+            Slope = (NanameSinData(NTori, 3) - NanameSinData(NTori, 1)) / (NanameSinData(NTori, 4) - NanameSinData(NTori, 2))
 
             For LinCad = 1 To LineCount
 
@@ -56,7 +56,7 @@ Partial Public Class insatu
                 If ((CadData(LinCad, 0) = 4 Or CadData(LinCad, 0) = 41 Or CadData(LinCad, 0) = 6) And (CadData(LinCad, 2) >= NanameSinData(NTori, 2) - SakuzuGosa And CadData(LinCad, 2) <= NanameSinData(NTori, 4) + SakuzuGosa)) Or (CadData(LinCad, 4) >= NanameSinData(NTori, 2) - SakuzuGosa And CadData(LinCad, 4) <= NanameSinData(NTori, 4) + SakuzuGosa) Then
                     ' A type 4 item with both ends on the line is a wall: draw both end columns,
                     ' then the shading, area and brace.
-                    If ((CadData(LinCad, 0) = 4) And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) + SakuzuGosa)) And ((CadData(LinCad, 3) >= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 3) <= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) + SakuzuGosa)) Then
+                    If ((CadData(LinCad, 0) = 4) And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa)) And ((CadData(LinCad, 3) >= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 3) <= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa)) Then
                         gPen.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             gPen = New Pen(Brushes.Blue)
@@ -312,7 +312,7 @@ Partial Public Class insatu
                         MojiCenter.Y = (-(SujiTakasa1 + SujiTakasa2) / 2) + MojisizeF.Height / 2
                         g.DrawString(W, Font1, gIro, MojiCenter.X, MojiCenter.Y)
                         g.ScaleTransform(1, -1)
-                    ElseIf ((CadData(LinCad, 0) = 4 Or CadData(LinCad, 0) = 41 Or CadData(LinCad, 0) = 6) And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) + SakuzuGosa)) Then
+                    ElseIf ((CadData(LinCad, 0) = 4 Or CadData(LinCad, 0) = 41 Or CadData(LinCad, 0) = 6) And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa)) Then
                         gPen.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             gPen = New Pen(Brushes.Blue)
@@ -334,7 +334,7 @@ Partial Public Class insatu
                             DrawRect.Height = 2700
                             g.DrawRectangle(gPen, DrawRect)
                         End If
-                    ElseIf ((CadData(LinCad, 0) = 4 Or CadData(LinCad, 0) = 41) And (CadData(LinCad, 3) >= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 3) <= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) + SakuzuGosa)) Then
+                    ElseIf ((CadData(LinCad, 0) = 4 Or CadData(LinCad, 0) = 41) And (CadData(LinCad, 3) >= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 3) <= (CadData(LinCad, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa)) Then
                         gPen.Dispose()
                         If Checkカラー印刷.Checked = True Then
                             gPen = New Pen(Brushes.Blue)
@@ -365,7 +365,7 @@ Partial Public Class insatu
             For LinCad = 1 To LineCount
                 ' Type 8 items whose start lies on the line get their column filled according to
                 ' which floors meet there.
-                If (CadData(LinCad, 0) = 8) And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) + SakuzuGosa) Then
+                If (CadData(LinCad, 0) = 8) And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa) Then
 
                     hantei = 0
                     hantei2 = 0
@@ -445,13 +445,13 @@ Partial Public Class insatu
 
                 ' Type 9 items with their start on the line get a solid column in their floor
                 ' band, drawn over everything before.
-                If CadData(LinCad, 0) = 9 And CadData(LinCad, 8) = 1 And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) + SakuzuGosa) Then
+                If CadData(LinCad, 0) = 9 And CadData(LinCad, 8) = 1 And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa) Then
                     DrawRect.X = Int(Val(CadData(LinCad, 2)) - 50)
                     DrawRect.Y = 500
                     DrawRect.Width = 100
                     DrawRect.Height = 2500
                     g.FillRectangle(gIro, DrawRect)
-                ElseIf CadData(LinCad, 0) = 9 And CadData(LinCad, 8) = 2 And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * HakabaKabe + NanameSinData(NTori, 1) + SakuzuGosa) Then
+                ElseIf CadData(LinCad, 0) = 9 And CadData(LinCad, 8) = 2 And (CadData(LinCad, 1) >= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa) And (CadData(LinCad, 1) <= (CadData(LinCad, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa) Then
                     DrawRect.X = Int(Val(CadData(LinCad, 2)) - 50)
                     DrawRect.Y = 3300
                     DrawRect.Width = 100
