@@ -33,12 +33,12 @@ Partial Public Class insatu
         ' ListBox3 holds the distinct positions for this line. Its item order fixes the row order
         ' in both tables.
         ListBox3.Items.Clear()
-        Dim KenkoukuS As Single, XWC As Integer, i As Integer, j As Integer, k As Integer
+        Dim Slope As Single, XWC As Integer, i As Integer, j As Integer, k As Integer
         Dim KenkokuS1 As Integer, KenkokuS As Object = 0, KenkokuS2 As Object = 0
 
         If NanameSinData(NTori, 0) = 3 Then
             'クロスからの傾斜線
-            KenkoukuS = (NanameSinData(NTori, 4) - NanameSinData(NTori, 2)) / (NanameSinData(NTori, 3) - NanameSinData(NTori, 1))
+            Slope = (NanameSinData(NTori, 4) - NanameSinData(NTori, 2)) / (NanameSinData(NTori, 3) - NanameSinData(NTori, 1))
 
 
             ' An end counts as on the line when its x lies within SakuzuGosa of the segment's x
@@ -48,7 +48,7 @@ Partial Public Class insatu
             ' of 910. Type 6 entries are tested by their first point only.
             For XWC = 1 To LineCount
                 If (CadData(XWC, 0) = 4 Or CadData(XWC, 0) = 41 Or CadData(XWC, 0) = 6) And CadData(XWC, 1) >= (NanameSinData(NTori, 1) - SakuzuGosa) And CadData(XWC, 1) <= (NanameSinData(NTori, 3) + SakuzuGosa) _
-               AndAlso CadData(XWC, 2) >= ((CadData(XWC, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2)) - SakuzuGosa And CadData(XWC, 2) <= ((CadData(XWC, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2)) + SakuzuGosa Then
+               AndAlso CadData(XWC, 2) >= ((CadData(XWC, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2)) - SakuzuGosa And CadData(XWC, 2) <= ((CadData(XWC, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2)) + SakuzuGosa Then
                     ' Duplicates are removed by x. A new end within SakuzuGosa of any stored
                     ' position is merged into it, and the first x seen is kept. With a tolerance
                     ' of 5, ends at 1820 and 1823 give the single position 1820. An end at 1826
@@ -109,7 +109,7 @@ Partial Public Class insatu
                 ' Second point of type 4 and 41 walls. Type 6 is left out here. A wall with both
                 ' ends on the line can add two positions, and both ends can widen the range.
                 If (CadData(XWC, 0) = 4 Or CadData(XWC, 0) = 41) And CadData(XWC, 3) >= (NanameSinData(NTori, 1) - SakuzuGosa) And CadData(XWC, 3) <= (NanameSinData(NTori, 3) + SakuzuGosa) _
-               AndAlso CadData(XWC, 4) >= ((CadData(XWC, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2)) - SakuzuGosa And CadData(XWC, 4) <= ((CadData(XWC, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2)) + SakuzuGosa Then
+               AndAlso CadData(XWC, 4) >= ((CadData(XWC, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2)) - SakuzuGosa And CadData(XWC, 4) <= ((CadData(XWC, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2)) + SakuzuGosa Then
                     KenkokuS1 = 0
                     For i = 0 To ListBox3.Items.Count - 1
                         If (Val(ListBox3.Items(i).ToString()) - 500000) / 10 >= CadData(XWC, 3) - SakuzuGosa And (Val(ListBox3.Items(i).ToString()) - 500000) / 10 <= CadData(XWC, 3) + SakuzuGosa Then
@@ -154,14 +154,14 @@ Partial Public Class insatu
             Next
         ElseIf NanameSinData(NTori, 0) = 4 Then
             'X軸から
-            KenkoukuS = (NanameSinData(NTori, 3) - NanameSinData(NTori, 1)) / (NanameSinData(NTori, 4) - NanameSinData(NTori, 2))
+            Slope = (NanameSinData(NTori, 3) - NanameSinData(NTori, 1)) / (NanameSinData(NTori, 4) - NanameSinData(NTori, 2))
 
             ' Mode 4 mirrors mode 3 with the axes swapped. Positions are y values, x is checked
             ' against the line, and the y range test needs point 1 to have the smaller y. Extents
             ' go to YWidth1 and YWidth2, while XWidth1 and XWidth2 stay 0.
             For XWC = 1 To LineCount
                 If (CadData(XWC, 0) = 4 Or CadData(XWC, 0) = 41 Or CadData(XWC, 0) = 6) And CadData(XWC, 2) >= (NanameSinData(NTori, 2) - SakuzuGosa) And CadData(XWC, 2) <= (NanameSinData(NTori, 4) + SakuzuGosa) _
-                AndAlso CadData(XWC, 1) >= ((CadData(XWC, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1)) - SakuzuGosa And CadData(XWC, 1) <= ((CadData(XWC, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1)) + SakuzuGosa Then
+                AndAlso CadData(XWC, 1) >= ((CadData(XWC, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1)) - SakuzuGosa And CadData(XWC, 1) <= ((CadData(XWC, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1)) + SakuzuGosa Then
                     KenkokuS1 = 0
                     For i = 0 To ListBox3.Items.Count - 1
                         If (Val(ListBox3.Items(i).ToString()) - 500000) / 10 >= CadData(XWC, 2) - SakuzuGosa And (Val(ListBox3.Items(i).ToString()) - 500000) / 10 <= CadData(XWC, 2) + SakuzuGosa Then
@@ -207,7 +207,7 @@ Partial Public Class insatu
                 End If
                 '象限を調べる。
                 If (CadData(XWC, 0) = 4 Or CadData(XWC, 0) = 41) And CadData(XWC, 4) >= (NanameSinData(NTori, 2) - SakuzuGosa) And CadData(XWC, 4) <= (NanameSinData(NTori, 4) + SakuzuGosa) _
-                AndAlso CadData(XWC, 3) >= ((CadData(XWC, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1)) - SakuzuGosa And CadData(XWC, 3) <= ((CadData(XWC, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1)) + SakuzuGosa Then
+                AndAlso CadData(XWC, 3) >= ((CadData(XWC, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1)) - SakuzuGosa And CadData(XWC, 3) <= ((CadData(XWC, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1)) + SakuzuGosa Then
                     ' Second point of type 4 and 41 walls in mode 4, merged by y with the same
                     ' tolerance.
                     KenkokuS1 = 0
@@ -258,7 +258,7 @@ Partial Public Class insatu
         KenkokuSetugoCount = ListBox3.Items.Count
 
         If NanameSinData(NTori, 0) = 3 Then
-            KenkoukuS = (NanameSinData(NTori, 4) - NanameSinData(NTori, 2)) / (NanameSinData(NTori, 3) - NanameSinData(NTori, 1))
+            Slope = (NanameSinData(NTori, 4) - NanameSinData(NTori, 2)) / (NanameSinData(NTori, 3) - NanameSinData(NTori, 1))
             ' Second pass. Every CAD entry is scanned for every stored position. Columns written
             ' by several walls keep the value from the last one in CadData order.
             For i = 0 To ListBox3.Items.Count - 1
@@ -275,8 +275,8 @@ Partial Public Class insatu
 
                             '縦
                             '象限を10cm間隔くらいで確認し
-                            If CadData(j, 0) = 4 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
-                                And CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                            If CadData(j, 0) = 4 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
+                                And CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 ' Joint data comes from a type 1 SinData row at this x. If several
                                 ' rows match, the last one wins. If none matches, columns 0 and 20
@@ -330,8 +330,8 @@ Konko23:
                                 ' Column 15 therefore means a wall end is here, not that hardware
                                 ' was recorded.
                                 KenkokuSetugo1(i + 1, 15) = "有"
-                            ElseIf CadData(j, 0) = 4 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
-                                And CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                            ElseIf CadData(j, 0) = 4 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
+                                And CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 3) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 3) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 1 And SinData(k, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -366,9 +366,9 @@ Konko23:
 Konko24:
                                 KenkokuSetugo1(i + 1, 15) = "有"
                                 '縦
-                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) _
-                                Or (CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                                Or (CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 3) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 3) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa)) Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 1 And SinData(k, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -378,7 +378,7 @@ Konko24:
                                 Next
                                 KenkokuSetugo1(i + 1, 1) = (Val(ListBox3.Items(i).ToString()) - 500000) / 10
                                 ' When both ends qualify, the first end's y is stored.
-                                If CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                                If CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                     And CadData(j, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                     KenkokuSetugo1(i + 1, 16) = CadData(j, 2)
                                 Else
@@ -386,7 +386,7 @@ Konko24:
                                 End If
                                 ' This branch records no hardware and runs no length check.
                                 KenkokuSetugo1(i + 1, 15) = "有"
-                            ElseIf CadData(j, 0) = 6 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                            ElseIf CadData(j, 0) = 6 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 1 And SinData(k, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -403,8 +403,8 @@ Konko24:
                             ' Class 2 walls follow the class 1 rules exactly but write to
                             ' KenkokuSetugo2. Both tables share row numbers, so one position can
                             ' have entries in each.
-                            If CadData(j, 0) = 4 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
-                                And CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                            If CadData(j, 0) = 4 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
+                                And CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 1 And SinData(k, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -438,8 +438,8 @@ Konko24:
                                 KenkokuSetugo2(i + 1, 28) = CadData(j, 16)
 Konko25:
                                 KenkokuSetugo2(i + 1, 15) = "有"
-                            ElseIf CadData(j, 0) = 4 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
-                                And CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                            ElseIf CadData(j, 0) = 4 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
+                                And CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 3) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 3) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 1 And SinData(k, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -470,9 +470,9 @@ Konko25:
                                 KenkokuSetugo2(i + 1, 29) = CadData(j, 16)
 Konko26:
                                 KenkokuSetugo2(i + 1, 15) = "有"
-                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) _
-                                Or (CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                                Or (CadData(j, 4) >= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 4) <= (CadData(j, 3) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 3) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 3) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa)) Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 1 And SinData(k, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -481,14 +481,14 @@ Konko26:
                                     End If
                                 Next
                                 KenkokuSetugo2(i + 1, 1) = (Val(ListBox3.Items(i).ToString()) - 500000) / 10
-                                If CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                                If CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                     And CadData(j, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                     KenkokuSetugo2(i + 1, 16) = CadData(j, 2)
                                 Else
                                     KenkokuSetugo2(i + 1, 16) = CadData(j, 4)
                                 End If
                                 KenkokuSetugo2(i + 1, 15) = "有"
-                            ElseIf CadData(j, 0) = 6 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * KenkoukuS + NanameSinData(NTori, 2) + SakuzuGosa _
+                            ElseIf CadData(j, 0) = 6 And CadData(j, 2) >= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) - SakuzuGosa And CadData(j, 2) <= (CadData(j, 1) - NanameSinData(NTori, 1)) * Slope + NanameSinData(NTori, 2) + SakuzuGosa _
                                 And CadData(j, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 1 And SinData(k, 1) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 1) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -506,7 +506,7 @@ Konko26:
             Next
         ElseIf NanameSinData(NTori, 0) = 4 Then
             '実際に掲示２と同じ方向
-            KenkoukuS = (NanameSinData(NTori, 3) - NanameSinData(NTori, 1)) / (NanameSinData(NTori, 4) - NanameSinData(NTori, 2))
+            Slope = (NanameSinData(NTori, 3) - NanameSinData(NTori, 1)) / (NanameSinData(NTori, 4) - NanameSinData(NTori, 2))
             ' Mode 4 second pass. Positions are y values, and each wall's ends are checked for x
             ' against the line.
             For i = 0 To ListBox3.Items.Count - 1
@@ -517,8 +517,8 @@ Konko26:
 
                             '縦
                             '象限を10cm間隔くらいで確認し
-                            If CadData(j, 0) = 4 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
-                                And CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                            If CadData(j, 0) = 4 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
+                                And CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 ' In mode 4, joint data comes from type 2 SinData rows matched on
                                 ' their y in column 2.
@@ -571,8 +571,8 @@ Konko26:
 Konko7:
 
                                 KenkokuSetugo1(i + 1, 15) = "有"
-                            ElseIf CadData(j, 0) = 4 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
-                                And CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                            ElseIf CadData(j, 0) = 4 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
+                                And CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 4) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 4) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 2 And SinData(k, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -618,9 +618,9 @@ Konko7:
 Konko8:
                                 KenkokuSetugo1(i + 1, 15) = "有"
                                 '縦
-                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) _
-                                Or (CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                                Or (CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 4) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 4) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa)) Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 2 And SinData(k, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -630,7 +630,7 @@ Konko8:
                                 Next
                                 ' The matching end decides which x is stored. If both ends match,
                                 ' the first end's x is used.
-                                If CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                                If CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                     And CadData(j, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                     KenkokuSetugo1(i + 1, 1) = CadData(j, 1)
                                 Else
@@ -639,7 +639,7 @@ Konko8:
                                 KenkokuSetugo1(i + 1, 16) = (Val(ListBox3.Items(i).ToString()) - 500000) / 10
                                 KenkokuSetugo1(i + 1, 18) = 4
                                 KenkokuSetugo1(i + 1, 15) = "有"
-                            ElseIf CadData(j, 0) = 6 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                            ElseIf CadData(j, 0) = 6 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 2 And SinData(k, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -655,8 +655,8 @@ Konko8:
                         ElseIf CadData(j, 8) = 2 Then
                             ' Class 2 walls in mode 4 follow the class 1 rules, including the
                             ' y-based slot choice, and write to KenkokuSetugo2.
-                            If CadData(j, 0) = 4 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
-                                And CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                            If CadData(j, 0) = 4 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
+                                And CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 2 And SinData(k, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -701,8 +701,8 @@ Konko8:
 Konko9:
 
                                 KenkokuSetugo2(i + 1, 15) = "有"
-                            ElseIf CadData(j, 0) = 4 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
-                                And CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                            ElseIf CadData(j, 0) = 4 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
+                                And CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 4) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 4) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 2 And SinData(k, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -745,9 +745,9 @@ Konko9:
 Konko10:
 
                                 KenkokuSetugo2(i + 1, 15) = "有"
-                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                            ElseIf (CadData(j, 0) = 4 Or CadData(j, 0) = 41) And ((CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa) _
-                                Or (CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                                Or (CadData(j, 3) >= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 3) <= (CadData(j, 4) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 4) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 4) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa)) Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 2 And SinData(k, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
@@ -755,7 +755,7 @@ Konko10:
                                         KenkokuSetugo2(i + 1, 20) = SinData(k, 18)
                                     End If
                                 Next
-                                If CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                                If CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                     And CadData(j, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                     KenkokuSetugo2(i + 1, 1) = CadData(j, 1)
                                 Else
@@ -764,7 +764,7 @@ Konko10:
                                 KenkokuSetugo2(i + 1, 16) = (Val(ListBox3.Items(i).ToString()) - 500000) / 10
                                 KenkokuSetugo2(i + 1, 18) = 4
                                 KenkokuSetugo2(i + 1, 15) = "有"
-                            ElseIf CadData(j, 0) = 6 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * KenkoukuS + NanameSinData(NTori, 1) + SakuzuGosa _
+                            ElseIf CadData(j, 0) = 6 And CadData(j, 1) >= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) - SakuzuGosa And CadData(j, 1) <= (CadData(j, 2) - NanameSinData(NTori, 2)) * Slope + NanameSinData(NTori, 1) + SakuzuGosa _
                                 And CadData(j, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And CadData(j, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
                                 For k = 1 To SinCount
                                     If SinData(k, 0) = 2 And SinData(k, 2) >= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 - SakuzuGosa And SinData(k, 2) <= (Val(ListBox3.Items(i).ToString()) - 500000) / 10 + SakuzuGosa Then
