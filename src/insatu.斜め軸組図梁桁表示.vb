@@ -15,11 +15,11 @@ Partial Public Class insatu
 		Dim i As Integer, Font大きさ As Single
 		Dim Font As System.Drawing.Font
 		Dim 斜め軸組図文字用ブラシ As System.Drawing.SolidBrush
-		Dim 斜め軸組図文字用ペン As System.Drawing.Pen
+		Dim 梁桁ペン As System.Drawing.Pen
 		Dim 斜め軸組図文字用ポイント(2) As System.Drawing.Point
 		Dim 斜め軸組図設計基準線 As System.Drawing.Rectangle
 		Dim fx() As Single
-		斜め軸組図文字用ペン = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
+		梁桁ペン = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
 		斜め軸組図文字用ブラシ = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
 		Font大きさ = 9
 		Font = New System.Drawing.Font(InsatuFont, Font大きさ, System.Drawing.FontStyle.Regular)
@@ -36,14 +36,14 @@ Partial Public Class insatu
 		Dim P() As System.Drawing.Point = 斜め軸組図文字用ポイント
 		ReDim fx(4)
 		Moji = ""
-		斜め軸組図文字用ペン.Dispose()
+		梁桁ペン.Dispose()
 		If NanameSinData(NTori, DAN) = 3 Then
 			If Checkカラー印刷.Checked = True Then
-				斜め軸組図文字用ペン = New System.Drawing.Pen(Brushes.Blue)
+				梁桁ペン = New System.Drawing.Pen(Brushes.Blue)
 			Else
-				斜め軸組図文字用ペン = New System.Drawing.Pen(Brushes.Black)
+				梁桁ペン = New System.Drawing.Pen(Brushes.Black)
 			End If
-			斜め軸組図文字用ペン.Width = 20
+			梁桁ペン.Width = 20
 			' A band is drawn only when the two widths differ. Equal widths give no span, so
 			' nothing is drawn for this floor.
 			If XWidth1(0) <> XWidth1(1) Then
@@ -51,13 +51,13 @@ Partial Public Class insatu
 				斜め軸組図設計基準線.Y = 400
 				斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
 				斜め軸組図設計基準線.Height = 100
-				g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+				g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 				If Kaidate = 0 Then
 					斜め軸組図設計基準線.X = Int(XWidth1(0) - 50)
 					斜め軸組図設計基準線.Y = 3000
 					斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
 					斜め軸組図設計基準線.Height = 300
-					g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+					g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 				Else '二階建ての場合
 					If XWidth2(0) <> XWidth2(1) Then
 						' SakuzuGosa is a tolerance on comparing the two floors' ends. The first
@@ -68,58 +68,58 @@ Partial Public Class insatu
 							斜め軸組図設計基準線.Y = 3000
 							斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
 							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 						ElseIf (XWidth2(0) < (XWidth1(0) + SakuzuGosa)) And (XWidth1(1) > (XWidth2(1) - SakuzuGosa)) Then
 							'上階より狭い場合
 							斜め軸組図設計基準線.X = Int(XWidth2(0) - 50)
 							斜め軸組図設計基準線.Y = 3000
 							斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth2(0) - 50 - (XWidth1(1) + 50)))
 							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 						ElseIf (XWidth1(0) < (XWidth2(0) + SakuzuGosa)) And (XWidth2(1) > (XWidth1(1) - SakuzuGosa)) Then
 							'上階より広い場合
 							斜め軸組図設計基準線.X = Int(XWidth1(0) - 50)
 							斜め軸組図設計基準線.Y = 3000
 							斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth2(1) + 50))) 'XWidth2(1)まで
 							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 						ElseIf (XWidth2(0) < (XWidth1(0) + SakuzuGosa)) And (XWidth2(1) > (XWidth1(1) - SakuzuGosa)) Then
 							'上階より狭い場合
 							斜め軸組図設計基準線.X = Int(XWidth2(0) - 50)
 							斜め軸組図設計基準線.Y = 3000
 							斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth2(0) - 50 - (XWidth2(1) + 50))) 'XWidth2(1)まで
 							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 						End If
 					Else '二階の間口２がない場合
 						斜め軸組図設計基準線.X = Int(XWidth1(0) - 50)
 						斜め軸組図設計基準線.Y = 3000
 						斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
 						斜め軸組図設計基準線.Height = 300
-						g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+						g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 					End If
 				End If
 			Else
 			End If
 		ElseIf NanameSinData(NTori, DAN) = 4 Then
 			If Checkカラー印刷.Checked = True Then
-				斜め軸組図文字用ペン = New System.Drawing.Pen(Brushes.Blue)
+				梁桁ペン = New System.Drawing.Pen(Brushes.Blue)
 			Else
-				斜め軸組図文字用ペン = New System.Drawing.Pen(Brushes.Black)
+				梁桁ペン = New System.Drawing.Pen(Brushes.Black)
 			End If
-			斜め軸組図文字用ペン.Width = 20
+			梁桁ペン.Width = 20
 			If YWidth1(0) <> YWidth1(1) Then
 				斜め軸組図設計基準線.X = Int(YWidth1(0) - 50)
 				斜め軸組図設計基準線.Y = 400
 				斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
 				斜め軸組図設計基準線.Height = 100
-				g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+				g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 				If Kaidate = 0 Then
 					斜め軸組図設計基準線.X = Int(YWidth1(0) - 50)
 					斜め軸組図設計基準線.Y = 3000
 					斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
 					斜め軸組図設計基準線.Height = 300
-					g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+					g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 				Else '二階建ての場合
 					If YWidth2(0) <> YWidth2(1) Then
 						If (YWidth1(0) < (YWidth2(0) + SakuzuGosa)) And (YWidth1(1) > (YWidth2(1) - SakuzuGosa)) Then
@@ -128,70 +128,70 @@ Partial Public Class insatu
 							斜め軸組図設計基準線.Y = 3000
 							斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
 							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 						ElseIf (YWidth2(0) < (YWidth1(0) + SakuzuGosa)) And (YWidth1(1) > (YWidth2(1) - SakuzuGosa)) Then
 							'上階より狭い場合
 							斜め軸組図設計基準線.X = Int(YWidth2(0) - 50)
 							斜め軸組図設計基準線.Y = 3000
 							斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth2(0) - 50 - (YWidth1(1) + 50)))
 							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 						ElseIf (YWidth1(0) < (YWidth2(0) + SakuzuGosa)) And (YWidth2(1) > (YWidth1(1) - SakuzuGosa)) Then
 							'上階より広い場合
 							斜め軸組図設計基準線.X = Int(YWidth1(0) - 50)
 							斜め軸組図設計基準線.Y = 3000
 							斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth2(1) + 50))) 'YWidth2(1)まで
 							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 						ElseIf (YWidth2(0) < (YWidth1(0) + SakuzuGosa)) And (YWidth2(1) > (YWidth1(1) - SakuzuGosa)) Then
 							'上階より狭い場合
 							斜め軸組図設計基準線.X = Int(YWidth2(0) - 50)
 							斜め軸組図設計基準線.Y = 3000
 							斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth2(0) - 50 - (YWidth2(1) + 50))) 'YWidth2(1)まで
 							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 						End If
 					Else
 						斜め軸組図設計基準線.X = Int(YWidth1(0) - 50)
 						斜め軸組図設計基準線.Y = 3000
 						斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
 						斜め軸組図設計基準線.Height = 300
-						g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+						g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 					End If
 				End If
 			Else
 			End If
 		End If
-		斜め軸組図文字用ペン.Dispose()
+		梁桁ペン.Dispose()
 		' For a two-storey building, the upper-floor band is drawn one step higher, at Y = 6000.
 		If Kaidate = 0 Then
 		ElseIf NanameSinData(NTori, DAN) = 3 Then
 			If Checkカラー印刷.Checked = True Then
-				斜め軸組図文字用ペン = New System.Drawing.Pen(Brushes.Blue)
+				梁桁ペン = New System.Drawing.Pen(Brushes.Blue)
 			Else
-				斜め軸組図文字用ペン = New System.Drawing.Pen(Brushes.Black)
+				梁桁ペン = New System.Drawing.Pen(Brushes.Black)
 			End If
-			斜め軸組図文字用ペン.Width = 20
+			梁桁ペン.Width = 20
 			If XWidth2(0) <> XWidth2(1) Then
 				斜め軸組図設計基準線.X = Int(XWidth2(0) - 50)
 				斜め軸組図設計基準線.Y = 3000 + 3000
 				斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth2(0) - 50 - (XWidth2(1) + 50))) 'XWidth2(1)まで
 				斜め軸組図設計基準線.Height = 300
-				g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+				g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 			End If
 		ElseIf NanameSinData(NTori, DAN) = 4 Then
 			If Checkカラー印刷.Checked = True Then
-				斜め軸組図文字用ペン = New System.Drawing.Pen(Brushes.Blue)
+				梁桁ペン = New System.Drawing.Pen(Brushes.Blue)
 			Else
-				斜め軸組図文字用ペン = New System.Drawing.Pen(Brushes.Black)
+				梁桁ペン = New System.Drawing.Pen(Brushes.Black)
 			End If
-			斜め軸組図文字用ペン.Width = 20
+			梁桁ペン.Width = 20
 			If YWidth2(0) <> YWidth2(1) Then
 				斜め軸組図設計基準線.X = Int(YWidth2(0) - 50)
 				斜め軸組図設計基準線.Y = 3000 + 3000
 				斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth2(0) - 50 - (YWidth2(1) + 50))) 'YWidth2(1)まで
 				斜め軸組図設計基準線.Height = 300
-				g.DrawRectangle(斜め軸組図文字用ペン, 斜め軸組図設計基準線)
+				g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
 			End If
 		End If
 		Font大きさ = 1000
@@ -313,7 +313,7 @@ Partial Public Class insatu
 		Else
 			g.TranslateTransform(-PrWidth / 2, -85 - PTop)
 		End If
-		斜め軸組図文字用ペン.Dispose()
+		梁桁ペン.Dispose()
 		斜め軸組図文字用ブラシ.Dispose()
 		Font.Dispose()
 		Thread.Sleep(100) '印刷待たない場合暴走する
