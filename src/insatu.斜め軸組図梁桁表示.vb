@@ -17,7 +17,7 @@ Partial Public Class insatu
 		Dim 斜め軸組図文字用ブラシ As System.Drawing.SolidBrush
 		Dim 梁桁ペン As System.Drawing.Pen
 		Dim 斜め軸組図文字用ポイント(2) As System.Drawing.Point
-		Dim 斜め軸組図設計基準線 As System.Drawing.Rectangle
+		Dim 梁桁枠 As System.Drawing.Rectangle
 		Dim fx() As Single
 		梁桁ペン = New System.Drawing.Pen(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
 		斜め軸組図文字用ブラシ = New System.Drawing.SolidBrush(System.Drawing.ColorTranslator.FromOle(RGB(0, 0, 0)))
@@ -47,56 +47,56 @@ Partial Public Class insatu
 			' A band is drawn only when the two widths differ. Equal widths give no span, so
 			' nothing is drawn for this floor.
 			If XWidth1(0) <> XWidth1(1) Then
-				斜め軸組図設計基準線.X = Int(XWidth1(0) - 50)
-				斜め軸組図設計基準線.Y = 400
-				斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
-				斜め軸組図設計基準線.Height = 100
-				g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+				梁桁枠.X = Int(XWidth1(0) - 50)
+				梁桁枠.Y = 400
+				梁桁枠.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
+				梁桁枠.Height = 100
+				g.DrawRectangle(梁桁ペン, 梁桁枠)
 				If Kaidate = 0 Then
-					斜め軸組図設計基準線.X = Int(XWidth1(0) - 50)
-					斜め軸組図設計基準線.Y = 3000
-					斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
-					斜め軸組図設計基準線.Height = 300
-					g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+					梁桁枠.X = Int(XWidth1(0) - 50)
+					梁桁枠.Y = 3000
+					梁桁枠.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
+					梁桁枠.Height = 300
+					g.DrawRectangle(梁桁ペン, 梁桁枠)
 				Else '二階建ての場合
 					If XWidth2(0) <> XWidth2(1) Then
 						' SakuzuGosa is a tolerance on comparing the two floors' ends. The first
 						' matching branch wins, and if none match, no ground band is drawn.
 						If (XWidth1(0) < (XWidth2(0) + SakuzuGosa)) And (XWidth1(1) > (XWidth2(1) - SakuzuGosa)) Then
 							'上階より広い場合
-							斜め軸組図設計基準線.X = Int(XWidth1(0) - 50)
-							斜め軸組図設計基準線.Y = 3000
-							斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
-							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+							梁桁枠.X = Int(XWidth1(0) - 50)
+							梁桁枠.Y = 3000
+							梁桁枠.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
+							梁桁枠.Height = 300
+							g.DrawRectangle(梁桁ペン, 梁桁枠)
 						ElseIf (XWidth2(0) < (XWidth1(0) + SakuzuGosa)) And (XWidth1(1) > (XWidth2(1) - SakuzuGosa)) Then
 							'上階より狭い場合
-							斜め軸組図設計基準線.X = Int(XWidth2(0) - 50)
-							斜め軸組図設計基準線.Y = 3000
-							斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth2(0) - 50 - (XWidth1(1) + 50)))
-							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+							梁桁枠.X = Int(XWidth2(0) - 50)
+							梁桁枠.Y = 3000
+							梁桁枠.Width = Int(Math.Abs(XWidth2(0) - 50 - (XWidth1(1) + 50)))
+							梁桁枠.Height = 300
+							g.DrawRectangle(梁桁ペン, 梁桁枠)
 						ElseIf (XWidth1(0) < (XWidth2(0) + SakuzuGosa)) And (XWidth2(1) > (XWidth1(1) - SakuzuGosa)) Then
 							'上階より広い場合
-							斜め軸組図設計基準線.X = Int(XWidth1(0) - 50)
-							斜め軸組図設計基準線.Y = 3000
-							斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth2(1) + 50))) 'XWidth2(1)まで
-							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+							梁桁枠.X = Int(XWidth1(0) - 50)
+							梁桁枠.Y = 3000
+							梁桁枠.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth2(1) + 50))) 'XWidth2(1)まで
+							梁桁枠.Height = 300
+							g.DrawRectangle(梁桁ペン, 梁桁枠)
 						ElseIf (XWidth2(0) < (XWidth1(0) + SakuzuGosa)) And (XWidth2(1) > (XWidth1(1) - SakuzuGosa)) Then
 							'上階より狭い場合
-							斜め軸組図設計基準線.X = Int(XWidth2(0) - 50)
-							斜め軸組図設計基準線.Y = 3000
-							斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth2(0) - 50 - (XWidth2(1) + 50))) 'XWidth2(1)まで
-							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+							梁桁枠.X = Int(XWidth2(0) - 50)
+							梁桁枠.Y = 3000
+							梁桁枠.Width = Int(Math.Abs(XWidth2(0) - 50 - (XWidth2(1) + 50))) 'XWidth2(1)まで
+							梁桁枠.Height = 300
+							g.DrawRectangle(梁桁ペン, 梁桁枠)
 						End If
 					Else '二階の間口２がない場合
-						斜め軸組図設計基準線.X = Int(XWidth1(0) - 50)
-						斜め軸組図設計基準線.Y = 3000
-						斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
-						斜め軸組図設計基準線.Height = 300
-						g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+						梁桁枠.X = Int(XWidth1(0) - 50)
+						梁桁枠.Y = 3000
+						梁桁枠.Width = Int(Math.Abs(XWidth1(0) - 50 - (XWidth1(1) + 50)))
+						梁桁枠.Height = 300
+						g.DrawRectangle(梁桁ペン, 梁桁枠)
 					End If
 				End If
 			Else
@@ -109,54 +109,54 @@ Partial Public Class insatu
 			End If
 			梁桁ペン.Width = 20
 			If YWidth1(0) <> YWidth1(1) Then
-				斜め軸組図設計基準線.X = Int(YWidth1(0) - 50)
-				斜め軸組図設計基準線.Y = 400
-				斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
-				斜め軸組図設計基準線.Height = 100
-				g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+				梁桁枠.X = Int(YWidth1(0) - 50)
+				梁桁枠.Y = 400
+				梁桁枠.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
+				梁桁枠.Height = 100
+				g.DrawRectangle(梁桁ペン, 梁桁枠)
 				If Kaidate = 0 Then
-					斜め軸組図設計基準線.X = Int(YWidth1(0) - 50)
-					斜め軸組図設計基準線.Y = 3000
-					斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
-					斜め軸組図設計基準線.Height = 300
-					g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+					梁桁枠.X = Int(YWidth1(0) - 50)
+					梁桁枠.Y = 3000
+					梁桁枠.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
+					梁桁枠.Height = 300
+					g.DrawRectangle(梁桁ペン, 梁桁枠)
 				Else '二階建ての場合
 					If YWidth2(0) <> YWidth2(1) Then
 						If (YWidth1(0) < (YWidth2(0) + SakuzuGosa)) And (YWidth1(1) > (YWidth2(1) - SakuzuGosa)) Then
 							'上階より広い場合
-							斜め軸組図設計基準線.X = Int(YWidth1(0) - 50)
-							斜め軸組図設計基準線.Y = 3000
-							斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
-							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+							梁桁枠.X = Int(YWidth1(0) - 50)
+							梁桁枠.Y = 3000
+							梁桁枠.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
+							梁桁枠.Height = 300
+							g.DrawRectangle(梁桁ペン, 梁桁枠)
 						ElseIf (YWidth2(0) < (YWidth1(0) + SakuzuGosa)) And (YWidth1(1) > (YWidth2(1) - SakuzuGosa)) Then
 							'上階より狭い場合
-							斜め軸組図設計基準線.X = Int(YWidth2(0) - 50)
-							斜め軸組図設計基準線.Y = 3000
-							斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth2(0) - 50 - (YWidth1(1) + 50)))
-							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+							梁桁枠.X = Int(YWidth2(0) - 50)
+							梁桁枠.Y = 3000
+							梁桁枠.Width = Int(Math.Abs(YWidth2(0) - 50 - (YWidth1(1) + 50)))
+							梁桁枠.Height = 300
+							g.DrawRectangle(梁桁ペン, 梁桁枠)
 						ElseIf (YWidth1(0) < (YWidth2(0) + SakuzuGosa)) And (YWidth2(1) > (YWidth1(1) - SakuzuGosa)) Then
 							'上階より広い場合
-							斜め軸組図設計基準線.X = Int(YWidth1(0) - 50)
-							斜め軸組図設計基準線.Y = 3000
-							斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth2(1) + 50))) 'YWidth2(1)まで
-							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+							梁桁枠.X = Int(YWidth1(0) - 50)
+							梁桁枠.Y = 3000
+							梁桁枠.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth2(1) + 50))) 'YWidth2(1)まで
+							梁桁枠.Height = 300
+							g.DrawRectangle(梁桁ペン, 梁桁枠)
 						ElseIf (YWidth2(0) < (YWidth1(0) + SakuzuGosa)) And (YWidth2(1) > (YWidth1(1) - SakuzuGosa)) Then
 							'上階より狭い場合
-							斜め軸組図設計基準線.X = Int(YWidth2(0) - 50)
-							斜め軸組図設計基準線.Y = 3000
-							斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth2(0) - 50 - (YWidth2(1) + 50))) 'YWidth2(1)まで
-							斜め軸組図設計基準線.Height = 300
-							g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+							梁桁枠.X = Int(YWidth2(0) - 50)
+							梁桁枠.Y = 3000
+							梁桁枠.Width = Int(Math.Abs(YWidth2(0) - 50 - (YWidth2(1) + 50))) 'YWidth2(1)まで
+							梁桁枠.Height = 300
+							g.DrawRectangle(梁桁ペン, 梁桁枠)
 						End If
 					Else
-						斜め軸組図設計基準線.X = Int(YWidth1(0) - 50)
-						斜め軸組図設計基準線.Y = 3000
-						斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
-						斜め軸組図設計基準線.Height = 300
-						g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+						梁桁枠.X = Int(YWidth1(0) - 50)
+						梁桁枠.Y = 3000
+						梁桁枠.Width = Int(Math.Abs(YWidth1(0) - 50 - (YWidth1(1) + 50)))
+						梁桁枠.Height = 300
+						g.DrawRectangle(梁桁ペン, 梁桁枠)
 					End If
 				End If
 			Else
@@ -173,11 +173,11 @@ Partial Public Class insatu
 			End If
 			梁桁ペン.Width = 20
 			If XWidth2(0) <> XWidth2(1) Then
-				斜め軸組図設計基準線.X = Int(XWidth2(0) - 50)
-				斜め軸組図設計基準線.Y = 3000 + 3000
-				斜め軸組図設計基準線.Width = Int(Math.Abs(XWidth2(0) - 50 - (XWidth2(1) + 50))) 'XWidth2(1)まで
-				斜め軸組図設計基準線.Height = 300
-				g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+				梁桁枠.X = Int(XWidth2(0) - 50)
+				梁桁枠.Y = 3000 + 3000
+				梁桁枠.Width = Int(Math.Abs(XWidth2(0) - 50 - (XWidth2(1) + 50))) 'XWidth2(1)まで
+				梁桁枠.Height = 300
+				g.DrawRectangle(梁桁ペン, 梁桁枠)
 			End If
 		ElseIf NanameSinData(NTori, DAN) = 4 Then
 			If Checkカラー印刷.Checked = True Then
@@ -187,11 +187,11 @@ Partial Public Class insatu
 			End If
 			梁桁ペン.Width = 20
 			If YWidth2(0) <> YWidth2(1) Then
-				斜め軸組図設計基準線.X = Int(YWidth2(0) - 50)
-				斜め軸組図設計基準線.Y = 3000 + 3000
-				斜め軸組図設計基準線.Width = Int(Math.Abs(YWidth2(0) - 50 - (YWidth2(1) + 50))) 'YWidth2(1)まで
-				斜め軸組図設計基準線.Height = 300
-				g.DrawRectangle(梁桁ペン, 斜め軸組図設計基準線)
+				梁桁枠.X = Int(YWidth2(0) - 50)
+				梁桁枠.Y = 3000 + 3000
+				梁桁枠.Width = Int(Math.Abs(YWidth2(0) - 50 - (YWidth2(1) + 50))) 'YWidth2(1)まで
+				梁桁枠.Height = 300
+				g.DrawRectangle(梁桁ペン, 梁桁枠)
 			End If
 		End If
 		Font大きさ = 1000
