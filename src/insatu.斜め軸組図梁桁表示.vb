@@ -203,7 +203,7 @@ Partial Public Class insatu
 		Else
 			Font = New System.Drawing.Font("ＭＳ Ｐ明朝", Font大きさ, System.Drawing.FontStyle.Regular)
 		End If
-		' Flips y so the labels come out upright. The flip at 274 must stay paired with this one.
+		' Flips y so the labels come out upright. The flip after the labels must stay paired with this one.
 		g.ScaleTransform(1, -1)
 		'軸名文字
 		If NanameSinData(NTori, DAN) = 3 Then
