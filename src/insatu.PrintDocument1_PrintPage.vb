@@ -1153,7 +1153,7 @@ Kabepaji4:
                     ''床面積算定
                     If Check床面積.Checked = True Then
                         ' PageChk is True on the second and later floor-area sheets. The jump
-                        ' skips the one-time setup, so PageKento and SSSS keep the values set on
+                        ' skips the one-time setup, so PageKento and YukaMensekiKai keep the values set on
                         ' the first sheet.
                         If PageChk = True Then
                             GoTo Yukamenseki
@@ -1162,8 +1162,8 @@ Kabepaji4:
                         ' Case 11 relies on it being False on entry.
                         PageChk = True
                         PageKento = 1
-                        ' SSSS counts floors down from Kaidate + 1; each sheet draws floor SSSS.
-                        SSSS = Kaidate + 1
+                        ' YukaMensekiKai counts floors down from Kaidate + 1; each sheet draws floor YukaMensekiKai.
+                        YukaMensekiKai = Kaidate + 1
 
                         ' PageKento 1 lets the two highest floors share the first sheet. For
                         ' Kaidate = 1 the test is (YukaMaisu(1) + YukaMaisu(2)) × 3 + 139 ≤ 270,
@@ -1231,27 +1231,27 @@ Yukamenseki:
                         If PageKiroku(9) = 0 Then
                             PageKiroku(9) = PrintMaisu - 1
                         End If
-                        ' MMkai is taken from SSSS on each sheet, so it holds the floor being
+                        ' MMkai is taken from YukaMensekiKai on each sheet, so it holds the floor being
                         ' drawn rather than a running count.
-                        MMkai = SSSS
+                        MMkai = YukaMensekiKai
                         床面積凡例(e.Graphics)
                         床面積算定(e.Graphics)
-                        ' Paired sheet: after the top floor, SSSS and MMkai drop by one and the
+                        ' Paired sheet: after the top floor, YukaMensekiKai and MMkai drop by one and the
                         ' next floor is drawn on the same sheet. Example: Kaidate = 2 with
                         ' PageKento 1 gives two sheets (floors 3 and 2, then floor 1). PageKento 2
                         ' gives three sheets.
                         If Kaidate = 1 And MMkai = 2 And PageKento = 1 Then
-                            SSSS = 1
+                            YukaMensekiKai = 1
                             MMkai = 1
                             床面積算定(e.Graphics)
                         ElseIf Kaidate = 2 And MMkai = 3 And PageKento = 1 Then
-                            SSSS = 2
+                            YukaMensekiKai = 2
                             MMkai = 2
                             床面積算定(e.Graphics)
                         End If
-                        ' SSSS = 1 means floor 1 has just been drawn, which is the last floor-area
+                        ' YukaMensekiKai = 1 means floor 1 has just been drawn, which is the last floor-area
                         ' sheet.
-                        If SSSS = 1 Then
+                        If YukaMensekiKai = 1 Then
                             MMkai = 1
                             If Check耐力要素.Checked = False And Check劣化度低減.Checked = False And Check必要保有耐力.Checked = False And Check注意事項.Checked = False And Check軸組Ｘ方向.Checked = False And Check軸組Ｙ方向.Checked = False And Check軸組斜め方向.Checked = False And CheckＮ値一覧.Checked = False And Check補足説明.Checked = False And Check目次印刷.Checked = False Then
                                 HDprint = 1
@@ -1275,7 +1275,7 @@ Yukamenseki:
                             Exit Sub
                         Else
                             ' Count down and continue on the next sheet.
-                            SSSS = SSSS - 1
+                            YukaMensekiKai = YukaMensekiKai - 1
                             GoTo syuryo
 
                         End If

@@ -54,7 +54,7 @@ Partial Public Class insatu
     ''' it are late bound, so a value of the wrong type fails only when it is used, not when it is
     ''' assigned.
     ''' </summary>
-    Dim SSSS
+    Dim YukaMensekiKai
 
     ''' <summary>
     ''' The bound in a VB array declaration is the upper index, so (3) gives four elements, indices
