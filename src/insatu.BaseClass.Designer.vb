@@ -1,4 +1,0 @@
-Partial Class insatu
-    Inherits System.Windows.Forms.Form
-
-End Class
