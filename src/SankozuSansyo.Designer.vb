@@ -1,1151 +1,1235 @@
-Partial Public Class SankozuSansyo
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class SankozuSansyo
     Inherits System.Windows.Forms.Form
 
-    <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart2()
-        Panel隅部判定表.Controls.Add(Label隅片率)
-        Panel隅部判定表.Controls.Add(Label隅両率)
-        Panel隅部判定表.Controls.Add(LabelＹ直下率判定)
-        Panel隅部判定表.Controls.Add(LabelＹ直下率)
-        Panel隅部判定表.Controls.Add(LabelＸ直下率判定)
-        Panel隅部判定表.Controls.Add(LabelＸ直下率)
-        Panel隅部判定表.Controls.Add(Label9)
-        Panel隅部判定表.Controls.Add(Label8)
-        Panel隅部判定表.Controls.Add(Label7)
-        Panel隅部判定表.Controls.Add(Label6)
-        Panel隅部判定表.Controls.Add(Label5)
-        Panel隅部判定表.Controls.Add(Label4)
-        Panel隅部判定表.Controls.Add(ShapeContainer1)
-        Panel隅部判定表.Location = New System.Drawing.Point(2, 80)
-        Panel隅部判定表.Name = "Panel隅部判定表"
-        Panel隅部判定表.Size = New System.Drawing.Size(384, 142)
-        Panel隅部判定表.TabIndex = 14
-        Panel隅部判定表.Visible = False
-        '
-        'Label柱直下率判定
-        '
-        Label柱直下率判定.AutoSize = True
-        Label柱直下率判定.BackColor = System.Drawing.SystemColors.Control
-        Label柱直下率判定.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label柱直下率判定.Location = New System.Drawing.Point(265, 48)
-        Label柱直下率判定.Name = "Label柱直下率判定"
-        Label柱直下率判定.Size = New System.Drawing.Size(29, 12)
-        Label柱直下率判定.TabIndex = 20
-        Label柱直下率判定.Text = "判定"
-        '
-        'Label柱直下率
-        '
-        Label柱直下率.AutoSize = True
-        Label柱直下率.BackColor = System.Drawing.SystemColors.Control
-        Label柱直下率.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label柱直下率.Location = New System.Drawing.Point(230, 48)
-        Label柱直下率.Name = "Label柱直下率"
-        Label柱直下率.Size = New System.Drawing.Size(17, 12)
-        Label柱直下率.TabIndex = 19
-        Label柱直下率.Text = "率"
-        Label柱直下率.TextAlign = System.Drawing.ContentAlignment.TopRight
-        '
-        'Label202
-        '
-        Label202.AutoSize = True
-        Label202.BackColor = System.Drawing.SystemColors.Control
-        Label202.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label202.Location = New System.Drawing.Point(19, 48)
-        Label202.Name = "Label202"
-        Label202.Size = New System.Drawing.Size(71, 12)
-        Label202.TabIndex = 15
-        Label202.Text = "柱 直 下 率"
-        '
-        'Label隅片率判定
-        '
-        Label隅片率判定.AutoSize = True
-        Label隅片率判定.BackColor = System.Drawing.SystemColors.Control
-        Label隅片率判定.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label隅片率判定.Location = New System.Drawing.Point(258, 116)
-        Label隅片率判定.Name = "Label隅片率判定"
-        Label隅片率判定.Size = New System.Drawing.Size(29, 12)
-        Label隅片率判定.TabIndex = 14
-        Label隅片率判定.Text = "判定"
-        '
-        'Label隅両率判定
-        '
-        Label隅両率判定.AutoSize = True
-        Label隅両率判定.BackColor = System.Drawing.SystemColors.Control
-        Label隅両率判定.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label隅両率判定.Location = New System.Drawing.Point(258, 96)
-        Label隅両率判定.Name = "Label隅両率判定"
-        Label隅両率判定.Size = New System.Drawing.Size(29, 12)
-        Label隅両率判定.TabIndex = 13
-        Label隅両率判定.Text = "判定"
-        '
-        'Label隅片率
-        '
-        Label隅片率.AutoSize = True
-        Label隅片率.BackColor = System.Drawing.SystemColors.Control
-        Label隅片率.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label隅片率.Location = New System.Drawing.Point(226, 116)
-        Label隅片率.Name = "Label隅片率"
-        Label隅片率.Size = New System.Drawing.Size(17, 12)
-        Label隅片率.TabIndex = 12
-        Label隅片率.Text = "率"
-        Label隅片率.TextAlign = System.Drawing.ContentAlignment.TopRight
-        '
-        'Label隅両率
-        '
-        Label隅両率.AutoSize = True
-        Label隅両率.BackColor = System.Drawing.SystemColors.Control
-        Label隅両率.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label隅両率.Location = New System.Drawing.Point(226, 96)
-        Label隅両率.Name = "Label隅両率"
-        Label隅両率.Size = New System.Drawing.Size(17, 12)
-        Label隅両率.TabIndex = 11
-        Label隅両率.Text = "率"
-        Label隅両率.TextAlign = System.Drawing.ContentAlignment.TopRight
-        '
-        'LabelＹ直下率判定
-        '
-        LabelＹ直下率判定.AutoSize = True
-        LabelＹ直下率判定.BackColor = System.Drawing.SystemColors.Control
-        LabelＹ直下率判定.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        LabelＹ直下率判定.Location = New System.Drawing.Point(325, 28)
-        LabelＹ直下率判定.Name = "LabelＹ直下率判定"
-        LabelＹ直下率判定.Size = New System.Drawing.Size(29, 12)
-        LabelＹ直下率判定.TabIndex = 10
-        LabelＹ直下率判定.Text = "判定"
-        '
-        'LabelＹ直下率
-        '
-        LabelＹ直下率.AutoSize = True
-        LabelＹ直下率.BackColor = System.Drawing.SystemColors.Control
-        LabelＹ直下率.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        LabelＹ直下率.Location = New System.Drawing.Point(300, 28)
-        LabelＹ直下率.Name = "LabelＹ直下率"
-        LabelＹ直下率.Size = New System.Drawing.Size(17, 12)
-        LabelＹ直下率.TabIndex = 9
-        LabelＹ直下率.Text = "率"
-        LabelＹ直下率.TextAlign = System.Drawing.ContentAlignment.TopRight
-        '
-        'LabelＸ直下率判定
-        '
-        LabelＸ直下率判定.AutoSize = True
-        LabelＸ直下率判定.BackColor = System.Drawing.SystemColors.Control
-        LabelＸ直下率判定.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        LabelＸ直下率判定.Location = New System.Drawing.Point(205, 28)
-        LabelＸ直下率判定.Name = "LabelＸ直下率判定"
-        LabelＸ直下率判定.Size = New System.Drawing.Size(29, 12)
-        LabelＸ直下率判定.TabIndex = 8
-        LabelＸ直下率判定.Text = "判定"
-        '
-        'LabelＸ直下率
-        '
-        LabelＸ直下率.AutoSize = True
-        LabelＸ直下率.BackColor = System.Drawing.SystemColors.Control
-        LabelＸ直下率.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        LabelＸ直下率.Location = New System.Drawing.Point(180, 28)
-        LabelＸ直下率.Name = "LabelＸ直下率"
-        LabelＸ直下率.Size = New System.Drawing.Size(17, 12)
-        LabelＸ直下率.TabIndex = 7
-        LabelＸ直下率.Text = "率"
-        LabelＸ直下率.TextAlign = System.Drawing.ContentAlignment.TopRight
-        '
-        'Label9
-        '
-        Label9.AutoSize = True
-        Label9.BackColor = System.Drawing.SystemColors.Control
-        Label9.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label9.Location = New System.Drawing.Point(19, 116)
-        Label9.Name = "Label9"
-        Label9.Size = New System.Drawing.Size(89, 12)
-        Label9.TabIndex = 6
-        Label9.Text = "隅角部片方壁無"
-        '
-        'Label8
-        '
-        Label8.AutoSize = True
-        Label8.BackColor = System.Drawing.SystemColors.Control
-        Label8.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label8.Location = New System.Drawing.Point(19, 96)
-        Label8.Name = "Label8"
-        Label8.Size = New System.Drawing.Size(89, 12)
-        Label8.TabIndex = 5
-        Label8.Text = "隅角部両方壁無"
-        '
-        'Label7
-        '
-        Label7.AutoSize = True
-        Label7.BackColor = System.Drawing.SystemColors.Control
-        Label7.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label7.Location = New System.Drawing.Point(239, 76)
-        Label7.Name = "Label7"
-        Label7.Size = New System.Drawing.Size(41, 12)
-        Label7.TabIndex = 4
-        Label7.Text = "箇所数"
-        '
-        'Label6
-        '
-        Label6.AutoSize = True
-        Label6.BackColor = System.Drawing.SystemColors.Control
-        Label6.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label6.Location = New System.Drawing.Point(19, 28)
-        Label6.Name = "Label6"
-        Label6.Size = New System.Drawing.Size(77, 12)
-        Label6.TabIndex = 3
-        Label6.Text = "耐力壁直下率"
-        '
-        'Label5
-        '
-        Label5.AutoSize = True
-        Label5.BackColor = System.Drawing.SystemColors.Control
-        Label5.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label5.Location = New System.Drawing.Point(300, 8)
-        Label5.Name = "Label5"
-        Label5.Size = New System.Drawing.Size(41, 12)
-        Label5.TabIndex = 2
-        Label5.Text = "Ｙ方向"
-        '
-        'Label4
-        '
-        Label4.AutoSize = True
-        Label4.BackColor = System.Drawing.SystemColors.Control
-        Label4.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label4.Location = New System.Drawing.Point(180, 8)
-        Label4.Name = "Label4"
-        Label4.Size = New System.Drawing.Size(41, 12)
-        Label4.TabIndex = 1
-        Label4.Text = "Ｘ方向"
-        '
-        'ShapeContainer1
-        '
-        ShapeContainer1.Location = New System.Drawing.Point(0, 0)
-        ShapeContainer1.Margin = New System.Windows.Forms.Padding(0)
-        ShapeContainer1.Name = "ShapeContainer1"
-        ShapeContainer1.Shapes.AddRange(New Microsoft.VisualBasic.PowerPacks.Shape() {LineShape110, LineShape14, LineShape13, LineShape12, LineShape11, LineShape10, LineShape9, LineShape8, LineShape7, LineShape6, LineShape5, LineShape4, LineShape3, LineShape2, LineShape1})
-        ShapeContainer1.Size = New System.Drawing.Size(380, 138)
-        ShapeContainer1.TabIndex = 0
-        ShapeContainer1.TabStop = False
-        '
-        'LineShape110
-        '
-        LineShape110.Name = "LineShape110"
-        LineShape110.X1 = 4
-        LineShape110.X2 = 376
-        LineShape110.Y1 = 64
-        LineShape110.Y2 = 64
-        '
-        'LineShape14
-        '
-        LineShape14.Name = "LineShape14"
-        LineShape14.X1 = 376
-        LineShape14.X2 = 376
-        LineShape14.Y1 = 72
-        LineShape14.Y2 = 132
-        '
-        'LineShape13
-        '
-        LineShape13.Name = "LineShape13"
-        LineShape13.X1 = 140
-        LineShape13.X2 = 140
-        LineShape13.Y1 = 72
-        LineShape13.Y2 = 132
-        '
-        'LineShape12
-        '
-        LineShape12.Name = "LineShape12"
-        LineShape12.X1 = 4
-        LineShape12.X2 = 4
-        LineShape12.Y1 = 72
-        LineShape12.Y2 = 132
-        '
-        'LineShape11
-        '
-        LineShape11.Name = "LineShape11"
-        LineShape11.X1 = 260
-        LineShape11.X2 = 260
-        LineShape11.Y1 = 4
-        LineShape11.Y2 = 44
-        '
-        'LineShape10
-        '
-        LineShape10.Name = "LineShape10"
-        LineShape10.X1 = 140
-        LineShape10.X2 = 140
-        LineShape10.Y1 = 4
-        LineShape10.Y2 = 64
-        '
-        'LineShape9
-        '
-        LineShape9.Name = "LineShape9"
-        LineShape9.X1 = 4
-        LineShape9.X2 = 376
-        LineShape9.Y1 = 132
-        LineShape9.Y2 = 132
-        '
-        'LineShape8
-        '
-        LineShape8.Name = "LineShape8"
-        LineShape8.X1 = 4
-        LineShape8.X2 = 376
-        LineShape8.Y1 = 44
-        LineShape8.Y2 = 44
-        '
-        'LineShape7
-        '
-        LineShape7.Name = "LineShape7"
-        LineShape7.X1 = 4
-        LineShape7.X2 = 376
-        LineShape7.Y1 = 112
-        LineShape7.Y2 = 112
-        '
-        'LineShape6
-        '
-        LineShape6.Name = "LineShape6"
-        LineShape6.X1 = 4
-        LineShape6.X2 = 376
-        LineShape6.Y1 = 92
-        LineShape6.Y2 = 92
-        '
-        'LineShape5
-        '
-        LineShape5.Name = "LineShape5"
-        LineShape5.X1 = 4
-        LineShape5.X2 = 376
-        LineShape5.Y1 = 72
-        LineShape5.Y2 = 72
-        '
-        'LineShape4
-        '
-        LineShape4.Name = "LineShape4"
-        LineShape4.X1 = 376
-        LineShape4.X2 = 376
-        LineShape4.Y1 = 4
-        LineShape4.Y2 = 64
-        '
-        'LineShape3
-        '
-        LineShape3.Name = "LineShape3"
-        LineShape3.X1 = 4
-        LineShape3.X2 = 4
-        LineShape3.Y1 = 4
-        LineShape3.Y2 = 64
-        '
-        'LineShape2
-        '
-        LineShape2.Name = "LineShape2"
-        LineShape2.X1 = 4
-        LineShape2.X2 = 376
-        LineShape2.Y1 = 24
-        LineShape2.Y2 = 24
-        '
-        'LineShape1
-        '
-        LineShape1.Name = "LineShape1"
-        LineShape1.X1 = 4
-        LineShape1.X2 = 376
-        LineShape1.Y1 = 4
-        LineShape1.Y2 = 4
-        '
-        'Label隅部注意書
-        '
-        Label隅部注意書.AutoSize = True
-        Label隅部注意書.BackColor = System.Drawing.Color.White
-        Label隅部注意書.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label隅部注意書.ForeColor = System.Drawing.Color.Red
-        Label隅部注意書.Location = New System.Drawing.Point(189, 230)
-        Label隅部注意書.Name = "Label隅部注意書"
-        Label隅部注意書.Size = New System.Drawing.Size(197, 12)
-        Label隅部注意書.TabIndex = 15
-        Label隅部注意書.Text = "斜め壁の直下率は算定していません"
-        Label隅部注意書.Visible = False
-        '
-        'Panel制震金具表
-        '
-        Panel制震金具表.BackColor = System.Drawing.SystemColors.Control
-        Panel制震金具表.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Panel制震金具表.Controls.Add(Label制震壁倍率)
-        Panel制震金具表.Controls.Add(Label184)
-        Panel制震金具表.Controls.Add(Label制震壁Ｙ箇所)
-        Panel制震金具表.Controls.Add(Label制震壁Ｘ箇所)
-        Panel制震金具表.Controls.Add(Label制震Ｙ２箇所)
-        Panel制震金具表.Controls.Add(Label制震Ｘ２箇所)
-        Panel制震金具表.Controls.Add(Label制震Ｙ１箇所)
-        Panel制震金具表.Controls.Add(Label制震Ｘ１箇所)
-        Panel制震金具表.Controls.Add(Label制震２倍率)
-        Panel制震金具表.Controls.Add(Label28)
-        Panel制震金具表.Controls.Add(Label27)
-        Panel制震金具表.Controls.Add(Label26)
-        Panel制震金具表.Controls.Add(Label制震１倍率)
-        Panel制震金具表.Controls.Add(Label24)
-        Panel制震金具表.Controls.Add(Label23)
-        Panel制震金具表.Controls.Add(Label22)
-        Panel制震金具表.Controls.Add(Label21)
-        Panel制震金具表.Controls.Add(Label20)
-        Panel制震金具表.Controls.Add(Label19)
-        Panel制震金具表.Controls.Add(ShapeContainer2)
-        Panel制震金具表.Location = New System.Drawing.Point(794, 90)
-        Panel制震金具表.Name = "Panel制震金具表"
-        Panel制震金具表.Size = New System.Drawing.Size(384, 93)
-        Panel制震金具表.TabIndex = 16
-        Panel制震金具表.Visible = False
-        '
-        'Label制震壁倍率
-        '
-        Label制震壁倍率.AutoSize = True
-        Label制震壁倍率.BackColor = System.Drawing.SystemColors.Control
-        Label制震壁倍率.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label制震壁倍率.Location = New System.Drawing.Point(134, 68)
-        Label制震壁倍率.Name = "Label制震壁倍率"
-        Label制震壁倍率.Size = New System.Drawing.Size(29, 12)
-        Label制震壁倍率.TabIndex = 21
-        Label制震壁倍率.Text = "0.50"
-        Label制震壁倍率.TextAlign = System.Drawing.ContentAlignment.TopRight
-        '
-        'Label184
-        '
-        Label184.AutoSize = True
-        Label184.BackColor = System.Drawing.SystemColors.Control
-        Label184.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label184.Location = New System.Drawing.Point(91, 68)
-        Label184.Name = "Label184"
-        Label184.Size = New System.Drawing.Size(17, 12)
-        Label184.TabIndex = 20
-        Label184.Text = "１"
-        Label184.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        '
-        'Label制震壁Ｙ箇所
-        '
-        Label制震壁Ｙ箇所.BackColor = System.Drawing.Color.White
-        Label制震壁Ｙ箇所.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label制震壁Ｙ箇所.Location = New System.Drawing.Point(281, 68)
-        Label制震壁Ｙ箇所.Name = "Label制震壁Ｙ箇所"
-        Label制震壁Ｙ箇所.Size = New System.Drawing.Size(89, 12)
-        Label制震壁Ｙ箇所.TabIndex = 19
-        Label制震壁Ｙ箇所.Text = "Ｘ方向設置箇所"
-        Label制震壁Ｙ箇所.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        '
-        'Label制震壁Ｘ箇所
-        '
-        Label制震壁Ｘ箇所.BackColor = System.Drawing.Color.White
-        Label制震壁Ｘ箇所.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label制震壁Ｘ箇所.Location = New System.Drawing.Point(180, 68)
-        Label制震壁Ｘ箇所.Name = "Label制震壁Ｘ箇所"
-        Label制震壁Ｘ箇所.Size = New System.Drawing.Size(89, 12)
-        Label制震壁Ｘ箇所.TabIndex = 18
-        Label制震壁Ｘ箇所.Text = "Ｘ方向設置箇所"
-        Label制震壁Ｘ箇所.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        '
-        'Label制震Ｙ２箇所
-        '
-        Label制震Ｙ２箇所.BackColor = System.Drawing.Color.White
-        Label制震Ｙ２箇所.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label制震Ｙ２箇所.Location = New System.Drawing.Point(281, 48)
-        Label制震Ｙ２箇所.Name = "Label制震Ｙ２箇所"
-        Label制震Ｙ２箇所.Size = New System.Drawing.Size(89, 12)
-        Label制震Ｙ２箇所.TabIndex = 17
-        Label制震Ｙ２箇所.Text = "Ｘ方向設置箇所"
-        Label制震Ｙ２箇所.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        '
-        'Label制震Ｘ２箇所
-        '
-        Label制震Ｘ２箇所.BackColor = System.Drawing.Color.White
-        Label制震Ｘ２箇所.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label制震Ｘ２箇所.Location = New System.Drawing.Point(180, 48)
-        Label制震Ｘ２箇所.Name = "Label制震Ｘ２箇所"
-        Label制震Ｘ２箇所.Size = New System.Drawing.Size(89, 12)
-        Label制震Ｘ２箇所.TabIndex = 16
-        Label制震Ｘ２箇所.Text = "Ｘ方向設置箇所"
-        Label制震Ｘ２箇所.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        '
-        'Label制震Ｙ１箇所
-        '
-        Label制震Ｙ１箇所.BackColor = System.Drawing.Color.White
-        Label制震Ｙ１箇所.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label制震Ｙ１箇所.Location = New System.Drawing.Point(281, 28)
-        Label制震Ｙ１箇所.Name = "Label制震Ｙ１箇所"
-        Label制震Ｙ１箇所.Size = New System.Drawing.Size(89, 12)
-        Label制震Ｙ１箇所.TabIndex = 15
-        Label制震Ｙ１箇所.Text = "Ｘ方向設置箇所"
-        Label制震Ｙ１箇所.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        '
-        'Label制震Ｘ１箇所
-        '
-        Label制震Ｘ１箇所.BackColor = System.Drawing.Color.White
-        Label制震Ｘ１箇所.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label制震Ｘ１箇所.Location = New System.Drawing.Point(180, 28)
-        Label制震Ｘ１箇所.Name = "Label制震Ｘ１箇所"
-        Label制震Ｘ１箇所.Size = New System.Drawing.Size(89, 12)
-        Label制震Ｘ１箇所.TabIndex = 14
-        Label制震Ｘ１箇所.Text = "Ｘ方向設置箇所"
-        Label制震Ｘ１箇所.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        '
-        'Label制震２倍率
-        '
-        Label制震２倍率.AutoSize = True
-        Label制震２倍率.BackColor = System.Drawing.SystemColors.Control
-        Label制震２倍率.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label制震２倍率.Location = New System.Drawing.Point(134, 48)
-        Label制震２倍率.Name = "Label制震２倍率"
-        Label制震２倍率.Size = New System.Drawing.Size(29, 12)
-        Label制震２倍率.TabIndex = 13
-        Label制震２倍率.Text = "0.50"
-        Label制震２倍率.TextAlign = System.Drawing.ContentAlignment.TopRight
-        '
-        'Label28
-        '
-        Label28.AutoSize = True
-        Label28.BackColor = System.Drawing.SystemColors.Control
-        Label28.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label28.Location = New System.Drawing.Point(67, 48)
-        Label28.Name = "Label28"
-        Label28.Size = New System.Drawing.Size(41, 12)
-        Label28.TabIndex = 12
-        Label28.Text = "上下２"
-        Label28.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        '
-        'Label27
-        '
-        Label27.AutoSize = True
-        Label27.BackColor = System.Drawing.SystemColors.Control
-        Label27.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label27.ForeColor = System.Drawing.Color.Yellow
-        Label27.Location = New System.Drawing.Point(24, 48)
-        Label27.Name = "Label27"
-        Label27.Size = New System.Drawing.Size(17, 12)
-        Label27.TabIndex = 11
-        Label27.Text = "▲"
-        '
-        'Label26
-        '
-        Label26.AutoSize = True
-        Label26.BackColor = System.Drawing.SystemColors.Control
-        Label26.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label26.ForeColor = System.Drawing.Color.Lime
-        Label26.Location = New System.Drawing.Point(24, 28)
-        Label26.Name = "Label26"
-        Label26.Size = New System.Drawing.Size(17, 12)
-        Label26.TabIndex = 10
-        Label26.Text = "▲"
-        '
-        'Label制震１倍率
-        '
-        Label制震１倍率.AutoSize = True
-        Label制震１倍率.BackColor = System.Drawing.SystemColors.Control
-        Label制震１倍率.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label制震１倍率.Location = New System.Drawing.Point(134, 28)
-        Label制震１倍率.Name = "Label制震１倍率"
-        Label制震１倍率.Size = New System.Drawing.Size(29, 12)
-        Label制震１倍率.TabIndex = 9
-        Label制震１倍率.Text = "0.25"
-        Label制震１倍率.TextAlign = System.Drawing.ContentAlignment.TopRight
-        '
-        'Label24
-        '
-        Label24.AutoSize = True
-        Label24.BackColor = System.Drawing.SystemColors.Control
-        Label24.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label24.Location = New System.Drawing.Point(91, 28)
-        Label24.Name = "Label24"
-        Label24.Size = New System.Drawing.Size(17, 12)
-        Label24.TabIndex = 8
-        Label24.Text = "１"
-        Label24.TextAlign = System.Drawing.ContentAlignment.MiddleRight
-        '
-        'Label23
-        '
-        Label23.AutoSize = True
-        Label23.BackColor = System.Drawing.SystemColors.Control
-        Label23.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label23.Location = New System.Drawing.Point(117, 8)
-        Label23.Name = "Label23"
-        Label23.Size = New System.Drawing.Size(53, 12)
-        Label23.TabIndex = 7
-        Label23.Text = "基準耐力"
-        '
-        'Label22
-        '
-        Label22.AutoSize = True
-        Label22.BackColor = System.Drawing.SystemColors.Control
-        Label22.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label22.Location = New System.Drawing.Point(71, 8)
-        Label22.Name = "Label22"
-        Label22.Size = New System.Drawing.Size(29, 12)
-        Label22.TabIndex = 6
-        Label22.Text = "個数"
-        '
-        'Label21
-        '
-        Label21.AutoSize = True
-        Label21.BackColor = System.Drawing.SystemColors.Control
-        Label21.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label21.Location = New System.Drawing.Point(180, 8)
-        Label21.Name = "Label21"
-        Label21.Size = New System.Drawing.Size(89, 12)
-        Label21.TabIndex = 5
-        Label21.Text = "Ｘ方向設置箇所"
-        '
-        'Label20
-        '
-        Label20.AutoSize = True
-        Label20.BackColor = System.Drawing.SystemColors.Control
-        Label20.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label20.Location = New System.Drawing.Point(16, 8)
-        Label20.Name = "Label20"
-        Label20.Size = New System.Drawing.Size(29, 12)
-        Label20.TabIndex = 4
-        Label20.Text = "記号"
-        '
-        'Label19
-        '
-        Label19.AutoSize = True
-        Label19.BackColor = System.Drawing.SystemColors.Control
-        Label19.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label19.Location = New System.Drawing.Point(281, 8)
-        Label19.Name = "Label19"
-        Label19.Size = New System.Drawing.Size(89, 12)
-        Label19.TabIndex = 3
-        Label19.Text = "Ｙ方向設置箇所"
-        '
-        'ShapeContainer2
-        '
-        ShapeContainer2.Location = New System.Drawing.Point(0, 0)
-        ShapeContainer2.Margin = New System.Windows.Forms.Padding(0)
-        ShapeContainer2.Name = "ShapeContainer2"
-        ShapeContainer2.Shapes.AddRange(New Microsoft.VisualBasic.PowerPacks.Shape() {LineShape109, LineShape108, LineShape107, LineShape79, LineShape76, LineShape24, LineShape23, LineShape22, LineShape21, LineShape20, LineShape19, LineShape18, LineShape17, LineShape16, LineShape15})
-        ShapeContainer2.Size = New System.Drawing.Size(380, 89)
-        ShapeContainer2.TabIndex = 0
-        ShapeContainer2.TabStop = False
-        '
-        'LineShape109
-        '
-        LineShape109.BorderColor = System.Drawing.Color.Green
-        LineShape109.BorderWidth = 2
-        LineShape109.Name = "LineShape109"
-        LineShape109.X1 = 31
-        LineShape109.X2 = 44
-        LineShape109.Y1 = 69
-        LineShape109.Y2 = 74
-        '
-        'LineShape108
-        '
-        LineShape108.BorderColor = System.Drawing.Color.Green
-        LineShape108.BorderWidth = 2
-        LineShape108.Name = "LineShape108"
-        LineShape108.X1 = 18
-        LineShape108.X2 = 31
-        LineShape108.Y1 = 74
-        LineShape108.Y2 = 69
-        '
-        'LineShape107
-        '
-        LineShape107.BorderColor = System.Drawing.Color.Green
-        LineShape107.BorderWidth = 2
-        LineShape107.Name = "LineShape107"
-        LineShape107.X1 = 31
-        LineShape107.X2 = 44
-        LineShape107.Y1 = 79
-        LineShape107.Y2 = 74
-        '
-        'LineShape79
-        '
-        LineShape79.BorderColor = System.Drawing.Color.Green
-        LineShape79.BorderWidth = 2
-        LineShape79.Name = "LineShape79"
-        LineShape79.X1 = 18
-        LineShape79.X2 = 31
-        LineShape79.Y1 = 74
-        LineShape79.Y2 = 79
-        '
-        'LineShape76
-        '
-        LineShape76.Name = "LineShape76"
-        LineShape76.X1 = 4
-        LineShape76.X2 = 376
-        LineShape76.Y1 = 84
-        LineShape76.Y2 = 84
-        '
-        'LineShape24
-        '
-        LineShape24.Name = "LineShape24"
-        LineShape24.X1 = 376
-        LineShape24.X2 = 376
-        LineShape24.Y1 = 4
-        LineShape24.Y2 = 84
-        '
-        'LineShape23
-        '
-        LineShape23.Name = "LineShape23"
-        LineShape23.X1 = 274
-        LineShape23.X2 = 274
-        LineShape23.Y1 = 4
-        LineShape23.Y2 = 84
-        '
-        'LineShape22
-        '
-        LineShape22.Name = "LineShape22"
-        LineShape22.X1 = 173
-        LineShape22.X2 = 173
-        LineShape22.Y1 = 4
-        LineShape22.Y2 = 84
-        '
-        'LineShape21
-        '
-        LineShape21.Name = "LineShape21"
-        LineShape21.X1 = 114
-        LineShape21.X2 = 114
-        LineShape21.Y1 = 4
-        LineShape21.Y2 = 84
-        '
-        'LineShape20
-        '
-        LineShape20.Name = "LineShape20"
-        LineShape20.X1 = 59
-        LineShape20.X2 = 59
-        LineShape20.Y1 = 4
-        LineShape20.Y2 = 84
-        '
-        'LineShape19
-        '
-        LineShape19.Name = "LineShape19"
-        LineShape19.X1 = 4
-        LineShape19.X2 = 4
-        LineShape19.Y1 = 4
-        LineShape19.Y2 = 84
-        '
-        'LineShape18
-        '
-        LineShape18.Name = "LineShape18"
-        LineShape18.X1 = 4
-        LineShape18.X2 = 376
-        LineShape18.Y1 = 64
-        LineShape18.Y2 = 64
-        '
-        'LineShape17
-        '
-        LineShape17.Name = "LineShape17"
-        LineShape17.X1 = 4
-        LineShape17.X2 = 376
-        LineShape17.Y1 = 44
-        LineShape17.Y2 = 44
-        '
-        'LineShape16
-        '
-        LineShape16.Name = "LineShape16"
-        LineShape16.X1 = 4
-        LineShape16.X2 = 376
-        LineShape16.Y1 = 24
-        LineShape16.Y2 = 24
-        '
-        'LineShape15
-        '
-        LineShape15.Name = "LineShape15"
-        LineShape15.X1 = 4
-        LineShape15.X2 = 376
-        LineShape15.Y1 = 4
-        LineShape15.Y2 = 4
-        '
-        'Group重心剛心
-        '
-        Group重心剛心.BackColor = System.Drawing.SystemColors.Control
-        Group重心剛心.Controls.Add(Label重剛心差Ｙ方向)
-        Group重心剛心.Controls.Add(Label重剛心差Ｘ方向)
-        Group重心剛心.Controls.Add(Label39)
-        Group重心剛心.Controls.Add(Label38)
-        Group重心剛心.Controls.Add(Label37)
-        Group重心剛心.Controls.Add(Label36)
-        Group重心剛心.Controls.Add(Label35)
-        Group重心剛心.Controls.Add(Label34)
-        Group重心剛心.Controls.Add(ListView1)
-        Group重心剛心.ForeColor = System.Drawing.Color.Black
-        Group重心剛心.Location = New System.Drawing.Point(404, 8)
-        Group重心剛心.Name = "Group重心剛心"
-        Group重心剛心.Size = New System.Drawing.Size(384, 187)
-        Group重心剛心.TabIndex = 17
-        Group重心剛心.TabStop = False
-        Group重心剛心.Text = "基点からの距離"
-        Group重心剛心.Visible = False
-        '
-        'Label重剛心差Ｙ方向
-        '
-        Label重剛心差Ｙ方向.BackColor = System.Drawing.Color.White
-        Label重剛心差Ｙ方向.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label重剛心差Ｙ方向.Location = New System.Drawing.Point(183, 165)
-        Label重剛心差Ｙ方向.Name = "Label重剛心差Ｙ方向"
-        Label重剛心差Ｙ方向.Size = New System.Drawing.Size(71, 12)
-        Label重剛心差Ｙ方向.TabIndex = 20
-        Label重剛心差Ｙ方向.Text = "Ｙ方向設"
-        Label重剛心差Ｙ方向.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        '
-        'Label重剛心差Ｘ方向
-        '
-        Label重剛心差Ｘ方向.BackColor = System.Drawing.Color.White
-        Label重剛心差Ｘ方向.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label重剛心差Ｘ方向.Location = New System.Drawing.Point(182, 147)
-        Label重剛心差Ｘ方向.Name = "Label重剛心差Ｘ方向"
-        Label重剛心差Ｘ方向.Size = New System.Drawing.Size(72, 12)
-        Label重剛心差Ｘ方向.TabIndex = 19
-        Label重剛心差Ｘ方向.Text = "Ｘ方向設"
-        Label重剛心差Ｘ方向.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        '
-        'Label39
-        '
-        Label39.AutoSize = True
-        Label39.BackColor = System.Drawing.SystemColors.Control
-        Label39.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label39.Location = New System.Drawing.Point(136, 165)
-        Label39.Name = "Label39"
-        Label39.Size = New System.Drawing.Size(41, 12)
-        Label39.TabIndex = 18
-        Label39.Text = "Ｙ方向"
-        '
-        'Label38
-        '
-        Label38.AutoSize = True
-        Label38.BackColor = System.Drawing.SystemColors.Control
-        Label38.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label38.Location = New System.Drawing.Point(136, 147)
-        Label38.Name = "Label38"
-        Label38.Size = New System.Drawing.Size(41, 12)
-        Label38.TabIndex = 17
-        Label38.Text = "Ｘ方向"
-        '
-        'Label37
-        '
-        Label37.AutoSize = True
-        Label37.BackColor = System.Drawing.SystemColors.Control
-        Label37.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label37.Location = New System.Drawing.Point(28, 147)
-        Label37.Name = "Label37"
-        Label37.Size = New System.Drawing.Size(89, 12)
-        Label37.TabIndex = 16
-        Label37.Text = "重心・剛心の差"
-        '
-        'Label36
-        '
-        Label36.AutoSize = True
-        Label36.BackColor = System.Drawing.SystemColors.Control
-        Label36.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label36.Location = New System.Drawing.Point(21, 21)
-        Label36.Name = "Label36"
-        Label36.Size = New System.Drawing.Size(53, 12)
-        Label36.TabIndex = 15
-        Label36.Text = "単位：mm"
-        '
-        'Label35
-        '
-        Label35.AutoSize = True
-        Label35.BackColor = System.Drawing.SystemColors.Control
-        Label35.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label35.Location = New System.Drawing.Point(283, 37)
-        Label35.Name = "Label35"
-        Label35.Size = New System.Drawing.Size(29, 12)
-        Label35.TabIndex = 14
-        Label35.Text = "剛心"
-        '
-        'Label34
-        '
-        Label34.AutoSize = True
-        Label34.BackColor = System.Drawing.SystemColors.Control
-        Label34.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Label34.Location = New System.Drawing.Point(123, 37)
-        Label34.Name = "Label34"
-        Label34.Size = New System.Drawing.Size(29, 12)
-        Label34.TabIndex = 13
-        Label34.Text = "重心"
-        '
-        'ListView1
-        '
-        ListView1.GridLines = True
-        ListView1.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable
-        ListView1.Location = New System.Drawing.Point(5, 52)
-        ListView1.Name = "ListView1"
-        ListView1.Scrollable = False
-        ListView1.Size = New System.Drawing.Size(373, 92)
-        ListView1.TabIndex = 0
-        ListView1.UseCompatibleStateImageBehavior = False
-        ListView1.View = System.Windows.Forms.View.Details
-        '
-        'TabControl1
-        '
-        TabControl1.Controls.Add(TabPage1)
-        TabControl1.Controls.Add(TabPage2)
-        TabControl1.Controls.Add(TabPage3)
-        TabControl1.Controls.Add(TabPage4)
-        TabControl1.Controls.Add(TabPage5)
-        TabControl1.Controls.Add(TabPage6)
-        TabControl1.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        TabControl1.ItemSize = New System.Drawing.Size(134, 17)
-        TabControl1.Location = New System.Drawing.Point(8, 18)
-        TabControl1.Name = "TabControl1"
-        TabControl1.SelectedIndex = 0
-        TabControl1.Size = New System.Drawing.Size(810, 778)
-        TabControl1.SizeMode = System.Windows.Forms.TabSizeMode.Fixed
-        TabControl1.TabIndex = 18
-        TabControl1.Visible = False
-        '
-        'TabPage1
-        '
-        TabPage1.AutoScroll = True
-        TabPage1.BackColor = System.Drawing.SystemColors.Control
-        TabPage1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        TabPage1.Controls.Add(Panel1)
-        TabPage1.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        TabPage1.Location = New System.Drawing.Point(4, 21)
-        TabPage1.Name = "TabPage1"
-        TabPage1.Padding = New System.Windows.Forms.Padding(3)
-        TabPage1.Size = New System.Drawing.Size(802, 753)
-        TabPage1.TabIndex = 0
-        TabPage1.Text = "建物概要調査表Ａ"
-        '
-        'Panel1
-        '
-        Panel1.BackColor = System.Drawing.SystemColors.Control
-        Panel1.Controls.Add(GroupBox25)
-        Panel1.Controls.Add(GroupBox24)
-        Panel1.Controls.Add(GroupBox23)
-        Panel1.Controls.Add(GroupBox22)
-        Panel1.Controls.Add(GroupBox17)
-        Panel1.Controls.Add(GroupBox16)
-        Panel1.Controls.Add(GroupBox15)
-        Panel1.Controls.Add(GroupBox14)
-        Panel1.Controls.Add(GroupBox13)
-        Panel1.Controls.Add(GroupBox12)
-        Panel1.Controls.Add(GroupBox11)
-        Panel1.Controls.Add(GroupBox10)
-        Panel1.Controls.Add(GroupBox9)
-        Panel1.Controls.Add(GroupBox8)
-        Panel1.Controls.Add(GroupBox7)
-        Panel1.Controls.Add(GroupBox6)
-        Panel1.Controls.Add(GroupBox3)
-        Panel1.Controls.Add(GroupBox2)
-        Panel1.Controls.Add(GroupBox1)
-        Panel1.Location = New System.Drawing.Point(0, 0)
-        Panel1.Name = "Panel1"
-        Panel1.Size = New System.Drawing.Size(780, 1100)
-        Panel1.TabIndex = 0
-        '
-        'GroupBox25
-        '
-        GroupBox25.BackColor = System.Drawing.SystemColors.Control
-        GroupBox25.Controls.Add(Radio調査図有無５)
-        GroupBox25.Controls.Add(Radio調査図有無４)
-        GroupBox25.Controls.Add(Radio調査図有無３)
-        GroupBox25.Controls.Add(Radio調査図有無２)
-        GroupBox25.Controls.Add(Radio調査図有無１)
-        GroupBox25.ForeColor = System.Drawing.Color.Black
-        GroupBox25.Location = New System.Drawing.Point(6, 995)
-        GroupBox25.Name = "GroupBox25"
-        GroupBox25.Size = New System.Drawing.Size(760, 85)
-        GroupBox25.TabIndex = 18
-        GroupBox25.TabStop = False
-        GroupBox25.Text = "設計図書の有無"
-        '
-        'Radio調査図有無５
-        '
-        Radio調査図有無５.AutoSize = True
-        Radio調査図有無５.BackColor = System.Drawing.SystemColors.Control
-        Radio調査図有無５.Location = New System.Drawing.Point(472, 37)
-        Radio調査図有無５.Name = "Radio調査図有無５"
-        Radio調査図有無５.Size = New System.Drawing.Size(203, 16)
-        Radio調査図有無５.TabIndex = 41
-        Radio調査図有無５.TabStop = True
-        Radio調査図有無５.Text = "図面有り、筋かいの配置記入無し"
-        Radio調査図有無５.UseVisualStyleBackColor = False
-        '
-        'Radio調査図有無４
-        '
-        Radio調査図有無４.AutoSize = True
-        Radio調査図有無４.BackColor = System.Drawing.SystemColors.Control
-        Radio調査図有無４.Location = New System.Drawing.Point(472, 16)
-        Radio調査図有無４.Name = "Radio調査図有無４"
-        Radio調査図有無４.Size = New System.Drawing.Size(203, 16)
-        Radio調査図有無４.TabIndex = 40
-        Radio調査図有無４.TabStop = True
-        Radio調査図有無４.Text = "図面有り、筋かいの配置記入有り"
-        Radio調査図有無４.UseVisualStyleBackColor = False
-        '
-        'Radio調査図有無３
-        '
-        Radio調査図有無３.AutoSize = True
-        Radio調査図有無３.BackColor = System.Drawing.SystemColors.Control
-        Radio調査図有無３.Location = New System.Drawing.Point(29, 58)
-        Radio調査図有無３.Name = "Radio調査図有無３"
-        Radio調査図有無３.Size = New System.Drawing.Size(71, 16)
-        Radio調査図有無３.TabIndex = 39
-        Radio調査図有無３.TabStop = True
-        Radio調査図有無３.Text = "図面無し"
-        Radio調査図有無３.UseVisualStyleBackColor = False
-        '
-        'Radio調査図有無２
-        '
-        Radio調査図有無２.AutoSize = True
-        Radio調査図有無２.BackColor = System.Drawing.SystemColors.Control
-        Radio調査図有無２.Location = New System.Drawing.Point(29, 37)
-        Radio調査図有無２.Name = "Radio調査図有無２"
-        Radio調査図有無２.Size = New System.Drawing.Size(383, 16)
-        Radio調査図有無２.TabIndex = 38
-        Radio調査図有無２.TabStop = True
-        Radio調査図有無２.Text = "図面有り、筋かい・接合金物の配置記入無し（立面のみ記入含む）"
-        Radio調査図有無２.UseVisualStyleBackColor = False
-        '
-        'Radio調査図有無１
-        '
-        Radio調査図有無１.AutoSize = True
-        Radio調査図有無１.BackColor = System.Drawing.SystemColors.Control
-        Radio調査図有無１.Location = New System.Drawing.Point(29, 16)
-        Radio調査図有無１.Name = "Radio調査図有無１"
-        Radio調査図有無１.Size = New System.Drawing.Size(395, 16)
-        Radio調査図有無１.TabIndex = 37
-        Radio調査図有無１.TabStop = True
-        Radio調査図有無１.Text = "図面有り、筋かい・接合金物の配置記入有り（平面図内に記入有り）"
-        Radio調査図有無１.UseVisualStyleBackColor = False
-        '
-        'GroupBox24
-        '
-        GroupBox24.BackColor = System.Drawing.SystemColors.Control
-        GroupBox24.Controls.Add(Check調査図面６)
-        GroupBox24.Controls.Add(Check調査図面５)
-        GroupBox24.Controls.Add(Check調査図面４)
-        GroupBox24.Controls.Add(Check調査図面３)
-        GroupBox24.Controls.Add(Check調査図面２)
-        GroupBox24.Controls.Add(Check調査図面１)
-        GroupBox24.ForeColor = System.Drawing.Color.Black
-        GroupBox24.Location = New System.Drawing.Point(396, 930)
-        GroupBox24.Name = "GroupBox24"
-        GroupBox24.Size = New System.Drawing.Size(370, 59)
-        GroupBox24.TabIndex = 17
-        GroupBox24.TabStop = False
-        GroupBox24.Text = "整備図面"
-        '
-        'Check調査図面６
-        '
-        Check調査図面６.AutoSize = True
-        Check調査図面６.BackColor = System.Drawing.SystemColors.Control
-        Check調査図面６.Location = New System.Drawing.Point(237, 37)
-        Check調査図面６.Name = "Check調査図面６"
-        Check調査図面６.Size = New System.Drawing.Size(60, 16)
-        Check調査図面６.TabIndex = 29
-        Check調査図面６.Text = "軸組図"
-        Check調査図面６.UseVisualStyleBackColor = False
-        '
-        'Check調査図面５
-        '
-        Check調査図面５.AutoSize = True
-        Check調査図面５.BackColor = System.Drawing.SystemColors.Control
-        Check調査図面５.Location = New System.Drawing.Point(133, 37)
-        Check調査図面５.Name = "Check調査図面５"
-        Check調査図面５.Size = New System.Drawing.Size(72, 16)
-        Check調査図面５.TabIndex = 28
-        Check調査図面５.Text = "基礎伏図"
-        Check調査図面５.UseVisualStyleBackColor = False
-        '
-        'Check調査図面４
-        '
-        Check調査図面４.AutoSize = True
-        Check調査図面４.BackColor = System.Drawing.SystemColors.Control
-        Check調査図面４.Location = New System.Drawing.Point(29, 37)
-        Check調査図面４.Name = "Check調査図面４"
-        Check調査図面４.Size = New System.Drawing.Size(60, 16)
-        Check調査図面４.TabIndex = 27
-        Check調査図面４.Text = "梁伏図"
-        Check調査図面４.UseVisualStyleBackColor = False
-        '
-        'Check調査図面３
-        '
-        Check調査図面３.AutoSize = True
-        Check調査図面３.BackColor = System.Drawing.SystemColors.Control
-        Check調査図面３.Location = New System.Drawing.Point(237, 16)
-        Check調査図面３.Name = "Check調査図面３"
-        Check調査図面３.Size = New System.Drawing.Size(60, 16)
-        Check調査図面３.TabIndex = 26
-        Check調査図面３.Text = "矩計図"
-        Check調査図面３.UseVisualStyleBackColor = False
-        '
-        'Check調査図面２
-        '
-        Check調査図面２.AutoSize = True
-        Check調査図面２.BackColor = System.Drawing.SystemColors.Control
-        Check調査図面２.Location = New System.Drawing.Point(133, 16)
-        Check調査図面２.Name = "Check調査図面２"
-        Check調査図面２.Size = New System.Drawing.Size(60, 16)
-        Check調査図面２.TabIndex = 25
-        Check調査図面２.Text = "立面図"
-        Check調査図面２.UseVisualStyleBackColor = False
-        '
-        'Check調査図面１
-        '
-        Check調査図面１.AutoSize = True
-        Check調査図面１.BackColor = System.Drawing.SystemColors.Control
-        Check調査図面１.Location = New System.Drawing.Point(29, 16)
-        Check調査図面１.Name = "Check調査図面１"
-        Check調査図面１.Size = New System.Drawing.Size(60, 16)
-        Check調査図面１.TabIndex = 24
-        Check調査図面１.Text = "平面図"
-        Check調査図面１.UseVisualStyleBackColor = False
-        '
-        'GroupBox23
-        '
-        GroupBox23.BackColor = System.Drawing.SystemColors.Control
-        GroupBox23.Controls.Add(Radio調査公庫２)
-        GroupBox23.Controls.Add(Radio調査公庫１)
-        GroupBox23.ForeColor = System.Drawing.Color.Black
-        GroupBox23.Location = New System.Drawing.Point(201, 930)
-        GroupBox23.Name = "GroupBox23"
-        GroupBox23.Size = New System.Drawing.Size(189, 59)
-        GroupBox23.TabIndex = 16
-        GroupBox23.TabStop = False
-        GroupBox23.Text = "住宅金融公庫融資有無"
-        '
-        'Radio調査公庫２
-        '
-        Radio調査公庫２.AutoSize = True
-        Radio調査公庫２.BackColor = System.Drawing.SystemColors.Control
-        Radio調査公庫２.Location = New System.Drawing.Point(29, 37)
-        Radio調査公庫２.Name = "Radio調査公庫２"
-        Radio調査公庫２.Size = New System.Drawing.Size(119, 16)
-        Radio調査公庫２.TabIndex = 37
-        Radio調査公庫２.TabStop = True
-        Radio調査公庫２.Text = "金融公庫融資無し"
-        Radio調査公庫２.UseVisualStyleBackColor = False
-        '
-        'Radio調査公庫１
-        '
-        Radio調査公庫１.AutoSize = True
-        Radio調査公庫１.BackColor = System.Drawing.SystemColors.Control
-        Radio調査公庫１.Location = New System.Drawing.Point(29, 16)
-        Radio調査公庫１.Name = "Radio調査公庫１"
-        Radio調査公庫１.Size = New System.Drawing.Size(119, 16)
-        Radio調査公庫１.TabIndex = 36
-        Radio調査公庫１.TabStop = True
-        Radio調査公庫１.Text = "金融公庫融資有り"
-        Radio調査公庫１.UseVisualStyleBackColor = False
-        '
-        'GroupBox22
-        '
-        GroupBox22.BackColor = System.Drawing.SystemColors.Control
-        GroupBox22.Controls.Add(Check調査災害２)
-        GroupBox22.Controls.Add(Check調査災害１)
-        GroupBox22.ForeColor = System.Drawing.Color.Black
-        GroupBox22.Location = New System.Drawing.Point(6, 930)
-        GroupBox22.Name = "GroupBox22"
-        GroupBox22.Size = New System.Drawing.Size(189, 59)
-        GroupBox22.TabIndex = 15
-        GroupBox22.TabStop = False
-        GroupBox22.Text = "災害履歴"
-        '
-        'Check調査災害２
-        '
-        Check調査災害２.AutoSize = True
-        Check調査災害２.BackColor = System.Drawing.SystemColors.Control
-        Check調査災害２.Location = New System.Drawing.Point(29, 37)
-        Check調査災害２.Name = "Check調査災害２"
-        Check調査災害２.Size = New System.Drawing.Size(84, 16)
-        Check調査災害２.TabIndex = 27
-        Check調査災害２.Text = "火災、ボヤ"
-        Check調査災害２.UseVisualStyleBackColor = False
-        '
-        'Check調査災害１
-        '
-        Check調査災害１.AutoSize = True
-        Check調査災害１.BackColor = System.Drawing.SystemColors.Control
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
     End Sub
 
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディターを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.Group階数 = New System.Windows.Forms.GroupBox
+        Me.Radio３階 = New System.Windows.Forms.RadioButton
+        Me.Radio２階 = New System.Windows.Forms.RadioButton
+        Me.Radio１階 = New System.Windows.Forms.RadioButton
+        Me.Group直下率 = New System.Windows.Forms.GroupBox
+        Me.Group隅部両方向 = New System.Windows.Forms.GroupBox
+        Me.Group隅部片方向 = New System.Windows.Forms.GroupBox
+        Me.Panel隅部判定表 = New System.Windows.Forms.Panel
+        Me.Label柱直下率判定 = New System.Windows.Forms.Label
+        Me.Label柱直下率 = New System.Windows.Forms.Label
+        Me.Label202 = New System.Windows.Forms.Label
+        Me.Label隅片率判定 = New System.Windows.Forms.Label
+        Me.Label隅両率判定 = New System.Windows.Forms.Label
+        Me.Label隅片率 = New System.Windows.Forms.Label
+        Me.Label隅両率 = New System.Windows.Forms.Label
+        Me.LabelＹ直下率判定 = New System.Windows.Forms.Label
+        Me.LabelＹ直下率 = New System.Windows.Forms.Label
+        Me.LabelＸ直下率判定 = New System.Windows.Forms.Label
+        Me.LabelＸ直下率 = New System.Windows.Forms.Label
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.ShapeContainer1 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer
+        Me.LineShape110 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape14 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape13 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape12 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape11 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape10 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape9 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape8 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape7 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape6 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape5 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape4 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape3 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape2 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape1 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.Label隅部注意書 = New System.Windows.Forms.Label
+        Me.Panel制震金具表 = New System.Windows.Forms.Panel
+        Me.Label制震壁倍率 = New System.Windows.Forms.Label
+        Me.Label184 = New System.Windows.Forms.Label
+        Me.Label制震壁Ｙ箇所 = New System.Windows.Forms.Label
+        Me.Label制震壁Ｘ箇所 = New System.Windows.Forms.Label
+        Me.Label制震Ｙ２箇所 = New System.Windows.Forms.Label
+        Me.Label制震Ｘ２箇所 = New System.Windows.Forms.Label
+        Me.Label制震Ｙ１箇所 = New System.Windows.Forms.Label
+        Me.Label制震Ｘ１箇所 = New System.Windows.Forms.Label
+        Me.Label制震２倍率 = New System.Windows.Forms.Label
+        Me.Label28 = New System.Windows.Forms.Label
+        Me.Label27 = New System.Windows.Forms.Label
+        Me.Label26 = New System.Windows.Forms.Label
+        Me.Label制震１倍率 = New System.Windows.Forms.Label
+        Me.Label24 = New System.Windows.Forms.Label
+        Me.Label23 = New System.Windows.Forms.Label
+        Me.Label22 = New System.Windows.Forms.Label
+        Me.Label21 = New System.Windows.Forms.Label
+        Me.Label20 = New System.Windows.Forms.Label
+        Me.Label19 = New System.Windows.Forms.Label
+        Me.ShapeContainer2 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer
+        Me.LineShape109 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape108 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape107 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape79 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape76 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape24 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape23 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape22 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape21 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape20 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape19 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape18 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape17 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape16 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape15 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.Group重心剛心 = New System.Windows.Forms.GroupBox
+        Me.Label重剛心差Ｙ方向 = New System.Windows.Forms.Label
+        Me.Label重剛心差Ｘ方向 = New System.Windows.Forms.Label
+        Me.Label39 = New System.Windows.Forms.Label
+        Me.Label38 = New System.Windows.Forms.Label
+        Me.Label37 = New System.Windows.Forms.Label
+        Me.Label36 = New System.Windows.Forms.Label
+        Me.Label35 = New System.Windows.Forms.Label
+        Me.Label34 = New System.Windows.Forms.Label
+        Me.ListView1 = New System.Windows.Forms.ListView
+        Me.TabControl1 = New System.Windows.Forms.TabControl
+        Me.TabPage1 = New System.Windows.Forms.TabPage
+        Me.TabPage2 = New System.Windows.Forms.TabPage
+        Me.TabPage3 = New System.Windows.Forms.TabPage
+        Me.TabPage4 = New System.Windows.Forms.TabPage
+        Me.TabPage5 = New System.Windows.Forms.TabPage
+        Me.TabPage6 = New System.Windows.Forms.TabPage
+        Me.Panel1 = New System.Windows.Forms.Panel
+        Me.GroupBox25 = New System.Windows.Forms.GroupBox
+        Me.GroupBox24 = New System.Windows.Forms.GroupBox
+        Me.GroupBox23 = New System.Windows.Forms.GroupBox
+        Me.GroupBox22 = New System.Windows.Forms.GroupBox
+        Me.GroupBox17 = New System.Windows.Forms.GroupBox
+        Me.GroupBox16 = New System.Windows.Forms.GroupBox
+        Me.GroupBox15 = New System.Windows.Forms.GroupBox
+        Me.GroupBox14 = New System.Windows.Forms.GroupBox
+        Me.GroupBox13 = New System.Windows.Forms.GroupBox
+        Me.GroupBox12 = New System.Windows.Forms.GroupBox
+        Me.GroupBox11 = New System.Windows.Forms.GroupBox
+        Me.GroupBox10 = New System.Windows.Forms.GroupBox
+        Me.GroupBox9 = New System.Windows.Forms.GroupBox
+        Me.GroupBox8 = New System.Windows.Forms.GroupBox
+        Me.GroupBox7 = New System.Windows.Forms.GroupBox
+        Me.GroupBox6 = New System.Windows.Forms.GroupBox
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.Radio調査図有無５ = New System.Windows.Forms.RadioButton
+        Me.Radio調査図有無４ = New System.Windows.Forms.RadioButton
+        Me.Radio調査図有無３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査図有無２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査図有無１ = New System.Windows.Forms.RadioButton
+        Me.Check調査図面６ = New System.Windows.Forms.CheckBox
+        Me.Check調査図面５ = New System.Windows.Forms.CheckBox
+        Me.Check調査図面４ = New System.Windows.Forms.CheckBox
+        Me.Check調査図面３ = New System.Windows.Forms.CheckBox
+        Me.Check調査図面２ = New System.Windows.Forms.CheckBox
+        Me.Check調査図面１ = New System.Windows.Forms.CheckBox
+        Me.Radio調査公庫２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査公庫１ = New System.Windows.Forms.RadioButton
+        Me.Check調査災害２ = New System.Windows.Forms.CheckBox
+        Me.Check調査災害１ = New System.Windows.Forms.CheckBox
+        Me.Label66 = New System.Windows.Forms.Label
+        Me.Text調査工事特記 = New System.Windows.Forms.TextBox
+        Me.Label65 = New System.Windows.Forms.Label
+        Me.Label64 = New System.Windows.Forms.Label
+        Me.Label63 = New System.Windows.Forms.Label
+        Me.Label62 = New System.Windows.Forms.Label
+        Me.GroupBox21 = New System.Windows.Forms.GroupBox
+        Me.GroupBox20 = New System.Windows.Forms.GroupBox
+        Me.GroupBox19 = New System.Windows.Forms.GroupBox
+        Me.GroupBox18 = New System.Windows.Forms.GroupBox
+        Me.Radio調査工事４２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査工事４１ = New System.Windows.Forms.RadioButton
+        Me.Text調査工事内容４ = New System.Windows.Forms.TextBox
+        Me.Text調査工事施工４ = New System.Windows.Forms.TextBox
+        Me.Text調査工事種別４ = New System.Windows.Forms.TextBox
+        Me.Radio調査工事３２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査工事３１ = New System.Windows.Forms.RadioButton
+        Me.Text調査工事内容３ = New System.Windows.Forms.TextBox
+        Me.Text調査工事施工３ = New System.Windows.Forms.TextBox
+        Me.Text調査工事種別３ = New System.Windows.Forms.TextBox
+        Me.Radio調査工事２２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査工事２１ = New System.Windows.Forms.RadioButton
+        Me.Text調査工事内容２ = New System.Windows.Forms.TextBox
+        Me.Text調査工事施工２ = New System.Windows.Forms.TextBox
+        Me.Text調査工事種別２ = New System.Windows.Forms.TextBox
+        Me.Radio調査工事１２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査工事１１ = New System.Windows.Forms.RadioButton
+        Me.Text調査工事内容１ = New System.Windows.Forms.TextBox
+        Me.Text調査工事施工１ = New System.Windows.Forms.TextBox
+        Me.Text調査工事種別１ = New System.Windows.Forms.TextBox
+        Me.Label196 = New System.Windows.Forms.Label
+        Me.Button短辺割増１ = New System.Windows.Forms.Button
+        Me.Label195 = New System.Windows.Forms.Label
+        Me.ComboBox1 = New System.Windows.Forms.ComboBox
+        Me.Label61 = New System.Windows.Forms.Label
+        Me.Label60 = New System.Windows.Forms.Label
+        Me.Text調査短辺スパン = New System.Windows.Forms.TextBox
+        Me.Radio調査短辺３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査短辺２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査短辺１ = New System.Windows.Forms.RadioButton
+        Me.Button調査診断面 = New System.Windows.Forms.Button
+        Me.Button調査小屋面 = New System.Windows.Forms.Button
+        Me.Text調査１階小屋 = New System.Windows.Forms.TextBox
+        Me.Text調査２階小屋 = New System.Windows.Forms.TextBox
+        Me.Text調査３階小屋 = New System.Windows.Forms.TextBox
+        Me.Text調査延べ床 = New System.Windows.Forms.TextBox
+        Me.Text調査地階床 = New System.Windows.Forms.TextBox
+        Me.Text調査１階床 = New System.Windows.Forms.TextBox
+        Me.Text調査２階床 = New System.Windows.Forms.TextBox
+        Me.Text調査３階床 = New System.Windows.Forms.TextBox
+        Me.Label59 = New System.Windows.Forms.Label
+        Me.Label58 = New System.Windows.Forms.Label
+        Me.Label57 = New System.Windows.Forms.Label
+        Me.Label56 = New System.Windows.Forms.Label
+        Me.Label55 = New System.Windows.Forms.Label
+        Me.Label54 = New System.Windows.Forms.Label
+        Me.Radio調査小屋裏２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査小屋裏１ = New System.Windows.Forms.RadioButton
+        Me.Check調査露出躯３ = New System.Windows.Forms.CheckBox
+        Me.Check調査露出躯２ = New System.Windows.Forms.CheckBox
+        Me.Check調査露出躯１ = New System.Windows.Forms.CheckBox
+        Me.Text調査樋材 = New System.Windows.Forms.TextBox
+        Me.Check調査樋材３ = New System.Windows.Forms.CheckBox
+        Me.Check調査樋材２ = New System.Windows.Forms.CheckBox
+        Me.Check調査樋材１ = New System.Windows.Forms.CheckBox
+        Me.Text調査外壁材 = New System.Windows.Forms.TextBox
+        Me.Check調査外壁材７ = New System.Windows.Forms.CheckBox
+        Me.Check調査外壁材６ = New System.Windows.Forms.CheckBox
+        Me.Check調査外壁材５ = New System.Windows.Forms.CheckBox
+        Me.Check調査外壁材４ = New System.Windows.Forms.CheckBox
+        Me.Check調査外壁材３ = New System.Windows.Forms.CheckBox
+        Me.Check調査外壁材２ = New System.Windows.Forms.CheckBox
+        Me.Check調査外壁材１ = New System.Windows.Forms.CheckBox
+        Me.Text調査構造特記 = New System.Windows.Forms.TextBox
+        Me.Text調査屋根材 = New System.Windows.Forms.TextBox
+        Me.Check調査屋根材５ = New System.Windows.Forms.CheckBox
+        Me.Check調査屋根材４ = New System.Windows.Forms.CheckBox
+        Me.Check調査屋根材３ = New System.Windows.Forms.CheckBox
+        Me.Check調査屋根材２ = New System.Windows.Forms.CheckBox
+        Me.Check調査屋根材１ = New System.Windows.Forms.CheckBox
+        Me.Check調査構造４ = New System.Windows.Forms.CheckBox
+        Me.Check調査構造３ = New System.Windows.Forms.CheckBox
+        Me.Check調査構造２ = New System.Windows.Forms.CheckBox
+        Me.Check調査構造１ = New System.Windows.Forms.CheckBox
+        Me.Label53 = New System.Windows.Forms.Label
+        Me.Label52 = New System.Windows.Forms.Label
+        Me.Label51 = New System.Windows.Forms.Label
+        Me.Label50 = New System.Windows.Forms.Label
+        Me.Text調査階数地下 = New System.Windows.Forms.TextBox
+        Me.Text調査階数地上 = New System.Windows.Forms.TextBox
+        Me.Label49 = New System.Windows.Forms.Label
+        Me.Label48 = New System.Windows.Forms.Label
+        Me.Label47 = New System.Windows.Forms.Label
+        Me.Label46 = New System.Windows.Forms.Label
+        Me.Text調査柱径 = New System.Windows.Forms.TextBox
+        Me.Text調査柱スパン = New System.Windows.Forms.TextBox
+        Me.Button築年数 = New System.Windows.Forms.Button
+        Me.Radio調査竣工令和 = New System.Windows.Forms.RadioButton
+        Me.Text調査竣工築年 = New System.Windows.Forms.TextBox
+        Me.Label調査竣工西暦年 = New System.Windows.Forms.Label
+        Me.Label44 = New System.Windows.Forms.Label
+        Me.Label43 = New System.Windows.Forms.Label
+        Me.Text調査竣工月 = New System.Windows.Forms.TextBox
+        Me.Text調査竣工年 = New System.Windows.Forms.TextBox
+        Me.Label42 = New System.Windows.Forms.Label
+        Me.Label41 = New System.Windows.Forms.Label
+        Me.Radio調査竣工平成 = New System.Windows.Forms.RadioButton
+        Me.Radio調査竣工昭和 = New System.Windows.Forms.RadioButton
+        Me.Radio調査竣工大正 = New System.Windows.Forms.RadioButton
+        Me.Radio調査竣工明治 = New System.Windows.Forms.RadioButton
+        Me.GroupBox5 = New System.Windows.Forms.GroupBox
+        Me.GroupBox4 = New System.Windows.Forms.GroupBox
+        Me.Text調査申込所在地 = New System.Windows.Forms.TextBox
+        Me.Text調査申込名称 = New System.Windows.Forms.TextBox
+        Me.Label40 = New System.Windows.Forms.Label
+        Me.Label15 = New System.Windows.Forms.Label
+        Me.Text調査申込電話 = New System.Windows.Forms.TextBox
+        Me.Label33 = New System.Windows.Forms.Label
+        Me.Text調査申込住所 = New System.Windows.Forms.TextBox
+        Me.Text調査申込氏名 = New System.Windows.Forms.TextBox
+        Me.Text調査申込郵番 = New System.Windows.Forms.TextBox
+        Me.Label29 = New System.Windows.Forms.Label
+        Me.Label30 = New System.Windows.Forms.Label
+        Me.Label31 = New System.Windows.Forms.Label
+        Me.Label32 = New System.Windows.Forms.Label
+        Me.Radio調査申込他 = New System.Windows.Forms.RadioButton
+        Me.Radio調査申込併住 = New System.Windows.Forms.RadioButton
+        Me.Radio調査申込専住 = New System.Windows.Forms.RadioButton
+        Me.Radio調査申込借家 = New System.Windows.Forms.RadioButton
+        Me.Radio調査申込持家 = New System.Windows.Forms.RadioButton
+        Me.Combo報告年1 = New System.Windows.Forms.ComboBox
+        Me.Combo報告年2 = New System.Windows.Forms.ComboBox
+        Me.Text報告日2 = New System.Windows.Forms.TextBox
+        Me.Label203 = New System.Windows.Forms.Label
+        Me.Text報告日 = New System.Windows.Forms.TextBox
+        Me.Text報告月2 = New System.Windows.Forms.TextBox
+        Me.Label208 = New System.Windows.Forms.Label
+        Me.Text報告月 = New System.Windows.Forms.TextBox
+        Me.Text報告年 = New System.Windows.Forms.TextBox
+        Me.Label209 = New System.Windows.Forms.Label
+        Me.Text報告年2 = New System.Windows.Forms.TextBox
+        Me.Label16 = New System.Windows.Forms.Label
+        Me.Label17 = New System.Windows.Forms.Label
+        Me.Label18 = New System.Windows.Forms.Label
+        Me.Combo調査年 = New System.Windows.Forms.ComboBox
+        Me.Label調査西暦年 = New System.Windows.Forms.Label
+        Me.Text調査日 = New System.Windows.Forms.TextBox
+        Me.Text調査月 = New System.Windows.Forms.TextBox
+        Me.Text調査年 = New System.Windows.Forms.TextBox
+        Me.Label13 = New System.Windows.Forms.Label
+        Me.Label12 = New System.Windows.Forms.Label
+        Me.Label11 = New System.Windows.Forms.Label
+        Me.Panel2 = New System.Windows.Forms.Panel
+        Me.Text調査備考 = New System.Windows.Forms.TextBox
+        Me.GroupBox39 = New System.Windows.Forms.GroupBox
+        Me.GroupBox38 = New System.Windows.Forms.GroupBox
+        Me.Label98 = New System.Windows.Forms.Label
+        Me.Label97 = New System.Windows.Forms.Label
+        Me.Label96 = New System.Windows.Forms.Label
+        Me.Label95 = New System.Windows.Forms.Label
+        Me.Label94 = New System.Windows.Forms.Label
+        Me.Label93 = New System.Windows.Forms.Label
+        Me.GroupBox36 = New System.Windows.Forms.GroupBox
+        Me.GroupBox37 = New System.Windows.Forms.GroupBox
+        Me.GroupBox35 = New System.Windows.Forms.GroupBox
+        Me.GroupBox33 = New System.Windows.Forms.GroupBox
+        Me.GroupBox32 = New System.Windows.Forms.GroupBox
+        Me.Label88 = New System.Windows.Forms.Label
+        Me.Label87 = New System.Windows.Forms.Label
+        Me.Label86 = New System.Windows.Forms.Label
+        Me.Label85 = New System.Windows.Forms.Label
+        Me.Label84 = New System.Windows.Forms.Label
+        Me.Label83 = New System.Windows.Forms.Label
+        Me.Label82 = New System.Windows.Forms.Label
+        Me.Label81 = New System.Windows.Forms.Label
+        Me.GroupBox31 = New System.Windows.Forms.GroupBox
+        Me.GroupBox30 = New System.Windows.Forms.GroupBox
+        Me.Label80 = New System.Windows.Forms.Label
+        Me.Label79 = New System.Windows.Forms.Label
+        Me.Label78 = New System.Windows.Forms.Label
+        Me.Label77 = New System.Windows.Forms.Label
+        Me.GroupBox28 = New System.Windows.Forms.GroupBox
+        Me.GroupBox27 = New System.Windows.Forms.GroupBox
+        Me.GroupBox26 = New System.Windows.Forms.GroupBox
+        Me.Label76 = New System.Windows.Forms.Label
+        Me.Label75 = New System.Windows.Forms.Label
+        Me.Label74 = New System.Windows.Forms.Label
+        Me.Label73 = New System.Windows.Forms.Label
+        Me.Label72 = New System.Windows.Forms.Label
+        Me.Label71 = New System.Windows.Forms.Label
+        Me.Label70 = New System.Windows.Forms.Label
+        Me.Label69 = New System.Windows.Forms.Label
+        Me.Label68 = New System.Windows.Forms.Label
+        Me.Label67 = New System.Windows.Forms.Label
+        Me.ShapeContainer3 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer
+        Me.Check調査がけ４ = New System.Windows.Forms.CheckBox
+        Me.Check調査がけ３ = New System.Windows.Forms.CheckBox
+        Me.Check調査がけ２ = New System.Windows.Forms.CheckBox
+        Me.Check調査がけ１ = New System.Windows.Forms.CheckBox
+        Me.Check調査擁壁４ = New System.Windows.Forms.CheckBox
+        Me.Check調査擁壁３ = New System.Windows.Forms.CheckBox
+        Me.Check調査擁壁２ = New System.Windows.Forms.CheckBox
+        Me.Check調査擁壁１ = New System.Windows.Forms.CheckBox
+        Me.Radio調査下屋金３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査下屋金２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査下屋金１ = New System.Windows.Forms.RadioButton
+        Me.Radio調査ＣＢ塀３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査ＣＢ塀２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査ＣＢ塀１ = New System.Windows.Forms.RadioButton
+        Me.Label92 = New System.Windows.Forms.Label
+        Me.Label91 = New System.Windows.Forms.Label
+        Me.Label90 = New System.Windows.Forms.Label
+        Me.Label89 = New System.Windows.Forms.Label
+        Me.Text調査吹抜横 = New System.Windows.Forms.TextBox
+        Me.Text調査吹抜縦 = New System.Windows.Forms.TextBox
+        Me.Radio調査吹抜２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査吹抜１ = New System.Windows.Forms.RadioButton
+        Me.Radio調査火合板３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査火合板２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査火合板１ = New System.Windows.Forms.RadioButton
+        Me.GroupBox34 = New System.Windows.Forms.GroupBox
+        Me.Radio調査火打１３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査火打１２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査火打１１ = New System.Windows.Forms.RadioButton
+        Me.Radio調査火打２２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査火打２１ = New System.Windows.Forms.RadioButton
+        Me.Radio調査筋金３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査筋金２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査筋金１ = New System.Windows.Forms.RadioButton
+        Me.Radio調査足固３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査足固２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査足固１ = New System.Windows.Forms.RadioButton
+        Me.GroupBox29 = New System.Windows.Forms.GroupBox
+        Me.Radio調査軸接合１３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸接合１２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸接合１１ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸接合２４ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸接合２３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸接合２２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸接合２１ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸欠割２３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸欠割２２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸欠割２１ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸欠割１３ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸欠割１２ = New System.Windows.Forms.RadioButton
+        Me.Radio調査軸欠割１１ = New System.Windows.Forms.RadioButton
+        Me.LineShape45 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape44 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape43 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape42 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape41 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape40 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape39 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape38 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape37 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape36 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape35 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape34 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape33 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape32 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape31 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape30 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape29 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape28 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape27 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape26 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape25 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.Panel3 = New System.Windows.Forms.Panel
+        Me.GroupBox46 = New System.Windows.Forms.GroupBox
+        Me.GroupBox45 = New System.Windows.Forms.GroupBox
+        Me.GroupBox44 = New System.Windows.Forms.GroupBox
+        Me.GroupBox43 = New System.Windows.Forms.GroupBox
+        Me.GroupBox42 = New System.Windows.Forms.GroupBox
+        Me.GroupBox41 = New System.Windows.Forms.GroupBox
+        Me.GroupBox40 = New System.Windows.Forms.GroupBox
+        Me.Label105 = New System.Windows.Forms.Label
+        Me.Label103 = New System.Windows.Forms.Label
+        Me.Text聞取他 = New System.Windows.Forms.TextBox
+        Me.Check聞取他７ = New System.Windows.Forms.CheckBox
+        Me.Check聞取他６ = New System.Windows.Forms.CheckBox
+        Me.Check聞取他５ = New System.Windows.Forms.CheckBox
+        Me.Check聞取他４ = New System.Windows.Forms.CheckBox
+        Me.Check聞取他３ = New System.Windows.Forms.CheckBox
+        Me.Check聞取他２ = New System.Windows.Forms.CheckBox
+        Me.Check聞取他１ = New System.Windows.Forms.CheckBox
+        Me.Radio聞取地形４ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取地形３ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取地形２ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取地形１ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取地盤４ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取地盤３ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取地盤２ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取地盤１ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取白蟻５ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取白蟻４ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取白蟻３ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取白蟻２ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取白蟻１ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取基礎４ = New System.Windows.Forms.RadioButton
+        Me.Label106 = New System.Windows.Forms.Label
+        Me.Radio聞取基礎３ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取基礎２ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取基礎１ = New System.Windows.Forms.RadioButton
+        Me.Label101 = New System.Windows.Forms.Label
+        Me.Label104 = New System.Windows.Forms.Label
+        Me.Text聞取土塗厚 = New System.Windows.Forms.TextBox
+        Me.Radio聞取土塗３ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取土塗２ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取土塗１ = New System.Windows.Forms.RadioButton
+        Me.Label99 = New System.Windows.Forms.Label
+        Me.Label100 = New System.Windows.Forms.Label
+        Me.Label102 = New System.Windows.Forms.Label
+        Me.Text聞取筋２ = New System.Windows.Forms.TextBox
+        Me.Text聞取筋１ = New System.Windows.Forms.TextBox
+        Me.Radio聞取筋３ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取筋２ = New System.Windows.Forms.RadioButton
+        Me.Radio聞取筋１ = New System.Windows.Forms.RadioButton
+        Me.Panel4 = New System.Windows.Forms.Panel
+        Me.GroupBox48 = New System.Windows.Forms.GroupBox
+        Me.GroupBox47 = New System.Windows.Forms.GroupBox
+        Me.Label111 = New System.Windows.Forms.Label
+        Me.Label112 = New System.Windows.Forms.Label
+        Me.Radio地形状況４ = New System.Windows.Forms.RadioButton
+        Me.Radio地形状況３ = New System.Windows.Forms.RadioButton
+        Me.Radio地形状況２ = New System.Windows.Forms.RadioButton
+        Me.Radio地形状況１ = New System.Windows.Forms.RadioButton
+        Me.ShapeContainer5 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer
+        Me.LineShape54 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape55 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape56 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape57 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape58 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape59 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.Radio地盤状況11 = New System.Windows.Forms.RadioButton
+        Me.Radio地盤状況10 = New System.Windows.Forms.RadioButton
+        Me.Label197 = New System.Windows.Forms.Label
+        Me.Label109 = New System.Windows.Forms.Label
+        Me.Label108 = New System.Windows.Forms.Label
+        Me.Label107 = New System.Windows.Forms.Label
+        Me.Radio地盤状況８ = New System.Windows.Forms.RadioButton
+        Me.Radio地盤状況７ = New System.Windows.Forms.RadioButton
+        Me.Radio地盤状況６ = New System.Windows.Forms.RadioButton
+        Me.Radio地盤状況５ = New System.Windows.Forms.RadioButton
+        Me.Radio地盤状況４ = New System.Windows.Forms.RadioButton
+        Me.Radio地盤状況３ = New System.Windows.Forms.RadioButton
+        Me.Radio地盤状況２ = New System.Windows.Forms.RadioButton
+        Me.Radio地盤状況１ = New System.Windows.Forms.RadioButton
+        Me.ShapeContainer4 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer
+        Me.LineShape52 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape51 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape50 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape49 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape48 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape47 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape46 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.Panel5 = New System.Windows.Forms.Panel
+        Me.GroupBox50 = New System.Windows.Forms.GroupBox
+        Me.GroupBox49 = New System.Windows.Forms.GroupBox
+        Me.Button存在部位クリア = New System.Windows.Forms.Button
+        Me.GroupBox53 = New System.Windows.Forms.GroupBox
+        Me.GroupBox52 = New System.Windows.Forms.GroupBox
+        Me.GroupBox51 = New System.Windows.Forms.GroupBox
+        Me.Check老朽内存３６ = New System.Windows.Forms.CheckBox
+        Me.Label159 = New System.Windows.Forms.Label
+        Me.Check老朽内存３５ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存５３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存５２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存６１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存５１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存４３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存３４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存２２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存７１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存４１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存３１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存３３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存１４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存２１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存１３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存７３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存７２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存３２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存４２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存１２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存７０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存６０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存５０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存４０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存３０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存２０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存１０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽内存１１ = New System.Windows.Forms.CheckBox
+        Me.Text老朽内存事象 = New System.Windows.Forms.TextBox
+        Me.Label131 = New System.Windows.Forms.Label
+        Me.Label139 = New System.Windows.Forms.Label
+        Me.Label140 = New System.Windows.Forms.Label
+        Me.Label141 = New System.Windows.Forms.Label
+        Me.Label142 = New System.Windows.Forms.Label
+        Me.Label143 = New System.Windows.Forms.Label
+        Me.Label148 = New System.Windows.Forms.Label
+        Me.Label149 = New System.Windows.Forms.Label
+        Me.Label150 = New System.Windows.Forms.Label
+        Me.Label151 = New System.Windows.Forms.Label
+        Me.Label152 = New System.Windows.Forms.Label
+        Me.Label153 = New System.Windows.Forms.Label
+        Me.Label154 = New System.Windows.Forms.Label
+        Me.Label155 = New System.Windows.Forms.Label
+        Me.Label156 = New System.Windows.Forms.Label
+        Me.Label157 = New System.Windows.Forms.Label
+        Me.Label158 = New System.Windows.Forms.Label
+        Me.ShapeContainer8 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer
+        Me.LineShape106 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape77 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape80 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape93 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape94 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape95 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape96 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape97 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape98 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape99 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape100 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape101 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape102 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape103 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape104 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape105 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.Check老朽Ｂ存４４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存４３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存５２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存３６ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存４２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存２５ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存３７ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存１６ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存１４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存３５ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存２４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存１２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存４１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存２１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存５１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存１１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存３４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存２３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存１５ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存３１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存２２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存１３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存３３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存３２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存５０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存４０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存３０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存２０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽Ｂ存１０ = New System.Windows.Forms.CheckBox
+        Me.Text老朽Ｂ存事象 = New System.Windows.Forms.TextBox
+        Me.Label132 = New System.Windows.Forms.Label
+        Me.Label133 = New System.Windows.Forms.Label
+        Me.Label134 = New System.Windows.Forms.Label
+        Me.Label135 = New System.Windows.Forms.Label
+        Me.Label136 = New System.Windows.Forms.Label
+        Me.Label137 = New System.Windows.Forms.Label
+        Me.Label138 = New System.Windows.Forms.Label
+        Me.Label144 = New System.Windows.Forms.Label
+        Me.Label145 = New System.Windows.Forms.Label
+        Me.Label146 = New System.Windows.Forms.Label
+        Me.Label147 = New System.Windows.Forms.Label
+        Me.ShapeContainer7 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer
+        Me.LineShape78 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape81 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape82 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape83 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape84 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape85 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape86 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape87 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape88 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape89 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape90 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape91 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape92 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.Check老朽外存９５ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存９４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存８３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存９３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存７６ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存８２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存６５ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存７７ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存５６ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存５４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存７５ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存１５ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存２４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存３５ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存４５ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存６４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存５２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存８１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存６１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存９１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存９２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存５１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存２２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存７４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存６３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存５５ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存４４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存３４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存２３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存７１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存４１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存３１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存６２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存５３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存４３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存３３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存１４ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存２１ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存１３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存７３ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存７２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存３２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存４２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存１２ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存９０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存８０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存７０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存６０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存５０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存４０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存３０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存２０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存１０ = New System.Windows.Forms.CheckBox
+        Me.Check老朽外存１１ = New System.Windows.Forms.CheckBox
+        Me.Text老朽外存事象 = New System.Windows.Forms.TextBox
+        Me.Label130 = New System.Windows.Forms.Label
+        Me.Label129 = New System.Windows.Forms.Label
+        Me.Label128 = New System.Windows.Forms.Label
+        Me.Label127 = New System.Windows.Forms.Label
+        Me.Label126 = New System.Windows.Forms.Label
+        Me.Label125 = New System.Windows.Forms.Label
+        Me.Label124 = New System.Windows.Forms.Label
+        Me.Label123 = New System.Windows.Forms.Label
+        Me.Label122 = New System.Windows.Forms.Label
+        Me.Label121 = New System.Windows.Forms.Label
+        Me.Label120 = New System.Windows.Forms.Label
+        Me.Label119 = New System.Windows.Forms.Label
+        Me.Label118 = New System.Windows.Forms.Label
+        Me.Label117 = New System.Windows.Forms.Label
+        Me.Label116 = New System.Windows.Forms.Label
+        Me.Label115 = New System.Windows.Forms.Label
+        Me.Label114 = New System.Windows.Forms.Label
+        Me.ShapeContainer6 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer
+        Me.LineShape75 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape74 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape73 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape72 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape71 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape70 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape69 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape68 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape67 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape66 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape65 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape64 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape63 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape62 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape61 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape60 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.LineShape53 = New Microsoft.VisualBasic.PowerPacks.LineShape
+        Me.Label110 = New System.Windows.Forms.Label
+        Me.Label113 = New System.Windows.Forms.Label
+        Me.Text伝統柱寸法 = New System.Windows.Forms.TextBox
+        Me.Check伝統構法２ = New System.Windows.Forms.CheckBox
+        Me.Check伝統構法１ = New System.Windows.Forms.CheckBox
+        Me.Panel6 = New System.Windows.Forms.Panel
+        Me.GroupBox55 = New System.Windows.Forms.GroupBox
+        Me.GroupBox54 = New System.Windows.Forms.GroupBox
+        Me.Combo受付年月日 = New System.Windows.Forms.ComboBox
+        Me.Text市町村受付３ = New System.Windows.Forms.TextBox
+        Me.Text市町村受付２ = New System.Windows.Forms.TextBox
+        Me.Text市町村受付６ = New System.Windows.Forms.TextBox
+        Me.Text市町村受付５ = New System.Windows.Forms.TextBox
+        Me.Text市町村受付４ = New System.Windows.Forms.TextBox
+        Me.Label198 = New System.Windows.Forms.Label
+        Me.Label199 = New System.Windows.Forms.Label
+        Me.Label200 = New System.Windows.Forms.Label
+        Me.Label204 = New System.Windows.Forms.Label
+        Me.Label205 = New System.Windows.Forms.Label
+        Me.Label206 = New System.Windows.Forms.Label
+        Me.Label207 = New System.Windows.Forms.Label
+        Me.Text市町村受付１ = New System.Windows.Forms.TextBox
+        Me.Combo診断技術者登録 = New System.Windows.Forms.ComboBox
+        Me.Combo診断事務所登録 = New System.Windows.Forms.ComboBox
+        Me.Combo事務所登録 = New System.Windows.Forms.ComboBox
+        Me.Button診断技術者読込 = New System.Windows.Forms.Button
+        Me.Button診断技術者登録 = New System.Windows.Forms.Button
+        Me.Text診断技術者１１ = New System.Windows.Forms.TextBox
+        Me.Label182 = New System.Windows.Forms.Label
+        Me.Text診断技術者１４ = New System.Windows.Forms.TextBox
+        Me.Label180 = New System.Windows.Forms.Label
+        Me.Label181 = New System.Windows.Forms.Label
+        Me.Text診断技術者９ = New System.Windows.Forms.TextBox
+        Me.Label178 = New System.Windows.Forms.Label
+        Me.Label179 = New System.Windows.Forms.Label
+        Me.Text診断技術者１３ = New System.Windows.Forms.TextBox
+        Me.Text診断技術者１２ = New System.Windows.Forms.TextBox
+        Me.Text診断技術者５ = New System.Windows.Forms.TextBox
+        Me.Label174 = New System.Windows.Forms.Label
+        Me.Label175 = New System.Windows.Forms.Label
+        Me.Label176 = New System.Windows.Forms.Label
+        Me.Label177 = New System.Windows.Forms.Label
+        Me.Text診断技術者４ = New System.Windows.Forms.TextBox
+        Me.Text診断技術者３ = New System.Windows.Forms.TextBox
+        Me.Text診断技術者２ = New System.Windows.Forms.TextBox
+        Me.Label170 = New System.Windows.Forms.Label
+        Me.Label171 = New System.Windows.Forms.Label
+        Me.Label172 = New System.Windows.Forms.Label
+        Me.Text診断技術者８ = New System.Windows.Forms.TextBox
+        Me.Text診断技術者７ = New System.Windows.Forms.TextBox
+        Me.Text診断技術者６ = New System.Windows.Forms.TextBox
+        Me.Label166 = New System.Windows.Forms.Label
+        Me.Label167 = New System.Windows.Forms.Label
+        Me.Label168 = New System.Windows.Forms.Label
+        Me.Label165 = New System.Windows.Forms.Label
+        Me.Label164 = New System.Windows.Forms.Label
+        Me.Label163 = New System.Windows.Forms.Label
+        Me.Label160 = New System.Windows.Forms.Label
+        Me.Label161 = New System.Windows.Forms.Label
+        Me.Label162 = New System.Windows.Forms.Label
+        Me.Text診断技術者１０ = New System.Windows.Forms.TextBox
+        Me.Text診断技術者１ = New System.Windows.Forms.TextBox
+        Me.Radio建築士３ = New System.Windows.Forms.RadioButton
+        Me.Radio建築士２ = New System.Windows.Forms.RadioButton
+        Me.Radio建築士１ = New System.Windows.Forms.RadioButton
+        Me.Panel設定ボタン = New System.Windows.Forms.Panel
+        Me.Button終了 = New System.Windows.Forms.Button
+        Me.Button上書保存 = New System.Windows.Forms.Button
+        Me.Panel7 = New System.Windows.Forms.Panel
+        Me.Label194 = New System.Windows.Forms.Label
+        Me.Label193 = New System.Windows.Forms.Label
+        Me.Label192 = New System.Windows.Forms.Label
+        Me.Label191 = New System.Windows.Forms.Label
+        Me.Label190 = New System.Windows.Forms.Label
+        Me.Label189 = New System.Windows.Forms.Label
+        Me.Label188 = New System.Windows.Forms.Label
+        Me.Label187 = New System.Windows.Forms.Label
+        Me.Label186 = New System.Windows.Forms.Label
+        Me.Label185 = New System.Windows.Forms.Label
+        Me.Label45 = New System.Windows.Forms.Label
+        Me.Label14 = New System.Windows.Forms.Label
+        Me.Button短辺割増２ = New System.Windows.Forms.Button
+        Me.Group任意文字Ｙ = New System.Windows.Forms.GroupBox
+        Me.DataGridView任意Ｙ = New System.Windows.Forms.DataGridView
+        Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.Button戻る = New System.Windows.Forms.Button
+        Me.Group任意文字Ｘ = New System.Windows.Forms.GroupBox
+        Me.DataGridView任意Ｘ = New System.Windows.Forms.DataGridView
+        Me.Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.Column2 = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.Button設定 = New System.Windows.Forms.Button
+        Me.ListBox1 = New System.Windows.Forms.ListBox
+        Me.ListBox2 = New System.Windows.Forms.ListBox
+        Me.Group水平構面仕様 = New System.Windows.Forms.GroupBox
+        Me.Label仕様番号 = New System.Windows.Forms.Label
+        Me.Check最前面 = New System.Windows.Forms.CheckBox
+        Me.Label25 = New System.Windows.Forms.Label
+        Me.ListView3 = New System.Windows.Forms.ListView
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.Group階数.SuspendLayout()
+        Me.Group直下率.SuspendLayout()
+        Me.Group隅部両方向.SuspendLayout()
+        Me.Group隅部片方向.SuspendLayout()
+        Me.Panel隅部判定表.SuspendLayout()
+        Me.Panel制震金具表.SuspendLayout()
+        Me.Group重心剛心.SuspendLayout()
+        Me.TabControl1.SuspendLayout()
+        Me.TabPage1.SuspendLayout()
+        Me.Panel1.SuspendLayout()
+        Me.GroupBox25.SuspendLayout()
+        Me.GroupBox24.SuspendLayout()
+        Me.GroupBox23.SuspendLayout()
+        Me.GroupBox22.SuspendLayout()
+        Me.GroupBox17.SuspendLayout()
+        Me.GroupBox21.SuspendLayout()
+        Me.GroupBox20.SuspendLayout()
+        Me.GroupBox19.SuspendLayout()
+        Me.GroupBox18.SuspendLayout()
+        Me.GroupBox16.SuspendLayout()
+        Me.GroupBox15.SuspendLayout()
+        Me.GroupBox14.SuspendLayout()
+        Me.GroupBox13.SuspendLayout()
+        Me.GroupBox12.SuspendLayout()
+        Me.GroupBox11.SuspendLayout()
+        Me.GroupBox10.SuspendLayout()
+        Me.GroupBox9.SuspendLayout()
+        Me.GroupBox8.SuspendLayout()
+        Me.GroupBox7.SuspendLayout()
+        Me.GroupBox6.SuspendLayout()
+        Me.GroupBox3.SuspendLayout()
+        Me.GroupBox5.SuspendLayout()
+        Me.GroupBox4.SuspendLayout()
+        Me.GroupBox2.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        Me.TabPage2.SuspendLayout()
+        Me.Panel2.SuspendLayout()
+        Me.GroupBox39.SuspendLayout()
+        Me.GroupBox38.SuspendLayout()
+        Me.GroupBox36.SuspendLayout()
+        Me.GroupBox37.SuspendLayout()
+        Me.GroupBox35.SuspendLayout()
+        Me.GroupBox33.SuspendLayout()
+        Me.GroupBox32.SuspendLayout()
+        Me.GroupBox34.SuspendLayout()
+        Me.GroupBox31.SuspendLayout()
+        Me.GroupBox30.SuspendLayout()
+        Me.GroupBox28.SuspendLayout()
+        Me.GroupBox29.SuspendLayout()
+        Me.GroupBox27.SuspendLayout()
+        Me.GroupBox26.SuspendLayout()
+        Me.TabPage3.SuspendLayout()
+        Me.Panel3.SuspendLayout()
+        Me.GroupBox46.SuspendLayout()
+        Me.GroupBox45.SuspendLayout()
+        Me.GroupBox44.SuspendLayout()
+        Me.GroupBox43.SuspendLayout()
+        Me.GroupBox42.SuspendLayout()
+        Me.GroupBox41.SuspendLayout()
+        Me.GroupBox40.SuspendLayout()
+        Me.TabPage4.SuspendLayout()
+        Me.Panel4.SuspendLayout()
+        Me.GroupBox48.SuspendLayout()
+        Me.GroupBox47.SuspendLayout()
+        Me.TabPage5.SuspendLayout()
+        Me.Panel5.SuspendLayout()
+        Me.GroupBox50.SuspendLayout()
+        Me.GroupBox53.SuspendLayout()
+        Me.GroupBox52.SuspendLayout()
+        Me.GroupBox51.SuspendLayout()
+        Me.GroupBox49.SuspendLayout()
+        Me.TabPage6.SuspendLayout()
+        Me.Panel6.SuspendLayout()
+        Me.GroupBox55.SuspendLayout()
+        Me.GroupBox54.SuspendLayout()
+        Me.Panel設定ボタン.SuspendLayout()
+        Me.Panel7.SuspendLayout()
+        Me.Group任意文字Ｙ.SuspendLayout()
+        Me.Group任意文字Ｘ.SuspendLayout()
+        Me.Group水平構面仕様.SuspendLayout()
+        CType(Me.DataGridView任意Ｙ, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.DataGridView任意Ｘ, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'Group階数
+        '
+        Me.Group階数.BackColor = System.Drawing.SystemColors.Control
+        Me.Group階数.Controls.Add(Me.Radio３階)
+        Me.Group階数.Controls.Add(Me.Radio２階)
+        Me.Group階数.Controls.Add(Me.Radio１階)
+        Me.Group階数.ForeColor = System.Drawing.Color.Black
+        Me.Group階数.Location = New System.Drawing.Point(312, 3)
+        Me.Group階数.Name = "Group階数"
+        Me.Group階数.Size = New System.Drawing.Size(74, 45)
+        Me.Group階数.TabIndex = 21
+        Me.Group階数.TabStop = False
+        Me.Group階数.Text = "階数"
+        Me.Group階数.Visible = False
+        '
+        'Radio３階
+        '
+        Me.Radio３階.Appearance = System.Windows.Forms.Appearance.Button
+        Me.Radio３階.BackColor = System.Drawing.SystemColors.Control
+        Me.Radio３階.Location = New System.Drawing.Point(50, 16)
+        Me.Radio３階.Name = "Radio３階"
+        Me.Radio３階.Size = New System.Drawing.Size(21, 23)
+        Me.Radio３階.TabIndex = 2
+        Me.Radio３階.TabStop = True
+        Me.Radio３階.Tag = "3"
+        Me.Radio３階.Text = "３"
+        Me.Radio３階.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.ToolTip1.SetToolTip(Me.Radio３階, "３階")
+        Me.Radio３階.UseVisualStyleBackColor = False
+        '
+        'Radio２階
+        '
+        Me.Radio２階.Appearance = System.Windows.Forms.Appearance.Button
+        Me.Radio２階.BackColor = System.Drawing.SystemColors.Control
+        Me.Radio２階.Location = New System.Drawing.Point(27, 16)
+        Me.Radio２階.Name = "Radio２階"
+        Me.Radio２階.Size = New System.Drawing.Size(21, 23)
+        Me.Radio２階.TabIndex = 1
+        Me.Radio２階.TabStop = True
+        Me.Radio２階.Tag = "2"
+        Me.Radio２階.Text = "２"
+        Me.Radio２階.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.ToolTip1.SetToolTip(Me.Radio２階, "２階")
+        Me.Radio２階.UseVisualStyleBackColor = False
+        '
+        'Radio１階
+        '
+        Me.Radio１階.Appearance = System.Windows.Forms.Appearance.Button
+        Me.Radio１階.BackColor = System.Drawing.SystemColors.Control
+        Me.Radio１階.Location = New System.Drawing.Point(4, 16)
+        Me.Radio１階.Name = "Radio１階"
+        Me.Radio１階.Size = New System.Drawing.Size(21, 23)
+        Me.Radio１階.TabIndex = 0
+        Me.Radio１階.TabStop = True
+        Me.Radio１階.Tag = "1"
+        Me.Radio１階.Text = "１"
+        Me.Radio１階.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.ToolTip1.SetToolTip(Me.Radio１階, "１階")
+        Me.Radio１階.UseVisualStyleBackColor = False
+        '
+        'Group直下率
+        '
+        Me.Group直下率.BackColor = System.Drawing.SystemColors.Control
+        Me.Group直下率.ForeColor = System.Drawing.Color.Black
+        Me.Group直下率.Location = New System.Drawing.Point(2, 3)
+        Me.Group直下率.Name = "Group直下率"
+        Me.Group直下率.Size = New System.Drawing.Size(96, 74)
+        Me.Group直下率.TabIndex = 10
+        Me.Group直下率.TabStop = False
+        Me.Group直下率.Text = "直下率"
+        Me.Group直下率.Visible = False
+        '
+        'Group隅部両方向
+        '
+        Me.Group隅部両方向.BackColor = System.Drawing.SystemColors.Control
+        Me.Group隅部両方向.ForeColor = System.Drawing.Color.Black
+        Me.Group隅部両方向.Location = New System.Drawing.Point(100, 3)
+        Me.Group隅部両方向.Name = "Group隅部両方向"
+        Me.Group隅部両方向.Size = New System.Drawing.Size(104, 74)
+        Me.Group隅部両方向.TabIndex = 11
+        Me.Group隅部両方向.TabStop = False
+        Me.Group隅部両方向.Text = "隅部両方向"
+        Me.Group隅部両方向.Visible = False
+        '
+        'Group隅部片方向
+        '
+        Me.Group隅部片方向.BackColor = System.Drawing.SystemColors.Control
+        Me.Group隅部片方向.ForeColor = System.Drawing.Color.Black
+        Me.Group隅部片方向.Location = New System.Drawing.Point(206, 3)
+        Me.Group隅部片方向.Name = "Group隅部片方向"
+        Me.Group隅部片方向.Size = New System.Drawing.Size(104, 74)
+        Me.Group隅部片方向.TabIndex = 12
+        Me.Group隅部片方向.TabStop = False
+        Me.Group隅部片方向.Text = "隅部片方向"
+        Me.Group隅部片方向.Visible = False
+        '
+        'Panel隅部判定表
+        '
+        Me.Panel隅部判定表.BackColor = System.Drawing.SystemColors.Control
+        Me.Panel隅部判定表.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Panel隅部判定表.Controls.Add(Me.Label柱直下率判定)
+        Me.Panel隅部判定表.Controls.Add(Me.Label柱直下率)
+        Me.Panel隅部判定表.Controls.Add(Me.Label202)
+        Me.Panel隅部判定表.Controls.Add(Me.Label隅片率判定)
+        Me.Panel隅部判定表.Controls.Add(Me.Label隅両率判定)
+        Me.InitializeComponentPart2()
+        Me.InitializeComponentPart3()
+        Me.InitializeComponentPart4()
+        Me.InitializeComponentPart5()
+        Me.InitializeComponentPart6()
+        Me.InitializeComponentPart7()
+        Me.InitializeComponentPart8()
+        Me.InitializeComponentPart9()
+    End Sub
+
+    Friend WithEvents Text市町村受付２ As System.Windows.Forms.TextBox
+    Friend WithEvents Text市町村受付３ As System.Windows.Forms.TextBox
+    Friend WithEvents Text市町村受付５ As System.Windows.Forms.TextBox
+    Friend WithEvents Text市町村受付６ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者１ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者２ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者３ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者４ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者５ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者６ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者７ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者８ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者９ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者１０ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者１１ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者１２ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者１３ As System.Windows.Forms.TextBox
+    Friend WithEvents Text診断技術者１４ As System.Windows.Forms.TextBox
+    Friend WithEvents Group階数 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio３階 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio２階 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio１階 As System.Windows.Forms.RadioButton
+    Friend WithEvents Group直下率 As System.Windows.Forms.GroupBox
+    Friend WithEvents Group隅部両方向 As System.Windows.Forms.GroupBox
+    Friend WithEvents Group隅部片方向 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel隅部判定表 As System.Windows.Forms.Panel
+    Friend WithEvents Label隅片率判定 As System.Windows.Forms.Label
+    Friend WithEvents Label隅両率判定 As System.Windows.Forms.Label
+    Friend WithEvents Label隅片率 As System.Windows.Forms.Label
+    Friend WithEvents Label隅両率 As System.Windows.Forms.Label
+    Friend WithEvents LabelＹ直下率判定 As System.Windows.Forms.Label
+    Friend WithEvents LabelＹ直下率 As System.Windows.Forms.Label
+    Friend WithEvents LabelＸ直下率判定 As System.Windows.Forms.Label
+    Friend WithEvents LabelＸ直下率 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents ShapeContainer1 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Friend WithEvents LineShape14 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape13 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape12 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape11 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape10 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape9 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape8 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape7 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape6 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape5 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape4 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape3 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape2 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape1 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents Label隅部注意書 As System.Windows.Forms.Label
+    Friend WithEvents Panel制震金具表 As System.Windows.Forms.Panel
+    Friend WithEvents Label制震Ｙ２箇所 As System.Windows.Forms.Label
+    Friend WithEvents Label制震Ｘ２箇所 As System.Windows.Forms.Label
+    Friend WithEvents Label制震Ｙ１箇所 As System.Windows.Forms.Label
+    Friend WithEvents Label制震Ｘ１箇所 As System.Windows.Forms.Label
+    Friend WithEvents Label制震２倍率 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Label制震１倍率 As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents ShapeContainer2 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Friend WithEvents LineShape24 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape23 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape22 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape21 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape20 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape19 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape18 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape17 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape16 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape15 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents Group重心剛心 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage6 As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Check調査図面２ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査図面１ As System.Windows.Forms.CheckBox
+    Friend WithEvents Radio調査公庫２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査公庫１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Check調査災害２ As System.Windows.Forms.CheckBox
+    Friend WithEvents Check調査災害１ As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio調査申込他 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査申込併住 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査申込専住 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査申込借家 As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査申込持家 As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox35 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox33 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox32 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label81 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox31 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox30 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label80 As System.Windows.Forms.Label
+    Friend WithEvents Label79 As System.Windows.Forms.Label
+    Friend WithEvents Label78 As System.Windows.Forms.Label
+    Friend WithEvents Label77 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox28 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox27 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox26 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label76 As System.Windows.Forms.Label
+    Friend WithEvents Label75 As System.Windows.Forms.Label
+    Friend WithEvents Label74 As System.Windows.Forms.Label
+    Friend WithEvents Label73 As System.Windows.Forms.Label
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Label70 As System.Windows.Forms.Label
+    Friend WithEvents Label69 As System.Windows.Forms.Label
+    Friend WithEvents Label68 As System.Windows.Forms.Label
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents ShapeContainer3 As Microsoft.VisualBasic.PowerPacks.ShapeContainer
+    Friend WithEvents Label92 As System.Windows.Forms.Label
+    Friend WithEvents Label91 As System.Windows.Forms.Label
+    Friend WithEvents Label90 As System.Windows.Forms.Label
+    Friend WithEvents Label89 As System.Windows.Forms.Label
+    Friend WithEvents Text調査吹抜横 As System.Windows.Forms.TextBox
+    Friend WithEvents Text調査吹抜縦 As System.Windows.Forms.TextBox
+    Friend WithEvents Radio調査吹抜２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査吹抜１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査火合板３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査火合板２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査火合板１ As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox34 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio調査火打１３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査火打１２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査火打２２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査火打２１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査筋金３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査筋金２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査筋金１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査足固３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査足固２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査足固１ As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox29 As System.Windows.Forms.GroupBox
+    Friend WithEvents Radio調査軸接合１３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸接合１２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸接合１１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸接合２４ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸接合２３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸接合２２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸接合２１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸欠割２３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸欠割２２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸欠割２１ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸欠割１３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸欠割１２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio調査軸欠割１１ As System.Windows.Forms.RadioButton
+    Friend WithEvents LineShape37 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape36 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape35 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape34 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape33 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape32 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape31 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape30 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape29 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape28 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape27 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape26 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape25 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents LineShape105 As Microsoft.VisualBasic.PowerPacks.LineShape
+    Friend WithEvents Panel6 As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox55 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox54 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label182 As System.Windows.Forms.Label
+    Friend WithEvents Label180 As System.Windows.Forms.Label
+    Friend WithEvents Label181 As System.Windows.Forms.Label
+    Friend WithEvents Label178 As System.Windows.Forms.Label
+    Friend WithEvents Label179 As System.Windows.Forms.Label
+    Friend WithEvents Label174 As System.Windows.Forms.Label
+    Friend WithEvents Label175 As System.Windows.Forms.Label
+    Friend WithEvents Label176 As System.Windows.Forms.Label
+    Friend WithEvents Label177 As System.Windows.Forms.Label
+    Friend WithEvents Label170 As System.Windows.Forms.Label
+    Friend WithEvents Label171 As System.Windows.Forms.Label
+    Friend WithEvents Label172 As System.Windows.Forms.Label
+    Friend WithEvents Label166 As System.Windows.Forms.Label
+    Friend WithEvents Label167 As System.Windows.Forms.Label
+    Friend WithEvents Label168 As System.Windows.Forms.Label
+    Friend WithEvents Label165 As System.Windows.Forms.Label
+    Friend WithEvents Label164 As System.Windows.Forms.Label
+    Friend WithEvents Label163 As System.Windows.Forms.Label
+    Friend WithEvents Label160 As System.Windows.Forms.Label
+    Friend WithEvents Label161 As System.Windows.Forms.Label
+    Friend WithEvents Label162 As System.Windows.Forms.Label
+    Friend WithEvents Radio建築士３ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio建築士２ As System.Windows.Forms.RadioButton
+    Friend WithEvents Radio建築士１ As System.Windows.Forms.RadioButton
 End Class
