@@ -63,7 +63,7 @@ Partial Public Class maincad
             FileGet(fileNO, Inputw)
             FileClose(fileNO)
 
-        ElseIf FileChk = 110 Then
+        ElseIf FileChk = 111 Then
 
             HozonName = RirekiName
             If Dir(HozonName) = "" Then         'Fileの存在チェック

@@ -409,4 +409,16 @@ Public Class FilesTests
         Assert.Equal(n(0), n(1))
     End Sub
 
+    ' A 読込履歴 entry of a .taw is read from the entry's path, not from the name last given to 開く.
+    <Fact>
+    Public Sub HistoryEntryOfATawReadsThatFile()
+        Dim m = Main()
+        File.Copy(Sample("plan.ta5n"), Work & "plan.taw", True)
+        KOJIFOLDA(0) = Win(Work & "plan.taw")
+        m.OpenFileDialog1.FileName = Work & "gone.taw"
+        Item(m.読込履歴01ToolStripMenuItem, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        Assert.DoesNotContain("ファイルがありません。", Dialogs.Messages)
+        AssertPlan()
+    End Sub
+
 End Class
