@@ -2254,7 +2254,7 @@ MUDATA1:
                 If KabeArray(238) = "False" Then
                     If MessageBox.Show("読込DATAの内容では、" + vbCr + "「精算法による必要耐力」" + vbCr + "となっていますが、環境設定と違っています。" + vbCr + vbCr + "読込DATAの内容で、計算します。" + vbCr + vbCr + "よろしいですか？", "充足率で精算法を使用する場合の必要耐力", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                         MessageBox.Show("「精算法による必要耐力」" + vbCr + "で、計算します。" + vbCr + vbCr + "尚、デフォルトの設定は変更しません。" + vbCr + "変更する場合は、「環境設定」で確認後、" + vbCr + "「設定」ボタンを押してください。", "充足率で精算法を使用する場合の必要耐力", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-                        Jusoku31Chk = True
+                        Jusoku31Chk = False
                     Else
                         MessageBox.Show("環境設定の内容で、計算します。", "充足率で精算法を使用する場合の必要耐力", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     End If
@@ -2262,7 +2262,7 @@ MUDATA1:
                 ElseIf KabeArray(238) = "True" Then
                     If MessageBox.Show("読込DATAの内容では、" + vbCr + "「表３．１による必要耐力」" + vbCr + "となっていますが、環境設定と違っています。" + vbCr + vbCr + "読込DATAの内容で、計算します。" + vbCr + vbCr + "よろしいですか？", "充足率で精算法を使用する場合の必要耐力", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes Then
                         MessageBox.Show("「表３．１による必要耐力」" + vbCr + "で、計算します。" + vbCr + vbCr + "尚、デフォルトの設定は変更しません。" + vbCr + "変更する場合は、「環境設定」で確認後、" + vbCr + "「設定」ボタンを押してください。", "充足率で精算法を使用する場合の必要耐力", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
-                        Jusoku31Chk = False
+                        Jusoku31Chk = True
                     Else
                         MessageBox.Show("環境設定の内容で、計算します。", "充足率で精算法を使用する場合の必要耐力", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                     End If

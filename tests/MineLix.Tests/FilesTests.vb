@@ -421,4 +421,20 @@ Public Class FilesTests
         AssertPlan()
     End Sub
 
+    ' A plan saved with the required strength of the 精算法 (表3.1 off), opened where the settings take
+    ' 表3.1: Yes to the file's setting computes with the file's.
+    <Fact>
+    Public Sub OpenAdoptsTheFilesRequiredStrengthOnYes()
+        Dim m = Floor1()
+        Clean("seisan.ta5n", "seisan.$a5n")
+        SetugoKekkaKeisanCHK = True
+        TairyokuKeisan = 3 : RyakuHituyoTairyoku = False : Jusoku31Chk = False
+        Registered(Sub() Save(m.名前を付けて保存ToolStripMenuItem, "seisan.ta5n"))
+        Jusoku31Chk = True
+        Open(m, Work & "seisan.ta5n")
+        Assert.Contains(Dialogs.Messages, Function(s) s.StartsWith("「精算法による必要耐力」"))
+        Assert.False(Jusoku31Chk)
+        Jusoku31Chk = True
+    End Sub
+
 End Class
