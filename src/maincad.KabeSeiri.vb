@@ -84,10 +84,11 @@ Partial Public Class maincad
                     ElseIf CadData(LineCount, 12) = 4 Then
                         kabeA = 0
                         kabeB = 0
-                        ' Direction 4 walls may be stored either way round. Column 1 is used as
-                        ' the left end only when both walls run with column 1 left of column 3.
-                        ' Otherwise the tests below treat column 3 as the left end of both walls.
-                        If (CadData(LineCount, 1) < CadData(LineCount, 3)) And (CadData(i, 1) < CadData(i, 3)) Then
+                        ' Direction 4 walls may be stored either way round. The first tests read
+                        ' column 1 as the left end, and run when either wall runs with column 1
+                        ' left of column 3. The second read column 3 as the left end, and run when
+                        ' either does not, so walls stored opposite ways run both.
+                        If (CadData(LineCount, 1) < CadData(LineCount, 3)) Or (CadData(i, 1) < CadData(i, 3)) Then
                             kabeA = (CadData(LineCount, 4) - CadData(LineCount, 2)) / (CadData(LineCount, 3) - CadData(LineCount, 1))
                             kabeB = (CadData(i, 4) - CadData(i, 2)) / (CadData(i, 3) - CadData(i, 1))
                             If ((kabeA >= kabeB - 0.1) And (kabeA <= kabeB + 0.1)) Or ((kabeA <= kabeB - 0.1) And (kabeA >= kabeB + 0.1)) Then
@@ -101,7 +102,8 @@ Partial Public Class maincad
                                     GoTo ERR0
                                 End If
                             End If
-                        Else
+                        End If
+                        If Not ((CadData(LineCount, 1) < CadData(LineCount, 3)) And (CadData(i, 1) < CadData(i, 3))) Then
                             ' Swapping both points gives the same slope, so the parallel test is
                             ' unchanged and only the range tests start from column 3.
                             kabeA = (CadData(LineCount, 2) - CadData(LineCount, 4)) / (CadData(LineCount, 1) - CadData(LineCount, 3))

@@ -17,6 +17,17 @@ Public Class BoardInputTests
         Assert.Equal(1, LineCount)
     End Sub
 
+    ' 壁入力: a steep wall drawn again on one that 属性編集's 設定 has stored from its left end
+    ' (0, 1820) is refused.
+    <Fact>
+    Public Sub SteepWallAgainOnAnEditedOneIsRefused()
+        Dim m = Plan(1, "RadioButton壁入力")
+        Board.Click(m, 910, 0) : Board.Click(m, 0, 1820)
+        CadData(1, 1) = 0 : CadData(1, 2) = 1820 : CadData(1, 3) = 910 : CadData(1, 4) = 0
+        Board.Click(m, 910, 0) : Board.Click(m, 0, 1820)
+        Assert.Equal(1, LineCount)
+    End Sub
+
     ' 床入力: 四角床 is four edges of one square, 三角床 three edges of one triangle; 戻る takes back
     ' the triangle. 小屋裏物置's 四角 on floor 2 is an attic outline (kind 10).
     <Fact>
