@@ -184,9 +184,10 @@ CadData(i, 4) <= CadData(j, 4) - over Then
                         ElseIf CadData(i, 12) = 4 Then
                             a = 0
                             b = 0
-                            ' The first branch handles both walls running toward increasing x. It
-                            ' uses the same tests as direction 3.
-                            If CadData(i, 1) < CadData(i, 3) And _
+                            ' The first tests read column 1 as the low x end, as direction 3
+                            ' does, and run when either wall runs toward increasing x. The second
+                            ' run when either does not, so walls stored opposite ways run both.
+                            If CadData(i, 1) < CadData(i, 3) Or _
                                CadData(j, 1) < CadData(j, 3) Then
                                 a = (CadData(i, 4) - CadData(i, 2)) / _
                                     (CadData(i, 3) - CadData(i, 1))
@@ -265,7 +266,9 @@ CadData(i, 4) <= CadData(j, 4) - over Then
                                     End If
 
                                 End If
-                            Else
+                            End If
+                            If Not (CadData(i, 1) < CadData(i, 3) And _
+                                    CadData(j, 1) < CadData(j, 3)) Then
                                 ' In this branch column 3 is read as the low x end and column 1 as
                                 ' the high end. Projections start from j's column 3/4 point. The
                                 ' slope value equals the forward form, because both differences

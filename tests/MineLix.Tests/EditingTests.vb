@@ -206,6 +206,18 @@ Public Class EditingTests
         Assert.Equal(New Integer() {3, 1}, {CInt(CadData(1, 12)), LineCount})
     End Sub
 
+    ' 壁重複整理: a steep wall laid on one that 属性編集's 設定 has stored from its left end is deleted.
+    <Fact>
+    Public Sub SteepWallOnAnEditedOneIsDeleted()
+        Dim m = BoardInputTests.Plan(1, "RadioButton壁入力")
+        Board.Click(m, 910, 0) : Board.Click(m, 0, 1820)
+        LineCount = 2
+        For c = 0 To 38 : CadData(2, c) = CadData(1, c) : Next
+        CadData(1, 1) = 0 : CadData(1, 2) = 1820 : CadData(1, 3) = 910 : CadData(1, 4) = 0
+        m.壁重複整理ToolStripMenuItem.PerformClick()
+        Assert.Equal(New Integer() {4, 1}, {CInt(CadData(1, 12)), LineCount})
+    End Sub
+
     ' 選択: a floor right-clicked moves by the offset typed, and the change is marked unsaved.
     <Fact>
     Public Sub TypedMoveOfAFloorIsMarkedChanged()
