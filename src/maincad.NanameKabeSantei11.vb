@@ -184,9 +184,11 @@ Partial Public Class maincad
                     ' it bounds SyahenY, so the quotient is the Y position GosinYK. For example,
                     ' widths 2.25 at 1000 and 1.5 at 4000 give (2250 + 6000) / 3.75 = 2200. The
                     ' totals are running sums over the floor, so the value left after the last
-                    ' wall is the floor's result. Unlike the GosinY step, this division has no
-                    ' zero check, so KabeRyoXK must already be non-zero here.
-                    GosinYK(1) = Fix(WGosinXK(1) / KabeRyoXK(1))
+                    ' wall is the floor's result. As in the GosinY step, a zero total skips the
+                    ' division and GosinYK keeps its earlier value.
+                    If KabeRyoXK(1) > 0 Then
+                        GosinYK(1) = Fix(WGosinXK(1) / KabeRyoXK(1))
+                    End If
 
                     '壁量集計短期用
                     SumKabeRyoXK(1) = KabeRyoXK(1)
@@ -340,9 +342,10 @@ NanamePassY1:
                     End If
 
                     ' Y-direction walls are weighted by CadData column 1, an X coordinate, so the
-                    ' quotient is GosinXK. As with GosinYK, KabeRyoYK must already be non-zero
-                    ' here.
-                    GosinXK(1) = Fix(WGosinYK(1) / KabeRyoYK(1))
+                    ' quotient is GosinXK. As with GosinYK, a zero KabeRyoYK skips the division.
+                    If KabeRyoYK(1) > 0 Then
+                        GosinXK(1) = Fix(WGosinYK(1) / KabeRyoYK(1))
+                    End If
 
                     '壁量集計短期用
                     SumKabeRyoYK(1) = KabeRyoYK(1)
@@ -492,8 +495,10 @@ NanamePassY1:
                         SumZatuKabeRyoXK(2) += KabeSyuturyokuData2X(KabeMaisuDataX(2), 20)
                     End If
 
-                    ' KabeRyoXK(2) must be non-zero here, since no check guards the division.
-                    GosinYK(2) = Fix(WGosinXK(2) / KabeRyoXK(2))
+                    ' A zero KabeRyoXK(2) skips the division.
+                    If KabeRyoXK(2) > 0 Then
+                        GosinYK(2) = Fix(WGosinXK(2) / KabeRyoXK(2))
+                    End If
 
                     '壁量集計短期用
                     SumKabeRyoXK(2) = KabeRyoXK(2)
@@ -640,8 +645,10 @@ NanamePassY2:
                         SumZatuKabeRyoYK(2) += KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20)
                     End If
 
-                    ' Walls are weighted by CadData column 1. KabeRyoYK(2) must be non-zero here.
-                    GosinXK(2) = Fix(WGosinYK(2) / KabeRyoYK(2))
+                    ' Walls are weighted by CadData column 1. A zero KabeRyoYK(2) skips the division.
+                    If KabeRyoYK(2) > 0 Then
+                        GosinXK(2) = Fix(WGosinYK(2) / KabeRyoYK(2))
+                    End If
 
                     '壁量集計短期用
                     SumKabeRyoYK(2) = KabeRyoYK(2)
@@ -790,8 +797,10 @@ NanamePassY2Y:
                         SumZatuKabeRyoXK(3) += KabeSyuturyokuData3X(KabeMaisuDataX(3), 20)
                     End If
 
-                    ' KabeRyoXK(3) must be non-zero here, since no check guards the division.
-                    GosinYK(3) = Fix(WGosinXK(3) / KabeRyoXK(3))
+                    ' A zero KabeRyoXK(3) skips the division.
+                    If KabeRyoXK(3) > 0 Then
+                        GosinYK(3) = Fix(WGosinXK(3) / KabeRyoXK(3))
+                    End If
 
                     '壁量集計短期用
                     SumKabeRyoXK(3) = KabeRyoXK(3)
@@ -937,8 +946,10 @@ NanamePassY3:
                         SumZatuKabeRyoYK(3) += KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20)
                     End If
 
-                    ' KabeRyoYK(3) must be non-zero here, since no check guards the division.
-                    GosinXK(3) = Fix(WGosinYK(3) / KabeRyoYK(3))
+                    ' A zero KabeRyoYK(3) skips the division.
+                    If KabeRyoYK(3) > 0 Then
+                        GosinXK(3) = Fix(WGosinYK(3) / KabeRyoYK(3))
+                    End If
 
                     '壁量集計短期用
                     SumKabeRyoYK(3) = KabeRyoYK(3)

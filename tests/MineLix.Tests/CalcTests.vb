@@ -419,6 +419,24 @@ Public Class CalcTests
         Assert.Equal(5.46, CDbl(KabeSyuturyokuData1X(KabeMaisuDataX(1), 23)), 3)
     End Sub
 
+    ' 倍率 0 の２次壁の斜め壁を２階に２枚（長辺Ｘ、長辺Ｙ）：幅 0 で合計も 0 のまま。剛心は 0 で割らず 0 のまま
+    <Fact>
+    Public Sub 幅が０の斜め壁だけの階の剛心()
+        Dim f = Plan(3)
+        Dim n As Integer = LineCount
+        Dim p(,) As Integer = {{500, 1000, 2500, 1500}, {1000, 1000, 1500, 3000}}
+        For k = 0 To 1
+            n += 1
+            CadData(n, 0) = 201 : CadData(n, 8) = 2 : CadData(n, 12) = 0 : CadData(n, 14) = 0 : CadData(n, 15) = 0
+            CadData(n, 16) = 1 : CadData(n, 18) = 1 : CadData(n, 23) = 0
+            For c = 0 To 3 : CadData(n, c + 1) = p(k, c) : CadData(n, c + 26) = p(k, c) : Next
+        Next
+        LineCount = n : Danper2UMUchk = True
+        Santei(f) : Danper2UMUchk = False
+        Assert.Equal(New Double() {1, 1}, {CDbl(KabeMaisuDataX(2)), CDbl(KabeMaisuDataY(2))})
+        Assert.Equal(New Double() {0, 0}, {CDbl(GosinYK(2)), CDbl(GosinXK(2))})
+    End Sub
+
     ' 精密診断の式(3-2)：二階建てで列 1 が１階 3、２階 1 なら平均は (3＋1)/2＝2。無い３階の 1 を足さない：２階 0.5→0.857
     <Fact>
     Public Sub 二階建ての平均に無い３階を足さない()
