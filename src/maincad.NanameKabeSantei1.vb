@@ -158,11 +158,11 @@ Partial Public Class maincad
                             ' The centre is recomputed from the running totals after every wall.
                             ' After the last wall it covers all walls filed so far in this group
                             ' and direction.
-                            GosinYK(1) = Fix(WGosinXK(1) / KabeRyoXK(1)) '偏心計算用Y(雑壁加算)
+                            If KabeRyoXK(1) > 0 Then GosinYK(1) = Fix(WGosinXK(1) / KabeRyoXK(1)) '偏心計算用Y(雑壁加算)
                         Else
                             WGosinXK(1) = WGosinXK(1) + Fix(KabeSyuturyokuData1X(KabeMaisuDataX(1), 20) * KabeSyuturyokuData1X(KabeMaisuDataX(1), 0)) '耐力負担モーメント計算用X1軸(雑壁加算)
                             KabeRyoXK(1) = KabeRyoXK(1) + KabeSyuturyokuData1X(KabeMaisuDataX(1), 20) '壁量X（雑壁加算）
-                            GosinYK(1) = Fix(WGosinXK(1) / KabeRyoXK(1)) '偏心計算用Y（雑壁加算）
+                            If KabeRyoXK(1) > 0 Then GosinYK(1) = Fix(WGosinXK(1) / KabeRyoXK(1)) '偏心計算用Y（雑壁加算）
                         End If
                     Else '偏心及び充足率計算出力無
                         ' In this mode a marked wall is added to the marked-wall sum and also to
@@ -170,7 +170,7 @@ Partial Public Class maincad
                         If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoXK(1) = SumZatuKabeRyoXK(1) + KabeSyuturyokuData1X(KabeMaisuDataX(1), 20)
                         WGosinXK(1) = WGosinXK(1) + Fix(KabeSyuturyokuData1X(KabeMaisuDataX(1), 20) * KabeSyuturyokuData1X(KabeMaisuDataX(1), 0))
                         KabeRyoXK(1) = KabeRyoXK(1) + KabeSyuturyokuData1X(KabeMaisuDataX(1), 20)
-                        GosinYK(1) = Fix(WGosinXK(1) / KabeRyoXK(1))
+                        If KabeRyoXK(1) > 0 Then GosinYK(1) = Fix(WGosinXK(1) / KabeRyoXK(1))
                     End If
                     ' This copies the running total and is refreshed on every filing.
                     SumKabeRyoXK(1) = KabeRyoXK(1)
@@ -269,17 +269,17 @@ Partial Public Class maincad
                             SumZatuKabeRyoYK(1) = SumZatuKabeRyoYK(1) + KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20)
                             WGosinYK(1) = WGosinYK(1) + Fix(KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20) * KabeSyuturyokuData1Y(KabeMaisuDataY(1), 0)) '耐力負担モーメント計算用Y1軸(雑壁加算)
                             KabeRyoYK(1) = KabeRyoYK(1) + KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20) '壁量Y(雑壁加算)
-                            GosinXK(1) = Fix(WGosinYK(1) / KabeRyoYK(1)) '偏心計算用X(雑壁加算)
+                            If KabeRyoYK(1) > 0 Then GosinXK(1) = Fix(WGosinYK(1) / KabeRyoYK(1)) '偏心計算用X(雑壁加算)
                         Else
                             WGosinYK(1) = WGosinYK(1) + Fix(KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20) * KabeSyuturyokuData1Y(KabeMaisuDataY(1), 0)) '耐力負担モーメント計算用Y1軸(雑壁加算)
                             KabeRyoYK(1) = KabeRyoYK(1) + KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20) '壁量Y（雑壁加算）
-                            GosinXK(1) = Fix(WGosinYK(1) / KabeRyoYK(1)) '偏心計算用X（雑壁加算）
+                            If KabeRyoYK(1) > 0 Then GosinXK(1) = Fix(WGosinYK(1) / KabeRyoYK(1)) '偏心計算用X（雑壁加算）
                         End If
                     Else '偏心及び充足率計算出力無
                         If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoYK(1) = SumZatuKabeRyoYK(1) + KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20)
                         WGosinYK(1) = WGosinYK(1) + Fix(KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20) * KabeSyuturyokuData1Y(KabeMaisuDataY(1), 0))
                         KabeRyoYK(1) = KabeRyoYK(1) + KabeSyuturyokuData1Y(KabeMaisuDataY(1), 20)
-                        GosinXK(1) = Fix(WGosinYK(1) / KabeRyoYK(1))
+                        If KabeRyoYK(1) > 0 Then GosinXK(1) = Fix(WGosinYK(1) / KabeRyoYK(1))
                     End If
                     SumKabeRyoYK(1) = KabeRyoYK(1)
                 End If
@@ -374,17 +374,17 @@ Partial Public Class maincad
                                 SumZatuKabeRyoXK(2) = SumZatuKabeRyoXK(2) + KabeSyuturyokuData2X(KabeMaisuDataX(2), 20)
                                 WGosinXK(2) = WGosinXK(2) + Fix(KabeSyuturyokuData2X(KabeMaisuDataX(2), 20) * KabeSyuturyokuData2X(KabeMaisuDataX(2), 0)) '耐力負担モーメント計算用X2軸（雑壁加算）
                                 KabeRyoXK(2) = KabeRyoXK(2) + KabeSyuturyokuData2X(KabeMaisuDataX(2), 20) '壁量X（雑壁加算）
-                                GosinYK(2) = Fix(WGosinXK(2) / KabeRyoXK(2)) '偏心計算用Y(雑壁加算)
+                                If KabeRyoXK(2) > 0 Then GosinYK(2) = Fix(WGosinXK(2) / KabeRyoXK(2)) '偏心計算用Y(雑壁加算)
                             Else
                                 WGosinXK(2) = WGosinXK(2) + Fix(KabeSyuturyokuData2X(KabeMaisuDataX(2), 20) * KabeSyuturyokuData2X(KabeMaisuDataX(2), 0)) '耐力負担モーメント計算用X2軸(雑壁加算)
                                 KabeRyoXK(2) = KabeRyoXK(2) + KabeSyuturyokuData2X(KabeMaisuDataX(2), 20) '壁量X（雑壁加算）
-                                GosinYK(2) = Fix(WGosinXK(2) / KabeRyoXK(2)) '偏心計算用Y（雑壁加算）
+                                If KabeRyoXK(2) > 0 Then GosinYK(2) = Fix(WGosinXK(2) / KabeRyoXK(2)) '偏心計算用Y（雑壁加算）
                             End If
                         Else '偏心及び充足率計算出力無
                             If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoXK(2) = SumZatuKabeRyoXK(2) + KabeSyuturyokuData2X(KabeMaisuDataX(2), 20)
                             WGosinXK(2) = WGosinXK(2) + Fix(KabeSyuturyokuData2X(KabeMaisuDataX(2), 20) * KabeSyuturyokuData2X(KabeMaisuDataX(2), 0))
                             KabeRyoXK(2) = KabeRyoXK(2) + KabeSyuturyokuData2X(KabeMaisuDataX(2), 20)
-                            GosinYK(2) = Fix(WGosinXK(2) / KabeRyoXK(2))
+                            If KabeRyoXK(2) > 0 Then GosinYK(2) = Fix(WGosinXK(2) / KabeRyoXK(2))
                         End If
                         SumKabeRyoXK(2) = KabeRyoXK(2)
                     End If
@@ -473,17 +473,17 @@ Partial Public Class maincad
                                 SumZatuKabeRyoYK(2) = SumZatuKabeRyoYK(2) + KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20)
                                 WGosinYK(2) = WGosinYK(2) + Fix(KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20) * KabeSyuturyokuData2Y(KabeMaisuDataY(2), 0)) '耐力負担モーメント計算用Y2軸(雑壁加算)
                                 KabeRyoYK(2) = KabeRyoYK(2) + KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20) '壁量Y(雑壁加算)
-                                GosinXK(2) = Fix(WGosinYK(2) / KabeRyoYK(2)) '偏心計算用X(雑壁加算)
+                                If KabeRyoYK(2) > 0 Then GosinXK(2) = Fix(WGosinYK(2) / KabeRyoYK(2)) '偏心計算用X(雑壁加算)
                             Else
                                 WGosinYK(2) = WGosinYK(2) + Fix(KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20) * KabeSyuturyokuData2Y(KabeMaisuDataY(2), 0)) '耐力負担モーメント計算用Y2軸(雑壁加算)
                                 KabeRyoYK(2) = KabeRyoYK(2) + KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20) '壁量Y（雑壁加算）
-                                GosinXK(2) = Fix(WGosinYK(2) / KabeRyoYK(2)) '偏心計算用X（雑壁加算）
+                                If KabeRyoYK(2) > 0 Then GosinXK(2) = Fix(WGosinYK(2) / KabeRyoYK(2)) '偏心計算用X（雑壁加算）
                             End If
                         Else '偏心及び充足率計算出力無
                             If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoYK(2) = SumZatuKabeRyoYK(2) + KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20)
                             WGosinYK(2) = WGosinYK(2) + Fix(KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20) * KabeSyuturyokuData2Y(KabeMaisuDataY(2), 0))
                             KabeRyoYK(2) = KabeRyoYK(2) + KabeSyuturyokuData2Y(KabeMaisuDataY(2), 20)
-                            GosinXK(2) = Fix(WGosinYK(2) / KabeRyoYK(2))
+                            If KabeRyoYK(2) > 0 Then GosinXK(2) = Fix(WGosinYK(2) / KabeRyoYK(2))
                         End If
                         SumKabeRyoYK(2) = KabeRyoYK(2)
                     End If
@@ -575,17 +575,17 @@ Partial Public Class maincad
                                 SumZatuKabeRyoXK(3) = SumZatuKabeRyoXK(3) + KabeSyuturyokuData3X(KabeMaisuDataX(3), 20)
                                 WGosinXK(3) = WGosinXK(3) + Fix(KabeSyuturyokuData3X(KabeMaisuDataX(3), 20) * KabeSyuturyokuData3X(KabeMaisuDataX(3), 0)) '耐力負担モーメント計算用X3軸(雑壁加算)
                                 KabeRyoXK(3) = KabeRyoXK(3) + KabeSyuturyokuData3X(KabeMaisuDataX(3), 20) '壁量X(雑壁加算)
-                                GosinYK(3) = Fix(WGosinXK(3) / KabeRyoXK(3)) '偏心計算用Y(雑壁加算)
+                                If KabeRyoXK(3) > 0 Then GosinYK(3) = Fix(WGosinXK(3) / KabeRyoXK(3)) '偏心計算用Y(雑壁加算)
                             Else
                                 WGosinXK(3) = WGosinXK(3) + Fix(KabeSyuturyokuData3X(KabeMaisuDataX(3), 20) * KabeSyuturyokuData3X(KabeMaisuDataX(3), 0)) '耐力負担モーメント計算用X3軸(雑壁加算)
                                 KabeRyoXK(3) = KabeRyoXK(3) + KabeSyuturyokuData3X(KabeMaisuDataX(3), 20) '壁量X（雑壁加算）
-                                GosinYK(3) = Fix(WGosinXK(3) / KabeRyoXK(3)) '偏心計算用Y（雑壁加算）
+                                If KabeRyoXK(3) > 0 Then GosinYK(3) = Fix(WGosinXK(3) / KabeRyoXK(3)) '偏心計算用Y（雑壁加算）
                             End If
                         Else '偏心及び充足率計算出力無
                             If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoXK(3) = SumZatuKabeRyoXK(3) + KabeSyuturyokuData3X(KabeMaisuDataX(3), 20)
                             WGosinXK(3) = WGosinXK(3) + Fix(KabeSyuturyokuData3X(KabeMaisuDataX(3), 20) * KabeSyuturyokuData3X(KabeMaisuDataX(3), 0))
                             KabeRyoXK(3) = KabeRyoXK(3) + KabeSyuturyokuData3X(KabeMaisuDataX(3), 20)
-                            GosinYK(3) = Fix(WGosinXK(3) / KabeRyoXK(3))
+                            If KabeRyoXK(3) > 0 Then GosinYK(3) = Fix(WGosinXK(3) / KabeRyoXK(3))
                         End If
                         SumKabeRyoXK(3) = KabeRyoXK(3)
                     End If
@@ -673,17 +673,17 @@ Partial Public Class maincad
                                 SumZatuKabeRyoYK(3) = SumZatuKabeRyoYK(3) + KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20)
                                 WGosinYK(3) = WGosinYK(3) + Fix(KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20) * KabeSyuturyokuData3Y(KabeMaisuDataY(3), 0)) '耐力負担モーメント計算用Y3軸(雑壁加算)
                                 KabeRyoYK(3) = KabeRyoYK(3) + KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20) '壁量Y（雑壁加算）
-                                GosinXK(3) = Fix(WGosinYK(3) / KabeRyoYK(3)) '偏心計算用X(雑壁加算)
+                                If KabeRyoYK(3) > 0 Then GosinXK(3) = Fix(WGosinYK(3) / KabeRyoYK(3)) '偏心計算用X(雑壁加算)
                             Else
                                 WGosinYK(3) = WGosinYK(3) + Fix(KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20) * KabeSyuturyokuData3Y(KabeMaisuDataY(3), 0)) '耐力負担モーメント計算用Y3軸(雑壁加算)
                                 KabeRyoYK(3) = KabeRyoYK(3) + KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20) '壁量Y（雑壁加算）
-                                GosinXK(3) = Fix(WGosinYK(3) / KabeRyoYK(3)) '偏心計算用X（雑壁加算）
+                                If KabeRyoYK(3) > 0 Then GosinXK(3) = Fix(WGosinYK(3) / KabeRyoYK(3)) '偏心計算用X（雑壁加算）
                             End If
                         Else '偏心及び充足率計算出力無
                             If CadData(CadNoChk, 20) > 0 Then SumZatuKabeRyoYK(3) = SumZatuKabeRyoYK(3) + KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20)
                             WGosinYK(3) = WGosinYK(3) + Fix(KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20) * KabeSyuturyokuData3Y(KabeMaisuDataY(3), 0))
                             KabeRyoYK(3) = KabeRyoYK(3) + KabeSyuturyokuData3Y(KabeMaisuDataY(3), 20)
-                            GosinXK(3) = Fix(WGosinYK(3) / KabeRyoYK(3))
+                            If KabeRyoYK(3) > 0 Then GosinXK(3) = Fix(WGosinYK(3) / KabeRyoYK(3))
                         End If
                         SumKabeRyoYK(3) = KabeRyoYK(3)
                     End If

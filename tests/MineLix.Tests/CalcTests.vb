@@ -437,6 +437,19 @@ Public Class CalcTests
         Assert.Equal(New Double() {0, 0}, {CDbl(GosinYK(2)), CDbl(GosinXK(2))})
     End Sub
 
+    ' 倍率 0 の耐力壁の斜め壁を２階に２枚（長辺Ｘ、長辺Ｙ）：剛心は 0 で割らず 0 のまま
+    <Fact>
+    Public Sub 幅が０の斜めの耐力壁だけの階の剛心()
+        Dim f = Plan(3)
+        Dim n As Integer = LineCount
+        Kabe(n, 2, 500, 1000, 2500, 1500) : CadData(n, 14) = 0 : CadData(n, 15) = 0
+        Kabe(n, 2, 1000, 1000, 1500, 3000) : CadData(n, 14) = 0 : CadData(n, 15) = 0
+        LineCount = n
+        Santei(f)
+        Assert.Equal(New Double() {1, 1}, {CDbl(KabeMaisuDataX(2)), CDbl(KabeMaisuDataY(2))})
+        Assert.Equal(New Double() {0, 0}, {CDbl(GosinYK(2)), CDbl(GosinXK(2))})
+    End Sub
+
     ' 精密診断の式(3-2)：二階建てで列 1 が１階 3、２階 1 なら平均は (3＋1)/2＝2。無い３階の 1 を足さない：２階 0.5→0.857
     <Fact>
     Public Sub 二階建ての平均に無い３階を足さない()
