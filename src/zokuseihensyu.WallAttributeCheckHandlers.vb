@@ -102,11 +102,11 @@ Partial Public Class zokuseihensyu
             Radio基仕変1.Enabled = True
             Radio基仕変2.Enabled = True
             Radio基仕変3.Enabled = True
-            ' Column 18 holds the foundation specification 2 or 3. Anything else selects option 1.
-            If Val(CadData(WWorkLine, 18)) = 2 Then
+            ' Column 23 holds the foundation specification 2 or 3. Anything else selects option 1.
+            If Val(CadData(WWorkLine, 23)) = 2 Then
                 Radio基仕変2.Checked = True
             Else
-                If Val(CadData(WWorkLine, 18)) = 3 Then
+                If Val(CadData(WWorkLine, 23)) = 3 Then
                     Radio基仕変3.Checked = True
                 Else
                     Radio基仕変1.Checked = True

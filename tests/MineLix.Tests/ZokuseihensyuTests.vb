@@ -2,9 +2,9 @@ Public Class ZokuseihensyuTests
 
     ' The pick as maincad's selection leaves it, then 属性編集 from the Edit menu. The editor's own timer
     ' fills it from the picked element.
-    Private Function OpenEditor(mode As Integer) As zokuseihensyu
+    Private Function OpenEditor(mode As Integer, Optional style As Integer = 6) As zokuseihensyu
         Dim m As maincad = My.Forms.maincad
-        WorkStyle = 6 : WorkSentakuSyile = mode : SentakuZumiChk = True : ZokuseiHensyuChk = 0
+        WorkStyle = style : WorkSentakuSyile = mode : SentakuZumiChk = True : ZokuseiHensyuChk = 0
         TaiShindan = 1 : TaiShindanKOHO = 1 : KanaKeisanCHK = 0 : Kaisu = 1
         scaleFactor = 0.1 : HyojiGamenW = 1280 : HyojiGamenH = 1024
         m.属性編集ToolStripMenuItem.Enabled = True
@@ -85,6 +85,20 @@ Public Class ZokuseihensyuTests
         f.Button設定.PerformClick()
         Assert.Equal(1.2, CDbl(CadData(3, 5)))
         Assert.Equal(1.2, CDbl(KoyaTakasa))
+        f.Button終了.PerformClick()
+    End Sub
+
+    ' Bulk wall edit (WorkStyle 112): ticking 基礎仕様 shows the wall's stored foundation spec
+    ' (column 23), and 設定 keeps it.
+    <Fact>
+    Public Sub FoundationBoxShowsTheStoredSpec()
+        PickWall()
+        CadData(1, 18) = 1 : CadData(1, 23) = 2
+        Dim f = OpenEditor(1, 112)
+        f.Check基礎仕様.Checked = True
+        Assert.True(f.Radio基仕変2.Checked)
+        f.Button設定.PerformClick()
+        Assert.Equal(2, CInt(CadData(1, 23)))
         f.Button終了.PerformClick()
     End Sub
 
